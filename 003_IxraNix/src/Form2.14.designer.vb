@@ -1,0 +1,57 @@
+Partial Class Form2
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents Aprenom As System.Windows.Forms.TextBox
+    Public WithEvents Aadresse As System.Windows.Forms.TextBox
+    Public WithEvents ComboAville As System.Windows.Forms.ComboBox
+    Public WithEvents Acp As System.Windows.Forms.TextBox
+    Friend WithEvents Label35 As System.Windows.Forms.Label
+    Public WithEvents _Option3_2 As System.Windows.Forms.RadioButton
+    Friend WithEvents Label39 As System.Windows.Forms.Label
+    Public WithEvents _Option5_0 As System.Windows.Forms.RadioButton
+    Public WithEvents _Option5_1 As System.Windows.Forms.RadioButton
+    Public WithEvents _Option5_2 As System.Windows.Forms.RadioButton
+    Public WithEvents ville As System.Windows.Forms.ComboBox
+    Public WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Friend WithEvents TextBox_for_height As System.Windows.Forms.TextBox
+    Friend WithEvents ContextMenuRechType As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents Envoi_RT As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Renommer_RT As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Supprimer_RT As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Enregistrer_RT As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents PictureBox_INS As Windows.Forms.PictureBox
+    Public WithEvents SSCheckDFG As Windows.Forms.CheckBox
+    Public WithEvents _textinf1_7 As Windows.Forms.TextBox
+    Public WithEvents _textinf2_7 As Windows.Forms.TextBox
+    Public WithEvents Label14 As Windows.Forms.Label
+    Friend WithEvents CheckedListBox_trans As Windows.Forms.CheckedListBox
+    Friend WithEvents Label40 As Windows.Forms.Label
+    Friend WithEvents _textinf2_8 As Windows.Forms.TextBox
+    Friend WithEvents TLP_ALD As System.Windows.Forms.TableLayoutPanel
+    Friend WithEvents cald_1 As System.Windows.Forms.ComboBox
+    Friend WithEvents ccim_1 As System.Windows.Forms.ComboBox
+    Friend WithEvents cald_2 As System.Windows.Forms.ComboBox
+    Friend WithEvents ccim_2 As System.Windows.Forms.ComboBox
+    Friend WithEvents ccim_3 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label54 As System.Windows.Forms.Label
+    Friend WithEvents Label56 As System.Windows.Forms.Label
+    Friend WithEvents Label57 As System.Windows.Forms.Label
+    Friend WithEvents Label58 As System.Windows.Forms.Label
+    Friend WithEvents Label59 As System.Windows.Forms.Label
+    Friend WithEvents Label60 As System.Windows.Forms.Label
+    Friend WithEvents Label61 As System.Windows.Forms.Label
+    Friend WithEvents ddeb1 As System.Windows.Forms.TextBox
+    Friend WithEvents dfin1 As System.Windows.Forms.TextBox
+    Friend WithEvents ddeb2 As System.Windows.Forms.TextBox
+    Friend WithEvents dfin2 As System.Windows.Forms.TextBox
+    Friend WithEvents ddeb3 As System.Windows.Forms.TextBox
+    Friend WithEvents dfin3 As System.Windows.Forms.TextBox
+    Friend WithEvents Label62 As System.Windows.Forms.Label
+    Friend WithEvents Label47 As System.Windows.Forms.Label
+    Public WithEvents cald_3 As System.Windows.Forms.ComboBox
+    Public WithEvents Panel_identite As System.Windows.Forms.Panel
+    Friend WithEvents TableLayoutPanel1 As System.Windows.Forms.TableLayoutPanel
+    Public WithEvents Button3 As System.Windows.Forms.Button
+    Public WithEvents Label63 As System.Windows.Forms.Label
+    Public WithEvents TextBox_INSEE As System.Windows.Forms.TextBox
+End Class

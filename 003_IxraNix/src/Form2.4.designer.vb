@@ -1,0 +1,56 @@
+Partial Class Form2
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents Comboante5 As System.Windows.Forms.ComboBox
+    Public WithEvents _SSTab1_TabPage0 As System.Windows.Forms.TabPage
+    Public WithEvents text2 As System.Windows.Forms.RichTextBox
+    Public WithEvents text1 As System.Windows.Forms.RichTextBox
+    Public WithEvents Text5 As System.Windows.Forms.TextBox
+    Public WithEvents SSCheck3 As System.Windows.Forms.CheckBox
+    Public WithEvents SSCheck_ald_tld As System.Windows.Forms.CheckBox
+    Public WithEvents SSCommand2 As System.Windows.Forms.Button
+    Public WithEvents Label19 As System.Windows.Forms.Label
+    Public WithEvents _SSTab1_TabPage2 As System.Windows.Forms.TabPage
+    Public WithEvents _SSTab1_TabPage3 As System.Windows.Forms.TabPage
+    Public WithEvents SSTab1 As System.Windows.Forms.TabControl
+    Public WithEvents SSCommand1 As System.Windows.Forms.Button
+    Public WithEvents Combomedtrait As System.Windows.Forms.ComboBox
+    Public WithEvents Check3D1 As System.Windows.Forms.CheckBox
+    Public WithEvents telp As System.Windows.Forms.TextBox
+    Public WithEvents Combo4 As System.Windows.Forms.ComboBox
+    Public WithEvents Label22 As System.Windows.Forms.Label
+    Public WithEvents Label5 As System.Windows.Forms.Label
+    Public WithEvents _Label9_0 As System.Windows.Forms.Label
+    Public WithEvents Label11 As System.Windows.Forms.Label
+    Public WithEvents picture2 As System.Windows.Forms.PictureBox
+    Public WithEvents Label10 As System.Windows.Forms.Label
+    Public WithEvents Label23 As System.Windows.Forms.Label
+    Public WithEvents Panel3D1 As System.Windows.Forms.Panel
+    Public WithEvents _Bt_suite_0 As System.Windows.Forms.Button
+    Public WithEvents SSCheck4 As System.Windows.Forms.CheckBox
+    Public WithEvents PictureRisize As System.Windows.Forms.PictureBox
+    Public WithEvents ListView1 As System.Windows.Forms.ListView
+    Public WithEvents SSCheck_trans As System.Windows.Forms.CheckBox
+    Public WithEvents Label_deces As System.Windows.Forms.Label
+    Public WithEvents Labelcoche As System.Windows.Forms.Label
+    Public WithEvents Label20 As System.Windows.Forms.Label
+    Public WithEvents Label1 As System.Windows.Forms.Label
+    Public WithEvents _SSPanel3_18 As System.Windows.Forms.Label
+    Public WithEvents _SSPanel3_17 As System.Windows.Forms.Label
+    Public WithEvents _SSPanel3_15 As System.Windows.Forms.Label
+    Public WithEvents _SSPanel3_13 As System.Windows.Forms.Label
+    Public WithEvents _SSPanel3_12 As System.Windows.Forms.Label
+    Public WithEvents _SSPanel3_11 As System.Windows.Forms.Label
+    Public WithEvents _SSPanel3_10 As System.Windows.Forms.Label
+    Public WithEvents _SSPanel3_9 As System.Windows.Forms.Label
+    Public WithEvents _SSPanel3_8 As System.Windows.Forms.Label
+    Public WithEvents _SSPanel3_7 As System.Windows.Forms.Label
+    Public WithEvents _SSPanel3_6 As System.Windows.Forms.Label
+    Public WithEvents _SSPanel3_5 As System.Windows.Forms.Label
+    Public WithEvents _SSPanel3_4 As System.Windows.Forms.Label
+    Public WithEvents _SSPanel3_3 As System.Windows.Forms.Label
+    Public WithEvents _SSPanel3_2 As System.Windows.Forms.Label
+    Public WithEvents _SSPanel3_1 As System.Windows.Forms.Label
+    Public WithEvents _SSPanel3_0 As System.Windows.Forms.Label
+    Public WithEvents Label15 As System.Windows.Forms.Label
+End Class

@@ -1,0 +1,51 @@
+Partial Class Form4ord
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents F_Couleur As ToolStripMenuItem
+    Friend WithEvents F_Surlignage As ToolStripMenuItem
+    Friend WithEvents ToolStripSeparator3 As ToolStripSeparator
+    Friend WithEvents TSMI_Ajouter_ante As ToolStripMenuItem
+    Friend WithEvents Panelsep As Panel
+    Friend WithEvents RichTextBoxTemp As RichTextBox
+    Public WithEvents text4 As Timer
+    Public WithEvents Timer_panel_gauche As Timer
+    Friend WithEvents TLP_Combo_presc As TableLayoutPanel
+    Friend WithEvents TLP_Combo_Poso As TableLayoutPanel
+    Friend WithEvents TLP_Combo_Ordo As TableLayoutPanel
+    Friend WithEvents TLP_Format As TableLayoutPanel
+    Public WithEvents Button_police As Button
+    Friend WithEvents ListTab As ListBox
+    Friend WithEvents SSLabel_nbrO As Label
+    Friend WithEvents Panel8 As Panel
+    Friend WithEvents TLP_Ante As TableLayoutPanel
+    Friend WithEvents Panel1 As TableLayoutPanel
+    Public WithEvents _Comboante_0 As ComboBox
+    Friend WithEvents _Pante_0 As Button
+    Friend WithEvents Panel5 As TableLayoutPanel
+    Friend WithEvents _Pante_4 As Button
+    Friend WithEvents Panel6 As TableLayoutPanel
+    Friend WithEvents _Pante_5 As Button
+    Friend WithEvents Panel7 As TableLayoutPanel
+    Friend WithEvents _Pante_6 As Button
+    Friend WithEvents Panel4 As TableLayoutPanel
+    Friend WithEvents _Pante_3 As Button
+    Friend WithEvents Panel3 As TableLayoutPanel
+    Friend WithEvents _Pante_2 As Button
+    Friend WithEvents Panel2 As TableLayoutPanel
+    Friend WithEvents _Pante_1 As Button
+    Friend WithEvents Panel_border1 As Panel
+    Friend WithEvents Panel_Border2 As Panel
+    Friend WithEvents Bt_PDF As Button
+    Friend WithEvents BTimprimer_Epres_a_C As Button
+    Friend WithEvents BTimprimer_Epres_s_C As Button
+    Public WithEvents SSCheckDFG As CheckBox
+    Public WithEvents _textinf1_7 As TextBox
+    Friend WithEvents Combo_listeordo3 As ComboBox
+    Friend WithEvents Combo_listeordo2 As ComboBox
+    Friend WithEvents Combo_listeordo1 As ComboBox
+    Public WithEvents _textinf2_7 As TextBox
+    Public WithEvents Label14 As Label
+    Friend WithEvents Bt_DMP As Button
+    Friend WithEvents ListView_DMP As ListView
+    Public WithEvents Command3D0 As Button
+End Class

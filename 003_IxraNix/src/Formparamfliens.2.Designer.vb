@@ -1,0 +1,62 @@
+Partial Friend Class Formparamfliens
+    Inherits System.Windows.Forms.Form
+#Region "Windows Form Designer generated code "
+    Public WithEvents _picOptions_2 As System.Windows.Forms.Panel
+    Public WithEvents fraSample2 As System.Windows.Forms.GroupBox
+    Public WithEvents _picOptions_1 As System.Windows.Forms.Panel
+    Public WithEvents Command4 As System.Windows.Forms.Button
+    Public WithEvents Text_AdUti As System.Windows.Forms.TextBox
+    Public WithEvents btsupprimer As System.Windows.Forms.Button
+    Public WithEvents Btpurger As System.Windows.Forms.Button
+    Public WithEvents Label18 As System.Windows.Forms.Label
+    Public WithEvents Label15 As System.Windows.Forms.Label
+    Public WithEvents Check3 As System.Windows.Forms.CheckBox
+    Public WithEvents Check2 As System.Windows.Forms.CheckBox
+    Public WithEvents Check1 As System.Windows.Forms.CheckBox
+    Public WithEvents Label14 As System.Windows.Forms.Label
+    Public WithEvents SSPanel1 As System.Windows.Forms.Panel
+    Public WithEvents CheckActividal As System.Windows.Forms.CheckBox
+    Public WithEvents Checkvidal1 As System.Windows.Forms.CheckBox
+    Public WithEvents Combovidal As System.Windows.Forms.ComboBox
+    Public WithEvents Optionmanuvidal As System.Windows.Forms.RadioButton
+    Public WithEvents Optionautovidal As System.Windows.Forms.RadioButton
+    Public WithEvents Label5 As System.Windows.Forms.Label
+    Public WithEvents Labelvidal1 As System.Windows.Forms.Label
+    Public WithEvents panelintervidal As System.Windows.Forms.Panel
+    Public WithEvents Checkcloseafter As System.Windows.Forms.CheckBox
+    Public WithEvents Checkmemovidal As System.Windows.Forms.CheckBox
+    Public WithEvents ComboCARvidal As System.Windows.Forms.ComboBox
+    Public WithEvents Combotab As System.Windows.Forms.ComboBox
+    Public WithEvents Label1 As System.Windows.Forms.Label
+    Public WithEvents Label2 As System.Windows.Forms.Label
+    Public WithEvents SSPanel2 As System.Windows.Forms.Panel
+    Public WithEvents Labelvidal2 As System.Windows.Forms.Label
+    Public WithEvents Label26 As System.Windows.Forms.Label
+    Public WithEvents Labelvidal3 As System.Windows.Forms.Label
+    Public WithEvents Image1 As System.Windows.Forms.PictureBox
+    Public WithEvents framevidal As System.Windows.Forms.GroupBox
+    Public WithEvents Checkz1 As System.Windows.Forms.CheckBox
+    Public WithEvents Drive_desti As System.Windows.Forms.ComboBox
+    Public WithEvents Drive_desti2 As System.Windows.Forms.ComboBox
+    Public WithEvents Check_save As System.Windows.Forms.CheckBox
+    Public WithEvents text_exesave As System.Windows.Forms.TextBox
+    Public WithEvents Text_def As System.Windows.Forms.TextBox
+    Public WithEvents Command3 As System.Windows.Forms.Button
+    Public WithEvents Command_def As System.Windows.Forms.Button
+    Public WithEvents Text_dest As System.Windows.Forms.TextBox
+    Public WithEvents Image3 As System.Windows.Forms.PictureBox
+    Public WithEvents Label13 As System.Windows.Forms.Label
+    Public WithEvents Label12 As System.Windows.Forms.Label
+    Public WithEvents Label7 As System.Windows.Forms.Label
+    Public WithEvents Label6 As System.Windows.Forms.Label
+    Public WithEvents framesave As System.Windows.Forms.GroupBox
+    Public WithEvents Command5 As System.Windows.Forms.Button
+    Public WithEvents Command_option As System.Windows.Forms.Button
+    Public WithEvents Combo_Copies As System.Windows.Forms.ComboBox
+    Public WithEvents _OptionComp_1 As System.Windows.Forms.RadioButton
+    Public WithEvents _OptionComp_0 As System.Windows.Forms.RadioButton
+    Public WithEvents Check4 As System.Windows.Forms.CheckBox
+    Public WithEvents Command_def1 As System.Windows.Forms.Button
+    Public WithEvents Text_dest2 As System.Windows.Forms.TextBox
+#End Region 
+End Class

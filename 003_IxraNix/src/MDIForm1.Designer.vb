@@ -1,0 +1,54 @@
+Partial Class MDIForm1
+	Inherits System.Windows.Forms.Form
+
+    Public WithEvents _menuoption_0 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _menuoption_1 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _menuobjetspara_0 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _menuobjetspara_1 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _menuoption_2 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _menuoption_3 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents _menuoption_4 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _menuoption_5 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents _menuoption_6 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _menuoption_7 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _menuoption_8 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _menu_6 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnu_outils_dupli As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnu_outils_fusion As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents mnu_sepa As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnu_boite_reception As ToolStripMenuItem
+    Public WithEvents mnu_sepa1 As ToolStripSeparator
+    Public WithEvents mnu_save As ToolStripMenuItem
+    Public WithEvents mnu_sepa2 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents mnu_sepa3 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents ToolStripSeparator5 As ToolStripSeparator
+    Public WithEvents _menumaj_10 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _menu_7 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _menufenetre_0 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _menufenetre_1 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _menufenetre_2 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _menufenetre_3 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _menufenetre_4 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents _menufenetre_5 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _menu_8 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _menuaide_0 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _menuaide_1 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _menuaide_2 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents _menurmo_0 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _menurmo_1 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _menuaide_3 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _menuaide_4 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents _menuaide_5 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _menuaide_6 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents _menuaide_7 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _menuaide_8 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _menu_9 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _souspopupliste_0 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _souspopupliste_1 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _souspopupliste_2 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _souspopupliste_3 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _souspopupliste_4 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _souspopupliste_5 As System.Windows.Forms.ToolStripSeparator
+    Public WithEvents _souspopupliste_6 As System.Windows.Forms.ToolStripMenuItem
+    Public WithEvents _souspopupliste_7 As System.Windows.Forms.ToolStripMenuItem
+End Class

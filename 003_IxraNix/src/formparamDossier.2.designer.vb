@@ -1,0 +1,64 @@
+Partial Class formparamDossier
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents SSCheck10 As System.Windows.Forms.CheckBox
+    Public WithEvents Frame2 As System.Windows.Forms.GroupBox
+    Public WithEvents _Text_free_3 As System.Windows.Forms.TextBox
+    Public WithEvents _Text_free_2 As System.Windows.Forms.TextBox
+    Public WithEvents _Text_free_1 As System.Windows.Forms.TextBox
+    Public WithEvents _Text_free_0 As System.Windows.Forms.TextBox
+    Public WithEvents _CheckFree_0 As System.Windows.Forms.CheckBox
+    Public WithEvents _CheckFree_1 As System.Windows.Forms.CheckBox
+    Public WithEvents _CheckFree_2 As System.Windows.Forms.CheckBox
+    Public WithEvents _CheckFree_3 As System.Windows.Forms.CheckBox
+    Public WithEvents _Label2_21 As System.Windows.Forms.Label
+    Public WithEvents _Label2_22 As System.Windows.Forms.Label
+    Public WithEvents FrameFree As System.Windows.Forms.GroupBox
+    Public WithEvents _SSTab3_TabPage1 As System.Windows.Forms.TabPage
+    Public WithEvents Command11 As System.Windows.Forms.Button
+    Public WithEvents Text9 As System.Windows.Forms.TextBox
+    Public WithEvents Text8 As System.Windows.Forms.TextBox
+    Public WithEvents Command8 As System.Windows.Forms.Button
+    Public WithEvents Command7 As System.Windows.Forms.Button
+    Public WithEvents List1 As System.Windows.Forms.ListBox
+    Public WithEvents List2 As System.Windows.Forms.ListBox
+    Public WithEvents Command2 As System.Windows.Forms.Button
+    Public WithEvents Command3 As System.Windows.Forms.Button
+    Public WithEvents Command4 As System.Windows.Forms.Button
+    Public WithEvents Command5 As System.Windows.Forms.Button
+    Public WithEvents Label10 As System.Windows.Forms.Label
+    Public WithEvents SSPanel6 As System.Windows.Forms.Panel
+    Public WithEvents Command10 As System.Windows.Forms.Button
+    Public WithEvents RichTextBox1 As System.Windows.Forms.RichTextBox
+    Public WithEvents Text7 As System.Windows.Forms.TextBox
+    Public WithEvents Text6 As System.Windows.Forms.TextBox
+    Public WithEvents _Command1_1 As System.Windows.Forms.Button
+    Public WithEvents Command6 As System.Windows.Forms.Button
+    Public WithEvents _Option3_1 As System.Windows.Forms.RadioButton
+    Public WithEvents _Option3_0 As System.Windows.Forms.RadioButton
+    Public WithEvents Label11 As System.Windows.Forms.Label
+    Public WithEvents Label9 As System.Windows.Forms.Label
+    Public WithEvents _Frame5_0 As System.Windows.Forms.GroupBox
+    Public WithEvents Combo3 As System.Windows.Forms.ComboBox
+    Public WithEvents Combo4 As System.Windows.Forms.ComboBox
+    Public WithEvents Bt_FileExport As System.Windows.Forms.Button
+    Public WithEvents text_export As System.Windows.Forms.TextBox
+    Public WithEvents _Command1_0 As System.Windows.Forms.Button
+    Public WithEvents Text2 As System.Windows.Forms.TextBox
+    Public WithEvents Text3 As System.Windows.Forms.TextBox
+    Public WithEvents Text4 As System.Windows.Forms.TextBox
+    Public WithEvents Label13 As System.Windows.Forms.Label
+    Public WithEvents _Label2_15 As System.Windows.Forms.Label
+    Public WithEvents _Label2_20 As System.Windows.Forms.Label
+    Public WithEvents Label7 As System.Windows.Forms.Label
+    Public WithEvents SSFrame1 As System.Windows.Forms.GroupBox
+    Public WithEvents SSCheckSuivi As System.Windows.Forms.CheckBox
+    Public WithEvents SSCheckAltColorList As System.Windows.Forms.CheckBox
+    Public WithEvents SSCheckColorItem As System.Windows.Forms.CheckBox
+    Public WithEvents _Label2_0 As System.Windows.Forms.Label
+    Public WithEvents _Label2_1 As System.Windows.Forms.Label
+    Public WithEvents _SSTab3_TabPage2 As System.Windows.Forms.TabPage
+    Public WithEvents Label_Rnom As System.Windows.Forms.Label
+    Public WithEvents _Label2_2 As System.Windows.Forms.Label
+
+End Class

@@ -1,0 +1,51 @@
+Partial Friend Class formparamordo
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents text_duree As System.Windows.Forms.TextBox
+    Public WithEvents Check_ordostructfull As System.Windows.Forms.CheckBox
+    Public WithEvents Check_ActiverOrdoStruct As System.Windows.Forms.CheckBox
+    Public WithEvents Check_ordostructshow As System.Windows.Forms.CheckBox
+    Public WithEvents Check_Inter As System.Windows.Forms.CheckBox
+    Public WithEvents Check_OrdoTypeStruct As System.Windows.Forms.CheckBox
+    Public WithEvents Check_TtesOrdoType As System.Windows.Forms.CheckBox
+    Public WithEvents Check_Supp As System.Windows.Forms.CheckBox
+    Public WithEvents Check_Quadriage As System.Windows.Forms.CheckBox
+    Public WithEvents Check_Prix As System.Windows.Forms.CheckBox
+    Public WithEvents Check_Nbre As System.Windows.Forms.CheckBox
+    Public WithEvents Check_Presentation As System.Windows.Forms.CheckBox
+    Public WithEvents Label_duree As System.Windows.Forms.Label
+    Public WithEvents _SSTab3_TabPage1 As System.Windows.Forms.TabPage
+    Public WithEvents _Label2_0 As System.Windows.Forms.Label
+    Public WithEvents Label1 As System.Windows.Forms.Label
+    Public WithEvents Text39 As System.Windows.Forms.TextBox
+    Public WithEvents Text40 As System.Windows.Forms.TextBox
+    Public WithEvents Text41 As System.Windows.Forms.TextBox
+    Public WithEvents SSCheck11 As System.Windows.Forms.CheckBox
+    Public WithEvents Label48 As System.Windows.Forms.Label
+    Public WithEvents SSFrame4 As System.Windows.Forms.GroupBox
+    Public WithEvents Option5 As System.Windows.Forms.RadioButton
+    Public WithEvents Option4 As System.Windows.Forms.RadioButton
+    Public WithEvents Command3 As System.Windows.Forms.Button
+    Public WithEvents Command1 As System.Windows.Forms.Button
+    Public WithEvents Check8 As System.Windows.Forms.CheckBox
+    Public WithEvents _SSTab3_TabPage2 As System.Windows.Forms.TabPage
+    Public WithEvents Checkicosep As System.Windows.Forms.CheckBox
+    Public WithEvents Checkformatsep As System.Windows.Forms.CheckBox
+    Public WithEvents _RichTextBoxsep_0 As System.Windows.Forms.RichTextBox
+    Public WithEvents Label6 As System.Windows.Forms.Label
+    Public WithEvents Label7 As System.Windows.Forms.Label
+    Public WithEvents Label8 As System.Windows.Forms.Label
+    Public WithEvents Image2 As System.Windows.Forms.PictureBox
+    Public WithEvents SSPanel1 As System.Windows.Forms.GroupBox
+    Public WithEvents Check4 As System.Windows.Forms.CheckBox
+    Public WithEvents Text38 As System.Windows.Forms.TextBox
+    Public WithEvents _Option24_1 As System.Windows.Forms.RadioButton
+    Public WithEvents _Option24_0 As System.Windows.Forms.RadioButton
+    Public WithEvents SSPanel13 As System.Windows.Forms.GroupBox
+    Public WithEvents Check3 As System.Windows.Forms.CheckBox
+    Public WithEvents Check11 As System.Windows.Forms.CheckBox
+    Public WithEvents Check2 As System.Windows.Forms.CheckBox
+    Public WithEvents Check1 As System.Windows.Forms.CheckBox
+    Public WithEvents Check18 As System.Windows.Forms.CheckBox
+    Public WithEvents Check15 As System.Windows.Forms.CheckBox
+End Class

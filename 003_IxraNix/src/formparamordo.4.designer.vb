@@ -1,0 +1,55 @@
+Partial Class formparamordo
+    Inherits System.Windows.Forms.Form
+
+    Public WithEvents _RichTextBoxsep_2 As System.Windows.Forms.RichTextBox
+    Public WithEvents _RichTextBoxsep_1 As System.Windows.Forms.RichTextBox
+    Public WithEvents SSCommand3 As System.Windows.Forms.Button
+    Public WithEvents SSCommand8 As System.Windows.Forms.Button
+    Public WithEvents SSCommand9 As System.Windows.Forms.Button
+    Public WithEvents SSCommand10 As System.Windows.Forms.Button
+    Public WithEvents SSCommand11 As System.Windows.Forms.Button
+    Public WithEvents SSCommand12 As System.Windows.Forms.Button
+    Public WithEvents SSCommand13 As System.Windows.Forms.Button
+    Public WithEvents SSCommand14 As System.Windows.Forms.Button
+    Public WithEvents btspacemoin As System.Windows.Forms.Button
+    Public WithEvents btspaceplus As System.Windows.Forms.Button
+    Public WithEvents SSCommand6 As System.Windows.Forms.Button
+    Public WithEvents SSCommand4 As System.Windows.Forms.Button
+    Public WithEvents SSCommand2 As System.Windows.Forms.Button
+    Public WithEvents SSCommand_police As System.Windows.Forms.Button
+    Public WithEvents sCommand1 As System.Windows.Forms.Button
+    Public WithEvents SSCommand5 As System.Windows.Forms.Button
+    Public WithEvents SSCommand1 As System.Windows.Forms.Button
+    Public WithEvents SSCommand7 As System.Windows.Forms.Button
+    Friend WithEvents ImageList1 As System.Windows.Forms.ImageList
+    Public WithEvents Label17 As System.Windows.Forms.Label
+    Public WithEvents GroupBoxOrdonnanceType As System.Windows.Forms.GroupBox
+    Public WithEvents CheckBox_ActiverListeOrdo As System.Windows.Forms.CheckBox
+    Friend WithEvents EventLog1 As System.Diagnostics.EventLog
+    Public WithEvents Label10 As System.Windows.Forms.Label
+    Public WithEvents Label2 As System.Windows.Forms.Label
+    Public WithEvents ButtonOrdoSuppr As System.Windows.Forms.Button
+    Public WithEvents ButtonOrdoNew As System.Windows.Forms.Button
+    Public WithEvents ButtonOrdoModif As System.Windows.Forms.Button
+    Public WithEvents Button_SelectOrdoALD As System.Windows.Forms.Button
+    Public WithEvents ButtonOrdoSimpleALD As System.Windows.Forms.Button
+    Public WithEvents Button_SelectOrdo As System.Windows.Forms.Button
+    Public WithEvents ButtonOrdoSimple As System.Windows.Forms.Button
+    Public WithEvents ListViewOrdoType As System.Windows.Forms.ListView
+    Friend WithEvents ColumnHeader1 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader2 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader3 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader4 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader5 As System.Windows.Forms.ColumnHeader
+    Friend WithEvents ColumnHeader6 As System.Windows.Forms.ColumnHeader
+    Public WithEvents CheckBox_NumEpresc As System.Windows.Forms.CheckBox
+    Public WithEvents Button_editer As System.Windows.Forms.Button
+    Public WithEvents CheckBox_RGPD As System.Windows.Forms.CheckBox
+    Friend WithEvents TextBoxRGPD As System.Windows.Forms.TextBox
+    Friend WithEvents TextBoxMedEx As System.Windows.Forms.TextBox
+    Public WithEvents Button_editermedex As System.Windows.Forms.Button
+    Public WithEvents Label1_medex As System.Windows.Forms.Label
+    Friend WithEvents Shape1 As System.Windows.Forms.Panel
+    Friend WithEvents shapesep As System.Windows.Forms.Panel
+    Public WithEvents Check_bt_location_top As System.Windows.Forms.CheckBox
+End Class

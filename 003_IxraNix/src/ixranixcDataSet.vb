@@ -1,0 +1,6 @@
+Partial Class ixranixcDataSet
+    Partial Public Class PAIEMENTDataTable
+
+    End Class
+
+End Class

@@ -1,0 +1,106 @@
+Option Compare Text
+
+
+
+Public Module mJsonUtil
+
+    'On decode une liste de JSON
+    'Retourne une liste de Dictionary
+    Public Function decodeJSONListe(ByVal jsonString As String) As List(Of Dictionary(Of String, String))
+        Dim listeJSON As New List(Of Dictionary(Of String, String))
+
+        jsonString = jsonString.Replace("[", "")
+        jsonString = jsonString.Replace("]", "")
+        jsonString = jsonString.Replace("{", "")
+
+
+        Dim listeElementsSimples() As String = jsonString.Split("}"c)
+        For i As Integer = 0 To listeElementsSimples.Length - 1
+            If listeElementsSimples(i).Length > 0 Then
+                Dim dic As Dictionary(Of String, String) = decodeJSON(listeElementsSimples(i).Substring(1))
+
+                listeJSON.Add(dic)
+            End If
+        Next
+        Return listeJSON
+    End Function
+
+    'Cette fonction permet de transformer une chaine au format JSON en un  Dictionary(Of String, String) 
+    Public Function decodeJSON(ByVal jsonString As String) As Dictionary(Of String, String)
+        Dim monDictionary As New Dictionary(Of String, String)
+
+        jsonString = jsonString.Replace("{", "")
+        jsonString = jsonString.Replace("}", "")
+
+        Dim listeElements() As String = jsonString.Split(","c)
+        Dim cle As String = ""
+        Dim valeur As String = ""
+        Dim ajoutedanslavaleur As Boolean = False
+        Dim separateurvu As Boolean = False
+
+        For i As Integer = 0 To listeElements.Length - 1
+            Dim listeElementsSimples() As String = listeElements(i).Split(""""c)
+            If ajoutedanslavaleur Then
+                valeur &= ","
+                If listeElementsSimples.Length > 1 Then
+                    ajoutedanslavaleur = False
+                End If
+            Else
+                cle = ""
+                valeur = ""
+                separateurvu = False
+                ajoutedanslavaleur = False
+            End If
+
+            For j As Integer = 0 To listeElementsSimples.Length - 1
+                If listeElementsSimples(j).Length > 0 Then
+                    If separateurvu Then
+                        valeur &= listeElementsSimples(j)
+                    Else
+                        If listeElementsSimples(j) = ":" Then
+                            separateurvu = True
+                            If (j + 2) >= listeElementsSimples.Length Then
+                                ajoutedanslavaleur = True
+                            End If
+
+                        Else
+                            If CStr(listeElementsSimples(j)(0)) = ":" Then
+                                separateurvu = True
+                                valeur &= listeElementsSimples(j).Substring(1)
+                            Else
+                                cle &= listeElementsSimples(j)
+                            End If
+                        End If
+                    End If
+                End If
+            Next
+            If Not ajoutedanslavaleur Then
+                monDictionary.Add(cle, valeur)
+            End If
+        Next
+        Return monDictionary
+    End Function
+
+    'Cette fonction permet de transformer un dictionnaire de (String, String) en une chaine au format JSON
+    Public Function encodeJSONListe(ByVal dic As Dictionary(Of String, String)) As String
+        Dim LstJson As String = "{ "
+        Dim first As Boolean = True
+        For Each a As KeyValuePair(Of String, String) In dic
+            If Not first Then
+                LstJson &= ","
+            End If
+            LstJson &= """" & a.Key & """" & ":"
+            If Left(a.Value, 1) <> "{" Then
+                LstJson &= """"
+            End If
+            LstJson &= a.Value
+            If Right(a.Value, 1) <> "}" Then
+                LstJson &= """"
+            End If
+            first = False
+        Next
+        LstJson &= " }"
+        Return LstJson
+    End Function
+
+End Module
