@@ -3,7 +3,6 @@ using System.Collections.Generic;
 using System.Linq;
 using System.Xml;
 using DMPLibrary.Tools.CDAReader;
-using AuthentificationUtil;
 using DMPLibrary.Tools;
 using DMPLibrary.VIHF;
 
@@ -31,7 +30,7 @@ namespace DMPLibrary.ServicesDMP
             string typeAuteur = "";
             // "DR" is passed only when both the physician flag is set and the profession is "10".
             // In every other case the author type is an empty string.
-            if (AuthentificationUtil.AuthentificationUtil.AuthentificationUtil_instance.estMedecin && AuthentificationUtil.AuthentificationUtil.AuthentificationUtil_instance.profession == "10") // pour medecin
+            if (AuthentificationUtil.AuthentificationUtil_instance.estMedecin && AuthentificationUtil.AuthentificationUtil_instance.profession == "10") // pour medecin
             {
                 typeAuteur = "DR";
             }
@@ -74,7 +73,7 @@ namespace DMPLibrary.ServicesDMP
         /// </summary>
         void ajouterSignesVitaux(XmlDocument document, XmlElement bodyElt, clPathologies synthese)
         {
-            _ = AuthentificationUtil.AuthentificationUtil.AuthentificationUtil_instance.profession == "10"; // pour medecin
+            _ = AuthentificationUtil.AuthentificationUtil_instance.profession == "10"; // pour medecin
 
             XmlElement componentElt = document.CreateElement("component", hl7Uri);
             XmlElement structuredBodyElt = document.CreateElement("structuredBody", hl7Uri);
@@ -304,7 +303,7 @@ namespace DMPLibrary.ServicesDMP
             creerParticipant(document, eltDoc);
 
             string typeAuteur = "";
-            if (AuthentificationUtil.AuthentificationUtil.AuthentificationUtil_instance.estMedecin && AuthentificationUtil.AuthentificationUtil.AuthentificationUtil_instance.profession == "10") // pour medecin
+            if (AuthentificationUtil.AuthentificationUtil_instance.estMedecin && AuthentificationUtil.AuthentificationUtil_instance.profession == "10") // pour medecin
             {
                 typeAuteur = "DR";
             }

@@ -13,8 +13,7 @@ using System.Text;
 using System.Windows;
 using System.Windows.Forms;
 using System.Xml;
-using MeldeRen.AssertionLibrary2.DMP_release7;
-using MeldeRen.ServicesDMP_v3.xds.v6;
+using DMPLibrary.DocumentRegistry_Service2;
 
 namespace DMPLibrary.ServicesDMP
 {

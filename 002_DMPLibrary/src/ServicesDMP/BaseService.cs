@@ -5,13 +5,12 @@ using System.Windows.Forms;
 using System.Xml;
 using System.Security.Cryptography.X509Certificates;
 using Microsoft.Web.Services3;
-using Microsoft.Web.Services3.Messaging;
 using DMPLibrary.VIHF;
 using System.Diagnostics;
 
 namespace DMPLibrary.ServicesDMP
 {
-    public class BaseService
+    public partial class BaseService
     {
         public string[] visibiliteDocument;
         public string instanceLogiciel;
@@ -57,18 +56,18 @@ namespace DMPLibrary.ServicesDMP
         private bool directCall = false;
         private string nature = null;
         private string numserie = null;
-        public string NIR_Assure = null;
+        public static string NIR_Assure = null;
         private string cle_NIR_Assure = null;
         private string date_Certification_NIR = "";
         private string code_Regime = null;
         private string code_Caisse = null;
         private string code_Centre = null;
         public string nom_Usuel = null;
-        private string nom_Famille = null;
+        public string nom_Famille = null;
         public string prenom_Beneficiaire = null;
         private string NIR_Beneficiaire = null;
         private string cle_NIR_Beneficiaire = null;
-        public string date_Naissance = null;
+        public static string date_Naissance = null;
         private string rang = null;
         public string nom_Patronymique_medecin = null;
         public string prenom_Usuel_medecin = null;
@@ -86,7 +85,7 @@ namespace DMPLibrary.ServicesDMP
 
         /* Informations concernant l'instance du LPS */
         public string lps_nom = "IXRANIX";
-        public string lps_oid = "2.25.118470043871845314596508442091215766811.1.1.1";
+        public static string lps_oid = "2.25.118470043871845314596508442091215766811.1.1.1";
         public string lps_version = "8.04";
         public string lps_homologation = "<LPS_HOMOLOGATION_ID>";
 
@@ -400,6 +399,9 @@ namespace DMPLibrary.ServicesDMP
 
         public static VIHF.Role creerRoleDeTableEtCode(string table, string code)
         {
+            // The newer value sets are .xml files (Sharing Value Sets layout).
+            if (table.EndsWith(".xml"))
+                return Tools.Tables.getRole(table, code);
             // Tables are read from the "tables" folder next to the executable. A missing file
             // throws.
             FileStream fs = File.Open(Application.StartupPath + "/tables/" + table, FileMode.Open, FileAccess.Read);

@@ -7,7 +7,6 @@ using System.Security.Cryptography.X509Certificates;
 using System.Security.Cryptography;
 using System.Security.Policy;
 using Microsoft.Web.Services3;
-using Microsoft.Web.Services3.Addressing;
 using System.ServiceModel;
 using DMPLibrary.VIHF;
 using DMPLibrary.SoapService;
@@ -16,7 +15,7 @@ using System.Diagnostics;
 
 namespace DMPLibrary.ServicesDMP
 {
-    public class CreationPatient : BaseService
+    public partial class CreationPatient : BaseService
     {
         public struct tFermeture
         {

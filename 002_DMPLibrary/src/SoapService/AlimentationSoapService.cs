@@ -3,6 +3,7 @@ using System.Security.Cryptography.X509Certificates;
 using System.Web.Services.Protocols;
 using System.Xml.Serialization;
 using DMPLibrary.VIHF;
+using DMPLibrary.DocumentRegistry_Service;
 
 namespace DMPLibrary.SoapService
 {
