@@ -7,7 +7,7 @@ Imports System.DirectoryServices.Protocols
 Imports System.Security.Cryptography
 Imports System.Security.Cryptography.X509Certificates
 
-Module CertificateUtil
+Public Module CertificateUtil
 
     ''' <summary>
     ''' Returns the first time-valid certificate in the current user's store whose subject matches

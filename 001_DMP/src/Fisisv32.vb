@@ -2,7 +2,7 @@
 ''' Declares the entry points of FISISV32.DLL and turns their return codes into French messages. The
 ''' Declare statements name no character set, so String parameters are marshaled as ANSI text.
 ''' </summary>
-Module Fisisv32
+Partial Public Module Fisisv32
 
     ''' <summary>
     ''' Text of the last code other than 0 or -99 handled by TrapSSVError. It is Nothing until the

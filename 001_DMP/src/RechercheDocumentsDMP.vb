@@ -652,7 +652,7 @@ Partial Public Class RechercheDocumentsDMP
     Private Sub _auto_2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _auto_2.Click
         'Mois
         If IsDate(Me._tdate_0.Text) = False Then Exit Sub
-        Dim jourMois As Short = Day(CDate(Me._tdate_0.Text))
+        Dim jourMois As Short = DateAndTime.Day(CDate(Me._tdate_0.Text))
         Me._tdate_0.Text = CDate(Me._tdate_0.Text).AddDays(-jourMois + 1).ToString("dd/MM/yyyy")
 
         ' The first of the next month minus one day gives the month's last day, so February in a

@@ -1,7 +1,7 @@
 Imports System.Runtime.InteropServices
 
 
-Module Vitale_declaration
+Public Module structures_publiques_cartevitale
 
 #Region "Structures"
 
@@ -59,6 +59,12 @@ Module Vitale_declaration
         Dim nomPS As String
         Dim prenomPS As String
         Dim adeli As String
+        Dim rpps As String
+        Dim AM As String
+        Dim RAISON_SOCIALE As String
+        Dim secteurActivite As String
+        Dim identifiant_structure As String
+        Dim savoirFaire As String
     End Structure
     Public Structure leccartevitale
         <VBFixedString(8),
@@ -165,17 +171,17 @@ Module Vitale_declaration
 
 
     'nom prenom assuré de la carte vitale
-    Public Structure donnpatass                 'informations construites à partir des structures situation-beneficiaire et situation-assure
-        Dim nom As String
-        Dim prenom As String
-        Dim nomass As String
-        Dim prenomass As String
-        Dim adresse As String
-        Dim datenais As String
-        Dim numeroimm As String
-        Dim qualite As String
-        Dim typident As String
-    End Structure
+    Partial Public Class donnpatass                 'informations construites à partir des structures situation-beneficiaire et situation-assure
+        Public nom As String
+        Public prenom As String
+        Public nomass As String
+        Public prenomass As String
+        Public adresse As String
+        Public datenais As String
+        Public numeroimm As String
+        Public qualite As String
+        Public typident As String
+    End Class
     'Gestion de la Carte Vitale
     Public Structure cps
         Dim titucps As titu_cps
@@ -475,5 +481,27 @@ VITALE.cbenef(indm).mutuelle(VITALE.cbenef(indm).nbmutuelle).Fields(0) = "0" + T
         For i = k To k + 2 * j
         Next
 pasdeperiode:
+    End Sub
+    Declare Function Flic32c_VerifLicence Lib "Flic32c.DLL" (ByVal lProduit As Integer, ByVal lModule As Integer, ByVal bDemander As Integer, ByVal bPremiereExecUniquement As Integer) As Integer
+
+    Declare Function FISIBE_VersionNumber Lib "FISIBE.DLL" () As Integer
+
+    ''' <summary>
+    ''' The DLL writes into pbuf, so it must already hold lbuf characters.
+    ''' </summary>
+    Declare Function FISIBE_LireCarteSIS Lib "FISIBE.DLL" (ByVal iTypeLecteur As Integer, ByVal pbuf As String, ByVal lbuf As Integer, ByVal lAvecMessages As Integer) As Integer
+
+    Declare Function FISIBE_LireCarteCI Lib "FISIBE.DLL" (ByVal iTypeLecteur As Integer, ByVal pbuf As String, ByVal lbuf As Integer, ByVal lAvecMessages As Integer) As Integer
+
+    Sub initialiserLectureCarteVitale()
+        Try
+            If Not ServiceCommon.initialiser_carte_vitale(G_resVitale, CVcompteur) Then
+                Exit Sub
+            End If
+
+
+        Catch ex As Exception
+
+        End Try
     End Sub
 End Module

@@ -1,7 +1,7 @@
 Option Strict Off
 Option Explicit On
 
-Friend Class fcodepin
+Public Class fcodepin
 	Inherits System.Windows.Forms.Form
 	
 	

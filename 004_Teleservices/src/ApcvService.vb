@@ -148,8 +148,8 @@ Public Module ApcvService
                                                                         Teleservices.ServiceCommon.type_Id_National & ServiceCommon.id_National,
                                                                         numserie.PadLeft(12, "0"c),
                                                                        ServiceCommon.compteur,
-                                                                            structures_publiques_generales.G_resCPS,
-                                                                            structures_publiques_generales.G_resVitale,
+                                                                            structures_publiques_cartevitale.G_resCPS,
+                                                                            structures_publiques_cartevitale.G_resVitale,
                                                                             _Endpoint, URL_HR, "")
 
         ' When initialization fails, the certificate callback below is not installed, and the
@@ -160,7 +160,7 @@ Public Module ApcvService
         ' ServicePointManager settings are process-wide, so this callback applies to every HTTPS
         ' request of the application.
         System.Net.ServicePointManager.ServerCertificateValidationCallback = AddressOf AcceptAllCertifications
-        System.Net.ServicePointManager.ServerCertificateValidationCallback = New Security.RemoteCertificateValidationCallback(AddressOf AcceptAllCertifications)
+        System.Net.ServicePointManager.ServerCertificateValidationCallback = New Net.Security.RemoteCertificateValidationCallback(AddressOf AcceptAllCertifications)
 
     End Sub
     ''' <summary>
@@ -521,9 +521,9 @@ Public Module ApcvService
 
         ' An empty family name is sent as Nothing rather than an empty string. IIf evaluates both
         ' arguments, so nom_patronymique must not be Nothing here.
-        req.ResumeFacture.Beneficiaire.NomFamille = IIf(nom_patronymique.Length = 0, Nothing, nom_patronymique)
-        req.ResumeFacture.Beneficiaire.NomUsage = nom_usuel
-        req.ResumeFacture.Beneficiaire.Prenom = prenom_beneficiaire
+        req.ResumeFacture.Beneficiaire.NomFamille = IIf(ServiceCommon.nom_patronymique.Length = 0, Nothing, ServiceCommon.nom_patronymique)
+        req.ResumeFacture.Beneficiaire.NomUsage = ServiceCommon.nom_usuel
+        req.ResumeFacture.Beneficiaire.Prenom = ServiceCommon.prenom_beneficiaire
 
         ' In VB string comparison Nothing equals "", so a missing AMC number also leaves out the
         ' AMC organism.
@@ -874,7 +874,7 @@ Public Module ApcvService
 
             ' indbvit ends one past the last filled beneficiary slot: 2 plus the number of
             ' individuals. For example, 3 individuals give 5 and none gives 2.
-            Vitale_declaration.indbvit = 2
+            structures_publiques_cartevitale.indbvit = 2
 
             If profilAPCV.Individu IsNot Nothing Then
                 indbvit += profilAPCV.Individu.Length

@@ -129,7 +129,7 @@ Public Module DMTiService
             Dim rs As Recordset
             ' Quotes are doubled so the values fit inside the SQL literals. Matching on the first
             ' name as well keeps apart beneficiaries who fall back to the same insured's NIR.
-            Dim sql As String = "select * from HistoriqueDMT where NIR='" & Replace(Trim(nir), "'", "''") & "' AND PrenomBeneficiaire='" & Replace(Trim(prenom_beneficiaire), "'", "''") & "'"
+            Dim sql As String = "select * from HistoriqueDMT where NIR='" & Replace(Trim(nir), "'", "''") & "' AND PrenomBeneficiaire='" & Replace(Trim(ServiceCommon.prenom_beneficiaire), "'", "''") & "'"
             rs = teleservices_librairie.getSesam32.OpenRecordset(sql, RecordsetTypeEnum.dbOpenDynaset, dbOptions)
             ' Only the first matching row is inspected, so when several rows exist, that row alone
             ' decides between 1 and -1.
@@ -382,9 +382,9 @@ Public Module DMTiService
         End If
         typeMT.donneesVitale.beneficiaire.identite.nomDetaille = New ServiceDMT.type_nomDetaille
         ' The family name falls back to the usual name when the birth name is empty.
-        typeMT.donneesVitale.beneficiaire.identite.nomDetaille.nomFamille = IIf(nom_patronymique.Length = 0, nom_usuel, nom_patronymique)
-        typeMT.donneesVitale.beneficiaire.identite.nomDetaille.nomUsuel = nom_usuel
-        typeMT.donneesVitale.beneficiaire.identite.nomDetaille.prenom = prenom_beneficiaire
+        typeMT.donneesVitale.beneficiaire.identite.nomDetaille.nomFamille = IIf(ServiceCommon.nom_patronymique.Length = 0, ServiceCommon.nom_usuel, ServiceCommon.nom_patronymique)
+        typeMT.donneesVitale.beneficiaire.identite.nomDetaille.nomUsuel = ServiceCommon.nom_usuel
+        typeMT.donneesVitale.beneficiaire.identite.nomDetaille.prenom = ServiceCommon.prenom_beneficiaire
         typeMT.donneesVitale.beneficiaire.identite.nomDetaille.nomUsage = Nothing
         typeMT.donneesVitale.beneficiaire.identite.nomDetaille.civilite = ServiceDMT.long_civilite.Item1
         If benec = 1 Then
@@ -485,8 +485,8 @@ Public Module DMTiService
             End Select
         Next
 
-        declarationMT.nom = nom_usuel
-        declarationMT.prenom = prenom_beneficiaire
+        declarationMT.nom = ServiceCommon.nom_usuel
+        declarationMT.prenom = ServiceCommon.prenom_beneficiaire
         ' Same NIR choice as checkDeclarationFaite, so later lookups find this row.
         If NIR_Beneficiaire <> "" Then
             declarationMT.NIR = NIR_Beneficiaire
@@ -567,8 +567,8 @@ Public Module DMTiService
     Private Sub initDeclarationCERFA()
         ' Errors are swallowed, so the callback may receive a partly filled declaration.
         Try
-            declarationMT.nom = nom_usuel
-            declarationMT.prenom = prenom_beneficiaire
+            declarationMT.nom = ServiceCommon.nom_usuel
+            declarationMT.prenom = ServiceCommon.prenom_beneficiaire
             declarationMT.dateNaissance = CDate(GetDateText_YYYY_MM_DD_FromXMLDate(Date_Naissance))
             declarationMT.typeDeclaration = Structures_publiques_services.DeclarationType.CERFA
             ' DateTime.MinValue marks a declaration with no service timestamp.

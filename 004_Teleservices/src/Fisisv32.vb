@@ -5,7 +5,7 @@ Imports Microsoft.VisualBasic.Compatibility
 Imports Microsoft.VisualBasic.Devices
 Imports System.Management
 Imports System.IO
-Module Fisisv32
+Partial Public Module Fisisv32
     ''' <summary>
     ''' Returns the full path of nomIni. A missing file is copied from the Windows folder. If the
     ''' copy fails, the bare name is returned, which resolves against the current directory.

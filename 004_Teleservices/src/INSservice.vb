@@ -219,7 +219,7 @@ Public Module INSservice
                     Else
                         msg = "exception dans appeler INS : " + ex.Message + " " + ex.InnerException.Message + " " + ex.StackTrace
                     End If
-                    ServiceCommon.Log(msg)
+                    OutilsCommunication.Log(msg)
                 End Try
             End If
             Dim proxy As New ServiceIDIR.DIRServiceClient()
@@ -258,7 +258,7 @@ Public Module INSservice
                             teleservices_librairie.afficherPopUp("Aucun INS stocké pour le patient séléctionné", PopupErreurType.OK, "")
                         End If
 
-                        ServiceCommon.Log("Aucun INS stocké pour le patient séléctionné")
+                        OutilsCommunication.Log("Aucun INS stocké pour le patient séléctionné")
                         Return
                     End If
                 End If
@@ -530,9 +530,9 @@ Public Module INSservice
                         typeDocumentIdentite = ""
                     End If
                     ' Without a stored birth name the card's usual name is sent as the birth name.
-                    If nom_patronymique = "" Then nom_patronymique = VITALE.benef(1).Fields(VITALE_NOM_USUEL)
+                    If ServiceCommon.nom_patronymique = "" Then ServiceCommon.nom_patronymique = VITALE.benef(1).Fields(VITALE_NOM_USUEL)
 
-                    Dim beneficiaireINS As ServiceICIR.Beneficiaire = Create_beneficiaireINS(nom_patronymique)
+                    Dim beneficiaireINS As ServiceICIR.Beneficiaire = Create_beneficiaireINS(ServiceCommon.nom_patronymique)
                     Dim reqVit As New rechercherInsAvecCarteVitale(assertions1, ctxLPS, CreateMessageID(), ctxBAM, beneficiaireINS)
                     Dim xml As String = SerializeContenuToString(reqVit.RECVITALE, "https://qualiflps.services-ps.ameli.fr/lps")
                     Dim injection1 As Integer = DeclareCS32.GetPrivateProfileInt("agrement", "injectionINS1", 0, tcecini)
@@ -553,7 +553,7 @@ Public Module INSservice
 
                     ' With the card, a failed search is retried once with the usual name when it
                     ' is set and differs from the birth name used first.
-                    If ins_assure.code <> "00" And ServiceCommon.nom_usuel <> "" And ServiceCommon.nom_usuel <> nom_patronymique Then
+                    If ins_assure.code <> "00" And ServiceCommon.nom_usuel <> "" And ServiceCommon.nom_usuel <> ServiceCommon.nom_patronymique Then
                         ctxLPS = createCustomContexteLPS()
                         ctxBAM = Create_Bam(type_Id_National & id_National, False)
                         ctxBAM = customBamINS(ctxBAM)

@@ -469,7 +469,7 @@ L0:
     ''' </summary>
     Public Sub CreerObjetIxraNixDansConsult(ByRef ModObjCons As Short, ByRef mydbf As DAO.Database, ByVal nopat As Integer, ByRef nocorres As Integer)
         Dim identconsult As Integer
-        Dim tlb2 As New TLB.TLB_IxraNix
+        Dim tlb2 As New TLB_IxraNix
         Dim tlb3 As New TLB.TLB_Outils
         Dim titre As String
         Dim chemicone As String

@@ -1,5 +1,5 @@
 Imports DAO
-Module UpgradeSupport
+Public Module UpgradeSupport
 
     ''' <summary>
     ''' A single DAO engine is shared by the whole process.

@@ -4,8 +4,8 @@ Imports System.Net.Mail
 Imports System.Windows.Forms
 
 Imports Consultation
-Imports Fisi.interface_generale
-Imports Fisi.structures_publiques_generalesVB
+Imports Teleservices.interface_generale
+Imports Teleservices.structures_publiques_generalesVB
 Imports gestion_patient
 Imports Teleservices.ServiceSignAPCV
 Imports Teleservices.structures_publiques_cartevitale
@@ -32,7 +32,7 @@ Public Module accesAPCV
     ''' Authenticates the app-based card. When the ini key appel_APCV is 0, it only shows a popup
     ''' and returns, leaving _tokenVitale and benec unchanged.
     ''' </summary>
-    Public Sub appelAUTH_APCV(tokenVitale As String, Optional ByVal parentForm As System.Windows.Forms.Form = Nothing, Optional ByVal retour_apcv As Fisi.Structures_publiques_services.BasicCallbackMethode = Nothing, Optional ByVal sansRetour As Boolean = False, Optional reconnect As Boolean = False)
+    Public Sub appelAUTH_APCV(tokenVitale As String, Optional ByVal parentForm As System.Windows.Forms.Form = Nothing, Optional ByVal retour_apcv As Teleservices.Structures_publiques_services.BasicCallbackMethode = Nothing, Optional ByVal sansRetour As Boolean = False, Optional reconnect As Boolean = False)
         ' The default of 1 keeps APCV enabled when the key is missing from the ini file.
         Dim appel_APCV As Integer = GetPrivateProfileInt("general", "appel_APCV", 1, structures_publiques_generales.tcecini)
         Dim repertoire_tlsi As String = My.Application.Info.DirectoryPath & "\TLSI"

@@ -2,7 +2,7 @@ Option Compare Text
 
 Imports System.Threading
 
-Imports Fisi.structures_publiques_cartevitale
+Imports Teleservices.structures_publiques_cartevitale
 
 Public Module accesIMT
 
@@ -30,8 +30,8 @@ Public Module accesIMT
     Public imt_thread As System.Threading.Thread = Nothing
 
 
-    Private imt_thread_exited_on_form_thread_callback As Fisi.Structures_publiques_services.BasicCallbackMethode
-    Private methode As Fisi.Structures_publiques_services.BasicCallbackMethode
+    Private imt_thread_exited_on_form_thread_callback As Teleservices.Structures_publiques_services.BasicCallbackMethode
+    Private methode As Teleservices.Structures_publiques_services.BasicCallbackMethode
 
 
     ''' <summary>
@@ -52,9 +52,9 @@ Public Module accesIMT
     ''' fails, or when an IOException occurs during setup. True only means the query was launched,
     ''' or that automatic calling is disabled.
     ''' </summary>
-    Public Function AppelerIMT(ByRef parametresIMT As AppelTeleserviceStructure, Optional retour_imt As Fisi.Structures_publiques_services.BasicCallbackMethode = Nothing) As Boolean
+    Public Function AppelerIMT(ByRef parametresIMT As AppelTeleserviceStructure, Optional retour_imt As Teleservices.Structures_publiques_services.BasicCallbackMethode = Nothing) As Boolean
         log("Appeler IMT")
-        initOK = False
+        IMTservice.initOK = False
 
         If NIR_Assure = "" And NIR_Beneficiaire = "" Then 'cas ou pat non crée en base avant création consult
             Return False
@@ -261,10 +261,10 @@ Public Module accesIMT
     ''' Builds the IMT parameters for a beneficiary and starts the query. It returns False when the
     ''' query could not be launched.
     ''' </summary>
-    Public Function appel_imt(ByRef parentForm As System.Windows.Forms.Form, ByRef retour_imt As Fisi.Structures_publiques_services.BasicCallbackMethode, benec As Integer, dateReference As Date, Optional useVitale As Boolean = True) As Boolean
+    Public Function appel_imt(ByRef parentForm As System.Windows.Forms.Form, ByRef retour_imt As Teleservices.Structures_publiques_services.BasicCallbackMethode, benec As Integer, dateReference As Date, Optional useVitale As Boolean = True) As Boolean
         log("appel_imt0")
 
-        Dim parametres As Fisi.AppelTeleserviceStructure = ServiceCommon.InitialiserStructureTeleservice(benec, useVitale)
+        Dim parametres As Teleservices.AppelTeleserviceStructure = ServiceCommon.InitialiserStructureTeleservice(benec, useVitale)
         parametres.dateReference = dateReference
         parametres.synchronizingObject = parentForm
         ' Only TELTAREX gets a specific callback. For the other applications, methode stays Nothing,
@@ -287,8 +287,8 @@ Public Module accesIMT
         If Not AppelerIMT(parametres, retour_imt) Then
             ' A blocking error is kept so callers can tell it apart from a query that was simply
             ' not made.
-            If Not statutIMT_exec = Fisi.Structures_publiques_services.statutIMTType.erreurBlocante Then
-                statutIMT_exec = Fisi.Structures_publiques_services.statutIMTType.nonInterroge
+            If Not statutIMT_exec = Teleservices.Structures_publiques_services.statutIMTType.erreurBlocante Then
+                statutIMT_exec = Teleservices.Structures_publiques_services.statutIMTType.nonInterroge
             End If
 
             Return False

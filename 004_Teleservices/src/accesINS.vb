@@ -9,12 +9,12 @@ Imports ZXing.Datamatrix
 Imports ZXing.Common
 Imports System.Drawing.Text
 
-Imports Fisi.structures_publiques_cartevitale
+Imports Teleservices.structures_publiques_cartevitale
 Imports System.Security.Principal
-Imports Fisi.Structures_publiques_services
+Imports Teleservices.Structures_publiques_services
 Imports System.Windows.Forms
 Imports System.Web.Services.Protocols
-Imports Fisi.interface_generale
+Imports Teleservices.interface_generale
 Imports Teleservices.ServiceICIR
 
 Public Module accesINS

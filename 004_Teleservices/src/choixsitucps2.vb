@@ -7,8 +7,8 @@ Imports System.Windows.Forms
 Public Class choixsitucps2
     Public pourRemplacant As Boolean
     Public valide As Boolean = False
-    Public situcps() As Structures_publiques_services.SSVBloc
-    Public bloc1cps As Structures_publiques_services.SSVBloc
+    Public situcps() As structures_publiques_cartevitale.SSVBloc
+    Public bloc1cps As structures_publiques_cartevitale.SSVBloc
     Public numSituation As Short
     Private Sub Command1_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Command1.Click
         ' List indexes start at 0 but situcps is read from index 1, hence the +1. If the specialty

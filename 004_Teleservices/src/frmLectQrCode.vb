@@ -301,7 +301,7 @@ Public Class frmLectQrCode
                 VITALE.benef(1).Fields(VITALE_CLE_NIR_CERTIFIE) = ""
             End If
             VITALE.benef(1).Fields(VITALE_QUALITE) = "0"
-            Vitale_declaration.indbvit = 2
+            structures_publiques_cartevitale.indbvit = 2
         Catch ex As Exception
 
         End Try

@@ -5,7 +5,7 @@ Imports System.Runtime.InteropServices
 Imports System.Management
 Imports System.IO
 
-Module gereBaseSqlFISIModule
+Public Module gereBaseSqlFISIModule
 
     Public listeBasesFISI As Generic.List(Of String)
 
@@ -14,8 +14,12 @@ Module gereBaseSqlFISIModule
     ''' </summary>
     Private dictDrives As Dictionary(Of String, String)
 
-    Declare Function GetPrivateProfileString Lib "kernel32.dll" Alias "GetPrivateProfileStringA" (ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByVal lpReturnedString As String, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
-    Declare Function WritePrivateProfileString Lib "kernel32.dll" Alias "WritePrivateProfileStringA" (lpApplicationName As String, lpKeyName As String, lpString As String, lpFileName As String) As Integer
+    Function GetPrivateProfileString(ByVal lpApplicationName As String, ByVal lpKeyName As String, ByVal lpDefault As String, ByRef lpReturnedString As String, ByVal nSize As Integer, ByVal lpFileName As String) As Integer
+        Return DeclareCS32.GetPrivateProfileString(lpApplicationName, lpKeyName, lpDefault, lpReturnedString, nSize, lpFileName)
+    End Function
+    Function WritePrivateProfileString(lpApplicationName As String, lpKeyName As String, lpString As String, lpFileName As String) As Integer
+        Return DeclareCS32.WritePrivateProfileString(lpApplicationName, lpKeyName, lpString, lpFileName)
+    End Function
 
 
     Private saUser As String = "sa"

@@ -113,6 +113,10 @@ Public Module structures_publiques_dmp
         Obsolete = 4
         Erreur = 5
         AEnvoyer = 6
+        ANCIENNE_VERSION = 7
+        suppression_en_attente = 8
+        en_attente_lecture = 9
+        rien = 0
     End Enum
 
     Public nom As String

@@ -401,11 +401,11 @@ Namespace ServiceSignAPCV
         Implements Teleservices.ServiceSignAPCV.ServiceSIGN
         
         ''' <summary>
-        ''' Uses the single endpoint declared for ServiceSIGN in the application configuration; WCF
-        ''' throws if none or more than one matches.
+        ''' Uses the address of the settings (tcecini [urlServices] SIGN_APCV): the program has no
+        ''' configuration file to declare an endpoint in.
         ''' </summary>
         Public Sub New()
-            MyBase.New
+            MyBase.New(bindingService(urlService("SIGN_APCV")), New System.ServiceModel.EndpointAddress(urlService("SIGN_APCV")))
         End Sub
         
         Public Sub New(ByVal endpointConfigurationName As String)
@@ -438,7 +438,7 @@ Namespace ServiceSignAPCV
             Return MyBase.Channel.signerVitale(request)
         End Function
         
-        Public Function signerVitale(ByVal Security As Teleservices.ServiceSignAPCV.SecurityHeaderType, ByVal ContexteLPS As Teleservices.ServiceSignAPCV.ContexteLPS, ByRef MessageID As Teleservices.ServiceSignAPCV.AttributedURIType, ByVal SignerVitaleReq As Teleservices.ServiceSignAPCV.SignerVitaleReqType) As Teleservices.ServiceSignAPCV.SignerVitaleRepType
+        Public Function signerVitale(ByVal Security As Teleservices.ServiceCommon.SecurityHeaderType, ByVal ContexteLPS As Teleservices.ServiceCommon.ContexteLPS, ByRef MessageID As Teleservices.ServiceCommon.AttributedURIType, ByVal SignerVitaleReq As Teleservices.ServiceSignAPCV.SignerVitaleReqType) As Teleservices.ServiceSignAPCV.SignerVitaleRepType
             Dim inValue As Teleservices.ServiceSignAPCV.signerVitaleRequest = New Teleservices.ServiceSignAPCV.signerVitaleRequest()
             inValue.Security = Security
             inValue.ContexteLPS = ContexteLPS
@@ -463,7 +463,7 @@ Namespace ServiceSignAPCV
         ''' Unlike the synchronous wrapper, MessageID is ByVal here; the task yields the whole
         ''' response, and the caller must read MessageID and SignerVitaleRep from it.
         ''' </summary>
-        Public Function signerVitaleAsync(ByVal Security As Teleservices.ServiceSignAPCV.SecurityHeaderType, ByVal ContexteLPS As Teleservices.ServiceSignAPCV.ContexteLPS, ByVal MessageID As Teleservices.ServiceSignAPCV.AttributedURIType, ByVal SignerVitaleReq As Teleservices.ServiceSignAPCV.SignerVitaleReqType) As System.Threading.Tasks.Task(Of Teleservices.ServiceSignAPCV.signerVitaleResponse)
+        Public Function signerVitaleAsync(ByVal Security As Teleservices.ServiceCommon.SecurityHeaderType, ByVal ContexteLPS As Teleservices.ServiceCommon.ContexteLPS, ByVal MessageID As Teleservices.ServiceCommon.AttributedURIType, ByVal SignerVitaleReq As Teleservices.ServiceSignAPCV.SignerVitaleReqType) As System.Threading.Tasks.Task(Of Teleservices.ServiceSignAPCV.signerVitaleResponse)
             Dim inValue As Teleservices.ServiceSignAPCV.signerVitaleRequest = New Teleservices.ServiceSignAPCV.signerVitaleRequest()
             inValue.Security = Security
             inValue.ContexteLPS = ContexteLPS

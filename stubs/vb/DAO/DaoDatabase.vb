@@ -108,7 +108,7 @@ Namespace DAO
 
 
         Public Sub Close()
-            If _base Is Nothing Then Exit Sub
+            Verifier()
             For Each r As Recordset In _recordsets.Elements.ToArray()
                 r.Close()
             Next
@@ -156,14 +156,14 @@ Namespace DAO
                 Else
                     def &= TypeMap.VersDeclare(f.Type, f.Size)
                     If f.Type = DataTypeEnum.dbText OrElse f.Type = DataTypeEnum.dbMemo Then def &= " COLLATE NOCASE"
-                    If f.Required Then def &= " NOT NULL"
+                    If f.Required OrElse f.Type = DataTypeEnum.dbBoolean Then def &= " NOT NULL"
                     def &= f.ClauseDefaut()
                 End If
                 colonnes.Add(def)
             Next
             If colonnes.Count = 0 Then Lever(3264, description:="Aucun champ défini - impossible d'ajouter un objet TableDef ou Index.")
             _db.Base.Executer("CREATE TABLE " & SqlBase.Quote(td.Name) & " (" & String.Join(", ", colonnes) & ")")
-            td.Stocker()
+            td.Stocker(_db)
             For Each i As Index In td.IndexEnAttente
                 td.Indexes.Append(i)
             Next
@@ -173,11 +173,16 @@ Namespace DAO
 
     ''' <summary>A table: stored in the base, or being built before TableDefs.Append.</summary>
     Public Class TableDef
-        Private ReadOnly _db As Database
+        Private _db As Database
         Private _nom As String
         Private _stockee As Boolean
         Friend ReadOnly FieldsEnAttente As New List(Of Field)
         Friend ReadOnly IndexEnAttente As New List(Of Index)
+
+        ''' <summary>A table definition not yet tied to a base (New DAO.TableDef).</summary>
+        Public Sub New()
+            _nom = ""
+        End Sub
 
         Friend Sub New(db As Database, nom As String, stockee As Boolean)
             _db = db
@@ -197,7 +202,8 @@ Namespace DAO
             End Get
         End Property
 
-        Friend Sub Stocker()
+        Friend Sub Stocker(db As Database)
+            _db = db
             _stockee = True
             FieldsEnAttente.Clear()
         End Sub
@@ -251,6 +257,8 @@ Namespace DAO
             Dim def As String = SqlBase.Quote(f.Name) & " " & TypeMap.VersDeclare(f.Type, f.Size)
             If f.Type = DataTypeEnum.dbText OrElse f.Type = DataTypeEnum.dbMemo Then def &= " COLLATE NOCASE"
             def &= f.ClauseDefaut()
+            ' A Yes/No field is never Null in Jet: existing rows read No.
+            If f.Type = DataTypeEnum.dbBoolean Then def &= " NOT NULL"
             _db.Base.Executer("ALTER TABLE " & SqlBase.Quote(t) & " ADD COLUMN " & def)
         End Sub
 

@@ -214,8 +214,13 @@ Namespace DAO
             Dim chemin As String = If(Name, "")
             Dim connexion As String = If(Absent(Connect), "", CStr(Connect))
             If chemin.Trim() = "" AndAlso connexion <> "" Then
-                Dim m As System.Text.RegularExpressions.Match = System.Text.RegularExpressions.Regex.Match(connexion, "(?:DBQ|Data Source|DATABASE)\s*=\s*([^;]+)", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
-                If Not m.Success Then Lever(3151, connexion)
+                ' An Access ODBC source names its file (DBQ=); a server's database (DATABASE=) is
+                ' opened only where a file of that name is at hand: no server is reached here.
+                Dim m As System.Text.RegularExpressions.Match = System.Text.RegularExpressions.Regex.Match(connexion, "(?:DBQ|Data Source)\s*=\s*([^;]+)", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
+                If Not m.Success Then
+                    m = System.Text.RegularExpressions.Regex.Match(connexion, "DATABASE\s*=\s*([^;]+)", System.Text.RegularExpressions.RegexOptions.IgnoreCase)
+                    If Not m.Success OrElse Not System.IO.File.Exists(SqlBase.CheminLocal(m.Groups(1).Value)) Then Lever(3151, "ODBC")
+                End If
                 chemin = m.Groups(1).Value.Trim()
             End If
             Dim lecture As Boolean = False

@@ -98,123 +98,125 @@ Namespace DAO
 
         ''' <summary>Reads the rows; with a rowid the columns map onto the table's columns.</summary>
         Private Sub Charger()
-            Dim b As SqlBase = _db.Base
-            Dim colsTable As List(Of ColonneInfo) = If(_table Is Nothing, Nothing, b.Colonnes(_table))
-            Dim cmd As SqliteCommand = b.Commande(_sql, Valeurs())
-            Dim r As SqliteDataReader = Nothing
-            Try
-                r = cmd.ExecuteReader()
-            Catch ex As SqliteException
-                cmd.Dispose()
-                If _table IsNot Nothing AndAlso ex.Message.IndexOf("rowid", StringComparison.OrdinalIgnoreCase) >= 0 Then
-                    ' a view or a table without rowid: read only
-                    _sql = Regex.Replace(_sql, "^SELECT .*?\.rowid AS " & ColRowId & ", |^SELECT rowid AS " & ColRowId & ", ", "SELECT ")
-                    _table = Nothing
-                    _lectureSeule = True
-                    Charger()
-                    Exit Sub
-                End If
-                LeverSqlite(ex, _source)
-            End Try
-            Try
-                Dim decal As Integer = If(_table Is Nothing, 0, 1)
-                Dim schema As DataTable = Nothing
+            SyncLock Verrou
+                Dim b As SqlBase = _db.Base
+                Dim colsTable As List(Of ColonneInfo) = If(_table Is Nothing, Nothing, b.Colonnes(_table))
+                Dim cmd As SqliteCommand = b.Commande(_sql, Valeurs())
+                Dim r As SqliteDataReader = Nothing
                 Try
-                    schema = r.GetSchemaTable()
-                Catch ex As Exception
-                End Try
-                Cols = New List(Of ColonneInfo)
-                For i As Integer = decal To r.FieldCount - 1
-                    Dim nom As String = r.GetName(i)
-                    Dim ci As ColonneInfo = Nothing
-                    Dim baseTable As String = Nothing, baseCol As String = Nothing
-                    If schema IsNot Nothing AndAlso i < schema.Rows.Count Then
-                        If schema.Columns.Contains("BaseTableName") Then baseTable = TryCast(schema.Rows(i)("BaseTableName"), String)
-                        If schema.Columns.Contains("BaseColumnName") Then baseCol = TryCast(schema.Rows(i)("BaseColumnName"), String)
+                    r = cmd.ExecuteReader()
+                Catch ex As SqliteException
+                    cmd.Dispose()
+                    If _table IsNot Nothing AndAlso ex.Message.IndexOf("rowid", StringComparison.OrdinalIgnoreCase) >= 0 Then
+                        ' a view or a table without rowid: read only
+                        _sql = Regex.Replace(_sql, "^SELECT .*?\.rowid AS " & ColRowId & ", |^SELECT rowid AS " & ColRowId & ", ", "SELECT ")
+                        _table = Nothing
+                        _lectureSeule = True
+                        Charger()
+                        Exit Sub
                     End If
-                    If colsTable IsNot Nothing Then
-                        Dim cherche As String = If(Not String.IsNullOrEmpty(baseCol) AndAlso (String.IsNullOrEmpty(baseTable) OrElse String.Equals(baseTable, _table, StringComparison.OrdinalIgnoreCase)), baseCol, nom)
-                        For Each c As ColonneInfo In colsTable
-                            If String.Equals(c.Nom, cherche, StringComparison.OrdinalIgnoreCase) Then ci = Copie(c, nom, _table) : Exit For
+                    LeverSqlite(ex, _source)
+                End Try
+                Try
+                    Dim decal As Integer = If(_table Is Nothing, 0, 1)
+                    Dim schema As DataTable = Nothing
+                    Try
+                        schema = r.GetSchemaTable()
+                    Catch ex As Exception
+                    End Try
+                    Cols = New List(Of ColonneInfo)
+                    For i As Integer = decal To r.FieldCount - 1
+                        Dim nom As String = r.GetName(i)
+                        Dim ci As ColonneInfo = Nothing
+                        Dim baseTable As String = Nothing, baseCol As String = Nothing
+                        If schema IsNot Nothing AndAlso i < schema.Rows.Count Then
+                            If schema.Columns.Contains("BaseTableName") Then baseTable = TryCast(schema.Rows(i)("BaseTableName"), String)
+                            If schema.Columns.Contains("BaseColumnName") Then baseCol = TryCast(schema.Rows(i)("BaseColumnName"), String)
+                        End If
+                        If colsTable IsNot Nothing Then
+                            Dim cherche As String = If(Not String.IsNullOrEmpty(baseCol) AndAlso (String.IsNullOrEmpty(baseTable) OrElse String.Equals(baseTable, _table, StringComparison.OrdinalIgnoreCase)), baseCol, nom)
+                            For Each c As ColonneInfo In colsTable
+                                If String.Equals(c.Nom, cherche, StringComparison.OrdinalIgnoreCase) Then ci = Copie(c, nom, _table) : Exit For
+                            Next
+                        ElseIf Not String.IsNullOrEmpty(baseTable) AndAlso Not String.IsNullOrEmpty(baseCol) Then
+                            Dim t As String = b.NomTable(baseTable)
+                            If t IsNot Nothing Then
+                                For Each c As ColonneInfo In b.Colonnes(t)
+                                    If String.Equals(c.Nom, baseCol, StringComparison.OrdinalIgnoreCase) Then ci = Copie(c, nom, t) : Exit For
+                                Next
+                            End If
+                        End If
+                        If ci Is Nothing Then
+                            ci = New ColonneInfo()
+                            ci.Nom = nom
+                            Dim decl As String = ""
+                            Try
+                                decl = r.GetDataTypeName(i)
+                            Catch ex As Exception
+                            End Try
+                            ci.Decl = If(decl, "")
+                            ci.Type = -1
+                            If ci.Decl <> "" Then TypeMap.DepuisDeclare(ci.Decl, ci.Type, ci.Taille)
+                        End If
+                        Cols.Add(ci)
+                    Next
+                    ' Jet names a column that two tables give "table.column".
+                    Dim doubles As New List(Of Integer)
+                    For i As Integer = 0 To Cols.Count - 1
+                        If Cols(i).Table Is Nothing Then Continue For
+                        For k As Integer = 0 To Cols.Count - 1
+                            If k <> i AndAlso String.Equals(Cols(k).Nom, Cols(i).Nom, StringComparison.OrdinalIgnoreCase) AndAlso Cols(k).Table IsNot Nothing AndAlso Not String.Equals(Cols(k).Table, Cols(i).Table, StringComparison.OrdinalIgnoreCase) Then
+                                doubles.Add(i)
+                                Exit For
+                            End If
                         Next
-                    ElseIf Not String.IsNullOrEmpty(baseTable) AndAlso Not String.IsNullOrEmpty(baseCol) Then
-                        Dim t As String = b.NomTable(baseTable)
-                        If t IsNot Nothing Then
-                            For Each c As ColonneInfo In b.Colonnes(t)
-                                If String.Equals(c.Nom, baseCol, StringComparison.OrdinalIgnoreCase) Then ci = Copie(c, nom, t) : Exit For
+                    Next
+                    For Each i As Integer In doubles
+                        Cols(i).Nom = Cols(i).Table & "." & Cols(i).ColonneTable
+                    Next
+                    _lignes = New List(Of Ligne)
+                    If (_options And RecordsetOptionEnum.dbAppendOnly) = 0 Then
+                        While r.Read()
+                            Dim l As New Ligne()
+                            l.Version = b.Version
+                            If decal = 1 Then l.RowId = Lire(r, 0)
+                            ReDim l.Valeurs(Cols.Count - 1)
+                            For i As Integer = 0 To Cols.Count - 1
+                                Dim ci As ColonneInfo = Cols(i)
+                                l.Valeurs(i) = TypeMap.DepuisSqlite(Lire(r, i + decal), ci.Type, ci.Table IsNot Nothing AndAlso ci.Type <> -1)
+                            Next
+                            _lignes.Add(l)
+                        End While
+                    End If
+                    ' A computed column takes the type of the values it gives.
+                    For i As Integer = 0 To Cols.Count - 1
+                        If Cols(i).Type = -1 Then
+                            Cols(i).Type = DataTypeEnum.dbText
+                            For Each l As Ligne In _lignes
+                                Dim v As Object = l.Valeurs(i)
+                                If TypeOf v Is DBNull Then Continue For
+                                If TypeOf v Is Integer Then
+                                    Cols(i).Type = DataTypeEnum.dbLong
+                                ElseIf TypeOf v Is Double Then
+                                    Cols(i).Type = DataTypeEnum.dbDouble
+                                ElseIf TypeOf v Is Date Then
+                                    Cols(i).Type = DataTypeEnum.dbDate
+                                ElseIf TypeOf v Is Byte() Then
+                                    Cols(i).Type = DataTypeEnum.dbLongBinary
+                                End If
+                                Exit For
                             Next
                         End If
-                    End If
-                    If ci Is Nothing Then
-                        ci = New ColonneInfo()
-                        ci.Nom = nom
-                        Dim decl As String = ""
-                        Try
-                            decl = r.GetDataTypeName(i)
-                        Catch ex As Exception
-                        End Try
-                        ci.Decl = If(decl, "")
-                        ci.Type = -1
-                        If ci.Decl <> "" Then TypeMap.DepuisDeclare(ci.Decl, ci.Type, ci.Taille)
-                    End If
-                    Cols.Add(ci)
-                Next
-                ' Jet names a column that two tables give "table.column".
-                Dim doubles As New List(Of Integer)
-                For i As Integer = 0 To Cols.Count - 1
-                    If Cols(i).Table Is Nothing Then Continue For
-                    For k As Integer = 0 To Cols.Count - 1
-                        If k <> i AndAlso String.Equals(Cols(k).Nom, Cols(i).Nom, StringComparison.OrdinalIgnoreCase) AndAlso Cols(k).Table IsNot Nothing AndAlso Not String.Equals(Cols(k).Table, Cols(i).Table, StringComparison.OrdinalIgnoreCase) Then
-                            doubles.Add(i)
-                            Exit For
-                        End If
                     Next
-                Next
-                For Each i As Integer In doubles
-                    Cols(i).Nom = Cols(i).Table & "." & Cols(i).ColonneTable
-                Next
-                _lignes = New List(Of Ligne)
-                If (_options And RecordsetOptionEnum.dbAppendOnly) = 0 Then
-                    While r.Read()
-                        Dim l As New Ligne()
-                        l.Version = b.Version
-                        If decal = 1 Then l.RowId = Lire(r, 0)
-                        ReDim l.Valeurs(Cols.Count - 1)
-                        For i As Integer = 0 To Cols.Count - 1
-                            Dim ci As ColonneInfo = Cols(i)
-                            l.Valeurs(i) = TypeMap.DepuisSqlite(Lire(r, i + decal), ci.Type, ci.Table IsNot Nothing)
-                        Next
-                        _lignes.Add(l)
-                    End While
-                End If
-                ' A computed column takes the type of the values it gives.
-                For i As Integer = 0 To Cols.Count - 1
-                    If Cols(i).Type = -1 Then
-                        Cols(i).Type = DataTypeEnum.dbText
-                        For Each l As Ligne In _lignes
-                            Dim v As Object = l.Valeurs(i)
-                            If TypeOf v Is DBNull Then Continue For
-                            If TypeOf v Is Integer Then
-                                Cols(i).Type = DataTypeEnum.dbLong
-                            ElseIf TypeOf v Is Double Then
-                                Cols(i).Type = DataTypeEnum.dbDouble
-                            ElseIf TypeOf v Is Date Then
-                                Cols(i).Type = DataTypeEnum.dbDate
-                            ElseIf TypeOf v Is Byte() Then
-                                Cols(i).Type = DataTypeEnum.dbLongBinary
-                            End If
-                            Exit For
-                        Next
-                    End If
-                Next
-            Finally
-                r.Dispose()
-                cmd.Dispose()
-            End Try
-            _fields = New Fields(Me)
-            _mode = 0
-            If _colsIndex IsNot Nothing Then Trier()
-            _pos = Premier()
+                Finally
+                    r.Dispose()
+                    cmd.Dispose()
+                End Try
+                _fields = New Fields(Me)
+                _mode = 0
+                If _colsIndex IsNot Nothing Then Trier()
+                _pos = Premier()
+            End SyncLock
         End Sub
 
         Private Shared Function Copie(c As ColonneInfo, nom As String, table As String) As ColonneInfo
@@ -232,6 +234,14 @@ Namespace DAO
             Return ci
         End Function
 
+
+        ''' <summary>One thread at a time on the file's connection.</summary>
+        Private ReadOnly Property Verrou As Object
+            Get
+                Verifier()
+                Return _db.Base.Conn
+            End Get
+        End Property
 
         Private Sub Verifier()
             If _db Is Nothing Then Lever(3420)
@@ -349,26 +359,28 @@ Namespace DAO
         ''' <summary>A dynaset shows the row as it is now in the table (after writes made through
         ''' other recordsets or queries); a row deleted meanwhile is a deleted record.</summary>
         Private Sub Actualiser(l As Ligne)
-            Dim b As SqlBase = _db.Base
-            If l.Version = b.Version OrElse l.RowId Is Nothing OrElse l.Supprimee OrElse _table Is Nothing Then Exit Sub
-            If _type = RecordsetTypeEnum.dbOpenSnapshot OrElse _type = RecordsetTypeEnum.dbOpenForwardOnly Then Exit Sub
-            l.Version = b.Version
-            Using c As SqliteCommand = b.Commande("SELECT * FROM " & SqlBase.Quote(_table) & " WHERE rowid = @r", {New KeyValuePair(Of String, Object)("@r", l.RowId)})
-                Using r As SqliteDataReader = c.ExecuteReader()
-                    If Not r.Read() Then
-                        l.Supprimee = True
-                        Exit Sub
-                    End If
-                    For k As Integer = 0 To r.FieldCount - 1
-                        Dim nom As String = r.GetName(k)
-                        For i As Integer = 0 To Cols.Count - 1
-                            If String.Equals(Cols(i).Table, _table, StringComparison.OrdinalIgnoreCase) AndAlso String.Equals(Cols(i).ColonneTable, nom, StringComparison.OrdinalIgnoreCase) Then
-                                l.Valeurs(i) = TypeMap.DepuisSqlite(Lire(r, k), Cols(i).Type, True)
-                            End If
+            SyncLock Verrou
+                Dim b As SqlBase = _db.Base
+                If l.Version = b.Version OrElse l.RowId Is Nothing OrElse l.Supprimee OrElse _table Is Nothing Then Exit Sub
+                If _type = RecordsetTypeEnum.dbOpenSnapshot OrElse _type = RecordsetTypeEnum.dbOpenForwardOnly Then Exit Sub
+                l.Version = b.Version
+                Using c As SqliteCommand = b.Commande("SELECT * FROM " & SqlBase.Quote(_table) & " WHERE rowid = @r", {New KeyValuePair(Of String, Object)("@r", l.RowId)})
+                    Using r As SqliteDataReader = c.ExecuteReader()
+                        If Not r.Read() Then
+                            l.Supprimee = True
+                            Exit Sub
+                        End If
+                        For k As Integer = 0 To r.FieldCount - 1
+                            Dim nom As String = r.GetName(k)
+                            For i As Integer = 0 To Cols.Count - 1
+                                If String.Equals(Cols(i).Table, _table, StringComparison.OrdinalIgnoreCase) AndAlso String.Equals(Cols(i).ColonneTable, nom, StringComparison.OrdinalIgnoreCase) Then
+                                    l.Valeurs(i) = TypeMap.DepuisSqlite(Lire(r, k), Cols(i).Type, True)
+                                End If
+                            Next
                         Next
-                    Next
+                    End Using
                 End Using
-            End Using
+            End SyncLock
         End Sub
 
         Friend Sub EcrireValeur(i As Integer, v As Object)
@@ -480,6 +492,10 @@ Namespace DAO
                     _modifie(i) = True
                 ElseIf ci.Defaut IsNot Nothing AndAlso Not TypeOf ci.Defaut Is DBNull Then
                     _tampon(i) = ValeurDefaut(CStr(ci.Defaut), ci.Type)
+                ElseIf ci.Type = DataTypeEnum.dbBoolean Then
+                    ' a Yes/No field is never Null in Jet
+                    _tampon(i) = False
+                    _modifie(i) = True
                 End If
             Next
             _mode = 2
@@ -508,72 +524,74 @@ Namespace DAO
 
         ''' <summary>Writes the record being added or edited.</summary>
         Public Sub Update(Optional UpdateType As Integer = 1, Optional Force As Boolean = False)
-            Verifier()
-            If _mode = 0 Then Lever(3020)
-            Dim b As SqlBase = _db.Base
-            ' columns to write, by table
-            Dim parTable As New Dictionary(Of String, List(Of Integer))(StringComparer.OrdinalIgnoreCase)
-            For i As Integer = 0 To Cols.Count - 1
-                If _modifie(i) AndAlso Cols(i).Table IsNot Nothing Then
-                    If Not parTable.ContainsKey(Cols(i).Table) Then parTable(Cols(i).Table) = New List(Of Integer)
-                    parTable(Cols(i).Table).Add(i)
-                End If
-            Next
-            If _mode = 2 Then
-                Dim table As String = _table
-                If table Is Nothing Then
-                    If parTable.Count <> 1 Then Lever(3027)
-                    table = parTable.Keys.First()
-                End If
-                Dim noms As New List(Of String), params As New List(Of String)
-                Dim valeurs As New List(Of KeyValuePair(Of String, Object))
-                If parTable.ContainsKey(table) Then
-                    For Each i As Integer In parTable(table)
-                        noms.Add(SqlBase.Quote(Cols(i).ColonneTable))
-                        params.Add("@v" & i)
-                        valeurs.Add(New KeyValuePair(Of String, Object)("@v" & i, _tampon(i)))
-                    Next
-                End If
-                Dim sql As String = If(noms.Count = 0, "INSERT INTO " & SqlBase.Quote(table) & " DEFAULT VALUES",
-                    "INSERT INTO " & SqlBase.Quote(table) & " (" & String.Join(", ", noms) & ") VALUES (" & String.Join(", ", params) & ")")
-                b.Executer(sql, valeurs)
-                Dim rowid As Object = b.Scalaire("SELECT last_insert_rowid()")
-                Dim l As New Ligne()
-                l.RowId = If(_table Is Nothing, Nothing, rowid)
-                l.Valeurs = _tampon
-                ' read back what the base filled in (defaults)
-                Using c As SqliteCommand = b.Commande("SELECT * FROM " & SqlBase.Quote(table) & " WHERE rowid = @r", {New KeyValuePair(Of String, Object)("@r", rowid)})
-                    Using r As SqliteDataReader = c.ExecuteReader()
-                        If r.Read() Then
-                            For k As Integer = 0 To r.FieldCount - 1
-                                For i As Integer = 0 To Cols.Count - 1
-                                    If String.Equals(Cols(i).Table, table, StringComparison.OrdinalIgnoreCase) AndAlso String.Equals(Cols(i).ColonneTable, r.GetName(k), StringComparison.OrdinalIgnoreCase) Then
-                                        l.Valeurs(i) = TypeMap.DepuisSqlite(Lire(r, k), Cols(i).Type, True)
-                                    End If
-                                Next
-                            Next
-                        End If
-                    End Using
-                End Using
-                l.Version = b.Version
-                Dim finDeListe As Boolean = _pos >= _lignes.Count
-                _lignes.Add(l)
-                If finDeListe Then _pos = _lignes.Count
-            Else
-                Dim ligne As Ligne = _lignes(_pos)
-                For Each kv As KeyValuePair(Of String, List(Of Integer)) In parTable
-                    Dim sets As New List(Of String)
-                    Dim valeurs As New List(Of KeyValuePair(Of String, Object))
-                    For Each i As Integer In kv.Value
-                        sets.Add(SqlBase.Quote(Cols(i).ColonneTable) & " = @v" & i)
-                        valeurs.Add(New KeyValuePair(Of String, Object)("@v" & i, _tampon(i)))
-                    Next
-                    b.Executer("UPDATE " & SqlBase.Quote(kv.Key) & " SET " & String.Join(", ", sets) & " WHERE " & Critere(kv.Key, ligne, valeurs), valeurs)
+            SyncLock Verrou
+                Verifier()
+                If _mode = 0 Then Lever(3020)
+                Dim b As SqlBase = _db.Base
+                ' columns to write, by table
+                Dim parTable As New Dictionary(Of String, List(Of Integer))(StringComparer.OrdinalIgnoreCase)
+                For i As Integer = 0 To Cols.Count - 1
+                    If _modifie(i) AndAlso Cols(i).Table IsNot Nothing Then
+                        If Not parTable.ContainsKey(Cols(i).Table) Then parTable(Cols(i).Table) = New List(Of Integer)
+                        parTable(Cols(i).Table).Add(i)
+                    End If
                 Next
-                ligne.Valeurs = _tampon
-                ligne.Version = b.Version
-            End If
-            _mode = 0
+                If _mode = 2 Then
+                    Dim table As String = _table
+                    If table Is Nothing Then
+                        If parTable.Count <> 1 Then Lever(3027)
+                        table = parTable.Keys.First()
+                    End If
+                    Dim noms As New List(Of String), params As New List(Of String)
+                    Dim valeurs As New List(Of KeyValuePair(Of String, Object))
+                    If parTable.ContainsKey(table) Then
+                        For Each i As Integer In parTable(table)
+                            noms.Add(SqlBase.Quote(Cols(i).ColonneTable))
+                            params.Add("@v" & i)
+                            valeurs.Add(New KeyValuePair(Of String, Object)("@v" & i, _tampon(i)))
+                        Next
+                    End If
+                    Dim sql As String = If(noms.Count = 0, "INSERT INTO " & SqlBase.Quote(table) & " DEFAULT VALUES",
+                        "INSERT INTO " & SqlBase.Quote(table) & " (" & String.Join(", ", noms) & ") VALUES (" & String.Join(", ", params) & ")")
+                    b.Executer(sql, valeurs)
+                    Dim rowid As Object = b.Scalaire("SELECT last_insert_rowid()")
+                    Dim l As New Ligne()
+                    l.RowId = If(_table Is Nothing, Nothing, rowid)
+                    l.Valeurs = _tampon
+                    ' read back what the base filled in (defaults)
+                    Using c As SqliteCommand = b.Commande("SELECT * FROM " & SqlBase.Quote(table) & " WHERE rowid = @r", {New KeyValuePair(Of String, Object)("@r", rowid)})
+                        Using r As SqliteDataReader = c.ExecuteReader()
+                            If r.Read() Then
+                                For k As Integer = 0 To r.FieldCount - 1
+                                    For i As Integer = 0 To Cols.Count - 1
+                                        If String.Equals(Cols(i).Table, table, StringComparison.OrdinalIgnoreCase) AndAlso String.Equals(Cols(i).ColonneTable, r.GetName(k), StringComparison.OrdinalIgnoreCase) Then
+                                            l.Valeurs(i) = TypeMap.DepuisSqlite(Lire(r, k), Cols(i).Type, True)
+                                        End If
+                                    Next
+                                Next
+                            End If
+                        End Using
+                    End Using
+                    l.Version = b.Version
+                    Dim finDeListe As Boolean = _pos >= _lignes.Count
+                    _lignes.Add(l)
+                    If finDeListe Then _pos = _lignes.Count
+                Else
+                    Dim ligne As Ligne = _lignes(_pos)
+                    For Each kv As KeyValuePair(Of String, List(Of Integer)) In parTable
+                        Dim sets As New List(Of String)
+                        Dim valeurs As New List(Of KeyValuePair(Of String, Object))
+                        For Each i As Integer In kv.Value
+                            sets.Add(SqlBase.Quote(Cols(i).ColonneTable) & " = @v" & i)
+                            valeurs.Add(New KeyValuePair(Of String, Object)("@v" & i, _tampon(i)))
+                        Next
+                        b.Executer("UPDATE " & SqlBase.Quote(kv.Key) & " SET " & String.Join(", ", sets) & " WHERE " & Critere(kv.Key, ligne, valeurs), valeurs)
+                    Next
+                    ligne.Valeurs = _tampon
+                    ligne.Version = b.Version
+                End If
+                _mode = 0
+            End SyncLock
         End Sub
 
         ''' <summary>The row of a table: by rowid, or by the table's primary key columns.</summary>
@@ -734,40 +752,42 @@ Namespace DAO
 
         ''' <summary>The criterion (a Jet WHERE clause) is evaluated by SQLite on each row's values.</summary>
         Private Sub Chercher(critere As String, depart As Integer)
-            Verifier()
-            Annuler()
-            ' "table.column" names the column of the recordset
-            Dim c As String = Regex.Replace(critere, "(\[[^\]]+\]|\b[A-Za-z_][A-Za-z0-9_]*)\.(?=[\[A-Za-z_])", "")
-            Dim sql As String = "SELECT CASE WHEN (" & JetSql.Traduire(c, AddressOf NomColonne) & ") THEN 1 ELSE 0 END"
-            _noMatch = True
-            Using cmd As SqliteCommand = _db.Base.Commande(sql)
-                Dim params(Cols.Count - 1) As SqliteParameter
-                For i As Integer = 0 To Cols.Count - 1
-                    params(i) = New SqliteParameter("@c" & i, DBNull.Value)
-                    cmd.Parameters.Add(params(i))
-                Next
-                For k As Integer = Math.Max(depart, 0) To _lignes.Count - 1
-                    If _lignes(k).Supprimee Then Continue For
+            SyncLock Verrou
+                Verifier()
+                Annuler()
+                ' "table.column" names the column of the recordset
+                Dim c As String = Regex.Replace(critere, "(\[[^\]]+\]|\b[A-Za-z_][A-Za-z0-9_]*)\.(?=[\[A-Za-z_])", "")
+                Dim sql As String = "SELECT CASE WHEN (" & JetSql.Traduire(c, AddressOf NomColonne) & ") THEN 1 ELSE 0 END"
+                _noMatch = True
+                Using cmd As SqliteCommand = _db.Base.Commande(sql)
+                    Dim params(Cols.Count - 1) As SqliteParameter
                     For i As Integer = 0 To Cols.Count - 1
-                        params(i).Value = TypeMap.PourSqlite(_lignes(k).Valeurs(i))
+                        params(i) = New SqliteParameter("@c" & i, DBNull.Value)
+                        cmd.Parameters.Add(params(i))
                     Next
-                    Dim r As Object
-                    Try
-                        r = cmd.ExecuteScalar()
-                    Catch ex As SqliteException
-                        If ex.Message.IndexOf("no such column", StringComparison.OrdinalIgnoreCase) >= 0 Then
-                            Lever(3070, description:="Le moteur de base de données ne reconnaît pas '" & ex.Message.Substring(ex.Message.LastIndexOf(":"c) + 1).Trim() & "' en tant que nom de champ ou expression correct.")
+                    For k As Integer = Math.Max(depart, 0) To _lignes.Count - 1
+                        If _lignes(k).Supprimee Then Continue For
+                        For i As Integer = 0 To Cols.Count - 1
+                            params(i).Value = TypeMap.PourSqlite(_lignes(k).Valeurs(i))
+                        Next
+                        Dim r As Object
+                        Try
+                            r = cmd.ExecuteScalar()
+                        Catch ex As SqliteException
+                            If ex.Message.IndexOf("no such column", StringComparison.OrdinalIgnoreCase) >= 0 Then
+                                Lever(3070, description:="Le moteur de base de données ne reconnaît pas '" & ex.Message.Substring(ex.Message.LastIndexOf(":"c) + 1).Trim() & "' en tant que nom de champ ou expression correct.")
+                            End If
+                            LeverSqlite(ex, critere)
+                            Exit Sub
+                        End Try
+                        If r IsNot Nothing AndAlso Not TypeOf r Is DBNull AndAlso Convert.ToInt64(r) <> 0 Then
+                            _pos = k
+                            _noMatch = False
+                            Exit For
                         End If
-                        LeverSqlite(ex, critere)
-                        Exit Sub
-                    End Try
-                    If r IsNot Nothing AndAlso Not TypeOf r Is DBNull AndAlso Convert.ToInt64(r) <> 0 Then
-                        _pos = k
-                        _noMatch = False
-                        Exit For
-                    End If
-                Next
-            End Using
+                    Next
+                End Using
+            End SyncLock
         End Sub
 
         Private Function NomColonne(mot As String) As String
@@ -781,8 +801,9 @@ Namespace DAO
             Return Nothing
         End Function
 
+        ''' <summary>Closes the recordset; closing it again is error 3420, as in DAO.</summary>
         Public Sub Close()
-            If _db Is Nothing Then Exit Sub
+            Verifier()
             _db.Recordsets.Elements.Remove(Me)
             _db = Nothing
         End Sub
@@ -848,10 +869,15 @@ Namespace DAO
         End Sub
     End Class
 
+    ''' <summary>The interface behind DAO's Field (CType(x, _Field).Value).</summary>
+    Public Interface _Field
+        Property Value As Object
+    End Interface
+
     ''' <summary>A field: of a recordset (Value reads and writes the current record), or of a
     ''' table or index (its definition).</summary>
     Public Class Field
-        Implements IConvertible
+        Implements _Field, IConvertible
 
         Private ReadOnly _rs As Recordset
         Private ReadOnly _i As Integer
@@ -871,7 +897,7 @@ Namespace DAO
 
         Friend Sub New(c As ColonneInfo)
             _nom = c.Nom
-            _type = CShort(c.Type)
+            _type = CShort(If(c.Type = -1, DataTypeEnum.dbText, c.Type))
             _taille = c.Taille
             _requis = c.NonNul
             If c.Compteur Then _attributs = FieldAttributeEnum.dbAutoIncrField
@@ -957,6 +983,8 @@ Namespace DAO
             Dim d As Object = DefaultValue
             If d Is Nothing OrElse TypeOf d Is DBNull Then Return ""
             If TypeOf d Is Boolean Then Return " DEFAULT " & If(CBool(d), "-1", "0")
+            ' Jet's Yes/No fields are No unless set
+            If _type = DataTypeEnum.dbBoolean AndAlso TypeOf d Is String AndAlso CStr(d).Trim() = "" Then Return " DEFAULT 0"
             If TypeOf d Is String Then
                 Dim s As String = CStr(d).Trim()
                 If s = "" Then Return ""
@@ -972,7 +1000,7 @@ Namespace DAO
         End Function
 
         ''' <summary>The value in the current record (the field's default member in DAO).</summary>
-        Public Property Value As Object
+        Public Property Value As Object Implements _Field.Value
             Get
                 If _rs Is Nothing Then Lever(3219)
                 Return _rs.LireValeur(_i)

@@ -173,21 +173,25 @@ Namespace DAO
         End Function
 
         Friend Function Executer(sql As String, Optional valeurs As IList(Of KeyValuePair(Of String, Object)) = Nothing) As Integer
-            Try
-                Using c As SqliteCommand = Commande(sql, valeurs)
-                    Version += 1
-                    Return c.ExecuteNonQuery()
-                End Using
-            Catch ex As SqliteException
-                LeverSqlite(ex, sql)
-            End Try
-            Return 0
+            SyncLock Conn
+                Try
+                    Using c As SqliteCommand = Commande(sql, valeurs)
+                        Version += 1
+                        Return c.ExecuteNonQuery()
+                    End Using
+                Catch ex As SqliteException
+                    LeverSqlite(ex, sql)
+                End Try
+                Return 0
+            End SyncLock
         End Function
 
         Friend Function Scalaire(sql As String, Optional valeurs As IList(Of KeyValuePair(Of String, Object)) = Nothing) As Object
-            Using c As SqliteCommand = Commande(sql, valeurs)
-                Return c.ExecuteScalar()
-            End Using
+            SyncLock Conn
+                Using c As SqliteCommand = Commande(sql, valeurs)
+                    Return c.ExecuteScalar()
+                End Using
+            End SyncLock
         End Function
 
         Friend Sub Commencer()
@@ -214,15 +218,17 @@ Namespace DAO
 
         ''' <summary>Table names of the base, as written in the file.</summary>
         Friend Function Tables() As List(Of String)
-            Dim l As New List(Of String)
-            Using c As SqliteCommand = Commande("SELECT name FROM sqlite_master WHERE type IN ('table','view') AND name NOT LIKE 'sqlite_%' ORDER BY rowid")
-                Using r As SqliteDataReader = c.ExecuteReader()
-                    While r.Read()
-                        l.Add(r.GetString(0))
-                    End While
+            SyncLock Conn
+                Dim l As New List(Of String)
+                Using c As SqliteCommand = Commande("SELECT name FROM sqlite_master WHERE type IN ('table','view') AND name NOT LIKE 'sqlite_%' ORDER BY rowid")
+                    Using r As SqliteDataReader = c.ExecuteReader()
+                        While r.Read()
+                            l.Add(r.GetString(0))
+                        End While
+                    End Using
                 End Using
-            End Using
-            Return l
+                Return l
+            End SyncLock
         End Function
 
         ''' <summary>The name the table has in the file (Jet names ignore case), or Nothing.</summary>
@@ -237,36 +243,38 @@ Namespace DAO
 
         ''' <summary>Columns of a table: name, declared type, NOT NULL, default, primary key.</summary>
         Friend Function Colonnes(table As String) As List(Of ColonneInfo)
-            Dim l As New List(Of ColonneInfo)
-            Dim sqlTable As String = Convert.ToString(Scalaire("SELECT sql FROM sqlite_master WHERE name = @n", {New KeyValuePair(Of String, Object)("@n", table)}))
-            Using c As SqliteCommand = Commande("PRAGMA table_info(" & Quote(table) & ")")
-                Using r As SqliteDataReader = c.ExecuteReader()
-                    While r.Read()
-                        Dim ci As New ColonneInfo
-                        ci.Nom = Convert.ToString(r.GetValue(1))
-                        ci.Decl = Convert.ToString(r.GetValue(2))
-                        ci.NonNul = Convert.ToInt64(r.GetValue(3)) <> 0
-                        ci.Defaut = r.GetValue(4)
-                        ci.Cle = Convert.ToInt64(r.GetValue(5)) <> 0
-                        TypeMap.DepuisDeclare(ci.Decl, ci.Type, ci.Taille)
-                        If ci.Cle AndAlso ci.Decl.ToUpperInvariant() = "INTEGER" Then
-                            ' Only an INTEGER PRIMARY KEY numbers itself: Jet's AutoNumber.
-                            ci.Compteur = True
-                        End If
-                        l.Add(ci)
-                    End While
+            SyncLock Conn
+                Dim l As New List(Of ColonneInfo)
+                Dim sqlTable As String = Convert.ToString(Scalaire("SELECT sql FROM sqlite_master WHERE name = @n", {New KeyValuePair(Of String, Object)("@n", table)}))
+                Using c As SqliteCommand = Commande("PRAGMA table_info(" & Quote(table) & ")")
+                    Using r As SqliteDataReader = c.ExecuteReader()
+                        While r.Read()
+                            Dim ci As New ColonneInfo
+                            ci.Nom = Convert.ToString(r.GetValue(1))
+                            ci.Decl = Convert.ToString(r.GetValue(2))
+                            ci.NonNul = Convert.ToInt64(r.GetValue(3)) <> 0
+                            ci.Defaut = r.GetValue(4)
+                            ci.Cle = Convert.ToInt64(r.GetValue(5)) <> 0
+                            TypeMap.DepuisDeclare(ci.Decl, ci.Type, ci.Taille)
+                            If ci.Cle AndAlso ci.Decl.ToUpperInvariant() = "INTEGER" Then
+                                ' Only an INTEGER PRIMARY KEY numbers itself: Jet's AutoNumber.
+                                ci.Compteur = True
+                            End If
+                            l.Add(ci)
+                        End While
+                    End Using
                 End Using
-            End Using
-            Dim auto As Integer = 0
-            For Each ci As ColonneInfo In l
-                If ci.Cle Then auto += 1
-            Next
-            If auto > 1 Then
+                Dim auto As Integer = 0
                 For Each ci As ColonneInfo In l
-                    ci.Compteur = False
+                    If ci.Cle Then auto += 1
                 Next
-            End If
-            Return l
+                If auto > 1 Then
+                    For Each ci As ColonneInfo In l
+                        ci.Compteur = False
+                    Next
+                End If
+                Return l
+            End SyncLock
         End Function
 
         Friend Shared Function Quote(nom As String) As String
@@ -310,9 +318,12 @@ Namespace DAO
             Dim d As String = decl.ToUpperInvariant()
             Dim m As Match = Regex.Match(d, "\(\s*(\d+)")
             taille = 0
-            If d.Contains("LONGTEXT") OrElse d.Contains("MEMO") OrElse d.Contains("CLOB") OrElse d.Contains("NOTE") Then
+            If d = "" Then
+                ' no declared type (a table made elsewhere): the values tell (-1)
+                type = -1 : taille = 255
+            ElseIf d.Contains("LONGTEXT") OrElse d.Contains("MEMO") OrElse d.Contains("CLOB") OrElse d.Contains("NOTE") Then
                 type = DataTypeEnum.dbMemo
-            ElseIf d.Contains("CHAR") OrElse d.Contains("TEXT") OrElse d.Contains("STRING") OrElse d = "" Then
+            ElseIf d.Contains("CHAR") OrElse d.Contains("TEXT") OrElse d.Contains("STRING") Then
                 type = DataTypeEnum.dbText
                 taille = If(m.Success, CInt(m.Groups(1).Value), 255)
             ElseIf d.Contains("BOOL") OrElse d.Contains("BIT") OrElse d.Contains("YESNO") OrElse d.Contains("LOGICAL") Then
@@ -362,6 +373,8 @@ Namespace DAO
 
         ''' <summary>The value a field of that type holds (what Jet would store), or error 3421.</summary>
         Friend Function VersType(v As Object, type As Integer) As Object
+            ' Nothing (an Empty variant in DAO) is No in a Yes/No field, Null elsewhere
+            If v Is Nothing AndAlso type = DataTypeEnum.dbBoolean Then Return False
             If v Is Nothing OrElse TypeOf v Is DBNull Then Return DBNull.Value
             If TypeOf v Is Field Then v = DirectCast(v, Field).Value
             Try
@@ -418,6 +431,8 @@ Namespace DAO
 
         ''' <summary>A value read from SQLite, as the DAO field type gives it.</summary>
         Friend Function DepuisSqlite(v As Object, type As Integer, typee As Boolean) As Object
+            ' A Yes/No field is never Null in Jet: Null reads No.
+            If typee AndAlso type = DataTypeEnum.dbBoolean AndAlso (v Is Nothing OrElse TypeOf v Is DBNull) Then Return False
             If v Is Nothing OrElse TypeOf v Is DBNull Then Return DBNull.Value
             If Not typee Then
                 ' A computed column: integers as Long when they fit, ISO text as a date.
@@ -721,7 +736,7 @@ Namespace DAO
                             sb.Append("0")
                         ElseIf mot.Equals("Mod", StringComparison.OrdinalIgnoreCase) Then
                             sb.Append("%")
-                        ElseIf noms IsNot Nothing AndAlso noms(mot) IsNot Nothing Then
+                        ElseIf noms IsNot Nothing AndAlso noms(mot) IsNot Nothing AndAlso Not (s < l.Count AndAlso l(s).T = "(" AndAlso Fonctions.Contains(mot)) Then
                             sb.Append(noms(mot))
                         ElseIf s < l.Count AndAlso l(s).T = "(" AndAlso Fonctions.Contains(mot) Then
                             ' Jet function: jetf('name', args...)

@@ -1,0 +1,519 @@
+Option Compare Text
+
+Imports System.Xml
+Imports DMPLibrary
+Imports DMPLibrary.ServicesDMP
+Imports Teleservices
+Imports Teleservices.structures_publiques_dmp
+
+''' <summary>
+''' Parameters of the DMP link and of the document being sent, the local DMP database
+''' (documents sent or queued, INS history, log) and the calls to DMPLibrary's services.
+''' </summary>
+Public Module dmp
+
+    Public afficherMessagesDMP As Boolean = True
+    ''' <summary>
+    ''' Instance of the previous version of the document being sent; "" for a first send.
+    ''' </summary>
+    Public ancienneInstanceDocument As String = ""
+    Public estNouveauPatient As Boolean = False
+    ''' <summary>
+    ''' State of the document last checked by verifierDocumentBdd.
+    ''' </summary>
+    Public etatDmp As etat_dmp = etat_dmp.NonPresent
+    ''' <summary>
+    ''' Folder where documents are queued for the DMP.
+    ''' </summary>
+    Public cheminFileDMP As String = ""
+    Public correspVisibilite As Dictionary(Of String, String) = Nothing
+    ''' <summary>
+    ''' Longest search range, in months, that may include reimbursement data ([DMP] hr_max_mois).
+    ''' </summary>
+    Public hr_max_mois As Integer = 24
+    Public mode_bris_de_glace As Boolean = False
+    ''' <summary>
+    ''' Reason given for a break-glass access, sent with it.
+    ''' </summary>
+    Public raisonBrisDeGlace As String = ""
+
+    Public Enum modificationDMP
+        Envoi = 0
+        Consultation = 1
+        Telechargement = 2
+        MiseAJourStatut = 3
+        ModificationIdentite = 4
+    End Enum
+
+    Public Structure stListeDocuments
+        Public table As String
+        Public ident As String
+        Public titre As String
+    End Structure
+
+    Public Structure stLpsInfos
+        Public lps_nom As String
+        Public lps_oid As String
+        Public lps_version As String
+    End Structure
+
+    ''' <summary>
+    ''' Values of the document being sent: kept in memory only. Every other parameter is also
+    ''' kept in the [DMP] section of the user's ini file.
+    ''' </summary>
+    Private ReadOnly parametresDocument() As String = {"document", "idTableDocument", "idDocumentDansTable", "titreDocument", "commentaireDocument"}
+    Private parametres As New Dictionary(Of String, String)(StringComparer.OrdinalIgnoreCase)
+
+    Public Sub setDMPParameter(ByVal parameter As String, ByVal value As String)
+        If value Is Nothing Then value = ""
+        parametres(parameter) = value
+        If Array.IndexOf(parametresDocument, parameter) < 0 AndAlso Not String.IsNullOrEmpty(structures_publiques_generales.Filenameini) Then
+            DeclareCS32.WritePrivateProfileString(appnameiniDMP, parameter, value, structures_publiques_generales.Filenameini)
+        End If
+    End Sub
+
+    Public Function getDMPParameter(ByVal parameter As String) As String
+        If parametres.ContainsKey(parameter) Then Return parametres(parameter)
+        If Array.IndexOf(parametresDocument, parameter) >= 0 OrElse String.IsNullOrEmpty(structures_publiques_generales.Filenameini) Then Return ""
+        Dim retour As String = Space(255)
+        Dim n As Integer = DeclareCS32.GetPrivateProfileString(appnameiniDMP, parameter, "", retour, 250, structures_publiques_generales.Filenameini)
+        Return Left(retour, n)
+    End Function
+
+    ''' <summary>
+    ''' Copies the current patient, the document parameters and the access mode into a service
+    ''' before it is called.
+    ''' </summary>
+    Public Sub fillStandardFields(ByVal service As BaseService)
+        If getDMPParameter("lps_nom").Length > 0 Then service.lps_nom = getDMPParameter("lps_nom")
+        If getDMPParameter("savoirFaireRPPS").Length > 0 Then service.savoirFaireRPPS = getDMPParameter("savoirFaireRPPS")
+        service.patientIns = fonctionsCommunes.videsinothing(nirPatient)
+        service.nom_Usuel = fonctionsCommunes.videsinothing(nom)
+        service.prenom_Beneficiaire = fonctionsCommunes.videsinothing(prenom)
+        If ins_individu_courant IsNot Nothing Then
+            If Not String.IsNullOrEmpty(ins_individu_courant.sexe) Then service.sexePatient = ins_individu_courant.sexe
+            service.date_Naissance = ins_individu_courant.DateNaissance
+        End If
+        service.titreDocument = getDMPParameter("titreDocument")
+        service.commentaireDocument = getDMPParameter("commentaireDocument")
+        service.documentPath = getDMPParameter("document")
+        service.ancienneInstanceDocumentId = ancienneInstanceDocument
+        If mode_bris_de_glace Then
+            service.purposeOfUseDMP = VIHF.tPurposeOfUse.BrizDeGlace
+            service.modeAccesRaison = raisonBrisDeGlace
+        End If
+    End Sub
+
+    '*********************************************
+    '* identité du patient (INS).
+    '*********************************************
+    ''' <summary>
+    ''' Takes the current patient's INS for the DMP. Only a qualified INS is accepted; otherwise a
+    ''' message says why (when messages are on) and False is returned.
+    ''' </summary>
+    Public Function recupererINSC() As Boolean
+        If ins_individu_courant Is Nothing AndAlso structures_publiques_generalesVB.teleservices_lib_dmp IsNot Nothing AndAlso patient <> 0 Then
+            ins_individu_courant = structures_publiques_generalesVB.teleservices_lib_dmp.getIndividusINS(CStr(patient))
+        End If
+        If ins_individu_courant Is Nothing OrElse ins_individu_courant.ins_histo Is Nothing OrElse ins_individu_courant.ins_histo.Count = 0 Then
+            If afficherMessagesDMP Then MessageBox.Show("Le patient n'a pas d'INS : l'accès au DMP est impossible")
+            Return False
+        End If
+        Dim ins As Structures_publiques_services.INS = ins_individu_courant.ins_histo(0)
+        If ins.statut <> Structures_publiques_services.statutIdentite.qualifiee OrElse String.IsNullOrEmpty(ins.num_identifiant) Then
+            If afficherMessagesDMP Then MessageBox.Show("L'INS du patient n'est pas qualifiée : l'accès au DMP est impossible")
+            Return False
+        End If
+        nirPatient = ins.num_identifiant & ins.cle
+        oidNirPatient = fonctionsCommunes.videsinothing(ins.OID)
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Loads the patient's INS history as the current identity and puts its newest qualified
+    ''' traits into INSservice.ins_verif.
+    ''' </summary>
+    Public Sub initPatientVerifINS(ByVal numPatient As String)
+        If structures_publiques_generalesVB.teleservices_lib_dmp Is Nothing Then Exit Sub
+        ins_individu_courant = structures_publiques_generalesVB.teleservices_lib_dmp.getIndividusINS(numPatient)
+        For Each ins As Structures_publiques_services.INS In ins_individu_courant.ins_histo
+            If ins.statut = Structures_publiques_services.statutIdentite.qualifiee Then
+                INSservice.ins_verif.TraitsIdentiteIndividu.NomNaissance = ins_individu_courant.nom_naissance
+                INSservice.ins_verif.TraitsIdentiteIndividu.ListePrenom = ins_individu_courant.prenoms
+                INSservice.ins_verif.TraitsIdentiteIndividu.LieuNaissance = ins_individu_courant.LieuNaissance
+                INSservice.ins_verif.TraitsIdentiteIndividu.Sexe = ins_individu_courant.sexe
+                INSservice.ins_verif.INSFourni.IdIndividu.NumIdentifiant = ins.num_identifiant
+                INSservice.ins_verif.INSFourni.IdIndividu.Cle = ins.cle
+                INSservice.ins_verif.INSFourni.OID = ins.OID
+                Exit For
+            End If
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' Newest StatutIns row of a patient, or Nothing (the recordset is left open on it).
+    ''' </summary>
+    Private Function dernierStatutIns(ByVal idPatient As String) As DAO.Recordset
+        If dbaseDMP Is Nothing Then Return Nothing
+        Dim rs As DAO.Recordset = dbaseDMP.OpenRecordset("select * from StatutIns order by DateVerif desc", DAO.RecordsetTypeEnum.dbOpenDynaset)
+        Do While Not rs.EOF
+            If CStr(rs.Fields("idPatient").Value) = Trim(idPatient) Then Return rs
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' Date of the patient's newest INS check; Date.MinValue when there is none.
+    ''' </summary>
+    Public Function getDateVerifINS(ByVal idPatient As String) As Date
+        Dim rs As DAO.Recordset = dernierStatutIns(idPatient)
+        If rs Is Nothing Then Return Date.MinValue
+        Dim dt As Date = Date.MinValue
+        If Not IsDBNull(rs.Fields("DateVerif").Value) Then dt = rs.Fields("DateVerif").Value
+        rs.Close()
+        Return dt
+    End Function
+
+    ''' <summary>
+    ''' Takes the qualified status off every row of the patient (they become fournie). True when a
+    ''' row changed.
+    ''' </summary>
+    Public Function retirerVerifINS(ByVal idPatient As String) As Boolean
+        If dbaseDMP Is Nothing Then Return False
+        Dim retire As Boolean = False
+        Dim rs As DAO.Recordset = dbaseDMP.OpenRecordset("select * from StatutIns", DAO.RecordsetTypeEnum.dbOpenDynaset)
+        Do While Not rs.EOF
+            If CStr(rs.Fields("idPatient").Value) = Trim(idPatient) AndAlso rs.Fields("StatutIns").Value = Structures_publiques_services.statutIdentite.qualifiee Then
+                rs.Edit()
+                rs.Fields("StatutIns").Value = Structures_publiques_services.statutIdentite.fournie
+                rs.Update()
+                retire = True
+            End If
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        Return retire
+    End Function
+
+    ''' <summary>
+    ''' Sets the status (and, when given, the proof document type) of the patient's newest INS row.
+    ''' </summary>
+    Public Function setIdentitePatient(ByVal statut As Structures_publiques_services.statutIdentite, ByVal idPatient As String, Optional ByVal typeDoc As String = Nothing) As Boolean
+        Dim rs As DAO.Recordset = dernierStatutIns(idPatient)
+        If rs Is Nothing Then Return False
+        rs.Edit()
+        rs.Fields("StatutIns").Value = statut
+        If typeDoc IsNot Nothing Then rs.Fields("TypeValidation").Value = typeDoc
+        rs.Update()
+        rs.Close()
+        ins_individu_courant = Nothing
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' True when the patient's newest INS row is qualified and carries its check date.
+    ''' </summary>
+    Public Function dateINSValide(ByVal idPatient As String) As Boolean
+        Dim rs As DAO.Recordset = dernierStatutIns(idPatient)
+        If rs Is Nothing Then Return False
+        Dim valide As Boolean = rs.Fields("StatutIns").Value = Structures_publiques_services.statutIdentite.qualifiee And Not IsDBNull(rs.Fields("DateVerif").Value)
+        rs.Close()
+        Return valide
+    End Function
+
+    ''' <summary>
+    ''' True when the patient's newest INS row names the identity document that proves it.
+    ''' </summary>
+    Public Function ajouterJustificatif(ByVal idPatient As String) As Boolean
+        Dim rs As DAO.Recordset = dernierStatutIns(idPatient)
+        If rs Is Nothing Then Return False
+        Dim justifie As Boolean = fonctionsCommunes.videsinull(rs.Fields("TypeValidation")).Length > 0
+        rs.Close()
+        Return justifie
+    End Function
+
+    ''' <summary>
+    ''' Ids of the patients that have an INS number.
+    ''' </summary>
+    Public Function getArrayIdPatient() As ArrayList
+        Dim liste As New ArrayList
+        If dbaseDMP Is Nothing Then Return liste
+        Dim rs As DAO.Recordset = dbaseDMP.OpenRecordset("select idPatient, NirIndividu from StatutIns", DAO.RecordsetTypeEnum.dbOpenSnapshot)
+        Do While Not rs.EOF
+            If fonctionsCommunes.videsinull(rs.Fields("NirIndividu")).Length > 0 AndAlso Not liste.Contains(CStr(rs.Fields("idPatient").Value)) Then liste.Add(CStr(rs.Fields("idPatient").Value))
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        Return liste
+    End Function
+
+    ''' <summary>
+    ''' Ids of the patients whose INS (number and key) is insC.
+    ''' </summary>
+    Public Function rechercherInsC(ByVal insC As String) As ArrayList
+        Dim liste As New ArrayList
+        If dbaseDMP Is Nothing Then Return liste
+        Dim rs As DAO.Recordset = dbaseDMP.OpenRecordset("select idPatient, NirIndividu, InsC from StatutIns", DAO.RecordsetTypeEnum.dbOpenSnapshot)
+        Do While Not rs.EOF
+            If (fonctionsCommunes.videsinull(rs.Fields("NirIndividu")) = insC Or fonctionsCommunes.videsinull(rs.Fields("InsC")) = insC) AndAlso Not liste.Contains(CStr(rs.Fields("idPatient").Value)) Then
+                liste.Add(CStr(rs.Fields("idPatient").Value))
+            End If
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        Return liste
+    End Function
+
+    ''' <summary>
+    ''' Logs a change of the identity traits of a patient whose INS is known. True when a trait
+    ''' differs from the current INS identity, so that the change must be sent.
+    ''' </summary>
+    Public Function logModificationIdentite(ByVal idPatient As String, ByVal nomPatient As String, ByVal prenomPatient As String, ByVal nomNaissance As String, ByVal dateNaissance As String, ByVal lieuNaissance As String, ByVal sexe As String, ByVal commentaire As String) As Boolean
+        If ins_individu_courant Is Nothing OrElse ins_individu_courant.ins_histo Is Nothing OrElse ins_individu_courant.ins_histo.Count = 0 Then Return False
+        Dim change As New List(Of String)
+        If fonctionsCommunes.videsinothing(ins_individu_courant.nom_naissance) <> nomNaissance Then change.Add("nom de naissance : " & nomNaissance)
+        If fonctionsCommunes.videsinothing(ins_individu_courant.prenoms).Split(" "c)(0) <> prenomPatient.Split(" "c)(0) Then change.Add("prénom : " & prenomPatient)
+        If IsDate(dateNaissance) AndAlso IsDate(ins_individu_courant.DateNaissance) AndAlso CDate(dateNaissance) <> CDate(ins_individu_courant.DateNaissance) Then change.Add("date de naissance : " & dateNaissance)
+        If sexe.Length > 0 AndAlso fonctionsCommunes.videsinothing(ins_individu_courant.sexe) <> sexe Then change.Add("sexe : " & sexe)
+        If change.Count = 0 Then Return False
+        logModificationDMP(idPatient, "", nomPatient & " " & prenomPatient & " : " & String.Join(", ", change.ToArray) & IIf(commentaire.Length > 0, " (" & commentaire & ")", ""), "", modificationDMP.ModificationIdentite)
+        Return True
+    End Function
+
+    ''' <summary>
+    ''' Adds a row to the DMP log (LogDMP) of the local DMP database.
+    ''' </summary>
+    Public Sub logModificationDMP(ByVal idPatient As String, ByVal uuid As String, ByVal nomDocument As String, ByVal rpps As String, ByVal typeModification As modificationDMP)
+        If dbaseDMP Is Nothing Then Exit Sub
+        Try
+            Dim rs As DAO.Recordset = dbaseDMP.OpenRecordset("select * from LogDMP", DAO.RecordsetTypeEnum.dbOpenDynaset)
+            rs.AddNew()
+            rs.Fields("date_log").Value = Date.Now
+            rs.Fields("idPatient").Value = fonctionsCommunes.videsinothing(idPatient)
+            rs.Fields("uuid").Value = fonctionsCommunes.videsinothing(uuid)
+            rs.Fields("nomDocument").Value = Left(fonctionsCommunes.videsinothing(nomDocument), 255)
+            rs.Fields("rpps").Value = fonctionsCommunes.videsinothing(rpps)
+            rs.Fields("typeModification").Value = CInt(typeModification)
+            rs.Update()
+            rs.Close()
+        Catch ex As Exception
+            Log("logModificationDMP : " & ex.Message)
+        End Try
+    End Sub
+
+    '*********************************************
+    '* documents locaux (Historique_DMP).
+    '*********************************************
+    ''' <summary>
+    ''' Row of Historique_DMP for a document, or Nothing (the recordset is left open on it).
+    ''' </summary>
+    Private Function documentBdd(ByVal idTableDocument As String, ByVal idDocumentDansTable As String) As DAO.Recordset
+        If dbaseDMP Is Nothing Then Return Nothing
+        Dim rs As DAO.Recordset = dbaseDMP.OpenRecordset("select * from Historique_DMP", DAO.RecordsetTypeEnum.dbOpenDynaset)
+        Do While Not rs.EOF
+            If CStr(rs.Fields("id_table").Value) = Trim(idTableDocument) And CStr(rs.Fields("index_dans_table").Value) = Trim(idDocumentDansTable) Then Return rs
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' Reads the DMP state of a local document into etatDmp. A document already sent gives the
+    ''' instance it replaces in ancienneInstanceDocument.
+    ''' </summary>
+    Public Sub verifierDocumentBdd(ByVal idTableDocument As String, ByVal idDocumentDansTable As String)
+        etatDmp = etat_dmp.NonPresent
+        Dim rs As DAO.Recordset = documentBdd(idTableDocument, idDocumentDansTable)
+        If rs Is Nothing Then Exit Sub
+        etatDmp = rs.Fields("etat").Value
+        If etatDmp <> etat_dmp.NonPresent And etatDmp <> etat_dmp.Supprime Then
+            ancienneInstanceDocument = fonctionsCommunes.videsinull(rs.Fields("instance"))
+        End If
+        rs.Close()
+    End Sub
+
+    ''' <summary>
+    ''' True when nothing has been sent yet to the DMP for the current patient.
+    ''' </summary>
+    Public Function estNouveauPatientDansDMP() As Boolean
+        Return getListeDocumentsDMP().Count = 0
+    End Function
+
+    ''' <summary>
+    ''' Documents of the current patient recorded in the local DMP database.
+    ''' </summary>
+    Public Function getListeDocumentsDMP() As List(Of stListeDocuments)
+        Dim liste As New List(Of stListeDocuments)
+        If dbaseDMP Is Nothing Then Return liste
+        Dim rs As DAO.Recordset = dbaseDMP.OpenRecordset("select * from Historique_DMP order by date_envoi", DAO.RecordsetTypeEnum.dbOpenSnapshot)
+        Do While Not rs.EOF
+            If CStr(rs.Fields("idPatient").Value) = CStr(patient) Then
+                Dim doc As stListeDocuments
+                doc.table = CStr(rs.Fields("id_table").Value)
+                doc.ident = CStr(rs.Fields("index_dans_table").Value)
+                doc.titre = fonctionsCommunes.videsinull(rs.Fields("titre"))
+                liste.Add(doc)
+            End If
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        Return liste
+    End Function
+
+    ''' <summary>
+    ''' Description of the local document being sent, built from the DMP parameters.
+    ''' </summary>
+    Public Function getInfosDocumentLocal() As XDSDocumentBaseService.tDocumentInfos
+        Dim document As New XDSDocumentBaseService.tDocumentInfos
+        document.oid = BaseService.lps_oid & "." & getDMPParameter("idTableDocument") & "." & getDMPParameter("idDocumentDansTable")
+        document.nomDocument = getDMPParameter("titreDocument")
+        document.commentaireDocument = getDMPParameter("commentaireDocument")
+        Return document
+    End Function
+
+    Public Function getLpsInfos(ByVal lps_nom As String) As stLpsInfos
+        Dim infos As stLpsInfos
+        infos.lps_nom = lps_nom
+        infos.lps_oid = BaseService.lps_oid
+        infos.lps_version = My.Application.Info.Version.ToString
+        Return infos
+    End Function
+
+    '*********************************************
+    '* envoi de documents.
+    '*********************************************
+    ''' <summary>
+    ''' Prepares the service that sends a document of type typeDoc for the current patient.
+    ''' Returns Nothing when the patient has no qualified INS (unless forceSansINS) or on error.
+    ''' </summary>
+    Public Function initialiserEnvoiDocument(ByVal identifiantDocumentLocal As String, ByVal typeDoc As String, ByVal destinataires As List(Of Tools.CDAReader.annuaireSante),
+                                             ByVal connectionSecrete As Boolean, ByVal visiblePatient As Boolean, ByVal visiblePS As Boolean, ByVal cacherRepresentants As Boolean,
+                                             ByVal purposeOfUse As VIHF.tPurposeOfUse, ByVal raisonBrisDeGlace As String, ByVal forceSansINS As Boolean) As Alimentation
+        If Not forceSansINS AndAlso Not recupererINSC() Then Return Nothing
+        Try
+            Dim alim As New Alimentation
+            fillStandardFields(alim)
+            alim.codeTypeDocument = typeDoc
+            alim.instanceDocumentId = identifiantDocumentLocal
+            Dim visibilite As New List(Of String)
+            If Not visiblePatient Or connectionSecrete Then visibilite.Add("INVISIBLE_PATIENT")
+            If Not visiblePS Then visibilite.Add("MASQUE_PS")
+            If cacherRepresentants Then visibilite.Add("INVISIBLE_REPRESENTANTS_LEGAUX")
+            alim.visibiliteDocument = visibilite.ToArray
+            If purposeOfUse = VIHF.tPurposeOfUse.BrizDeGlace Then
+                alim.purposeOfUseDMP = purposeOfUse
+                alim.modeAccesRaison = raisonBrisDeGlace
+            ElseIf purposeOfUse <> VIHF.tPurposeOfUse.NON_DEFINI Then
+                alim.purposeOfUseDMP = purposeOfUse
+            End If
+            Return alim
+        Catch ex As Exception
+            If afficherMessagesDMP Then MessageBox.Show("Initialisation de l'envoi DMP impossible : " & ex.Message)
+            Return Nothing
+        End Try
+    End Function
+
+    ''' <summary>
+    ''' Queues a CDA document for the DMP: the file goes into cheminFileDMP and the document is
+    ''' recorded in Historique_DMP with the state AEnvoyer.
+    ''' </summary>
+    Public Function mettreEnFileDEnvoiDocumentCDADansDMP(ByVal alim As Alimentation, ByVal document As XmlDocument, ByVal dateDocument As Date) As tErreursDMP
+        Dim resultat As New tErreursDMP
+        resultat.CodeErreur = "DMPOk"
+        Try
+            Dim dossier As String = cheminFileDMP
+            If dossier.Length = 0 Then dossier = IO.Path.Combine(Application.StartupPath, "FileDMP")
+            If Not IO.Directory.Exists(dossier) Then IO.Directory.CreateDirectory(dossier)
+            Dim idTable As String = getDMPParameter("idTableDocument")
+            Dim idDocument As String = getDMPParameter("idDocumentDansTable")
+            Dim fichier As String = IO.Path.Combine(dossier, patient & "_" & idTable & "_" & idDocument & "_" & dateDocument.ToString("yyyyMMddHHmmss") & ".xml")
+            document.Save(fichier)
+
+            If dbaseDMP IsNot Nothing Then
+                Dim rs As DAO.Recordset = documentBdd(idTable, idDocument)
+                If rs Is Nothing Then
+                    rs = dbaseDMP.OpenRecordset("select * from Historique_DMP", DAO.RecordsetTypeEnum.dbOpenDynaset)
+                    rs.AddNew()
+                    rs.Fields("id_table").Value = Val(idTable)
+                    rs.Fields("index_dans_table").Value = Val(idDocument)
+                    rs.Fields("version").Value = 1
+                Else
+                    rs.Edit()
+                    rs.Fields("version").Value = rs.Fields("version").Value + 1
+                End If
+                rs.Fields("idPatient").Value = patient
+                rs.Fields("titre").Value = Left(fonctionsCommunes.videsinothing(alim.titreDocument), 255)
+                rs.Fields("typeDocument").Value = fonctionsCommunes.videsinothing(alim.codeTypeDocument)
+                rs.Fields("instance").Value = fonctionsCommunes.videsinothing(alim.instanceDocumentId)
+                rs.Fields("oid").Value = BaseService.lps_oid & "." & idTable & "." & idDocument
+                rs.Fields("fichier").Value = fichier
+                rs.Fields("date_envoi").Value = dateDocument
+                rs.Fields("etat").Value = etat_dmp.AEnvoyer
+                rs.Update()
+                rs.Close()
+            End If
+            logModificationDMP(CStr(patient), "", alim.titreDocument, "", modificationDMP.Envoi)
+        Catch ex As Exception
+            resultat.CodeErreur = "DMPSystemError"
+            resultat.LibelleErreur = ex.Message
+        End Try
+        Return resultat
+    End Function
+
+    '*********************************************
+    '* consultation du DMP.
+    '*********************************************
+    ''' <summary>
+    ''' Documents of the current patient found in the DMP; an empty list when the search fails.
+    ''' </summary>
+    Public Function getListeDocumentsDmpPatient(ByVal typeRequete As XDSDocumentBaseService.eTypeRequeteRechercheAttribut, ByVal codeTypeDoc As String,
+                                                ByVal listeStatut As List(Of String), ByVal listeVisibilite As List(Of String), ByVal uuid As String,
+                                                ByVal dateDebut As String, ByVal dateFin As String,
+                                                ByVal typeRetour As DocumentRegistry_Service2.ResponseOptionTypeReturnType) As List(Of XDSDocumentBaseService.tDocumentInfos)
+        Try
+            Dim service As New XDSDocumentBaseService
+            fillStandardFields(service)
+            Dim liste As List(Of XDSDocumentBaseService.tDocumentInfos) = service.getListeDocuments(typeRequete, codeTypeDoc, listeStatut, listeVisibilite, uuid, dateDebut, dateFin, typeRetour)
+            If liste IsNot Nothing Then Return liste
+        Catch ex As Exception
+            If afficherMessagesDMP Then MessageBox.Show("Recherche dans le DMP impossible : " & ex.Message)
+        End Try
+        Return New List(Of XDSDocumentBaseService.tDocumentInfos)
+    End Function
+
+    ''' <summary>
+    ''' Content of a DMP document; Nothing when it cannot be retrieved.
+    ''' </summary>
+    Public Function getDocumentDmpPatient(ByVal externalId As String, ByVal repositoryId As String) As Byte()
+        Try
+            Dim service As New XDSDocumentBaseService
+            fillStandardFields(service)
+            Return service.getDocument(externalId, repositoryId)
+        Catch ex As Exception
+            If afficherMessagesDMP Then MessageBox.Show("Récupération du document DMP impossible : " & ex.Message)
+        End Try
+        Return Nothing
+    End Function
+
+    ''' <summary>
+    ''' Changes the status of a DMP document (archive, unarchive, mask, delete...) and logs it.
+    ''' </summary>
+    Public Function majStatutDocumentDmp(ByVal document As XDSDocumentBaseService.tDocumentInfos, ByVal changement As XDSDocumentBaseService.eChangeAttribut) As tErreursDMP
+        Dim resultat As New tErreursDMP
+        Try
+            Dim service As New XDSDocumentBaseService
+            fillStandardFields(service)
+            service.infosDocument = document
+            resultat = service.changerStatutDocument(changement)
+            If resultat.CodeErreur = "DMPOk" Then logModificationDMP(CStr(patient), document.uuid, document.nomDocument, "", modificationDMP.MiseAJourStatut)
+        Catch ex As Exception
+            resultat.CodeErreur = "DMPSystemError"
+            resultat.LibelleErreur = ex.Message
+        End Try
+        Return resultat
+    End Function
+
+End Module
