@@ -63,19 +63,47 @@ Public Module dmpInterface
         End Try
     End Sub
 
-    Private Sub creerTable(ByVal nomTable As String, ByVal definition As String)
+    ''' <summary>
+    ''' Adds a table to the local DMP database when it lacks it. champs holds, for each field, its
+    ''' name and its type (with the size of text fields after the type); a dbLong field named N°
+    ''' is the table's counter.
+    ''' </summary>
+    Private Sub creerTable(ByVal nomTable As String, ByVal ParamArray champs() As Object)
         Try
             dbaseDMP.OpenRecordset("select * from " & nomTable, DAO.RecordsetTypeEnum.dbOpenSnapshot).Close()
+            Exit Sub
         Catch ex As Exception
-            dbaseDMP.Execute("CREATE TABLE " & nomTable & " (" & definition & ")")
         End Try
+        Dim td As DAO.TableDef = dbaseDMP.CreateTableDef(nomTable)
+        Dim i As Integer = 0
+        Do While i < champs.Length
+            Dim f As DAO.Field
+            If champs(i + 1) = DAO.DataTypeEnum.dbText Then
+                f = td.CreateField(champs(i), champs(i + 1), champs(i + 2))
+                i += 3
+            Else
+                f = td.CreateField(champs(i), champs(i + 1))
+                If champs(i) = "N°" Then f.Attributes = DAO.FieldAttributeEnum.dbAutoIncrField
+                i += 2
+            End If
+            td.Fields.Append(f)
+        Loop
+        dbaseDMP.TableDefs.Append(td)
     End Sub
 
     Private Sub creerTablesBaseDMP()
-        creerTable("StatutIns", "[N°] COUNTER, idPatient LONG, OID TEXT(64), InsC TEXT(64), Nom TEXT(255), Prenoms TEXT(255), LieuNaissance TEXT(64), DateVerif DATETIME, Sexe TEXT(8), NirIndividu TEXT(64), TypeValidation TEXT(64), StatutIns LONG, ErreurINS TEXT(255)")
-        creerTable("Historique_MsSante", "id_table LONG, index_dans_table LONG, date_envoi DATETIME, destinataire TEXT(255), insQualifie BIT, objet TEXT(255), etat LONG, version LONG")
-        creerTable("Historique_DMP", "id_table LONG, index_dans_table LONG, idPatient LONG, titre TEXT(255), typeDocument TEXT(64), instance TEXT(64), oid TEXT(255), fichier TEXT(255), date_envoi DATETIME, etat LONG, version LONG")
-        creerTable("LogDMP", "date_log DATETIME, idPatient TEXT(32), uuid TEXT(128), nomDocument TEXT(255), rpps TEXT(32), typeModification LONG")
+        creerTable("StatutIns", "N°", DAO.DataTypeEnum.dbLong, "idPatient", DAO.DataTypeEnum.dbLong, "OID", DAO.DataTypeEnum.dbText, 64, "InsC", DAO.DataTypeEnum.dbText, 64,
+                   "Nom", DAO.DataTypeEnum.dbText, 255, "Prenoms", DAO.DataTypeEnum.dbText, 255, "LieuNaissance", DAO.DataTypeEnum.dbText, 64, "DateVerif", DAO.DataTypeEnum.dbDate,
+                   "Sexe", DAO.DataTypeEnum.dbText, 8, "NirIndividu", DAO.DataTypeEnum.dbText, 64, "TypeValidation", DAO.DataTypeEnum.dbText, 64, "StatutIns", DAO.DataTypeEnum.dbLong,
+                   "ErreurINS", DAO.DataTypeEnum.dbText, 255)
+        creerTable("Historique_MsSante", "N°", DAO.DataTypeEnum.dbLong, "id_table", DAO.DataTypeEnum.dbLong, "index_dans_table", DAO.DataTypeEnum.dbLong, "date_envoi", DAO.DataTypeEnum.dbDate,
+                   "destinataire", DAO.DataTypeEnum.dbText, 255, "insQualifie", DAO.DataTypeEnum.dbBoolean, "objet", DAO.DataTypeEnum.dbText, 255, "etat", DAO.DataTypeEnum.dbLong,
+                   "version", DAO.DataTypeEnum.dbLong)
+        creerTable("Historique_DMP", "N°", DAO.DataTypeEnum.dbLong, "id_table", DAO.DataTypeEnum.dbLong, "index_dans_table", DAO.DataTypeEnum.dbLong, "idPatient", DAO.DataTypeEnum.dbLong,
+                   "titre", DAO.DataTypeEnum.dbText, 255, "typeDocument", DAO.DataTypeEnum.dbText, 64, "instance", DAO.DataTypeEnum.dbText, 64, "oid", DAO.DataTypeEnum.dbText, 255,
+                   "fichier", DAO.DataTypeEnum.dbText, 255, "date_envoi", DAO.DataTypeEnum.dbDate, "etat", DAO.DataTypeEnum.dbLong, "version", DAO.DataTypeEnum.dbLong)
+        creerTable("LogDMP", "N°", DAO.DataTypeEnum.dbLong, "date_log", DAO.DataTypeEnum.dbDate, "idPatient", DAO.DataTypeEnum.dbText, 32, "uuid", DAO.DataTypeEnum.dbText, 128,
+                   "nomDocument", DAO.DataTypeEnum.dbText, 255, "rpps", DAO.DataTypeEnum.dbText, 32, "typeModification", DAO.DataTypeEnum.dbLong)
     End Sub
 
     ''' <summary>
@@ -89,8 +117,10 @@ Public Module dmpInterface
         statutDMP = New tInfosDMP
         If structures_publiques_generalesVB.teleservices_librairie IsNot Nothing Then
             Dim infos = structures_publiques_generalesVB.teleservices_librairie.getInfosPatientBaseIdent(patient)
-            nom = infos.nom
-            prenom = infos.prenom
+            If infos IsNot Nothing Then
+                nom = infos.nom
+                prenom = infos.prenom
+            End If
         End If
         nirPatient = ""
         oidNirPatient = ""

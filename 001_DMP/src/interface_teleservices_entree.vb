@@ -104,10 +104,11 @@ Public Class interface_teleservices_entree
         ' Returns False when the patient has no StatutIns rows.
         estInsQualifiePourPatientADate = False
         While Not mydynaTmp.EOF
-            ' Rows without a verification date are ignored; the others are read in N° order.
+            ' Rows without a verification date are ignored; the others are read in N° order, up to
+            ' the first one checked after dateRef.
             If Not IsDBNull(mydynaTmp.Fields("DateVerif").Value) Then
                 dt = mydynaTmp.Fields("DateVerif").Value
-                If DateDiff(DateInterval.Day, dt, dateRef) > 0 Then
+                If DateDiff(DateInterval.Day, dateRef, dt) > 0 Then
                     mydynaTmp.Close()
                     Return estInsQualifiePourPatientADate
                 Else

@@ -67,6 +67,8 @@ Namespace VidalAPI.Domain
     Public Class Pack
         Inherits DomainObject
         Public Property ProductId As Integer
+        Public Property Cip As String
+        Public Property GenericType As GenericType
     End Class
     Public Class PackList
         Inherits DomainList(Of Pack)
