@@ -3,7 +3,7 @@ Imports RTF_Functions
 Imports IxraNix.RTFmixerModule
 
 Partial Module Divers
-    Public lastForm As Stack
+    Public lastForm As New Stack
     Public currentForm As String
 
     Public Sub gereform1(ByVal l_name As String, ByVal l_long As Integer, Optional ByVal param1 As String = "")

@@ -87,7 +87,7 @@ Partial Friend Class Form2
 
                 If Txt.Length > 8 Then
                     If IsDate(Txt) Then
-                        Txt = Convert.ToDateTime(Trim(Txt)).ToString("MM/dd/yyyy")
+                        Txt = System.Convert.ToDateTime(Trim(Txt)).ToString("MM/dd/yyyy")
                         sTxtparSQL = " And dnaiss =  #" & Txt & "#"
                     End If
                 End If
@@ -177,7 +177,7 @@ Partial Friend Class Form2
             Txt2 = replacecaractère(Txt2, Chr(34), Chr(39))
             If Txt2.Length > 8 Then
                 If IsDate(Txt2) Then
-                    Txt2 = Convert.ToDateTime(Trim(Txt2)).ToString("MM/dd/yyyy")
+                    Txt2 = System.Convert.ToDateTime(Trim(Txt2)).ToString("MM/dd/yyyy")
                     sTxtparSQL = sTxtparSQL & " And dnaiss =  #" & Txt2 & "#"
                 End If
             End If
@@ -222,7 +222,7 @@ Partial Friend Class Form2
                     " FROM rv" &
                     " LEFT JOIN salleattente On rv.salleattente = salleattente.ident" &
                     " Where rv.praticien = """ & Trim(LCase(g_pratag)) & """ And " &
-                    "rv.daterv = #" & Convert.ToDateTime(g_agdate).ToString("MM/dd/yyyy") & "# And " &
+                    "rv.daterv = #" & System.Convert.ToDateTime(g_agdate).ToString("MM/dd/yyyy") & "# And " &
                     "rv.situation = " & nbsitu & "  ORDER BY rv.heuredebut"
 
                 g_SQL_string = STRsangria
@@ -450,7 +450,7 @@ Recordset_Ouvert:
                     stringcouleurrv = ""
 
                     If Not IsDBNull(mydynalist.Fields("heuredebut").Value) Then
-                        heuredebutrv = Convert.ToDateTime(mydynalist.Fields("heuredebut").Value).ToString("HH:mm")
+                        heuredebutrv = System.Convert.ToDateTime(mydynalist.Fields("heuredebut").Value).ToString("HH:mm")
                     Else
                         heuredebutrv = "N.P."
                     End If
@@ -514,7 +514,7 @@ Recordset_Ouvert:
                     If g_SEGUR Then
                         If Not IsDBNull(mydynalist.Fields("dnaiss").Value) Then
                             If IsDateValid(mydynalist.Fields("dnaiss").Value) Then
-                                strdnaiss = Convert.ToDateTime(mydynalist.Fields("dnaiss").Value).ToString("dd/MM/yyyy")
+                                strdnaiss = System.Convert.ToDateTime(mydynalist.Fields("dnaiss").Value).ToString("dd/MM/yyyy")
                             End If
                         End If
                         If Not IsDBNull(mydynalist.Fields("sexe").Value) Then
@@ -540,7 +540,7 @@ Recordset_Ouvert:
                         Case UCase(FlashScreen.ChargerRessource(347))
                             If Not IsDBNull(mydynalist.Fields("dnaiss").Value) Then
                                 If IsDateValid(mydynalist.Fields("dnaiss").Value) Then
-                                    Cpvar = Convert.ToDateTime(mydynalist.Fields("dnaiss").Value).ToString("dd/MM/yyyy")
+                                    Cpvar = System.Convert.ToDateTime(mydynalist.Fields("dnaiss").Value).ToString("dd/MM/yyyy")
                                 End If
                             End If
                             numdossiervar = Trim(mydynalist.Fields("Identifiant").Value)
@@ -658,7 +658,7 @@ Recordset_Ouvert:
                         Case UCase(FlashScreen.ChargerRessource(345))
                             If Not IsDBNull(mydynalist.Fields("datecoche").Value) Then
                                 If Not (mydynalist.Fields("datecoche").Value = "00:00:00") Then
-                                    Cpvar = Convert.ToDateTime(Trim(mydynalist.Fields("datecoche").Value)).ToString("HH:mm:ss  dd/MM/yyyy")
+                                    Cpvar = System.Convert.ToDateTime(Trim(mydynalist.Fields("datecoche").Value)).ToString("HH:mm:ss  dd/MM/yyyy")
                                 End If
                             End If
                             numdossiervar = Trim(mydynalist.Fields("Identifiant").Value)

@@ -59,18 +59,18 @@ Partial Friend Class Form2
         gauge1.Refresh()
 
         If Not Grid2.Visible = True Then
-            Divers.etoufin("Fin")
+            IxraNix.Divers.etoufin("Fin")
         End If
 
         'on vérifie que dans la dernière colonne il y ait bien le type de lien
         If Grid2.Items.Count = 0 Then
-            Divers.etoufin("Fin")
+            IxraNix.Divers.etoufin("Fin")
         Else
             If Microsoft.VisualBasic.Right(Trim(Grid2.Items(Grid2.Items.Count - 1).SubItems(3).Text), 3) <> "Fin" Then
                 If Not btend.Enabled = True Then
                     Grid2.Items(Grid2.Items.Count - 1).SubItems(3).Text = "Fin"
                 Else
-                    Divers.etoufin("Fin")
+                    IxraNix.Divers.etoufin("Fin")
                 End If
             End If
         End If
@@ -104,7 +104,7 @@ Partial Friend Class Form2
                     If Microsoft.VisualBasic.Left(varvaleurcomparateur, 7) = "%Q_mois" Then varkeywordgendate = 1
                     If Microsoft.VisualBasic.Left(varvaleurcomparateur, 8) = "%Q_annee" Then varkeywordgendate = 2
                     If Microsoft.VisualBasic.Left(varvaleurcomparateur, 6) = "%Annee" Then varkeywordgendate = 2
-                    varvaleurcomparateur = Divers.replace_string(varvaleurcomparateur, 0)
+                    varvaleurcomparateur = IxraNix.Divers.replace_string(varvaleurcomparateur, 0)
                     If varvaleurcomparateur = "" Then
                         MsgBox("Vous devez entrer les paramètres demandés." & vbCrLf & "Relancez la recherche.", MsgBoxStyle.Information, "Recherche annulée !")
                         Exit Sub
@@ -521,7 +521,7 @@ Partial Friend Class Form2
                                     Select Case varkeywordgendate
                                         Case 4
                                             varcondi = varcondi & " " & Month(CDate(varvaleurcomparateur))
-                                            varcondi = varcondi & champ2 & " like " & Day(CDate(varvaleurcomparateur))
+                                            varcondi = varcondi & champ2 & " like " & DateAndTime.Day(CDate(varvaleurcomparateur))
                                         Case 2
                                             varcondi = varcondi & " " & ValeurNumeriqueSql(varvaleurcomparateur)
                                         Case 1
@@ -597,7 +597,7 @@ Partial Friend Class Form2
                                         Select Case varkeywordgendate
                                             Case 4
                                                 varcondi = varcondi & " = " & Month(CDate(varvaleurcomparateur))
-                                                varcondi = varcondi & champ2 & " = " & Day(CDate(varvaleurcomparateur))
+                                                varcondi = varcondi & champ2 & " = " & DateAndTime.Day(CDate(varvaleurcomparateur))
                                             Case 2
                                                 varcondi = varcondi & " = " & ValeurNumeriqueSql(varvaleurcomparateur)
                                             Case 1
@@ -770,7 +770,7 @@ Partial Friend Class Form2
 
                 If Len(varvaleurcomparateur) > 3 Then
                     codeclasse = UCase(varvaleurcomparateur)
-                    If Divers.iscodeclasseatc(varvaleurcomparateur) Then
+                    If IxraNix.Divers.iscodeclasseatc(varvaleurcomparateur) Then
                         nbclasses = bcb.RechercheClasseATC_Bcb(varvaleurcomparateur, classesATC, 0)
                         coderetour = nbclasses
                         drapeau1 = True

@@ -139,7 +139,7 @@ Errorhandler:
 		Else
 			If btd = 1 Then
 				Dim mycolor As Object = ColorTranslator.ToOle(dnaiss.ForeColor)
-				dnaiss.ForeColor = System.Drawing.ColorTranslator.FromOle(Divers.Colorfield(mycolor))
+				dnaiss.ForeColor = System.Drawing.ColorTranslator.FromOle(IxraNix.Divers.Colorfield(mycolor))
 				change()
 			End If
 
@@ -166,7 +166,7 @@ EventExitSub:
 		If feminin.Checked = True AndAlso TLP0.ColumnStyles(3).Width = 0 Then
 			Combo4.Text = ""
 			change()
-			Divers.deftitre()
+			IxraNix.Divers.deftitre()
 			Combo4.Text = Declaration.vtitre
 			Label_Lorentz.Text = LORENTZ(_textinf1_1.Text, CBool(masculin.Checked))
 			Call LISTPATIENT.panel_Ameno(Me.Name, True)
@@ -229,7 +229,7 @@ EventExitSub:
 			If TLP0.ColumnStyles(3).Width <> 0 And Not Panelepi2.Visible And Not Declaration.g_listeag Then
 
 				If ListViewVirtualMode.VirtualListSize > 0 Then
-					Divers.enabledbtcoche(True)
+					IxraNix.Divers.enabledbtcoche(True)
 				End If
 
 				TSB_Button_enabled(MDIForm1.ToolStrip1, "fichec,recherche", True)
@@ -275,11 +275,11 @@ EventExitSub:
 		End If
 
 		Timer1.Enabled = False
-		Divers.enabledbtcoche(False)
+		IxraNix.Divers.enabledbtcoche(False)
 		TSB_Button_enabled(MDIForm1.ToolStrip1, "rechercher", False)
 		MDIForm1._menuecran_8.Enabled = False
 		' Non compatible linux
-		Divers.initbtsave()
+		IxraNix.Divers.initbtsave()
 
 		initmenuobjet()
 
@@ -336,7 +336,7 @@ EventExitSub:
 		MDIForm1._menufichier_13.Enabled = False
 
 		Timer1.Enabled = False
-		Divers.enabledbtcoche(False)
+		IxraNix.Divers.enabledbtcoche(False)
 
 		MDIForm1._menuecran_8.Enabled = False
 

@@ -93,7 +93,7 @@ Partial Friend Class Form3
                 If IsDBNull(temprs.Fields.Item("Datemaj").Value) Then
                     rtftempcons = texttempcons
                 End If
-                add_richtextbox(consultation, rtftempcons, texttempcons, True)
+                add_richtextbox(consultation, rtftempcons, texttempcons, True, 0, 0)
                 rtftempcons = ""
                 If Not IsDBNull(temprs.Fields.Item("motif").Value) Then
                     rtftempcons = temprs.Fields.Item("motif").Value
@@ -161,7 +161,7 @@ Partial Friend Class Form3
                 If IsDBNull(temprs.Fields.Item("Datemaj").Value) Then
                     rtftempcons = texttempcons
                 End If
-                add_richtextbox(consultation, rtftempcons, texttempcons, True)
+                add_richtextbox(consultation, rtftempcons, texttempcons, True, 0, 0)
                 rtftempcons = ""
                 If Not IsDBNull(temprs.Fields.Item("motif").Value) Then
                     rtftempcons = temprs.Fields.Item("motif").Value

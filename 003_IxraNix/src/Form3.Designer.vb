@@ -3,7 +3,7 @@ Partial Class Form3
 
     Dim antearray(7) As Short
     Dim me_hided As Boolean = False
-    Dim chargee As Boolean = False
+    Public chargee As Boolean = False
     Dim actionSuite As Boolean = False
     Dim synapseRecording As Boolean = False
     Dim tempWav As String = "temp.wav"

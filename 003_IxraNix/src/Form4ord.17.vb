@@ -4,7 +4,6 @@ Imports System.Threading
 Imports System.ServiceModel
 Imports System.Collections.Concurrent
 
-Imports Interop.ADODB
 Imports System.Net.Mail
 Imports System.Security.Cryptography
 Imports Fisigrille
@@ -572,7 +571,7 @@ Partial Class Form4ord
         Dim dip As New cicip
         ReDim dip.cip(0)
         ReDim dip.pid(0)
-        Dim vPack As Pack
+        Dim vPack As VidalAPI.Domain.Pack
 
         Dim i As Long
         Dim vn As Integer
@@ -580,7 +579,7 @@ Partial Class Form4ord
         Dim j As Integer
 
         Dim resultVH As VidalAPI.Domain.InteractionResult
-        Dim res As InteractionCoupleList
+        Dim res As VidalAPI.Domain.InteractionCoupleList
         Dim vn_list(0) As Integer
         ' Index 0 of cips is never read. With UBound(cips) = 0 no pack is looked up.
         For i = 1 To UBound(cips)
@@ -607,7 +606,7 @@ Partial Class Form4ord
         Next
 
         ' Every severity is requested, so any interacting couple counts.
-        resultVH = vapi.GetService(Of InteractionService)().GetInteractionCouplesForProductIds(vn_list, VidalAPI.Domain.InteractionSeverityType.All)
+        resultVH = vapi.GetService(Of InteractionService)().GetInteractionCouplesForProductIds(vn_list, Global.VidalAPI.Domain.InteractionSeverityType.All)
         res = resultVH.InteractionCoupleList
 
 
@@ -633,11 +632,11 @@ Partial Class Form4ord
         Dim vn As Long
 
 
-        Dim vPack As Pack
+        Dim vPack As VidalAPI.Domain.Pack
 
-        Dim vCoupleProduct As ContraIndicationProductCouple
-        Dim lisco As ContraIndicationProductCoupleList
-        Dim vContraIndi As ContraIndication
+        Dim vCoupleProduct As VidalAPI.Domain.ContraIndicationProductCouple
+        Dim lisco As VidalAPI.Domain.ContraIndicationProductCoupleList
+        Dim vContraIndi As VidalAPI.Domain.ContraIndication
 
         Dim j As Long
         Dim lc As Long

@@ -9,25 +9,7 @@ Imports System.Text.Json
 Partial Friend Class Form4ord
     Inherits System.Windows.Forms.Form
 
-    Public WithEvents AnteStruct1 As AnteStruct
-    Public WithEvents Combodateordo As System.Windows.Forms.ComboBox
-    Public WithEvents BTenregistrer As System.Windows.Forms.Button
-    Public WithEvents Btannuler As System.Windows.Forms.Button
-    Public WithEvents Checkbz As System.Windows.Forms.CheckBox
-    Public WithEvents Crmo As System.Windows.Forms.CheckBox
-    Public WithEvents btinter As System.Windows.Forms.Button
-    Public WithEvents ordonnance As System.Windows.Forms.RichTextBox
-    Public WithEvents Os As OrdoStruct
-    Public WithEvents Commandsup As System.Windows.Forms.Button
-    Public WithEvents ordo2 As System.Windows.Forms.RichTextBox
-    Public WithEvents SSCheckAllait As System.Windows.Forms.CheckBox
-    Friend WithEvents _Imagetab_4 As System.Windows.Forms.Button
-    Friend WithEvents ListView_DMP As System.Windows.Forms.ListView
-    Friend WithEvents _textinf2_8 As System.Windows.Forms.TextBox
-    Friend WithEvents legende1 As System.Windows.Forms.ToolStripMenuItem
-    Friend WithEvents legende2 As System.Windows.Forms.ToolStripMenuItem
 
-    Public l_savephysio As Boolean
 
     Private Structure tabformat
         Dim enabled_Renamed As Boolean
@@ -35,15 +17,6 @@ Partial Friend Class Form4ord
         Dim FontName As String
         Dim size_Renamed As Short
     End Structure
-    'cette variable sert à stocker ligne apr ligne l'ordonnance interactions vidal
-    '1ére ligne =Ordonance, 2ème ligne= les alertes
-    Dim arrayidentordo() As String
-    ''' <summary>
-    ''' Row 0 holds CIP codes and row 1 an alert text. The column count grows with vidxinter.
-    ''' </summary>
-    Dim myarrayinter(,) As String
-    Dim vidxinter As Short
-    Dim vidxtld As Short
 
     Private Sub command3d2_Click(sender As Object, e As EventArgs) Handles command3d2.Click
         Dim histo As Short

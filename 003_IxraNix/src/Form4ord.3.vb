@@ -60,10 +60,10 @@ Partial Friend Class Form4ord
 
         ' Vérification Possibilité de contrindi
         'Charger les antécédants
-        If GetPrivateProfileInt("vidal", "profilcid", 1, structures_publiques_generales.Filenameini) = 1 Then load_struct_codes_contreindic()
+        If GetPrivateProfileInt("vidal", "profilcid", 1, structures_publiques_generales.Filenameini) = 1 Then nv_load_struct_codes_contreindic()
         ' Both switches default to 1, so the profile and history checks run unless the INI sets
         ' another value. The history string is loaded once and reused for every drug.
-        If GetPrivateProfileInt("vidal", "antecid", 1, structures_publiques_generales.Filenameini) = 1 Then vantecbd = load_string_antecedent()
+        If GetPrivateProfileInt("vidal", "antecid", 1, structures_publiques_generales.Filenameini) = 1 Then vantecbd = nv_load_string_antecedent()
         For idxcip = 1 To vidxinter
             vligne = idxcip
             If IsNumeric(vidcip) Then

@@ -262,7 +262,7 @@ Partial Friend Class Form4ord
 
                     ' "antecid" adds the patient's history text to the contraindication check.
                     If GetPrivateProfileInt("vidal", "antecid", 1, Filenameini) = 1 Then
-                        sent_str_vidalTXT = load_string_antecedent()
+                        sent_str_vidalTXT = nv_load_string_antecedent()
                     End If
                     responseProc = nv_ctlcontreindic_VidalAPI(sent_str_vidal, sent_str_vidalTXT)
 

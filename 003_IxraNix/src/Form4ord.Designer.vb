@@ -1,5 +1,6 @@
 Partial Class Form4ord
     Inherits System.Windows.Forms.Form
+    Private components As System.ComponentModel.IContainer
 #Disable Warning BC42105 ' La fonction ne retourne pas de valeur sur tous les chemins de code
     Public WithEvents _Command3D6_1 As System.Windows.Forms.Button
 #Disable Warning BC42105 ' La fonction ne retourne pas de valeur sur tous les chemins de code

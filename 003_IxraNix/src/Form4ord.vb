@@ -6,7 +6,7 @@ Partial Friend Class Form4ord
     ''' </summary>
     Dim antearray(7) As Short
     Dim me_hided As Boolean = False
-    Dim chargee As Boolean = False
+    Public chargee As Boolean = False
     Dim actionSuite As Boolean = False
 
     <System.Diagnostics.DebuggerNonUserCode()> _

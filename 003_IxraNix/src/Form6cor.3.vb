@@ -299,7 +299,7 @@ L1:
 
         Else
 
-            If CBool(dmpInterface.statutDMP.statutDMP) And Not (dmpInterface.statutDMP.statutAutorisation = CType(2, DMPLibrary.ServicesDMP.tStatutAutorisation)) Then
+            If CBool(DMP.dmpInterface.statutDMP.statutDMP) And Not (DMP.dmpInterface.statutDMP.statutAutorisation = CType(2, DMPLibrary.ServicesDMP.tStatutAutorisation)) Then
 
                 EnvoyerDocumentDmp.Visible = True
                 ModifierStatutDocumentDmp.Visible = True

@@ -14,7 +14,7 @@ Partial Friend Class Form7cou
     Dim EnvoyerDocumentMSSANTE As New ToolStripMenuItem
 
     Dim actionSuite As Boolean = False
-    Dim chargee As Boolean = False
+    Public chargee As Boolean = False
     Dim enResizeColonneCourrier As Boolean = False
     ''' <summary>
     ''' Starts at -1, below any valid list index.

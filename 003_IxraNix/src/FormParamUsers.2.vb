@@ -349,7 +349,7 @@ gestion_erreur:
 	End Sub
 	
 	Private Sub bt_cps_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles bt_cps.Click
-		Dim LireIDCPS As Vitale_declaration.t_CPS
+		Dim LireIDCPS As structures_publiques_cartevitale.t_CPS
 		
 		bt_cps.Tag = ""
 		

@@ -102,7 +102,7 @@ Partial Friend Class Formconf
 			' window keeps showing the removed contact.
 			loadlistconf(True)
 			If is_form_load("Form2") Then
-				Loadlistmedtrait()
+				Form2.Loadlistmedtrait()
 				LoadCombomedtrait()
 			End If
 			

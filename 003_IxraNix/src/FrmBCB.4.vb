@@ -382,7 +382,7 @@ Partial Class frmBCB
                 Cursor.Current = System.Windows.Forms.Cursors.Default
                 R_PositionnerBoutons(False)
 
-            Case eTypeRecherche.accessoires
+            Case eTypeRecherche.Accessoire
 
                 R_ModeListe = eModeListe.ArboPlusListe
                 R_PositionnerListe()

@@ -531,7 +531,7 @@ L_RETOUR_AR:
     End Function
     Public Sub formatRTF(ByVal l_index As Short,
                          ByRef l_control As RichTextBox,
-                         ByVal l_allselect As Boolean)
+                         Optional ByVal l_allselect As Boolean = False)
         Dim a_font As Font
         Dim s As FontStyle
 

@@ -32,7 +32,6 @@ Imports Teleservices.gereBaseSqlFISIModule
 Imports Teleservices.outils
 Imports Teleservices.structures_publiques_generalesVB
 Imports Teleservices.xmlUtilities
-Imports Interop.TSCommunicationFISI
 Imports IxraNix.ClipTools
 Imports Teleservices
 

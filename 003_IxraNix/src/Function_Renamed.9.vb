@@ -165,14 +165,14 @@ Partial Module Function_Renamed
         Moistxtdef = espace(FlashScreen.ChargerRessource(119))
 
         ' When the day of d2 comes before the day of D1, one month is borrowed.
-        j = IIf(Day(CDate(d2)) < Day(CDate(D1)), 1, 0)
+        j = IIf(DateAndTime.Day(CDate(d2)) < DateAndTime.Day(CDate(D1)), 1, 0)
         ' One year is removed while d2's month is earlier, or is the same month but its day is not
         ' yet reached.
-        A = Year(CDate(d2)) - Year(CDate(D1)) - Switch(Month(CDate(d2)) < Month(CDate(D1)), 1, Month(CDate(d2)) = Month(CDate(D1)), j, True, 0)
+        A = Year(CDate(d2)) - Year(CDate(D1)) - Interaction.Switch(Month(CDate(d2)) < Month(CDate(D1)), 1, Month(CDate(d2)) = Month(CDate(D1)), j, True, 0)
         m = (Month(CDate(d2)) - Month(CDate(D1)) - j + 12) Mod 12
         ' The borrowed month is worth the length of the month before d2's month. Example:
         ' 15/03/2000 to 10/05/2024 gives j = 1, A = 24, m = 1, jr = 10 − 15 + 30 = 25.
-        jr = Day(CDate(d2)) - Day(CDate(D1)) + j * Day(System.DateTime.FromOADate(DateSerial(Year(CDate(d2)), Month(CDate(d2)), 1).ToOADate - 1))
+        jr = DateAndTime.Day(CDate(d2)) - DateAndTime.Day(CDate(D1)) + j * DateAndTime.Day(System.DateTime.FromOADate(DateSerial(Year(CDate(d2)), Month(CDate(d2)), 1).ToOADate - 1))
 
         Select Case vtype
             Case 1

@@ -182,7 +182,7 @@ SortieGEstionCodeC:
         Dim Bleu As Short
 
         ' ---  Écrit la valeur RGB de la couleur spécifiée
-        sCouleur = vb.Right("000000" & Fisisv32.Hex(Couleur), 6)
+        sCouleur = vb.Right("000000" & Conversion.Hex(Couleur), 6)
         ' The six characters are read as BBGGRR, so red is the last pair and blue the first.
         Rouge = CShort("&H" & vb.Mid(sCouleur, 5, 2))
         Vert = CShort("&H" & vb.Mid(sCouleur, 3, 2))

@@ -3,7 +3,6 @@ Imports IxraNix.InitialisationDeclaration
 Imports Microsoft.Win32
 Imports TLSi_AssertionLibrary2
 Imports Teleservices
-Imports Teleservices.Teleservices_interface
 
 Partial Friend Class MDIForm1
   Inherits System.Windows.Forms.Form
@@ -163,7 +162,7 @@ Partial Friend Class MDIForm1
       Dim infoLibrairie As New Interface_teleservices_entree
       Dim tlsdpLib As New Interface_teleservices_dossier_patient_entree
       nomApplication = "IXRANIX"
-      Teleservices.mAssistantMaj.onMajPsBase = AddressOf S_General.onMajPsBase
+      mAssistantMaj.onMajPsBase = AddressOf S_General.onMajPsBase
       structures_publiques_generalesVB.teleservices_dossier_patient = tlsdpLib
       Teleservices.interface_entree_TLSI.initialiser_librairie(infoLibrairie)
     End If
@@ -303,7 +302,7 @@ Partial Friend Class MDIForm1
       ' holds the command-line argument, so the test on poste_AVS_INI = "" for the posology file
       ' further down would take the command-line branch.
       poste_AVS_INI = FileDateTime(System.Windows.Forms.Application.ExecutablePath)
-      If DateDiff(Microsoft.VisualBasic.DateInterval.Month, Format(DateValue(poste_AVS_INI), "dd/MM/yyyy"), Format(Now, "dd/MM/yyyy")) > 6 Then
+      If DateDiff(Microsoft.VisualBasic.DateInterval.Month, CDate(Format(DateValue(poste_AVS_INI), "dd/MM/yyyy")), CDate(Format(Now, "dd/MM/yyyy"))) > 6 Then
         g_MSG1 = FlashScreen.ChargerRessource(104)
         form_presentation_TopMost(False)
 
@@ -1656,20 +1655,20 @@ Partial Friend Class MDIForm1
 
     TSM_Support.Visible = True
     Divers.Log("rechercherContrat")
-    Teleservices.mAssistantSupport.rechercherContrat(AddressOf retourMajContrat, Me)
+    mAssistantSupport.rechercherContrat(AddressOf retourMajContrat, Me)
     Divers.Log("rechercherMaj")
 
     ' The update search needs HistoriqueMAJ. The table is created when missing, and the search
     ' runs only if the table exists afterwards.
     If VerifierExistanceTable(mydb, "HistoriqueMAJ") Then
       TSM_Maj.Visible = True
-      Teleservices.mAssistantMaj.rechercherMaj(AddressOf retourMaj, Me)
+      mAssistantMaj.rechercherMaj(AddressOf retourMaj, Me)
     Else
       CreerTableHistoriqueMaj()
 
       If VerifierExistanceTable(mydb, "HistoriqueMAJ") Then
         TSM_Maj.Visible = True
-        Teleservices.mAssistantMaj.rechercherMaj(AddressOf retourMaj, Me)
+        mAssistantMaj.rechercherMaj(AddressOf retourMaj, Me)
       End If
     End If
 

@@ -131,12 +131,12 @@ Public Class ProgressBarPercent
     Protected Overrides Sub WndProc(ByRef e As System.Windows.Forms.Message)
         ' Custom drawing needs a nonzero total, which keeps the division below from dividing by
         ' zero.
-        If e.Msg = WmPaint And Teleservices.mAssistantMaj.tailleMajTot <> 0 Then
+        If e.Msg = WmPaint And mAssistantMaj.tailleMajTot <> 0 Then
             Using gr As Graphics = Graphics.FromHwnd(Handle)
                 gr.Clear(BackColor)
                 MyBase.WndProc(e)
                 ' For example, 512 of 2048 done gives 25.
-                Dim texte As Object = CInt(Teleservices.mAssistantMaj.etatMajTot * 100 / Teleservices.mAssistantMaj.tailleMajTot).ToString
+                Dim texte As Object = CInt(mAssistantMaj.etatMajTot * 100 / mAssistantMaj.tailleMajTot).ToString
                 If Value Then
                     gr.DrawString(texte + "%", SystemFonts.DefaultFont, Brushes.Black, New PointF(Width / 2 - (gr.MeasureString(texte + "%", SystemFonts.DefaultFont).Width / 2.0F), Height / 2 - (gr.MeasureString(texte + "%", SystemFonts.DefaultFont).Height / 2.0F)))
                 End If

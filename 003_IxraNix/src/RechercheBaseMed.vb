@@ -594,7 +594,7 @@ Partial Public Class RechercheBaseMed
                                         If ClasseAtc(j).Libelle.Length < tbRech.Text.Length Then Continue For
 
                                         'TEST SI CA CORRESPOND AU DEBUT DU LIBELLE
-                                        If Left(ClasseAtc(j).Libelle, tbRech.Text.Length).ToUpper <> tbRech.Text.ToUpper Then
+                                        If Strings.Left(ClasseAtc(j).Libelle, tbRech.Text.Length).ToUpper <> tbRech.Text.ToUpper Then
                                             Continue For
                                         End If
 
@@ -626,7 +626,7 @@ Partial Public Class RechercheBaseMed
                                     If elementDico.libelle.Length < tbRech.Text.Length Then Continue For
 
                                     'TEST SI CA CORRESPOND AU DEBUT DU LIBELLE
-                                    If Left(elementDico.libelle, tbRech.Text.Length).ToUpper <> tbRech.Text.ToUpper Then
+                                    If Strings.Left(elementDico.libelle, tbRech.Text.Length).ToUpper <> tbRech.Text.ToUpper Then
                                         Continue For
                                     End If
 
@@ -726,7 +726,7 @@ Partial Public Class RechercheBaseMed
                                     End If
 
                                     'TEST SI CA CORRESPOND AU DEBUT DU LIBELLE
-                                    If Left(TotMotAMM(i).Libelle_Mot, tbRech.Text.Length).ToUpper <> tbRech.Text.ToUpper Then
+                                    If Strings.Left(TotMotAMM(i).Libelle_Mot, tbRech.Text.Length).ToUpper <> tbRech.Text.ToUpper Then
                                         Continue For
                                     End If
 
@@ -1489,7 +1489,7 @@ Partial Public Class RechercheBaseMed
                     r.Fields("classification").Value = .Classification
                     r.Fields("code").Value = .Code
                     ' Labels longer than 100 characters are cut to 100.
-                    r.Fields("libelle").Value = Left(.Libelle, 100)
+                    r.Fields("libelle").Value = Strings.Left(.Libelle, 100)
 
                     r.Update(1, False)
 

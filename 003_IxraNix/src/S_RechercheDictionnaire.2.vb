@@ -77,7 +77,7 @@ Partial Friend Class S_RechercheDictionnaire
 	''' The state is stored as its number (0, 1 or 2) under RechDico, so the next opening starts
 	''' with the same filter.
 	''' </summary>
-	Private Sub cbAvecSupOrdo_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub cbAvecSupOrdo_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cbAvecSupOrdo.CheckStateChanged
 		Dim lResult As Integer
 		' m_NePasRechercher lets code set the checkbox without writing the file or running a
 		' search.
@@ -89,7 +89,7 @@ Partial Friend Class S_RechercheDictionnaire
 		
 	End Sub
 	
-	Private Sub cbAvecSupPat_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub cbAvecSupPat_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cbAvecSupPat.CheckStateChanged
 		Dim lResult As Integer
 		If m_NePasRechercher Then Exit Sub
 		
@@ -322,7 +322,7 @@ Partial Friend Class S_RechercheDictionnaire
     End Sub
 
 
-    Private Sub SSTabCateg_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub SSTabCateg_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SSTabCateg.SelectedIndexChanged
         ' A Static is initialised only on the first call; Tag must convert to a number.
         Static SaveIndex As Short = SSTabCateg.TabPages(SSTabCateg.SelectedIndex).Tag
 

@@ -379,13 +379,13 @@ Partial Friend Class S_RechercheDictionnaire
 	End Sub
 	
 	
-	Private Sub ListeRecherche_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub ListeRecherche_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ListeRecherche.Click
 		
 		If ListeRecherche.Items.Count > 0 Then ActiverBoutons()
 		
 	End Sub
 	
-	Private Sub ListeRecherche_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+	Private Sub ListeRecherche_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles ListeRecherche.KeyDown
 		
 		' Enter or Insert in the results adds the focused row, the same as the Add button.
 		If e.KeyCode = System.Windows.Forms.Keys.Enter Or e.KeyCode = System.Windows.Forms.Keys.Insert Then

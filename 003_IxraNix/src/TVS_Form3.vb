@@ -112,14 +112,14 @@ Friend Class TVS_Form3
 
                         ' Only Generic and Ref packs are listed. Other packs of the group are
                         ' dropped.
-                        If typeGen = VidalAPI.Domain.GenericType.Generic Or typeGen = VidalAPI.Domain.GenericType.Ref Then
+                        If typeGen = Global.VidalAPI.Domain.GenericType.Generic Or typeGen = Global.VidalAPI.Domain.GenericType.Ref Then
 
                             objX = ListView1.Items.Add(cip_pack)
                             objX.SubItems.Add("")
                             objX.SubItems(1).Text = item
                             objX.SubItems.Add("")
 
-                            If typeGen = VidalAPI.Domain.GenericType.Ref Then
+                            If typeGen = Global.VidalAPI.Domain.GenericType.Ref Then
                                 objX.SubItems(2).text = "Ref"
                                 ' ImageList1 index 3 marks a reference pack and index 2 marks a
                                 ' generic.

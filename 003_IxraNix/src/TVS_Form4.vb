@@ -37,10 +37,10 @@ Partial Friend Class TVS_Form4
         ' The Tag holds Str(type) from 312, which carries a leading space for non-negative values;
         ' Val skips it, so " 2" gives 2.
         Dim typeMolecule As Integer = Val(e.Node.Tag)
-        Dim substance As Molecule = vapi.GetService(Of VidalAPI.Services.MoleculeService).SearchById(idMolecule)
-        Dim products As ProductList = vapi.GetService(Of VidalAPI.Services.ProductService).SearchByMoleculeIdAndType(idMolecule, typeMolecule)
+        Dim substance As VidalAPI.Domain.Molecule = vapi.GetService(Of VidalAPI.Services.MoleculeService).SearchById(idMolecule)
+        Dim products As VidalAPI.Domain.ProductList = vapi.GetService(Of VidalAPI.Services.ProductService).SearchByMoleculeIdAndType(idMolecule, typeMolecule)
         Dim l_nbr_items As Long
-        Dim packs As PackList
+        Dim packs As VidalAPI.Domain.PackList
         Dim l_nbr_packs As Long
         Dim szpack_name As String, szpack_cip As String
         Dim l_idx As Long, l_idx2 As Long
@@ -121,7 +121,7 @@ Partial Friend Class TVS_Form4
 
         ' Me.Tag must hold the substance name before the form loads, since Load calls this at
         ' once.
-        Dim molecules As MoleculeList = vapi.GetService(Of VidalAPI.Services.MoleculeService).SearchByName(Me.Tag)
+        Dim molecules As VidalAPI.Domain.MoleculeList = vapi.GetService(Of VidalAPI.Services.MoleculeService).SearchByName(Me.Tag)
         'charge la hiérarchie de la substance
         Dim l_idx_nbr As Long = molecules.Count
 
@@ -130,7 +130,7 @@ Partial Friend Class TVS_Form4
             Dim l_idx As Long
             Dim szname As String
             Dim idMolecule As Long
-            Dim products As ProductList
+            Dim products As VidalAPI.Domain.ProductList
 
             For l_idx = 0 To l_idx_nbr - 1
                 szname = molecules(CInt(l_idx)).Name

@@ -248,7 +248,7 @@ Partial Module TVS_Module1
         '---------------------------------
         If productId > 0 Then
 
-            Dim composCouple As Domain.ItemCompositionsCoupleList = vapi.GetService(Of Services.CompositionService).SearchCompositionsByProductIdAndSubstanceType(productId, SubstanceType.All)
+            Dim composCouple As Domain.ItemCompositionsCoupleList = vapi.GetService(Of Services.CompositionService).SearchCompositionsByProductIdAndSubstanceType(productId, Global.VidalAPI.Domain.SubstanceType.All)
 
             Dim nbSubstances As Long = composCouple.Count
             fiche_cip.Dosage = ""
@@ -267,7 +267,7 @@ Partial Module TVS_Module1
 
                     ' Roles other than these three are not listed.
                     Select Case substance.Role
-                        Case SubstanceRole.ActivePrinciple
+                        Case Global.VidalAPI.Domain.SubstanceRole.ActivePrinciple
 
                             Dim a As ListViewItem
 
@@ -275,7 +275,7 @@ Partial Module TVS_Module1
                             a.ImageIndex = 14
                             a.SubItems.Add("Principe actif")
 
-                        Case SubstanceRole.ActiveExcipient
+                        Case Global.VidalAPI.Domain.SubstanceRole.ActiveExcipient
 
                             Dim a As ListViewItem
 
@@ -283,7 +283,7 @@ Partial Module TVS_Module1
                             a.ImageIndex = 14
                             a.SubItems.Add("Excipient actif")
 
-                        Case SubstanceRole.Excipient
+                        Case Global.VidalAPI.Domain.SubstanceRole.Excipient
 
                             Dim a As ListViewItem
 

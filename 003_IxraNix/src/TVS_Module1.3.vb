@@ -73,7 +73,7 @@ Partial Module TVS_Module1
         Dim temp As String
         Dim oCiepp As VidalAPI.Domain.Epp
         Dim itype As VidalAPI.Domain.ContraIndicationType
-        Dim choix_alla As VidalAPI.Domain.Breastfeeding = VidalAPI.Domain.Breastfeeding.Unknow
+        Dim choix_alla As VidalAPI.Domain.Breastfeeding = Global.VidalAPI.Domain.Breastfeeding.Unknow
         Dim choix_sexe As VidalAPI.Domain.Gender = nvciSexe
 
         g_cindic = ""
@@ -348,7 +348,7 @@ Partial Module TVS_Module1
 
         If doclist.Count > 0 Then
             For i = 0 To doclist.Count - 1
-                If doclist(i).Type = VidalAPI.Domain.DocumentType.Monographie Or doclist(i).Type = VidalAPI.Domain.DocumentType.Pdf Or doclist(i).Type = VidalAPI.Domain.DocumentType.Complement Then
+                If doclist(i).Type = Global.VidalAPI.Domain.DocumentType.Monographie Or doclist(i).Type = Global.VidalAPI.Domain.DocumentType.Pdf Or doclist(i).Type = Global.VidalAPI.Domain.DocumentType.Complement Then
 
 
                     chemin = doclist(i).UrlAsString

@@ -112,7 +112,7 @@ Partial Module TVS_Module1
         If clezero = 0 Then
             l_TreeVieew.Nodes.Clear()
             l_TreeVieew.Visible = False
-            newnode = l_TreeVieew.Nodes.Add(l_titre, l_titre, l_Img)
+            newnode = l_TreeVieew.Nodes.Add(l_titre, l_titre, CInt(l_Img))
         End If
 
         Select Case q_c
@@ -151,12 +151,12 @@ Partial Module TVS_Module1
                         ' keyed l_titre must already exist there. Str gives a leading space for
                         ' non-negative ids: for id 42, the key is "A42" after Trim, while the Tag
                         ' is " 42" with the space kept.
-                        newnode = l_TreeVieew.Nodes(l_titre).Nodes.Add("A" & Trim(Str(codeclassefille)), LibClasseFille, l_Img)
+                        newnode = l_TreeVieew.Nodes(l_titre).Nodes.Add("A" & Trim(Str(codeclassefille)), LibClasseFille, CInt(l_Img))
                         newnode.Tag = Str(codeclassefille)
                     End If
                     ' Name and id are read before the item is released below. The recursion fills
                     ' all deeper levels before the next sibling is read.
-                    nv_charger_ligne_classification(l_TreeVieew, newnode, l_titre, q_c, LibClasseFille, codeclassefille, l_Img)
+                    nv_charger_ligne_classification(l_TreeVieew, newnode, l_titre, q_c, LibClasseFille, codeclassefille, CInt(l_Img))
                     Vidal_release(vidal)
                 Next
                 VidalList_release(list)
@@ -186,10 +186,10 @@ Partial Module TVS_Module1
                     CodeSous = Semp_getCode(vidal)
 
                     If ajouternodeprincipal = True Then
-                        newnode = l_TreeVieew.Nodes(l_titre).Nodes.Add("A" & Trim(Str(codeclassefille)), LibClasseFille, l_Img)
+                        newnode = l_TreeVieew.Nodes(l_titre).Nodes.Add("A" & Trim(Str(codeclassefille)), LibClasseFille, CInt(l_Img))
                         newnode.Tag = Str(codeclassefille)
                     End If
-                    nv_charger_ligne_classification(l_TreeVieew, newnode, l_titre, q_c, LibClasseFille, codeclassefille, l_Img)
+                    nv_charger_ligne_classification(l_TreeVieew, newnode, l_titre, q_c, LibClasseFille, codeclassefille, CInt(l_Img))
                     Semp_release(vidal)
                 Next
                 SempList_release(list)
@@ -219,10 +219,10 @@ Partial Module TVS_Module1
                     CodeSous = Saumon_getCode(vidal)
 
                     If ajouternodeprincipal = True Then
-                        newnode = l_TreeVieew.Nodes(l_titre).Nodes.Add("A" & Trim(Str(codeclassefille)), LibClasseFille, l_Img)
+                        newnode = l_TreeVieew.Nodes(l_titre).Nodes.Add("A" & Trim(Str(codeclassefille)), LibClasseFille, CInt(l_Img))
                         newnode.Tag = Str(codeclassefille)
                     End If
-                    nv_charger_ligne_classification(l_TreeVieew, newnode, l_titre, q_c, LibClasseFille, codeclassefille, l_Img)
+                    nv_charger_ligne_classification(l_TreeVieew, newnode, l_titre, q_c, LibClasseFille, codeclassefille, CInt(l_Img))
                     Saumon_release(vidal)
                 Next
                 SaumonList_release(list)
@@ -255,10 +255,10 @@ Partial Module TVS_Module1
                         ' The label drops the last character of the code: code "ABC" with name N
                         ' shows as "AB : N". The code must have at least one character, because
                         ' Left raises an error on a negative length.
-                        newnode = l_TreeVieew.Nodes(l_titre).Nodes.Add("A" & Trim(Str(codeclassefille)), Left(CodeSous, Len(CodeSous) - 1) + " : " + LibClasseFille, l_Img)
+                        newnode = l_TreeVieew.Nodes(l_titre).Nodes.Add("A" & Trim(Str(codeclassefille)), Left(CodeSous, Len(CodeSous) - 1) + " : " + LibClasseFille, CInt(l_Img))
                         newnode.Tag = Str(codeclassefille)
                     End If
-                    nv_charger_ligne_classification(l_TreeVieew, newnode, l_titre, q_c, LibClasseFille, codeclassefille, l_Img)
+                    nv_charger_ligne_classification(l_TreeVieew, newnode, l_titre, q_c, LibClasseFille, codeclassefille, CInt(l_Img))
                     Cim10_release(vidal)
                 Next
                 Cim10List_release(list)
@@ -285,7 +285,7 @@ Partial Module TVS_Module1
         If clezero = 0 Then
             l_TreeVieew.Nodes.Clear()
             l_TreeVieew.Visible = False
-            newnode = l_TreeVieew.Nodes.Add(l_titre, l_titre, l_Img)
+            newnode = l_TreeVieew.Nodes.Add(l_titre, l_titre, CInt(l_Img))
         End If
 
         Select Case q_c
@@ -312,12 +312,12 @@ Partial Module TVS_Module1
                     CodeSous = list(i).Code
 
                     If ajouternodeprincipal = True Then
-                        newnode = l_TreeVieew.Nodes(l_titre).Nodes.Add("A" & Trim(Str(codeclassefille)), LibClasseFille, l_Img)
+                        newnode = l_TreeVieew.Nodes(l_titre).Nodes.Add("A" & Trim(Str(codeclassefille)), LibClasseFille, CInt(l_Img))
                         newnode.Tag = Str(codeclassefille)
                     End If
                     ' Unlike the handle-based loader, the helper this calls recurses to every
                     ' depth for all four classifications.
-                    nv_charger_ligne_classification_VidalAPI(l_TreeVieew, newnode, l_titre, q_c, LibClasseFille, codeclassefille, l_Img)
+                    nv_charger_ligne_classification_VidalAPI(l_TreeVieew, newnode, l_titre, q_c, LibClasseFille, codeclassefille, CInt(l_Img))
                 Next
 
             Case 24
@@ -343,10 +343,10 @@ Partial Module TVS_Module1
                     CodeSous = list(i).Code
 
                     If ajouternodeprincipal = True Then
-                        newnode = l_TreeVieew.Nodes(l_titre).Nodes.Add("A" & Trim(Str(codeclassefille)), LibClasseFille, l_Img)
+                        newnode = l_TreeVieew.Nodes(l_titre).Nodes.Add("A" & Trim(Str(codeclassefille)), LibClasseFille, CInt(l_Img))
                         newnode.Tag = Str(codeclassefille)
                     End If
-                    nv_charger_ligne_classification_VidalAPI(l_TreeVieew, newnode, l_titre, q_c, LibClasseFille, codeclassefille, l_Img)
+                    nv_charger_ligne_classification_VidalAPI(l_TreeVieew, newnode, l_titre, q_c, LibClasseFille, codeclassefille, CInt(l_Img))
                 Next
                 list.Dispose()
 
@@ -373,10 +373,10 @@ Partial Module TVS_Module1
                     CodeSous = list(i).Code
 
                     If ajouternodeprincipal = True Then
-                        newnode = l_TreeVieew.Nodes(l_titre).Nodes.Add("A" & Trim(Str(codeclassefille)), LibClasseFille, l_Img)
+                        newnode = l_TreeVieew.Nodes(l_titre).Nodes.Add("A" & Trim(Str(codeclassefille)), LibClasseFille, CInt(l_Img))
                         newnode.Tag = Str(codeclassefille)
                     End If
-                    nv_charger_ligne_classification_VidalAPI(l_TreeVieew, newnode, l_titre, q_c, LibClasseFille, codeclassefille, l_Img)
+                    nv_charger_ligne_classification_VidalAPI(l_TreeVieew, newnode, l_titre, q_c, LibClasseFille, codeclassefille, CInt(l_Img))
                 Next
                 list.Dispose()
 
@@ -405,10 +405,10 @@ Partial Module TVS_Module1
                     If ajouternodeprincipal = True Then
                         ' Same label rule as the handle-based version: the last character of the
                         ' code is dropped, and an empty code makes Left fail.
-                        newnode = l_TreeVieew.Nodes(l_titre).Nodes.Add("A" & Trim(Str(codeclassefille)), Left(CodeSous, Len(CodeSous) - 1) + " : " + LibClasseFille, l_Img)
+                        newnode = l_TreeVieew.Nodes(l_titre).Nodes.Add("A" & Trim(Str(codeclassefille)), Left(CodeSous, Len(CodeSous) - 1) + " : " + LibClasseFille, CInt(l_Img))
                         newnode.Tag = Str(codeclassefille)
                     End If
-                    nv_charger_ligne_classification_VidalAPI(l_TreeVieew, newnode, l_titre, q_c, LibClasseFille, codeclassefille, l_Img)
+                    nv_charger_ligne_classification_VidalAPI(l_TreeVieew, newnode, l_titre, q_c, LibClasseFille, codeclassefille, CInt(l_Img))
                 Next
                 list.Dispose()
 
@@ -443,9 +443,9 @@ Partial Module TVS_Module1
                     ' Keys are "A" plus the trimmed id, and Tags are Str(id) with its leading
                     ' space, matching the top-level nodes. For id 7, the key is "A7" and the Tag
                     ' is " 7".
-                    newnode = l_treenode.Nodes.Add("A" & Trim(Str(detilecodfille)), detiletitre, l_Img)
+                    newnode = l_treenode.Nodes.Add("A" & Trim(Str(detilecodfille)), detiletitre, CInt(l_Img))
                     newnode.Tag = Str(detilecodfille)
-                    nv_charger_ligne_classification_VidalAPI(l_TreeVieew, newnode, l_titre, q_c, detiletitre, detilecodfille, l_Img)
+                    nv_charger_ligne_classification_VidalAPI(l_TreeVieew, newnode, l_titre, q_c, detiletitre, detilecodfille, CInt(l_Img))
                 Next
 
             Case 24
@@ -462,9 +462,9 @@ Partial Module TVS_Module1
                     Dim detilecodfille As Long
                     detilecodfille = listdet(i).Id
                     Dim newnode As TreeNode
-                    newnode = l_treenode.Nodes.Add("A" & Trim(Str(detilecodfille)), detiletitre, l_Img)
+                    newnode = l_treenode.Nodes.Add("A" & Trim(Str(detilecodfille)), detiletitre, CInt(l_Img))
                     newnode.Tag = Str(detilecodfille)
-                    nv_charger_ligne_classification_VidalAPI(l_TreeVieew, newnode, l_titre, q_c, detiletitre, detilecodfille, l_Img)
+                    nv_charger_ligne_classification_VidalAPI(l_TreeVieew, newnode, l_titre, q_c, detiletitre, detilecodfille, CInt(l_Img))
                 Next
 
             Case 25
@@ -481,9 +481,9 @@ Partial Module TVS_Module1
                     Dim detilecodfille As Long
                     detilecodfille = listdet(i).Id
                     Dim newnode As TreeNode
-                    newnode = l_treenode.Nodes.Add("A" & Trim(Str(detilecodfille)), detiletitre, l_Img)
+                    newnode = l_treenode.Nodes.Add("A" & Trim(Str(detilecodfille)), detiletitre, CInt(l_Img))
                     newnode.Tag = Str(detilecodfille)
-                    nv_charger_ligne_classification_VidalAPI(l_TreeVieew, newnode, l_titre, q_c, detiletitre, detilecodfille, l_Img)
+                    nv_charger_ligne_classification_VidalAPI(l_TreeVieew, newnode, l_titre, q_c, detiletitre, detilecodfille, CInt(l_Img))
                 Next
 
             Case 29
@@ -502,9 +502,9 @@ Partial Module TVS_Module1
                     Dim newnode As TreeNode
                     ' Below the first level, ICD-10 nodes show the name only, without the code
                     ' prefix used for top-level nodes.
-                    newnode = l_treenode.Nodes.Add("A" & Trim(Str(detilecodfille)), detiletitre, l_Img)
+                    newnode = l_treenode.Nodes.Add("A" & Trim(Str(detilecodfille)), detiletitre, CInt(l_Img))
                     newnode.Tag = Str(detilecodfille)
-                    nv_charger_ligne_classification_VidalAPI(l_TreeVieew, newnode, l_titre, q_c, detiletitre, detilecodfille, l_Img)
+                    nv_charger_ligne_classification_VidalAPI(l_TreeVieew, newnode, l_titre, q_c, detiletitre, detilecodfille, CInt(l_Img))
                 Next
 
         End Select
@@ -534,11 +534,11 @@ Partial Module TVS_Module1
                     Dim detilecodfille As Long
                     detilecodfille = Vidal_getId(vidal)
                     Dim newnode As TreeNode
-                    newnode = l_treenode.Nodes.Add("A" & Trim(Str(detilecodfille)), detiletitre, l_Img)
+                    newnode = l_treenode.Nodes.Add("A" & Trim(Str(detilecodfille)), detiletitre, CInt(l_Img))
                     newnode.Tag = Str(detilecodfille)
                     ' Recursion happens before this item is released, so the handle for each
                     ' ancestor stays open until all of its descendants are loaded.
-                    nv_charger_ligne_classification(l_TreeVieew, newnode, l_titre, q_c, detiletitre, detilecodfille, l_Img)
+                    nv_charger_ligne_classification(l_TreeVieew, newnode, l_titre, q_c, detiletitre, detilecodfille, CInt(l_Img))
                     Vidal_release(vidal)
                 Next
                 VidalList_release(listdet)
@@ -559,7 +559,7 @@ Partial Module TVS_Module1
                     Dim detilecodfille As Long
                     detilecodfille = Semp_getId(vidal)
                     Dim newnode As TreeNode
-                    newnode = l_treenode.Nodes.Add("A" & Trim(Str(detilecodfille)), detiletitre, l_Img)
+                    newnode = l_treenode.Nodes.Add("A" & Trim(Str(detilecodfille)), detiletitre, CInt(l_Img))
                     newnode.Tag = Str(detilecodfille)
                     ' No recursive call here: this classification stops one level below vid.
                     Semp_release(vidal)
@@ -582,7 +582,7 @@ Partial Module TVS_Module1
                     Dim detilecodfille As Long
                     detilecodfille = Saumon_getId(vidal)
                     Dim newnode As TreeNode
-                    newnode = l_treenode.Nodes.Add("A" & Trim(Str(detilecodfille)), detiletitre, l_Img)
+                    newnode = l_treenode.Nodes.Add("A" & Trim(Str(detilecodfille)), detiletitre, CInt(l_Img))
                     newnode.Tag = Str(detilecodfille)
                     Saumon_release(vidal)
                 Next
@@ -607,7 +607,7 @@ Partial Module TVS_Module1
                     Dim newnode As TreeNode
                     ' This level keeps the code prefix, minus its last character: code "ABC" with
                     ' name N shows as "AB : N". An empty code makes Left fail.
-                    newnode = l_treenode.Nodes.Add("A" & Trim(Str(detilecodfille)), Left(detilesous, Len(detilesous) - 1) + " : " + detiletitre, l_Img)
+                    newnode = l_treenode.Nodes.Add("A" & Trim(Str(detilecodfille)), Left(detilesous, Len(detilesous) - 1) + " : " + detiletitre, CInt(l_Img))
                     newnode.Tag = Str(detilecodfille)
                     Cim10_release(vidal)
                 Next

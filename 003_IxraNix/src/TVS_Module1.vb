@@ -160,7 +160,7 @@ Partial Module TVS_Module1
             pid = Pack_getProductId(PA)
             l_product = ProductService_searchById(newvidalModule1_declaration.VIDALAPI, pid)
 
-            item = TVS_Form2.ListView1.Items.Add(Str(Val(fiche_cip.code_produit) + 6), fiche_cip.Code_CIP, Val(fiche_cip.code_produit) + 6)
+            item = TVS_Form2.ListView1.Items.Add(Str(Val(fiche_cip.code_produit) + 6), fiche_cip.Code_CIP, CInt(Val(fiche_cip.code_produit) + 6))
             item.UseItemStyleForSubItems = False
             fcolor = item.ForeColor
             If fiche_cip.code_hospitalier = "HOP" Then
@@ -240,7 +240,7 @@ Partial Module TVS_Module1
 
             pid = PA.ProductId
 
-            item = TVS_Form2.ListView1.Items.Add(Str(Val(fiche_cip.code_produit) + 6), fiche_cip.Code_CIP, Val(fiche_cip.code_produit) + 6)
+            item = TVS_Form2.ListView1.Items.Add(Str(Val(fiche_cip.code_produit) + 6), fiche_cip.Code_CIP, CInt(Val(fiche_cip.code_produit) + 6))
             item.UseItemStyleForSubItems = False
             fcolor = item.ForeColor
             If fiche_cip.code_hospitalier = "HOP" Then

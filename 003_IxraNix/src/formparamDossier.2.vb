@@ -18,11 +18,11 @@ Partial Class formparamDossier
         Dim res As Integer
         Dim cle As String, tmp As String
         ' The buffer holds 255 characters but only 250 are offered to the API. res is the count of
-        ' characters copied, and Left(tmp, res) strips the unused padding.
+        ' characters copied, and Strings.Left(tmp, res) strips the unused padding.
         tmp = Space(255)
         For i As Object = 0 To 3
             res = GetPrivateProfileString(appnameini, "libfree" & Trim(i), "ZoneLibre" & (i + 1), tmp, 250, Filenameini)
-            Me.Text_free(i).Text = Left(tmp, res)
+            Me.Text_free(i).Text = Strings.Left(tmp, res)
         Next
 
         For i As Object = 0 To 3
@@ -31,13 +31,13 @@ Partial Class formparamDossier
                 Case 0
                     ' The text is compared numerically with 1. A value of 0 leaves the box as it
                     ' is and never unticks it.
-                    If Left(tmp, res) = 1 Then Me._CheckFree_0.Checked = True
+                    If Strings.Left(tmp, res) = 1 Then Me._CheckFree_0.Checked = True
                 Case 1
-                    If Left(tmp, res) = 1 Then Me._CheckFree_1.Checked = True
+                    If Strings.Left(tmp, res) = 1 Then Me._CheckFree_1.Checked = True
                 Case 2
-                    If Left(tmp, res) = 1 Then Me._CheckFree_2.Checked = True
+                    If Strings.Left(tmp, res) = 1 Then Me._CheckFree_2.Checked = True
                 Case 3
-                    If Left(tmp, res) = 1 Then Me._CheckFree_3.Checked = True
+                    If Strings.Left(tmp, res) = 1 Then Me._CheckFree_3.Checked = True
             End Select
         Next
 
@@ -67,14 +67,14 @@ Partial Class formparamDossier
 
         tmp = Space(255)
         res = GetPrivateProfileString(appnameini, "btsuite", "0", tmp, 250, Filenameini)
-        If Left(tmp, res) = 1 Then
+        If Strings.Left(tmp, res) = 1 Then
             Me.SSCheck8.Checked = True
         Else
             Me.SSCheck8.Checked = False
         End If
         tmp = Space(255)
         res = GetPrivateProfileString(appnameini, "numdossier", "0", tmp, 250, Filenameini)
-        tmp = Left(tmp, res)
+        tmp = Strings.Left(tmp, res)
         If IsNumeric(tmp) Then
             ' The stored number is the combo index itself. Non-numeric text falls back to the
             ' first entry.
@@ -84,7 +84,7 @@ Partial Class formparamDossier
         End If
         tmp = Space(255)
         res = GetPrivateProfileString(appnameini, "onglet", "0", tmp, 250, Filenameini)
-        tmp = Left(tmp, res)
+        tmp = Strings.Left(tmp, res)
         If IsNumeric(tmp) Then
             Me.Combo_onglet.SelectedIndex = Val(tmp)
         Else
@@ -92,7 +92,7 @@ Partial Class formparamDossier
         End If
         tmp = Space(255)
         res = GetPrivateProfileString(appnameini, "dbln_dnaiss", "no", tmp, 250, Filenameini)
-        tmp = Left(tmp, res)
+        tmp = Strings.Left(tmp, res)
         If tmp = "yes" Then
             Me.SSCheck1.Checked = True
         Else
@@ -131,7 +131,7 @@ Partial Class formparamDossier
         ' 255, 192) is 255 + 255*256 + 192*65536 = 12648447. An empty value keeps the colour set
         ' in the designer.
         res = GetPrivateProfileString(appnameini, "colordeces", "", tmp, 255, Filenameini)
-        tmp = Left(tmp, res)
+        tmp = Strings.Left(tmp, res)
         If tmp <> "" Then
 
             Me.SSPaneldeces.BackColor = System.Drawing.ColorTranslator.FromOle(CInt(tmp))
@@ -140,23 +140,23 @@ Partial Class formparamDossier
         tmp = Space(255)
         ' These "option" flags can only tick their boxes and are never cleared here.
         res = GetPrivateProfileString("option", "convention", "", tmp, 255, Filenameini)
-        If Left(tmp, res) = "yes" Then
+        If Strings.Left(tmp, res) = "yes" Then
             Me.SSCheck3.Checked = True
         End If
         tmp = Space(255)
         res = GetPrivateProfileString("option", "changecolconv", "", tmp, 255, Filenameini)
-        If Left(tmp, res) = "yes" Then
+        If Strings.Left(tmp, res) = "yes" Then
             Me.SSCheck7.Checked = True
         End If
         Me.SSCheck10.Visible = True
         tmp = Space(255)
         res = GetPrivateProfileString("option", "affichenonconv", "", tmp, 255, Filenameini)
-        If Left(tmp, res) = "yes" Then
+        If Strings.Left(tmp, res) = "yes" Then
             Me.SSCheck10.Checked = True
         End If
         tmp = Space(255)
         res = GetPrivateProfileString("option", "colorconv", "", tmp, 255, Filenameini)
-        tmp = Left(tmp, res)
+        tmp = Strings.Left(tmp, res)
         If tmp <> "" Then
             Me.SSPanel4.BackColor = System.Drawing.ColorTranslator.FromOle(CInt(tmp))
         End If
@@ -177,22 +177,22 @@ Partial Class formparamDossier
             ' libtelsup0 to libtelsup7. An empty value keeps the designer text.
             res = GetPrivateProfileString(appnameini, "libtelsup" & Trim(Str(i)), "", tmp,
                                           250, Filenameini)
-            If Left(tmp, res) <> "" Then
-                Me.Text_tel(i).Text = Left(tmp, res)
+            If Strings.Left(tmp, res) <> "" Then
+                Me.Text_tel(i).Text = Strings.Left(tmp, res)
             End If
 
             tmp = Space(255)
             res = GetPrivateProfileString(appnameini, "inftelsup" & Trim(Str(i)), "", tmp,
                                           250, Filenameini)
-            If Left(tmp, res) <> "" Then
-                Me.Tooltip_tel(i).Text = Left(tmp, res)
+            If Strings.Left(tmp, res) <> "" Then
+                Me.Tooltip_tel(i).Text = Strings.Left(tmp, res)
             End If
         Next
 
         'autofocus
         tmp = Space(255)
         res = GetPrivateProfileString(appnameini, "antefocus", "1", tmp, 250, Filenameini)
-        tmp = Left(tmp, res)
+        tmp = Strings.Left(tmp, res)
         ' Any nonzero number ticks the box, and the default "1" ticks it.
         If CDbl(tmp) = 0 Then
             Me.CheckAantefocus.CheckState = System.Windows.Forms.CheckState.Unchecked
@@ -207,7 +207,7 @@ Partial Class formparamDossier
             tmp = Space(255)
             cle$ = "LibAnte" & i
             res = GetPrivateProfileString(appnameini, cle$, "", tmp, 250, Filenameini)
-            tmp = Left(tmp, res)
+            tmp = Strings.Left(tmp, res)
             If tmp <> "" Then
                 Me.Text12(i).Text = tmp
             Else
@@ -218,19 +218,19 @@ Partial Class formparamDossier
         Next
         tmp = Space(255)
         res = GetPrivateProfileString(appnameini, "option1", "", tmp, 250, Filenameini)
-        tmp = Left(tmp, res)
+        tmp = Strings.Left(tmp, res)
         Me.Text13.Text = tmp
 
         'dernier dossier
         tmp = Space(255)
         res = GetPrivateProfileString("dossier", "liblisteconf", "Praticiens associés aux soins       Spécialités", tmp, 250, Filenameini)
-        tmp = Left(tmp, res)
+        tmp = Strings.Left(tmp, res)
         Me.Text5.Text = tmp
 
         'exportation fichier
         tmp = Space(255)
         res = GetPrivateProfileString(appnameini, "fileexport", jusquainverse(varpathelp, "\") & "listexport.txt", tmp, 250, Filenameini)
-        Me.text_export.Text = Left(tmp, res)
+        Me.text_export.Text = Strings.Left(tmp, res)
         Me.Label13.Visible = True
         Me.Bt_FileExport.Visible = True
         Me.text_export.Visible = True
@@ -239,15 +239,15 @@ Partial Class formparamDossier
         res = GetPrivateProfileString(appnameini, "sepaexport", "", tmp, 250, Filenameini)
         ' Only the first character is kept, so the field separator is always a single character,
         ' and res is not used here.
-        Me.Text2.Text = Left(tmp, 1)
+        Me.Text2.Text = Strings.Left(tmp, 1)
         tmp = Space(255)
         res = GetPrivateProfileString(appnameini, "sepafexport", "~", tmp, 250, Filenameini)
-        Me.Text3.Text = Left(tmp, res)
+        Me.Text3.Text = Strings.Left(tmp, res)
 
         'ordre des champs exporté
         tmp = Space(255)
         res = GetPrivateProfileString(appnameini, "listeexport", "", tmp, 250, Filenameini)
-        Me.Text4.Text = Left(tmp, res)
+        Me.Text4.Text = Strings.Left(tmp, res)
         If Me.Text4.Text = "" Then
             ' An empty field list falls back to the full default export order, including the eight
             ' extra phones.
@@ -263,7 +263,7 @@ Partial Class formparamDossier
 
         tmp = Space(255)
         res = GetPrivateProfileString("option", "stylelist", "1", tmp, 250, Filenameini)
-        tmp = Left(tmp, res)
+        tmp = Strings.Left(tmp, res)
         ' Only a stored "1" selects index 1. The default is "1", and anything else selects 0.
         If tmp = "1" Then
             Me.Combo9.SelectedIndex = 1
@@ -274,12 +274,12 @@ Partial Class formparamDossier
         'nom des champs imprimé
         tmp = Space(255)
         res = GetPrivateProfileString("dossier", "listeprint", "nom,prenom,cp,ville", tmp, 250, Filenameini)
-        Me.Text6.Text = Left(tmp, res)
+        Me.Text6.Text = Strings.Left(tmp, res)
         'tabilation des colonnes dans la liste
         tmp = Space(255)
         ' The defaults pair the four printed fields with four tab stops, 0, 50, 100 and 150.
         res = GetPrivateProfileString("dossier", "listeprinttab", "0,50,100,150", tmp, 250, Filenameini)
-        Me.Text7.Text = Left(tmp, res)
+        Me.Text7.Text = Strings.Left(tmp, res)
 
         '----note____________________________________________
         'export ini de la fenêtre note
@@ -288,7 +288,7 @@ Partial Class formparamDossier
         tmp = Trim(tmp)
         ' This value is cut by trimming and dropping the final character rather than by res.
         ' Combo3 is preset to index 5 below, so any non-numeric result keeps index 5.
-        tmp = Left(tmp, Len(tmp) - 1)
+        tmp = Strings.Left(tmp, Len(tmp) - 1)
 
         Me.Combo3.SelectedIndex = 5
         If IsNumeric(tmp) Then Me.Combo3.SelectedIndex = tmp
@@ -297,7 +297,7 @@ Partial Class formparamDossier
 
         tmp = Space(255)
         res = GetPrivateProfileString(appnameini, "newsexman", "yes", tmp, 250, Filenameini)
-        tmp = Left(tmp, res)
+        tmp = Strings.Left(tmp, res)
         ' Both word and number forms are accepted. "not"/0 selects Option0, "yes"/1 Option1,
         ' "no"/2 Option2, and 3 selects Option3I. Any other value leaves the options as designed.
         Select Case tmp
@@ -321,7 +321,7 @@ Partial Class formparamDossier
         Call loadcombotitre()
         tmp = Space(255)
         res = GetPrivateProfileString(appnameini, "newtitre", "Madame", tmp, 250, Filenameini)
-        tmp = Left(tmp, res)
+        tmp = Strings.Left(tmp, res)
         Me.ComboTitre.Text = tmp
 
         SSCheckder.Visible = True
@@ -352,7 +352,7 @@ Partial Class formparamDossier
         appnameini = "option"
         tmp = Space(255)
         res = GetPrivateProfileString(appnameini, "listecol3", "dnaiss", tmp, 250, Filenameini)
-        tmp = Left(tmp, res)
+        tmp = Strings.Left(tmp, res)
         Select Case tmp
             ' listecol3 is matched against resource strings, and the list order is not the
             ' resource order: 347→0, 343→1, 348→2, 346→3, 345→4, 344→5. Unmatched text, including
@@ -375,11 +375,11 @@ Partial Class formparamDossier
 
         tmp = Space(255)
         res = GetPrivateProfileString(appnameini, "liste", "*", tmp, 250, Filenameini)
-        tmp = Left(tmp, res)
+        tmp = Strings.Left(tmp, res)
         If tmp <> "" Then Me.Text15.Text = tmp
         tmp = Space(255)
         res = GetPrivateProfileString(appnameini, "tmpmovelist", "400", tmp, 250, Filenameini)
-        tmp = Left(tmp, res)
+        tmp = Strings.Left(tmp, res)
         If tmp <> "" Then
             Me.Text28.Text = tmp
         Else
@@ -421,7 +421,7 @@ Partial Class formparamDossier
 
         tmp = Space(255)
         res = GetPrivateProfileString(appnameini, "nbrmovelist", "2", tmp, 250, Filenameini)
-        tmp = Left(tmp, res)
+        tmp = Strings.Left(tmp, res)
         If tmp <> "" AndAlso tmp <> 0 Then
             ' The stored value is a 1-based count and the combo is 0-based. The default "2" gives
             ' index 1, while an empty value or 0 gives index 0.
@@ -432,7 +432,7 @@ Partial Class formparamDossier
 
         tmp = Space(255)
         res = GetPrivateProfileString(appnameini, "recherche2", "no", tmp, 250, Filenameini)
-        tmp = Left(tmp, res)
+        tmp = Strings.Left(tmp, res)
         If tmp = "yes" Then
             Me.SSCheck6.Checked = True
         Else
@@ -441,7 +441,7 @@ Partial Class formparamDossier
 
         tmp = Space(255)
         res = GetPrivateProfileString("option", "formatTEL", "1", tmp, 250, Filenameini)
-        tmp = Left(tmp, res)
+        tmp = Strings.Left(tmp, res)
         If tmp = "1" Then
             Me.CB_formaTEL.Checked = True
         Else
@@ -451,7 +451,7 @@ Partial Class formparamDossier
 
         tmp = Space(255)
         res = GetPrivateProfileString(appnameini, "suiviliste", "no", tmp, 250, Filenameini)
-        tmp = Left(tmp, res)
+        tmp = Strings.Left(tmp, res)
         If tmp = "yes" Then
             Me.SSCheckSuivi.Checked = True
         Else
@@ -461,7 +461,7 @@ Partial Class formparamDossier
         Me.SSCheckAltColorList.Visible = True
         tmp = Space(255)
         res = GetPrivateProfileString(appnameini, "altcolorlist", "no", tmp, 250, Filenameini)
-        tmp = Left(tmp, res)
+        tmp = Strings.Left(tmp, res)
         If tmp = "yes" Then
             Me.SSCheckAltColorList.Checked = True
         End If
@@ -469,13 +469,13 @@ Partial Class formparamDossier
         tmp = Space(255)
         ' The default is the integer colour for white, 16777215, passed as text.
         res = GetPrivateProfileString(appnameini, "colorlist1", RGB(255, 255, 255), tmp, 255, Filenameini)
-        tmp = Left(tmp, res)
+        tmp = Strings.Left(tmp, res)
         If tmp <> "" Then
             Me.SSPanelcolorlist_1.BackColor = System.Drawing.ColorTranslator.FromOle(CInt(tmp))
         End If
         tmp = Space(255)
         res = GetPrivateProfileString(appnameini, "colorlist2", RGB(255, 255, 192), tmp, 255, Filenameini)
-        tmp = Left(tmp, res)
+        tmp = Strings.Left(tmp, res)
         If tmp <> "" Then
             Me.SSPanelcolorlist_2.BackColor = System.Drawing.ColorTranslator.FromOle(CInt(tmp))
         End If
@@ -485,7 +485,7 @@ Partial Class formparamDossier
         appnameini = "dossier"
         tmp = Space(255)
         res = GetPrivateProfileString(appnameini, "av0", "1", tmp, 250, Filenameini)
-        If Left(tmp, res) <> "0" Then
+        If Strings.Left(tmp, res) <> "0" Then
             Me._SSCheck2_0.Checked = True
         Else
             Me._SSCheck2_0.Checked = False
@@ -493,42 +493,42 @@ Partial Class formparamDossier
 
         tmp = Space(255)
         res = GetPrivateProfileString(appnameini, "av1", "1", tmp, 250, Filenameini)
-        If Left(tmp, res) <> "0" Then
+        If Strings.Left(tmp, res) <> "0" Then
             Me._SSCheck2_1.Checked = True
         Else
             Me._SSCheck2_1.Checked = False
         End If
         tmp = Space(255)
         res = GetPrivateProfileString(appnameini, "av2", "1", tmp, 250, Filenameini)
-        If Left(tmp, res) <> "0" Then
+        If Strings.Left(tmp, res) <> "0" Then
             Me._SSCheck2_2.Checked = True
         Else
             Me._SSCheck2_2.Checked = False
         End If
         tmp = Space(255)
         res = GetPrivateProfileString(appnameini, "av3", "1", tmp, 250, Filenameini)
-        If Left(tmp, res) <> "0" Then
+        If Strings.Left(tmp, res) <> "0" Then
             Me._SSCheck2_3.Checked = True
         Else
             Me._SSCheck2_3.Checked = False
         End If
         tmp = Space(255)
         res = GetPrivateProfileString(appnameini, "av4", "1", tmp, 250, Filenameini)
-        If Left(tmp, res) <> "0" Then
+        If Strings.Left(tmp, res) <> "0" Then
             Me._SSCheck2_4.Checked = True
         Else
             Me._SSCheck2_4.Checked = False
         End If
         tmp = Space(255)
         res = GetPrivateProfileString(appnameini, "av5", "1", tmp, 250, Filenameini)
-        If Left(tmp, res) <> "0" Then
+        If Strings.Left(tmp, res) <> "0" Then
             Me._SSCheck2_5.Checked = True
         Else
             Me._SSCheck2_5.Checked = False
         End If
         tmp = Space(255)
         res = GetPrivateProfileString(appnameini, "av6", "1", tmp, 250, Filenameini)
-        If Left(tmp, res) <> "0" Then
+        If Strings.Left(tmp, res) <> "0" Then
             Me._SSCheck2_6.Checked = True
         Else
             Me._SSCheck2_6.Checked = False
@@ -564,7 +564,7 @@ Partial Class formparamDossier
         ' The category list gets a larger 511-character buffer, offering 510 to the API.
         Dim outtxt As String = Space(511)
         x = GetPrivateProfileString("options", "categoriesMajVSM", "", outtxt, 510, tcecini)
-        listeansi = Left(outtxt, x)
+        listeansi = Strings.Left(outtxt, x)
         Dim aryText = listeansi.Split(","c)
 
         Liste.Nodes.Clear()

@@ -20,20 +20,20 @@ Partial Friend Class formparamLien
         ' copied, and Left drops the padding.
         Value = Space(255)
 		Length = GetPrivateProfileString(AppnameIni, "destdrive", " ", Value, 255, Filenameini)
-		combo20.Text = Left(Value, Length)
+		combo20.Text = Strings.Left(Value, Length)
 
         Value = Space(255)
 		' GetPrivateProfileString drops trailing blanks from the default. A missing key therefore
 		' yields "\\_\_", the same placeholder the closing check treats as no path.
 		Length = GetPrivateProfileString(AppnameIni, "sourcepath", "\\_\_ ", Value, 255, Filenameini)
-		Text30.Text = Left(Value, Length)
+		Text30.Text = Strings.Left(Value, Length)
         Value = Space(255)
 		Length = GetPrivateProfileString(AppnameIni, "username", "\\_\_ ", Value, 255, Filenameini)
-		Text31.Text = Left(Value, Length)
+		Text31.Text = Strings.Left(Value, Length)
         Value = Space(255)
 		Length = GetPrivateProfileString(AppnameIni, "password", "", Value, 255, Filenameini)
-		Value = Left(Value, Length)
-		MaskedTextBox1.Text = Left(Value, Length)
+		Value = Strings.Left(Value, Length)
+		MaskedTextBox1.Text = Strings.Left(Value, Length)
         If Value = "yes" Then
             SSCheck3.Checked = True
         Else
@@ -82,16 +82,16 @@ Partial Friend Class formparamLien
         ' serial=A and serialVitale=B gives CPS A and Vitale B.
         Dim intNum As Integer = GetPrivateProfileString("general", "serial", "", pstrvalue, 255, Filenameini)
         If intNum > 0 Then
-            cpsSerial = Left(pstrvalue, intNum)
+            cpsSerial = Strings.Left(pstrvalue, intNum)
             vitaleSerial = cpsSerial
         End If
         intNum = GetPrivateProfileString("general", "serialCPS", "", pstrvalue, 255, Filenameini)
         If intNum > 0 Then
-            cpsSerial = Left(pstrvalue, intNum)
+            cpsSerial = Strings.Left(pstrvalue, intNum)
         End If
         intNum = GetPrivateProfileString("general", "serialVitale", "", pstrvalue, 255, Filenameini)
         If intNum > 0 Then
-            vitaleSerial = Left(pstrvalue, intNum)
+            vitaleSerial = Strings.Left(pstrvalue, intNum)
         End If
         Dim valueNumSerie As Integer = GetPrivateProfileInt("general", "detectionAutoLecteurs", 0, Filenameini)
         cbAutoDetectLecteurs.Checked = (valueNumSerie = 1)
@@ -207,7 +207,7 @@ Partial Friend Class formparamLien
 
         Value = Space(255)
         Length = GetPrivateProfileString("option", "lectureCPS", "no", Value, 250, Filenameini)
-        Value = Left(Value, Length)
+        Value = Strings.Left(Value, Length)
         If Value = "yes" Then
             Checkcps.CheckState = System.Windows.Forms.CheckState.Checked
         Else
@@ -223,16 +223,16 @@ Partial Friend Class formparamLien
         Length = GetPrivateProfileString(appnameini, "installe", "0", Value, 250, Filenameini)
         ' Agenda options are read only when installe is "1". Otherwise the boxes keep their
         ' designer state.
-        If Left(Value, Length) = "1" Then
+        If Strings.Left(Value, Length) = "1" Then
             Frame_lienag.Enabled = True 'frame entourant tout
 
             Value = Space(255)
             Length = GetPrivateProfileString(appnameini, "agendainitiales", "", Value, 250, Filenameini)
-            Label46.Text = Left(Value, Length)
+            Label46.Text = Strings.Left(Value, Length)
 
             Value = Space(255)
             Length = GetPrivateProfileString("dossier", "listeag", "no", Value, 250, Filenameini)
-            Value = Left(Value, Length)
+            Value = Strings.Left(Value, Length)
             If Value = "yes" Then
                 SSCheck10.Checked = True
             Else
@@ -246,7 +246,7 @@ Partial Friend Class formparamLien
             ' A missing key means off for RDV, but on for colour, whose default is "1". Any value
             ' other than "0" counts as on.
             Length = GetPrivateProfileString("dossier", "listeagrdv", "0", Value, 250, Filenameini)
-            Value = Left(Value, Length)
+            Value = Strings.Left(Value, Length)
             If Value = "0" Then
                 CheckSiRDV.Checked = False
             Else
@@ -255,7 +255,7 @@ Partial Friend Class formparamLien
 
             Value = Space(255)
             Length = GetPrivateProfileString("dossier", "listeagcolor", "1", Value, 250, Filenameini)
-            Value = Left(Value, Length)
+            Value = Strings.Left(Value, Length)
             If Value = "0" Then
                 CheckColorAgenda.Checked = False
             Else
@@ -275,7 +275,7 @@ Partial Friend Class formparamLien
         TabPageMail.Visible = True
         Value = Space(255)
         Length = GetPrivateProfileString("MAIL", "lien", "0", Value, 250, Filenameini)
-        Value = Left(Value, Length)
+        Value = Strings.Left(Value, Length)
         If Value = "0" Then
             CheckBox_MAIL.Checked = False
         Else
@@ -289,30 +289,30 @@ Partial Friend Class formparamLien
 
         Value = Space(255)
         Length = GetPrivateProfileString("MAIL", "SMTP", "", Value, 250, Filenameini)
-        TextBox_SMTP.Text = Left(Value, Length)
+        TextBox_SMTP.Text = Strings.Left(Value, Length)
 
         Value = Space(255)
         Length = GetPrivateProfileString("MAIL", "Port", "25", Value, 250, Filenameini)
-        TextBox_Port.Text = Left(Value, Length)
+        TextBox_Port.Text = Strings.Left(Value, Length)
 
         Value = Space(255)
         Length = GetPrivateProfileString("MAIL", "Adresse", "", Value, 250, Filenameini)
-        TextBox_Adresse.Text = Left(Value, Length)
+        TextBox_Adresse.Text = Strings.Left(Value, Length)
 
         Length = GetPrivateProfileString("MAIL", "Smtppassword", "", Value, 250, Filenameini)
-        tbMdpSMTP.Text = Left(Value, Length)
+        tbMdpSMTP.Text = Strings.Left(Value, Length)
 
         Length = GetPrivateProfileString("MAIL", "enableSMTPSSL", "0", Value, 250, Filenameini)
         ' With Option Strict Off the text is compared as a number. Only a value equal to 1 checks
         ' SSL, and non-numeric text raises an error that leaves the box unchanged.
-        cbSSL.Checked = IIf(Left(Value, Length) = 1, True, False)
+        cbSSL.Checked = IIf(Strings.Left(Value, Length) = 1, True, False)
 
         TabPageMail.Visible = True
         '**************************************************************************************
 
         Value = Space(255)
         Length = GetPrivateProfileString("MAIL", "lien", "0", Value, 250, Filenameini)
-        Value = Left(Value, Length)
+        Value = Strings.Left(Value, Length)
         If Value = "0" Then
             CheckBox_MAIL.Checked = False
         Else
@@ -335,11 +335,11 @@ Partial Friend Class formparamLien
         ' iniTls file rather than Filenameini.
         Length = GetPrivateProfileString("general", "adresseRetourMsSante" & G_IdentUser, "", Value, 255, iniTls)
         If Length <> 0 Then
-            tbAdresseRetourMsSante.Text = Left(Value, Length)
+            tbAdresseRetourMsSante.Text = Strings.Left(Value, Length)
         Else
             Dim listeAdresseStr As String = Space(5000)
             Length = GetPrivateProfileString("MsSante", "emails", "", listeAdresseStr, 255, iniTls)
-            listeAdresseStr = Left(listeAdresseStr, Length)
+            listeAdresseStr = Strings.Left(listeAdresseStr, Length)
             Dim listeAdresse = listeAdresseStr.Split(",")
             For i As Integer = 0 To listeAdresse.Length - 1
                 listeAdresse(i) = Trim(listeAdresse(i))
@@ -360,7 +360,7 @@ Partial Friend Class formparamLien
         '************************************************************
         Value = Space(255)
         Length = GetPrivateProfileString("DMP", "lien", "0", Value, 250, Filenameini)
-        Value = Left(Value, Length)
+        Value = Strings.Left(Value, Length)
         If Value = "0" Then
             CheckActiverDMP.Checked = False
         Else
@@ -373,11 +373,11 @@ Partial Friend Class formparamLien
 
         Value = Space(255)
         Length = GetPrivateProfileString("DMP", "mdb", RecupererPath(varpathdb) & "dmp.mdb", Value, 250, Filenameini)
-        text_bdDMP.Text = Left(Value, Length)
+        text_bdDMP.Text = Strings.Left(Value, Length)
 
         Value = Space(255)
         Length = GetPrivateProfileString("DMP", "webPSType", "0", Value, 250, Filenameini)
-        If Left(Value, Length) = "1" Then
+        If Strings.Left(Value, Length) = "1" Then
             rbExterne.Checked = True
             rbInterne.Checked = False
         Else
@@ -387,7 +387,7 @@ Partial Friend Class formparamLien
 
         Value = Space(255)
         Length = GetPrivateProfileString("DMP", "envoiAutoDMP", "0", Value, 250, Filenameini)
-        If Left(Value, Length) = "1" Then
+        If Strings.Left(Value, Length) = "1" Then
             cbEnvoiAutoDMP.Checked = True
         Else
             cbEnvoiAutoDMP.Checked = False
@@ -409,7 +409,7 @@ Partial Friend Class formparamLien
 
         Value = Space(255)
         Length = GetPrivateProfileString("DMP", "delaiEnvoiDMP", "0", Value, 250, Filenameini)
-        tbDelaiDMP.Text = Left(Value, Length)
+        tbDelaiDMP.Text = Strings.Left(Value, Length)
 
         '**************************************************************************************
         '* ROFIM
@@ -469,7 +469,7 @@ Partial Friend Class formparamLien
         ' This reads INSI lien a second time and sets the box again from the file, replacing what
         ' the lines above set.
         Length = GetPrivateProfileString("INSI", "lien", "1", Value, 250, Filenameini)
-        Value = Left(Value, Length)
+        Value = Strings.Left(Value, Length)
         If Value = "0" Then
             CheckActiverINSI.Checked = False
         Else
@@ -492,7 +492,7 @@ Partial Friend Class formparamLien
         '*********************************************************************************
         Value = Space(255)
         Length = GetPrivateProfileString("MsOrdo", "lien", "0", Value, 250, Filenameini)
-        Value = Left(Value, Length)
+        Value = Strings.Left(Value, Length)
         If Value = "0" Then
             CheckBox_msordo.Checked = False
             RadioButton_msordo1.Enabled = False
@@ -514,7 +514,7 @@ Partial Friend Class formparamLien
             ' This re-reads lien as the mode. Stored 1 gives g_MsOrdo 1, stored 3 gives 2, and any
             ' other non-zero value gives 3, so the stored number and g_MsOrdo do not match.
             Length = GetPrivateProfileString("MsOrdo", "lien", "2", Value, 250, Filenameini)
-            Value = Left(Value, Length)
+            Value = Strings.Left(Value, Length)
 
             Select Case Value
                 Case 1
@@ -531,11 +531,11 @@ Partial Friend Class formparamLien
 
         Value = Space(255)
         Length = GetPrivateProfileString("MsOrdo", "pathini", "c:\Depot\INI", Value, 250, Filenameini)
-        TextBox_msordo.Text = Left(Value, Length)
+        TextBox_msordo.Text = Strings.Left(Value, Length)
 
         Value = Space(255)
         Length = GetPrivateProfileString("MsOrdo", "pathexe", "C:\Program Files (x86)\Messagerie Santé\Messagerie Santé.exe", Value, 250, Filenameini)
-        TextBox_exemsordo.Text = Left(Value, Length)
+        TextBox_exemsordo.Text = Strings.Left(Value, Length)
 
         CheckPSC.Checked = (GetPrivateProfileInt("option", "PSC", 0, Filenameini) = 1)
 
@@ -609,7 +609,7 @@ loadinildgs_Err:
     ''' Thresholds: under 7 days gives 0, under 30 gives 1, under 180 gives 2, under 360 gives 3,
     ''' and anything else gives 4.
     ''' </summary>
-    Private Function getFreqMajIndex(nbJours As Integer) As Integer
+    Friend Shared Function getFreqMajIndex(nbJours As Integer) As Integer
         If nbJours < 7 Then
             Return 0
         ElseIf nbJours < 30 Then

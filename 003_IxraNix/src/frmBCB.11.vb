@@ -26,6 +26,9 @@ Partial Friend Class frmBCB
         ClasseBCB = 4
         ClasseATC = 5
         Laboratoire = 6
+        classe_therapeutique = 7
+        ListeBCB = 9
+        DATM = 10
         forme = 11
         Famille = 8
         CodeCIP = 12

@@ -97,7 +97,7 @@ Partial Friend Class frmBCB
 		Dim retour As Short
 		Resultat = ""
 		Code_Resultat = ""
-		retour = bcb.Recommandations_Bcb(R_CurrentPoso.Code_CIP)
+		retour = bcb.Recommandations_Bcb(R_CurrentPoso.Code_CIP, "", "", 0)
 		retour = S_BCB_resultattodoublestring(Resultat, Code_Resultat)
 		R_GenererCommentaire(S_BCB_LireLibelle(eLibelle.Produit, R_CurrentPoso.Code_CIP), R_CurrentPoso.Commentaire, Resultat, Code_Resultat)
 		

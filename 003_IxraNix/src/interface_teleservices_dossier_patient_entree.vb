@@ -243,7 +243,7 @@ Public Class Interface_teleservices_dossier_patient_entree
         ' If initialiserService fails, the method ends without a message.
         If erreur.CodeErreur = "DMPOk" Then
 
-            Dim CDA As DMPLibrary.Tools.CDAReader.CDAFile = Teleservices.mVSM.creerStructureDonneesVSM_IxraNix(idPatient, mydb, dbOptions)
+            Dim CDA As DMPLibrary.Tools.CDAReader.CDAFile = mVSM.creerStructureDonneesVSM_IxraNix(idPatient, mydb, dbOptions)
             Dim Pathos As DMPLibrary.Tools.CDAReader.clPathologies = CDA.pathologies
 
             ' A patient with no pathologies produces no document and no message.
@@ -423,7 +423,7 @@ Public Class Interface_teleservices_dossier_patient_entree
         g_lectureCPS = False
         Dim ret As Object = FISISV_LireConfiguration()
         If ret = 0 Then 'pas d'erreur
-            Dim ficCPS As fichierCPS = Vitale_function.LireCPS_IxraNix(False)
+            Dim ficCPS As t_CPS = LireCPS_IxraNix(False)
 
             If ficCPS.rpps.Length = 0 Then
                 Return False
@@ -604,7 +604,7 @@ Public Class Interface_teleservices_dossier_patient_entree
         integrerMessageDeNumHistoriqueFMCom(numMess)
     End Sub
 
-    Public Function getHprimDirectory() As String
+    Public Function getHprimDirectory() As String Implements Teleservices_interface_dossier_patient.getHprimDirectory
         Dim dir As String = My.Application.Info.DirectoryPath
         ' A backslash is added only if missing, so "C:\App" and "C:\App\" both give
         ' "C:\App\HPRIM".

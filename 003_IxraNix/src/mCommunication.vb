@@ -194,7 +194,7 @@ Module mCommunication
             ' Create the output PDF file
             Using ecrivainPdf As New PdfWriter(destPdfPath)
                 Using pdfDoc As New PdfDocument(lecteurPdf, ecrivainPdf)
-                    Dim doc As New Document(pdfDoc)
+                    Dim doc As New iText.Layout.Document(pdfDoc)
 
                     Dim numberOfPages As Integer = pdfDoc.GetNumberOfPages()
                     For pageNum As Integer = 1 To numberOfPages
@@ -241,7 +241,7 @@ Module mCommunication
 
     End Sub
 
-    Public Sub ajouteTextePatient(doc As Document, pageNum As Integer, printX As Single, printY As Single, infIns As Structures_publiques_services.INDIVIDU_INS)
+    Public Sub ajouteTextePatient(doc As iText.Layout.Document, pageNum As Integer, printX As Single, printY As Single, infIns As Structures_publiques_services.INDIVIDU_INS)
         Dim infPat As structures_publiques_cartevitale.donnpatass = teleservices_librairie.getInfosPatientBaseIdent(Declaration.identgene)
         Dim adressePatient As Boolean = True
         Dim naissancePatient As Boolean = True

@@ -312,14 +312,6 @@ Partial Module newvidalModule1_declaration
         LISTTYPE_NOT_HOMOGENEOUS = 4
     End Enum
 
-    Structure DocumentList
-        Dim internal As Integer
-    End Structure
-
-    Structure Document
-        Dim internal As Integer
-    End Structure
-
 
     ' ---------------------------------------------------------------------------------
     ' Commons Names Groups
@@ -388,19 +380,7 @@ Partial Module newvidalModule1_declaration
         Dim internal As Integer
     End Structure
 
-    Structure CompanyList
-        Dim internal As Integer
-    End Structure
-
-    Structure Company
-        Dim internal As Integer
-    End Structure
-
     Structure CompanyTypeList
-        Dim internal As Integer
-    End Structure
-
-    Structure CompanyCompanyTypeCoupleList
         Dim internal As Integer
     End Structure
 
@@ -409,22 +389,6 @@ Partial Module newvidalModule1_declaration
     End Structure
 
     Structure DispensationPlaceList
-        Dim internal As Integer
-    End Structure
-
-    Structure DrugInteractionClassList
-        Dim internal As Integer
-    End Structure
-
-    Structure DrugInteractionClass
-        Dim internal As Integer
-    End Structure
-
-    Structure DrugInteractionClassSeverityCoupleList
-        Dim internal As Integer
-    End Structure
-
-    Structure DrugInteractionClassSeverityCouple
         Dim internal As Integer
     End Structure
 
@@ -468,38 +432,6 @@ Partial Module newvidalModule1_declaration
         Dim internal As Integer
     End Structure
 
-    Structure PackList
-        Dim internal As Integer
-    End Structure
-
-    Structure Pack
-        Dim internal As Integer
-    End Structure
-
-    Structure InteractionCoupleList
-        Dim internal As Integer
-    End Structure
-
-    Structure InteractionCouple
-        Dim internal As Integer
-    End Structure
-
-    Structure InteractionResultList
-        Dim internal As Integer
-    End Structure
-
-    Structure InteractionResult
-        Dim internal As Integer
-    End Structure
-
-    Structure ContraIndicationProductCoupleList
-        Dim internal As Integer
-    End Structure
-
-    Structure ContraIndicationProductCouple
-        Dim internal As Integer
-    End Structure
-
     Structure ContraIndicationTypeCoupleList
         Dim internal As Integer
     End Structure
@@ -529,10 +461,6 @@ Partial Module newvidalModule1_declaration
     End Structure
 
     Structure ContraIndicationList
-        Dim internal As Integer
-    End Structure
-
-    Structure ContraIndication
         Dim internal As Integer
     End Structure
 

@@ -339,9 +339,6 @@ Partial Module newvidalModule1_declaration
     Structure RecoDomainTypeList
         Dim internal As Integer
     End Structure
-    Structure PrescriptionMode
-        Dim internal As Integer
-    End Structure
     Structure PrescriptionModeList
         Dim internal As Integer
     End Structure
@@ -396,9 +393,6 @@ Partial Module newvidalModule1_declaration
     Structure ProductGenericGroupList
         Dim internal As Integer
     End Structure
-    Structure ProductList
-        Dim internal As Integer
-    End Structure
     Structure ProductTypeList
         Dim internal As Integer
     End Structure
@@ -421,9 +415,6 @@ Partial Module newvidalModule1_declaration
         Dim internal As Integer
     End Structure
     Structure documentTypeList
-        Dim internal As Integer
-    End Structure
-    Structure product
         Dim internal As Integer
     End Structure
     Structure Vidal

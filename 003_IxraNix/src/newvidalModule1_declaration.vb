@@ -21,14 +21,6 @@ Partial Module newvidalModule1_declaration
     End Function
 
     ''' <summary>
-    ''' The two 32-bit halves of a 64-bit value. Long64ToDate reads only low.
-    ''' </summary>
-    Public Structure Long64
-        Public high As Integer
-        Public low As Integer
-    End Structure
-
-    ''' <summary>
     ''' Reads a NUL-terminated string behind a native pointer into a .NET String of at most 10000
     ''' characters. Every String getter in this module goes through here.
     ''' </summary>

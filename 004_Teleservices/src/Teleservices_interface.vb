@@ -20,16 +20,18 @@ Public Enum PopupErreurType
 End Enum
 
 ''' <summary>
-''' Table of the program that a document sent to the DMP comes from.
+''' Table of the program that a document sent to the DMP (or by MSSanté) comes from, by the number
+''' the program gives it (getInfosDocument's id_table, the DMP history's id_table).
 ''' </summary>
 Public Enum typeDocumentDMP
-    courrier = 0
-    cro = 1
-    certificat = 2
-    ordonnance = 3
-    correspondance = 4
-    biologie = 5
-    consultation = 6
+    courrier = 10
+    ordonnance = 20
+    correspondance = 30
+    biologie = 40
+    cro = 50
+    patient = 60
+    consultation = 70
+    mail = 80
 End Enum
 
 ''' <summary>

@@ -1,0 +1,13 @@
+-- data-main.sql: the rows the start needs in the main base, loaded once after schema-main.sql.
+-- One user for the connection window (frmUser lists utilisateurs) and the password check (mot_de_passe):
+--   nomuti medecin, password "medecin". mdp holds the password in the form the program stores it
+--   (MODUL_MP.codage, as save_mp writes it; the value below is what that function gives for "medecin").
+--   Ini is the user's ini, which frmUser makes the program's ini (relative to the run folder).
+INSERT INTO utilisateurs (Identifiant, nomuti, nom, prenom, Ini, mdp) VALUES (1, 'medecin', 'MEDECIN', 'Utilisateur', '.\ixranix.ini', '/$*!*=,');
+-- The base's own password row (sécurit, identifiant 1), read by mot_de_passe when a base has no user rows.
+INSERT INTO "sécurit" (identifiant, motdepasse, Niveau) VALUES (1, '/$*!*=,', 0);
+-- The civilities the patient screen (Form2) offers in its title list.
+INSERT INTO civilite (civilite) VALUES ('M.');
+INSERT INTO civilite (civilite) VALUES ('Mme');
+INSERT INTO civilite (civilite) VALUES ('Dr');
+INSERT INTO civilite (civilite) VALUES ('Pr');

@@ -1,0 +1,53 @@
+#!/bin/sh
+# Starts IxraNix on its shipped data (003_IxraNix/data).
+# Makes the runtime folder data/run where missing: the main and accounting bases (SQLite files that the
+# DAO stand-in opens as the .mdb files) from schema-main.sql, data-main.sql and schema-compta.sql, copies
+# of the ini files (the program writes into them), and the document folders the user ini names.
+# Then runs the program in that folder, the ini paths being relative to it, with the user ini as its
+# argument; under Xvfb when no display is set.
+#   003_IxraNix/start.sh            (IXRANIX_RUN=<folder> for another runtime folder)
+set -e
+ici=$(cd "$(dirname "$0")" && pwd)
+data="$ici/data"
+run="${IXRANIX_RUN:-$data/run}"
+exe="$ici/src/bin/Debug/net48/IxraNix.exe"
+
+if [ ! -f "$exe" ]; then
+  echo "start.sh: $exe is missing; build it first (dotnet build IxraNix.sln)" >&2
+  exit 1
+fi
+if ! command -v sqlite3 >/dev/null 2>&1; then
+  apt-get install -y sqlite3 >/dev/null
+fi
+
+mkdir -p "$run"
+# base <file> <sql files...>: the base is made in a temporary file and put in place only when complete.
+base() {
+  fichier="$run/$1"
+  shift
+  if [ ! -f "$fichier" ]; then
+    rm -f "$fichier.tmp"
+    for sql in "$@"; do
+      sqlite3 -bail "$fichier.tmp" < "$data/$sql"
+    done
+    mv "$fichier.tmp" "$fichier"
+  fi
+}
+base ixranix.mdb schema-main.sql data-main.sql
+base ixranixc.mdb schema-compta.sql
+
+for f in ixranix.ini fisimuse.ini fhprim.ini toolbar/toolbar.ini; do
+  if [ ! -f "$run/$f" ]; then
+    mkdir -p "$(dirname "$run/$f")"
+    cp "$data/$f" "$run/$f"
+  fi
+done
+mkdir -p "$run/courrier" "$run/cro" "$run/certif" "$run/modele" "$run/corres"
+
+cd "$run"
+export MONO_IOMAP=all
+if [ -z "$DISPLAY" ]; then
+  exec xvfb-run -a mono "$exe" "$run/ixranix.ini"
+else
+  exec mono "$exe" "$run/ixranix.ini"
+fi
