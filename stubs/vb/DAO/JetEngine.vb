@@ -714,6 +714,9 @@ Namespace DAO
                             sb.Append(mot)
                         ElseIf mot.Equals("DISTINCTROW", StringComparison.OrdinalIgnoreCase) Then
                             ' Jet's DISTINCTROW over whole rows: every row is distinct already.
+                        ElseIf mot.Equals("WITH", StringComparison.OrdinalIgnoreCase) AndAlso EstMot(l, s, "OWNERACCESS") Then
+                            ' WITH OWNERACCESS OPTION: Jet's permission clause, no meaning in a file with no owner.
+                            i = Suivant(l, Suivant(l, s))
                         ElseIf mot.Equals("TOP", StringComparison.OrdinalIgnoreCase) AndAlso (EstMot(l, p, "SELECT") OrElse EstMot(l, p, "DISTINCT") OrElse EstMot(l, p, "DISTINCTROW")) AndAlso s < l.Count AndAlso l(s).S = Sorte.Nombre Then
                             limite = l(s).T
                             i = s
