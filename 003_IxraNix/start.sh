@@ -44,6 +44,13 @@ for f in ixranix.ini fisimuse.ini fhprim.ini toolbar/toolbar.ini; do
 done
 mkdir -p "$run/courrier" "$run/cro" "$run/certif" "$run/modele" "$run/corres"
 
+# The program reads and writes dates and numbers in French (dd/MM/yyyy): the French locale, made where missing.
+if ! locale -a 2>/dev/null | grep -qi '^fr_FR\.utf-\?8$'; then
+  command -v localedef >/dev/null 2>&1 && [ -d /usr/share/i18n/locales ] || apt-get install -y locales >/dev/null
+  localedef -i fr_FR -f UTF-8 fr_FR.UTF-8
+fi
+export LANG=fr_FR.UTF-8
+
 cd "$run"
 export MONO_IOMAP=all
 if [ -z "$DISPLAY" ]; then

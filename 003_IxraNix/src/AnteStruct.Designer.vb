@@ -62,6 +62,7 @@ Partial Class AnteStruct
 		'ImageList1
 		'
 		Me.ImageList1.ImageStream = CType(resources.GetObject("ImageList1.ImageStream"), System.Windows.Forms.ImageListStreamer)
+		If Me.ImageList1.Images.Count = 0 Then For i As Integer = 1 To 16 : Me.ImageList1.Images.Add(New System.Drawing.Bitmap(16, 16)) : Next
 		Me.ImageList1.TransparentColor = System.Drawing.Color.Transparent
 		Me.ImageList1.Images.SetKeyName(0, "A_anteS1.bmp")
 		Me.ImageList1.Images.SetKeyName(1, "A_anteNS.bmp")

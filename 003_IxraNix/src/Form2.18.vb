@@ -386,9 +386,9 @@ Partial Friend Class Form2
         If Me.WindowState = FormWindowState.Minimized Then Exit Sub
         ' Above 20 px the panel gets a single border. At 20 px or less it has none.
         If panel_new_liste.Height > 20 Then
-            panel_new_liste.BorderStyle = BorderStyle.FixedSingle
+            bordure_panel_new_liste(BorderStyle.FixedSingle)
         Else
-            panel_new_liste.BorderStyle = BorderStyle.None
+            bordure_panel_new_liste(BorderStyle.None)
         End If
     End Sub
     Private Sub rezize_panel_ico(ByVal l_panel As Panel)

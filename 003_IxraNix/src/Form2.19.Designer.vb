@@ -144,6 +144,7 @@ Partial Class Form2
         Me.Combogps.BackColor = System.Drawing.SystemColors.Window
         Me.Combogps.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Combogps.IntegralHeight = False
+        Me.Combogps.Items.AddRange(New Object() {"", "A+", "A-", "B+", "B-", "AB+", "AB-", "O+", "O-"})
         Me.Combogps.Margin = New System.Windows.Forms.Padding(0, 1, 0, 0)
         Me.Combogps.Name = "Combogps"
         Me.Combogps.TabIndex = 19

@@ -362,4 +362,16 @@ Partial Friend Class Form2
         loadINS()
     End Sub
 
+    ''' <summary>The border of panel_new_liste (panel_new_liste_Resize). Mono makes the panel's window anew
+    ''' when its border changes; made inside a layout pass, the pass then reaches the destroyed child
+    ''' windows, so the change waits for the end of the pass.</summary>
+    Private Sub bordure_panel_new_liste(ByVal l_style As BorderStyle)
+        If panel_new_liste.BorderStyle = l_style Then Exit Sub
+        If Me.IsHandleCreated Then
+            Me.BeginInvoke(Sub() panel_new_liste.BorderStyle = l_style)
+        Else
+            panel_new_liste.BorderStyle = l_style
+        End If
+    End Sub
+
 End Class

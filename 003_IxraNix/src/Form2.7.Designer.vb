@@ -28,6 +28,7 @@ Partial Friend Class Form2
         Me.ColumnHeader15.Width = 0
         Me.ImageList1.ColorDepth = System.Windows.Forms.ColorDepth.Depth8Bit
         Me.ImageList1.ImageStream = CType(resources.GetObject("ImageList1.ImageStream"), System.Windows.Forms.ImageListStreamer)
+        If Me.ImageList1.Images.Count = 0 Then For i As Integer = 1 To 32 : Me.ImageList1.Images.Add(New System.Drawing.Bitmap(16, 16)) : Next
         Me.ImageList1.TransparentColor = System.Drawing.Color.White
         Me.ImageList1.Images.SetKeyName(0, "Img0.bmp")
         Me.ImageList1.Images.SetKeyName(1, "Tlien.bmp")

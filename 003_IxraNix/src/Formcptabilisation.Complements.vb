@@ -7,7 +7,7 @@ Partial Class Formcptabilisation
     Private varcptrec As String = ""
     Private varcptamo As String = ""
     Private varcptmut As String = ""
-    ''' <summary>The acts of the accounting database (ACTES): identacte, nomacte, libacte.</summary>
+    ''' <summary>The acts of the accounting database (ACTES): identacte, nomacte.</summary>
     Private m_actes As New List(Of String())
 
     Private Function lireini(ByVal section As String, ByVal cle As String, ByVal defaut As String) As String
@@ -39,7 +39,7 @@ Partial Class Formcptabilisation
         m_actes.Clear()
         Dim rs As DAO.Recordset = mydbc.OpenRecordset("select * from actes order by nomacte", DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
         Do While Not rs.EOF
-            m_actes.Add(New String() {CStr(rs.Fields("identacte").Value), Teleservices.fonctionsCommunes.videsinull(rs.Fields("nomacte")), Teleservices.fonctionsCommunes.videsinull(rs.Fields("libacte"))})
+            m_actes.Add(New String() {CStr(rs.Fields("identacte").Value), Teleservices.fonctionsCommunes.videsinull(rs.Fields("nomacte"))})
             rs.MoveNext()
         Loop
         rs.Close()
@@ -86,5 +86,76 @@ Partial Class Formcptabilisation
         Next
         vchange = 0
         btenregistrer.Tag = False
+    End Sub
+
+    ''' <summary>The screen's opening: its settings, then the current patient and his balance.</summary>
+    Private Sub Formcptabilisation_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        load_function_form()
+        load_function_patient()
+        calculpassifcompta(Option_f_e(1).Visible)
+    End Sub
+
+    Private Sub Formcptabilisation_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+        FormClosed_function()
+    End Sub
+
+    ''' <summary>Records the fee entered: one PAIEMENT row for the visit (payer, dates, mode and amounts in the
+    ''' currency chosen), its share for the patient (REPARTITIONREGLEMENTS) and one ACTESPAIEMENTS row per act billed.</summary>
+    Public Sub enregistrer_paiement()
+        verif_mdbc()
+        Dim euro As Boolean = _Option_f_e_1.Checked
+        Dim rs As DAO.Recordset = mydbc.OpenRecordset("select max(NOVISITE) as n, max(identifiantrepartition) as r from PAIEMENT", DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
+        Dim novisite As Double = Val(Teleservices.fonctionsCommunes.videsinull(rs.Fields("n"))) + 1
+        Dim repartition As Integer = CInt(Val(Teleservices.fonctionsCommunes.videsinull(rs.Fields("r")))) + 1
+        rs.Close()
+
+        rs = mydbc.OpenRecordset("REPARTITIONREGLEMENTS", DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
+        rs.AddNew()
+        rs.Fields("Identifiantrepartition").Value = repartition
+        rs.Fields("NOMORGANISME").Value = "Patient"
+        rs.Update()
+        rs.Close()
+
+        rs = mydbc.OpenRecordset("PAIEMENT", DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
+        rs.AddNew()
+        rs.Fields("identpatient").Value = identgene
+        rs.Fields("PATIENT").Value = Trim(Text1.Text & " " & Text3.Text)
+        rs.Fields("PAYEUR").Value = Trim(Text9.Text)
+        rs.Fields("BANQUEPAYEUR").Value = Trim(Combobanque.Text)
+        rs.Fields("DateVISITE").Value = text2.Value.Date
+        rs.Fields("Datepaiement").Value = Text10.Value.Date
+        If Option3d1.Checked Then
+            rs.Fields("CODEPAIEMENT").Value = "E"
+        ElseIf Option3D2.Checked Then
+            rs.Fields("CODEPAIEMENT").Value = "C"
+        ElseIf Option3d4.Checked Then
+            rs.Fields("CODEPAIEMENT").Value = "B"
+        Else
+            rs.Fields("CODEPAIEMENT").Value = "A"
+        End If
+        rs.Fields("devise").Value = IIf(euro, "E", "F")
+        rs.Fields("HP").Value = IIf(Checkhp.Checked, "X", "")
+        rs.Fields("Montanttotal").Value = Val(Replace(IIf(euro, TextMTE.Text, textMT.Text), ",", "."))
+        rs.Fields("MontantDu").Value = Val(Replace(IIf(euro, TextMDE.Text, TextMD.Text), ",", "."))
+        rs.Fields("Montantpaye").Value = Val(Replace(IIf(euro, TextMPE.Text, TextMP.Text), ",", "."))
+        rs.Fields("NOVISITE").Value = novisite
+        rs.Fields("identifiantrepartition").Value = repartition
+        rs.Update()
+        rs.Close()
+
+        rs = mydbc.OpenRecordset("ACTESPAIEMENTS", DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
+        For Each it As ListViewItem In Grid1.Items
+            If it.SubItems.Count > 7 AndAlso Trim(it.SubItems(1).Text) <> "" AndAlso Val(it.SubItems(4).Text) <> 0 Then
+                rs.AddNew()
+                If Val(it.SubItems(7).Text) > 0 Then rs.Fields("IDENTACTE").Value = CInt(Val(it.SubItems(7).Text))
+                rs.Fields("LIBACTE").Value = Trim(it.SubItems(1).Text)
+                rs.Fields("NOMBRES").Value = CInt(Val(it.SubItems(4).Text))
+                rs.Fields("NOVISITE").Value = novisite
+                rs.Fields("somme").Value = Val(Replace(it.SubItems(6).Text, ",", "."))
+                rs.Update()
+            End If
+        Next
+        rs.Close()
+        vchange = 0
     End Sub
 End Class

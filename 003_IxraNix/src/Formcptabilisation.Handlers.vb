@@ -17,7 +17,10 @@ Partial Class Formcptabilisation
             it.SubItems(6).Text = Format(somme, "0.00")
             total = total + somme
         Next
-        If _Option_f_e_1.Checked Then TextMTE.Text = Format(total, "0.00") Else textMT.Text = Format(total, "0.00")
+        ' The amount due and the amount paid follow the total; the user changes them when the patient pays less.
+        For Each t As TextBox In IIf(_Option_f_e_1.Checked, New TextBox() {TextMTE, TextMDE, TextMPE}, New TextBox() {textMT, TextMD, TextMP})
+            t.Text = Format(total, "0.00")
+        Next
         vchange = 1
     End Sub
 
@@ -169,5 +172,27 @@ Partial Class Formcptabilisation
 
     Private Sub Grid_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles TLP0.Resize, TableLayoutPanel3_4.Resize
         If EditBox.Visible Then EditBox.Visible = False
+    End Sub
+    ' Records the fee, then clears the entry for the next one and shows the patient's new balance.
+    Private Sub btenregistrer_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btenregistrer.Click
+        enregistrer_paiement()
+        sub_annuler(False)
+        Text10.Value = Now
+        text2.Value = Now
+        calculpassifcompta(Option_f_e(1).Visible)
+    End Sub
+
+    Private Sub btannuler_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btannuler.Click
+        sub_annuler(True)
+    End Sub
+
+    Private Sub btfermer_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btfermer.Click
+        Me.Close()
+    End Sub
+
+    ' The statements.
+    Private Sub Command3D2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Command3D2.Click
+        formetat.Show()
+        formetat.Activate()
     End Sub
 End Class

@@ -1227,7 +1227,7 @@ Partial Class Formparamprop
         Me.SSPanel1.Location = New System.Drawing.Point(184, 341)
         Me.SSPanel1.Name = "SSPanel1"
         Me.SSPanel1.Size = New System.Drawing.Size(170, 17)
-        Me.SSPanel1.Text = "SSPanel1"
+        Me.SSPanel1.Text = "Le thème standard ne peut pas être modifié : créez un nouveau thème pour garder cette apparence."
         '
         'Label2
         '
@@ -2091,6 +2091,13 @@ Partial Class Formparamprop
         Me.Combo_sens.Items.AddRange(New Object() {"Vertical", "Horizontal", "Diagonale 1", "Diagonale 2"})
         Me.Combo_type_image.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.Combo_type_image.Items.AddRange(New Object() {"Normale", "Étirée", "Mosaïque", "Centrée", "Zoom"})
+        Me.Combo_type_image.Enabled = False
+        Me.Combo16.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.Combo16.Items.AddRange(New Object() {"Rien", "Avertir", "Rappel imprimer"})
+        Me.Combo8.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.Combo8.Items.AddRange(New Object() {"Normal", "Gras"})
+        Me.Combosize.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.Combosize.Items.AddRange(New Object() {"0", "1", "2", "3", "4", "5"})
         Me.ComboTheme.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.UpDownDelai.Minimum = 1
         Me.UpDownDelai.Maximum = 120
