@@ -98,7 +98,10 @@ Partial Module Divers
             MDIForm1._menu_5.Enabled = (l_ecran <> "")
             MDIForm1._menuobjetspara_0.Enabled = (l_ecran <> "")
             If l_ecran = "" Or mydb Is Nothing Then Exit Sub
-            rs = mydb.OpenRecordset("select * from typeobjet where typeobjet.nomecran = """ & l_ecran & """ and typeobjet.poste = """ & Replace(Trim(varposte), """", """""") & """ order by nomcomplet", RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
+            Dim qd As QueryDef = mydb.CreateQueryDef("", "PARAMETERS pEcran Text ( 255 ), pPoste Text ( 255 ); select * from typeobjet where typeobjet.nomecran = pEcran and typeobjet.poste = pPoste order by nomcomplet")
+            qd.Parameters("pEcran").Value = l_ecran
+            qd.Parameters("pPoste").Value = Trim(varposte)
+            rs = qd.OpenRecordset(RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
             Do While Not rs.EOF
                 Dim nom As String = Trim(fonctionsCommunes.videsinull(rs.Fields("nomcomplet")))
                 If nom <> "" Then
@@ -119,8 +122,10 @@ Partial Module Divers
 
     ' The typeobjet row of an object, by its short or full name, for this workstation.
     Private Function typeObjetParNom(ByVal l_nom As String) As Recordset
-        Dim p As String = Replace(Trim(l_nom), """", """""")
-        Return mydb.OpenRecordset("select * from typeobjet where (typeobjet.nomcour = """ & p & """ or typeobjet.nomcomplet = """ & p & """) and typeobjet.poste = """ & Replace(Trim(varposte), """", """""") & """", RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
+        Dim qd As QueryDef = mydb.CreateQueryDef("", "PARAMETERS pNom Text ( 255 ), pPoste Text ( 255 ); select * from typeobjet where (typeobjet.nomcour = pNom or typeobjet.nomcomplet = pNom) and typeobjet.poste = pPoste")
+        qd.Parameters("pNom").Value = Trim(l_nom)
+        qd.Parameters("pPoste").Value = Trim(varposte)
+        Return qd.OpenRecordset(RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
     End Function
 
     ''' <summary>

@@ -576,6 +576,7 @@ Partial Class Form2
         Me.CheckedListBox_trans.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.CheckedListBox_trans.CheckOnClick = True
         Me.CheckedListBox_trans.FormattingEnabled = True
+        Me.CheckedListBox_trans.Items.AddRange(New Object() {"Envoi au DMP", "Envoi MSS au patient", "Envoi MSS aux médecins"})
         Me.CheckedListBox_trans.Location = New System.Drawing.Point(357, 60)
         Me.CheckedListBox_trans.Name = "CheckedListBox_trans"
         Me.CheckedListBox_trans.Size = New System.Drawing.Size(350, 64)

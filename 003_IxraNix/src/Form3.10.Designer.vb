@@ -528,7 +528,7 @@ Partial Class Form3
         '
         'TLP2_2_1_1
         '
-        Me.TLP2_2_1_1.ColumnCount = 9
+        Me.TLP2_2_1_1.ColumnCount = 10
         Me.TLP2_2_1_1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 22.0!))
         Me.TLP2_2_1_1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
         Me.TLP2_2_1_1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
@@ -538,6 +538,7 @@ Partial Class Form3
         Me.TLP2_2_1_1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
         Me.TLP2_2_1_1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Absolute, 2.0!))
         Me.TLP2_2_1_1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
+        Me.TLP2_2_1_1.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle())
         Me.TLP2_2_1_1.Controls.Add(Me.SSCommand3, 0, 0)
         Me.TLP2_2_1_1.Controls.Add(Me.Command3D1, 1, 0)
         Me.TLP2_2_1_1.Controls.Add(Me.Commandsup, 2, 0)

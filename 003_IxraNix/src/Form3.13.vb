@@ -225,7 +225,9 @@ Partial Friend Class Form3
     Private Sub Commandsup_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Commandsup.Click
         If Combodate.SelectedIndex < 0 Or arrayidentconsult Is Nothing Then Exit Sub
         If MsgBox("Supprimer la consultation du " & Combodate.Text & " ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, Me.Text) <> MsgBoxResult.Yes Then Exit Sub
-        mydb.Execute("delete from consultation where identconsultation = " & Val(arrayidentconsult(Combodate.SelectedIndex)))
+        Dim qdf As DAO.QueryDef = mydb.CreateQueryDef("", "PARAMETERS pIdent Long; delete from consultation where identconsultation = pIdent")
+        qdf.Parameters("pIdent").Value = Val(arrayidentconsult(Combodate.SelectedIndex))
+        qdf.Execute()
         varcomboconsultdate = -1
         Text3.Clear()
         comboprecedente()

@@ -1166,6 +1166,7 @@ Partial Class Form3
         '
         Me.TLP3_1.SetColumnSpan(Me.Text1, 2)
         Me.Text1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Text1.CustomFormat = "dd/MM/yyyy"
         Me.Text1.Format = System.Windows.Forms.DateTimePickerFormat.Custom
         Me.Text1.Location = New System.Drawing.Point(258, 2)
         Me.Text1.Margin = New System.Windows.Forms.Padding(0, 2, 1, 0)

@@ -30,15 +30,16 @@ Partial Class FormParamUsers
         Dim rs As DAO.Recordset
         ListView1.Items.Clear()
         Combo_ini.Items.Clear()
-        Combo_ini.Items.Add("Nouvel utilisateur")
-        Combo_ini.Items.Add("Session en cours")
-        Combo_ini.Items.Add("Autre fichier ini ...")
+        ' save_user reads the model user's number from the Value of the chosen item.
+        Combo_ini.Items.Add(New Declaration.ValueDescriptionPair("0", "Nouvel utilisateur"))
+        Combo_ini.Items.Add(New Declaration.ValueDescriptionPair(CStr(G_IdentUser), "Session en cours"))
+        Combo_ini.Items.Add(New Declaration.ValueDescriptionPair("-1", "Autre fichier ini ..."))
         rs = mydb.OpenRecordset("select * from utilisateurs order by nomuti", DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
         Do While Not rs.EOF
             Dim item As ListViewItem = ListView1.Items.Add(fonctionsCommunes.videsinull(rs.Fields("nomuti")))
             item.SubItems.Add(CStr(rs.Fields("identifiant").Value))
             ' Another user's number: the new user copies that user's templates.
-            Combo_ini.Items.Add(CStr(rs.Fields("identifiant").Value))
+            Combo_ini.Items.Add(New Declaration.ValueDescriptionPair(CStr(rs.Fields("identifiant").Value), CStr(rs.Fields("identifiant").Value)))
             rs.MoveNext()
         Loop
         rs.Close()

@@ -86,6 +86,7 @@ Partial Class Formcptabilisation
         Next
         vchange = 0
         btenregistrer.Tag = False
+        btenregistrer.Enabled = False
     End Sub
 
     ''' <summary>The screen's opening: its settings, then the current patient and his balance.</summary>

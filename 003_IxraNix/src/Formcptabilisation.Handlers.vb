@@ -22,6 +22,7 @@ Partial Class Formcptabilisation
             t.Text = Format(total, "0.00")
         Next
         vchange = 1
+        btenregistrer.Enabled = True
     End Sub
 
     ''' <summary>Opens the edit box over one cell of the row.</summary>

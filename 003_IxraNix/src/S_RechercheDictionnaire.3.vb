@@ -308,9 +308,11 @@ Partial Friend Class S_RechercheDictionnaire
 
         ' The move and delete buttons are enabled only while focus is on the split container
         ' holding the tree or on the button itself.
-        btnSupprimer.Enabled = (Not (nodeSel Is Nothing) And (Me.ActiveControl.Name = "SplitContainer1" Or Me.ActiveControl.Name = "btnSupprimer"))
-        btnMonter.Enabled = (Not (nodeSel Is Nothing) And Not (prev) And (Me.ActiveControl.Name = "SplitContainer1" Or Me.ActiveControl.Name = "btnMonter"))
-        btnDescendre.Enabled = (Not (nodeSel Is Nothing) And Not (suiv) And (Me.ActiveControl.Name = "SplitContainer1" Or Me.ActiveControl.Name = "btnDescendre"))
+        ' No control has the focus yet while the window loads.
+        Dim actif As String = If(Me.ActiveControl Is Nothing, "", Me.ActiveControl.Name)
+        btnSupprimer.Enabled = (Not (nodeSel Is Nothing) And (actif = "SplitContainer1" Or actif = "btnSupprimer"))
+        btnMonter.Enabled = (Not (nodeSel Is Nothing) And Not (prev) And (actif = "SplitContainer1" Or actif = "btnMonter"))
+        btnDescendre.Enabled = (Not (nodeSel Is Nothing) And Not (suiv) And (actif = "SplitContainer1" Or actif = "btnDescendre"))
         ' Adding needs at least one search result to pick from.
         If ListeRecherche.Items.Count > 0 Then
             btnAjouter.Enabled = True

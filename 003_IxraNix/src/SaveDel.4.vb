@@ -250,9 +250,9 @@ Partial Module SaveDel
 
 
         ' The new key is the highest existing Identconsultation plus one. Example: a maximum of 41
-        ' gives 42.
+        ' gives 42 (and 1 on a base without consultations, whose maximum is Null).
         RecSetConsult = mydb.OpenRecordset("SELECT MAX(Identconsultation) as newID FROM consultation", DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
-        Ident = (RecSetConsult.Fields("NewID").Value + 1)
+        Ident = (Val(RecSetConsult.Fields("NewID").Value & "") + 1)
         RecSetConsult.Close()
 
         Msg = "consultation"

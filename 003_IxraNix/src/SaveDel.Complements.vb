@@ -124,7 +124,7 @@ Partial Module SaveDel
 
     ''' <summary>Saves the fees of the accounting screen (its save button).</summary>
     Public Sub savecomptabilisation()
-        Formcptabilisation.Command3D2.PerformClick()
+        Formcptabilisation.enregistrer_paiement()
     End Sub
 
     ''' <summary>Writes on the patient's consultation of that day the acts billed and their amount.</summary>

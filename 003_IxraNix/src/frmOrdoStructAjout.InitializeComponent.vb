@@ -269,7 +269,6 @@ Partial Class frmOrdoStructAjout
         Me.tb_dnaiss.Size = New System.Drawing.Size(120, 22)
         Me.tb_dnaiss.Name = "tb_dnaiss"
         Me.ListePrescriptions.Location = New System.Drawing.Point(6, 38)
-        Me.ListePrescriptions.Size = New System.Drawing.Size(770, 300)
         Me.ListePrescriptions.Name = "ListePrescriptions"
         Me.Label25.Location = New System.Drawing.Point(6, 344)
         Me.Label25.Size = New System.Drawing.Size(110, 20)
@@ -641,6 +640,8 @@ Partial Class frmOrdoStructAjout
         Me.gridTEC.CheckBoxes = True
         Me.gridTEC.ContextMenuStrip = Me.MainMenu1
         Me.ListePrescriptions.Columns.AddRange(New System.Windows.Forms.ColumnHeader() {Me.ColumnHeader1, Me.ColumnHeader2, Me.ColumnHeader3, Me.ColumnHeader4, Me.ColumnHeader5, Me.ColumnHeader6})
+        ' Sized once its columns are there: its Resize handler sets them.
+        Me.ListePrescriptions.Size = New System.Drawing.Size(770, 300)
         Me.ColumnHeader1.Text = "Prescription"
         Me.ColumnHeader2.Text = "Nom"
         Me.ColumnHeader3.Text = "Prénom"

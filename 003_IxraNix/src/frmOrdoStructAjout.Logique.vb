@@ -74,7 +74,7 @@ Partial Friend Class frmOrdoStructAjout
         item.SubItems.Add(fonctionsCommunes.videsinull(rs.Fields("Libelle")))
         item.SubItems.Add(fonctionsCommunes.videsinull(rs.Fields("Posologie")))
         item.SubItems.Add(S_DeterminerLibelleDuree(fonctionsCommunes.zerosinull(rs.Fields("Duree")), fonctionsCommunes.videsinull(rs.Fields("Duree_En"))))
-        item.SubItems.Add(IIf(IsDBNull(rs.Fields("DateFin").Value), "", Format(rs.Fields("DateFin").Value, "dd/MM/yyyy")))
+        item.SubItems.Add(If(Not IsDate(rs.Fields("DateFin").Value), "", Format(rs.Fields("DateFin").Value, "dd/MM/yyyy")))
         item.SubItems.Add(EtatLigne(rs))
         item.Tag = CInt(rs.Fields("Id").Value)
         Return item

@@ -48,9 +48,9 @@ Partial Module SaveDel
                 Exit Sub
             End If
             ' The new identifier is one above the highest stored; for example, a maximum of 41
-            ' gives 42.
+            ' gives 42 (and 1 on a base without patients, whose maximum is Null).
             oRs = mydb.OpenRecordset("SELECT MAX(identifiant) as newID FROM patient", RecordsetTypeEnum.dbOpenDynaset, dbOptions)
-            Ident = oRs.Fields("NewID").Value + 1
+            Ident = Val(oRs.Fields("NewID").Value & "") + 1
             oRs.Close()
             Msg = "patient"
             oRs = mydb.OpenRecordset(Msg, RecordsetTypeEnum.dbOpenDynaset, dbOptions)

@@ -42,7 +42,6 @@ Public Class ComptaBioTests
         Dim t As New Timer With {.Interval = 200}
         AddHandler t.Tick, Sub()
                                For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   File.AppendAllText("/tmp/comptabio/trace", f.GetType().Name & " " & f.Visible & f.Modal & " " & f.Text & " | " & String.Join(";", f.Controls.Cast(Of Control).Select(Function(c) c.Text)) & vbLf)
                                    If f.GetType().Name = "MessageBoxForm" Then f.DialogResult = DialogResult.Yes
                                    ' The password the start asks again when the main window opens (the first use of Form2).
                                    If TypeOf f Is FormMpas AndAlso f.Visible Then
@@ -55,15 +54,21 @@ Public Class ComptaBioTests
         Return t
     End Function
 
+    ' The screens the test opened; the main window and the patient screen (opened by the start) stay for the next test.
     Private Shared Sub fermerTout()
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            f.Dispose()
+            If Not (TypeOf f Is MDIForm1 Or TypeOf f Is Form2) Then f.Dispose()
         Next
     End Sub
 
     ' A key typed into a control, as the keyboard gives it to the control's KeyPress handlers.
     Private Shared Sub taper(ByVal c As Control, ByVal k As Char)
         c.GetType().GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, New Object() {New KeyPressEventArgs(k)})
+    End Sub
+
+    ' A click on a button, as the mouse gives it (PerformClick needs the button shown on screen).
+    Private Shared Sub cliquer(ByVal c As Control)
+        c.GetType().GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, New Object() {EventArgs.Empty})
     End Sub
 
     Private Shared Function lire(ByVal sql As String, ByVal champ As String) As Object
@@ -75,40 +80,126 @@ Public Class ComptaBioTests
 
     <Fact>
     Public Sub Acte_saisi_et_enregistre_relu_dans_la_base_comptable()
-        AddHandler IxraNix.My.MyProject.Forms.MDIForm1.Load, Sub() File.AppendAllText("/tmp/comptabio/trace", "MDILOAD " & Environment.StackTrace & vbLf)
+        ' The program runs in French (start.sh sets LANG=fr_FR): dates and amounts as a French system writes them.
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
         ouvrirSession()
         Dim t As Timer = repondeur()
         Try
             mydbc.Execute("INSERT INTO ACTES (nomacte, RANG) VALUES ('Consultation', 1)")
-            File.AppendAllText("/tmp/comptabio/trace", "STEP 1" & vbLf)
             Dim id As Integer = patientCourant("DURAND", "Anne")
-            File.AppendAllText("/tmp/comptabio/trace", "STEP 2 " & varpathdbc & " " & (mydbc Is Nothing) & " " & Environment.CurrentDirectory & " " & Filenameini & vbLf)
             FC.Show()
-            File.AppendAllText("/tmp/comptabio/trace", "STEP 3" & vbLf)
             Application.DoEvents()
-            File.AppendAllText("/tmp/comptabio/trace", "STEP 4" & vbLf)
             FC.TSMI_Nouveau.PerformClick()
-            File.AppendAllText("/tmp/comptabio/trace", "STEP 5" & vbLf)
             FC.EditBox.Text = "consultation"
-            File.AppendAllText("/tmp/comptabio/trace", "STEP 6" & vbLf)
             taper(FC.EditBox, ChrW(13))
+            FC.ContextMenuStrip1.Show(FC.Grid1, New Drawing.Point(1, 1))
+            Application.DoEvents()
             FC.TSMI_Modifier_prix.PerformClick()
-            File.AppendAllText("/tmp/comptabio/trace", "STEP 7" & vbLf)
             FC.EditBox.Text = "25,50"
-            File.AppendAllText("/tmp/comptabio/trace", "STEP 8" & vbLf)
             taper(FC.EditBox, ChrW(13))
             FC.Option3D2.Checked = True
-            File.AppendAllText("/tmp/comptabio/trace", "STEP 9 " & varpathdbc & " " & (mydbc Is Nothing) & " " & Environment.CurrentDirectory & vbLf)
-            FC.btenregistrer.PerformClick()
-            File.AppendAllText("/tmp/comptabio/trace", "STEP 10" & vbLf)
+            ' The patient pays less than is due: the balance shown after the save is what he still owes.
+            FC.TextMPE.Text = "20,00"
+            cliquer(FC.btenregistrer)
             Assert.Equal(25.5, CDbl(lire("select * from PAIEMENT where identpatient = '" & id & "'", "MontantDu")))
-            File.AppendAllText("/tmp/comptabio/trace", "STEP 11" & vbLf)
+            Assert.Equal(20.0, CDbl(lire("select * from PAIEMENT", "Montantpaye")))
             Assert.Equal("C", lire("select * from PAIEMENT", "CODEPAIEMENT"))
-            File.AppendAllText("/tmp/comptabio/trace", "STEP 12" & vbLf)
+            Assert.Equal("-5,5", FC.Label3.Text)
             Assert.Equal("Consultation", lire("select * from ACTESPAIEMENTS", "LIBACTE"))
-            File.AppendAllText("/tmp/comptabio/trace", "STEP 13" & vbLf)
             Assert.Equal(0, FC.Grid1.Items.Count)
-            File.AppendAllText("/tmp/comptabio/trace", "STEP 14" & vbLf)
+        Finally
+            t.Dispose()
+            fermerTout()
+        End Try
+    End Sub
+
+    ' A payment of the patient (his share in REPARTITIONREGLEMENTS), as the accounting screen records it.
+    Private Shared Sub paiement(ByVal patient As String, ByVal visite As Date, ByVal du As Double, ByVal rep As Integer)
+        Dim rs As DAO.Recordset = mydbc.OpenRecordset("REPARTITIONREGLEMENTS", DAO.RecordsetTypeEnum.dbOpenDynaset)
+        rs.AddNew()
+        rs.Fields("Identifiantrepartition").Value = rep
+        rs.Fields("NOMORGANISME").Value = "Patient"
+        rs.Update()
+        rs.Close()
+        rs = mydbc.OpenRecordset("PAIEMENT", DAO.RecordsetTypeEnum.dbOpenDynaset)
+        rs.AddNew()
+        rs.Fields("PATIENT").Value = patient
+        rs.Fields("PAYEUR").Value = patient
+        rs.Fields("DateVISITE").Value = visite
+        rs.Fields("Datepaiement").Value = visite
+        rs.Fields("CODEPAIEMENT").Value = "E"
+        rs.Fields("devise").Value = "E"
+        rs.Fields("Montanttotal").Value = du
+        rs.Fields("MontantDu").Value = du
+        rs.Fields("Montantpaye").Value = du
+        rs.Fields("identifiantrepartition").Value = rep
+        rs.Update()
+        rs.Close()
+    End Sub
+
+    <Fact(Skip:="formetat can't be created yet: its ImageList1.ImageStream resource is missing (see notes/comptabio.md)")>
+    Public Sub Etat_des_recettes_sur_une_periode()
+        ouvrirSession()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
+        Dim t As Timer = repondeur()
+        Dim f As New formetat
+        Try
+            ' The organisms the statements offer (absent from the shipped base: see notes/comptabio-data.md).
+            mydbc.Execute("INSERT INTO ORGANISMES (NOMORGANISME) VALUES ('Patient')")
+            paiement("DUPONT Jean", New Date(2026, 1, 15), 30, 1)
+            paiement("MARTIN Paul", New Date(2026, 3, 2), 50, 2)
+            f.Show()
+            Application.DoEvents()
+            f.Comboorganisme.SelectedIndex = 0
+            f.Text1.Text = "01/01/2026"
+            f.Text2.Text = "31/01/2026"
+            cliquer(f.BTvisu)
+            Dim lignes As String = String.Join(vbLf, f.grid2.Items.Cast(Of ListViewItem).Select(Function(it) String.Join("|", it.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(c) c.Text))))
+            Assert.Contains("DUPONT Jean", lignes)
+            Assert.Contains("30,00", lignes)
+            Assert.DoesNotContain("MARTIN Paul", lignes)
+        Finally
+            t.Dispose()
+            f.Dispose()
+            fermerTout()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Resultat_de_biologie_enregistre_et_relu_dans_l_historique()
+        ouvrirSession()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
+        Dim t As Timer = repondeur()
+        Try
+            ' The LOINC base the exam display looks types up in (not shipped: see notes/comptabio-data.md), empty here.
+            Dim loinc As String = Path.Combine(Environment.CurrentDirectory, "loincFR.mdb")
+            Using cn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & loinc)
+                cn.Open()
+                Using cmd = cn.CreateCommand()
+                    cmd.CommandText = "CREATE TABLE TableLoinc (CodeLOINC TEXT(10), Libelle TEXT(255), Echelle TEXT(50))"
+                    cmd.ExecuteNonQuery()
+                End Using
+            End Using
+            Dim id As Integer = patientCourant("LEROY", "Marc")
+            Dim b As Bio_Form = IxraNix.My.MyProject.Forms.Bio_Form
+            b.Show()
+            Application.DoEvents()
+            ' A line of the exam entered: name, result, unit, lower and upper bounds, comment.
+            Dim it As ListViewItem = b.FisiPresc.Items.Add("Glycémie")
+            For Each v As String In New String() {"1,05", "g/l", "0,70", "1,10", ""}
+                it.SubItems.Add(v)
+            Next
+            b.TxtLibEx.Text = "Bilan glycémique"
+            Teleservices.structures_publiques_generalesVB.NomCompletBaseLoinc = loinc
+            cliquer(b.BTenregistrer)
+            Dim rs As DAO.Recordset = mydb.OpenRecordset("select * from bioexamen where id_patient = " & id, DAO.RecordsetTypeEnum.dbOpenSnapshot)
+            Assert.False(rs.EOF)
+            Dim ex As Integer = CInt(rs.Fields("id_ex").Value)
+            rs.Close()
+            rs = mydb.OpenRecordset("select * from bioligneexamen where id_exam = " & ex, DAO.RecordsetTypeEnum.dbOpenSnapshot)
+            Assert.Equal("1,05", rs.Fields("valeur_lign_ex").Value)
+            rs.Close()
+            Assert.Equal("Bilan glycémique", b.CmbLibelEx.Text)
         Finally
             t.Dispose()
             fermerTout()

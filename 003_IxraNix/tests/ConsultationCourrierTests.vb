@@ -4,51 +4,39 @@ Imports IxraNix
 
 ''' <summary>
 ''' The jobs of a patient's record beside the patient screen, on the shipped data: the consultation
-''' (Form3), the letters (Form7cou) and the received documents (Form6cor).
+''' (Form3), the letters (Form7cou) and the received documents (Form6cor); the rules they rest on.
 ''' </summary>
 Public Class ConsultationCourrierTests
 
-    ' The forms' default instances, which the program's code uses.
-    Private Shared Function F2() As Form2
-        Return IxraNix.My.MyProject.Forms.Form2
-    End Function
-    Private Shared Function F3() As Form3
-        Return IxraNix.My.MyProject.Forms.Form3
-    End Function
+    ' Answers the program's message boxes and the main window's password question while a test runs.
+    Private Class Repondeur
+        Implements IDisposable
+        Private WithEvents minuteur As New Timer With {.Interval = 100}
+        Friend reponse As DialogResult
+        Friend Sub New(ByVal r As DialogResult)
+            reponse = r
+            minuteur.Start()
+        End Sub
+        Private Sub minuteur_Tick(sender As Object, e As EventArgs) Handles minuteur.Tick
+            For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                If f.GetType().Name.Contains("MessageBox") Then
+                    f.DialogResult = reponse
+                ElseIf TypeOf f Is FormMpas AndAlso f.Visible Then
+                    CType(f, FormMpas).Text1.Text = "medecin"
+                    CType(f, FormMpas).BtOk.PerformClick()
+                End If
+            Next
+        End Sub
+        Public Sub Dispose() Implements IDisposable.Dispose
+            minuteur.Dispose()
+        End Sub
+    End Class
 
-    ' A patient written into the base and made the current one as Form2 makes it: identgene, and
-    ' the identity fields the other screens read from Form2.
-    Private Shared Function patientCourant(ByVal nom As String, ByVal prenom As String) As Integer
-        Dim rs As DAO.Recordset = mydb.OpenRecordset("select * from patient", DAO.RecordsetTypeEnum.dbOpenDynaset)
-        rs.AddNew()
-        rs.Fields("nom").Value = nom
-        rs.Fields("prenom").Value = prenom
-        rs.Fields("archivage").Value = False
-        rs.Update()
-        rs.Close()
-        rs = mydb.OpenRecordset("select max(identifiant) as id from patient", DAO.RecordsetTypeEnum.dbOpenSnapshot)
-        Dim id As Integer = CInt(rs.Fields("id").Value)
-        rs.Close()
-        identgene = CStr(id)
-        F2.nom.Text = nom
-        F2.Prenom.Text = prenom
-        F2.masculin.Checked = True
-        Return id
-    End Function
-
-    ' Answers the message boxes the jobs ask (Yes / OK) while the test waits.
-    Private Shared Function repondeur() As Timer
-        Dim t As New Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If f.GetType().Name = "MessageBoxForm" Then
-                                       f.DialogResult = DialogResult.Yes
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-        Return t
-    End Function
+    Private Shared ReadOnly Property Fm As IxraNix.My.MyProject.MyForms
+        Get
+            Return IxraNix.My.MyProject.Forms
+        End Get
+    End Property
 
     Private Shared Sub fermerTout()
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
@@ -56,32 +44,66 @@ Public Class ConsultationCourrierTests
         Next
     End Sub
 
-    <Fact>
-    Public Sub Consultation_enregistree_relue_et_supprimee()
-        Dim a0 As New AnteStruct
+    ' A session on the shipped data, the main window up, and a patient written into the base and made
+    ' the current one as Form2 makes it (identgene and the identity fields the other screens read).
+    Private Shared Function session() As Integer
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
         ouvrirSession()
-        Dim a1 As New AnteStruct
-        Dim t As Timer = repondeur()
-        Try
-            Dim id As Integer = patientCourant("MARTIN", "Paul")
-            F3.Show()
-            Application.DoEvents()
-            F3.motif.Text = "Toux"
-            F3.consultation.Text = "Examen normal"
-            F3._textinf1_0.Focus()
-            F3._textinf1_0.Text = "80"
-            F3._textinf1_1.Text = "180"
-            Assert.Equal("24,69", F3.Label_IMC.Text)
-            F3.Tag = "1"
-            F3.BTenregistrer.PerformClick()
-            Dim rs As DAO.Recordset = mydb.OpenRecordset("select * from consultation where identifiant = " & id, DAO.RecordsetTypeEnum.dbOpenSnapshot)
-            Assert.False(rs.EOF)
-            Assert.Equal("Toux", rs.Fields("motif").Value)
-            rs.Close()
-        Finally
-            t.Dispose()
-            fermerTout()
-        End Try
+        Fm.MDIForm1.Timer2.Enabled = False
+        mydb.Execute("INSERT INTO patient (nom, prenom, archivage) VALUES ('MARTIN', 'Paul', 0)")
+        Dim id As Integer = CInt(lire("select max(identifiant) as id from patient", "id"))
+        identgene = CStr(id)
+        Fm.Form2.nom.Text = "MARTIN"
+        Fm.Form2.Prenom.Text = "Paul"
+        Fm.Form2.masculin.Checked = True
+        Return id
+    End Function
+
+    Private Shared Function lire(ByVal sql As String, ByVal champ As String) As Object
+        Dim rs As DAO.Recordset = mydb.OpenRecordset(sql, DAO.RecordsetTypeEnum.dbOpenSnapshot)
+        Dim v As Object = If(rs.EOF, Nothing, rs.Fields(champ).Value)
+        rs.Close()
+        Return v
+    End Function
+
+    <Fact>
+    Public Sub Consultation_enregistree_et_relue()
+        Using r As New Repondeur(DialogResult.Yes)
+            Try
+                Dim id As Integer = session()
+                Dim f As Form3 = Fm.Form3
+                f.Show()
+                Application.DoEvents()
+                f.motif.Text = "Toux"
+                f.consultation.Text = "Examen normal"
+                f._textinf1_0.Text = "80"
+                f._textinf1_1.Text = "1,8"
+                Assert.Equal("24,7", f.Label_IMC.Text)
+                f.Tag = "1"
+                f.BTenregistrer.PerformClick()
+                Assert.Equal("Toux", lire("select * from consultation where identifiant = " & id, "motif"))
+            Finally
+                fermerTout()
+            End Try
+        End Using
+    End Sub
+
+    ' The body mass index the consultation shows: weight over height squared, one decimal, nothing when
+    ' a value is missing; and the class written beside it.
+    <Fact>
+    Public Sub Indice_de_masse_corporelle_et_sa_classe()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
+        Assert.Equal("22,9", IMC("70", "1,75"))
+        Assert.Equal("", IMC("", "1,75"))
+        Assert.Equal("", IMC("70", "0"))
+        Using l As New Label
+            commentIMC("22,9", l)
+            Assert.Equal("Corpulence normale", l.Text)
+            commentIMC("31", l)
+            Assert.Equal("Obésité modérée", l.Text)
+            commentIMC("", l)
+            Assert.Equal("", l.Text)
+        End Using
     End Sub
 
 End Class

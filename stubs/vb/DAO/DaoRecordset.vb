@@ -756,7 +756,7 @@ Namespace DAO
                 Verifier()
                 Annuler()
                 ' "table.column" names the column of the recordset
-                Dim c As String = Regex.Replace(critere, "(\[[^\]]+\]|\b[A-Za-z_][A-Za-z0-9_]*)\.(?=[\[A-Za-z_])", "")
+                Dim c As String = Regex.Replace(critere, "(\[[^\]]+\]|\b[\p{L}_][\p{L}\p{N}_]*)\.(?=[\[\p{L}_])", "")
                 Dim sql As String = "SELECT CASE WHEN (" & JetSql.Traduire(c, AddressOf NomColonne) & ") THEN 1 ELSE 0 END"
                 _noMatch = True
                 Using cmd As SqliteCommand = _db.Base.Commande(sql)

@@ -790,7 +790,7 @@ Namespace DAO
         ''' <summary>For a query over one table (no join, no grouping), the table name: its rows
         ''' can then be written back by rowid.</summary>
         Friend Function TableUnique(sqlite As String) As String
-            Dim m As Match = Regex.Match(sqlite, "^\s*select\s+(.*?)\s+from\s+(""(?:[^""]|"""")+""|[A-Za-z_][A-Za-z0-9_]*)\s*(where\b|order\b|limit\b|;|$)", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+            Dim m As Match = Regex.Match(sqlite, "^\s*select\s+(.*?)\s+from\s+(""(?:[^""]|"""")+""|[\p{L}_][\p{L}\p{N}_]*)\s*(where\b|order\b|limit\b|;|$)", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
             If Not m.Success Then Return Nothing
             Dim reste As String = sqlite.Substring(m.Groups(2).Index + m.Groups(2).Length)
             If Regex.IsMatch(reste, "\b(join|group\s+by|union|having)\b", RegexOptions.IgnoreCase) Then Return Nothing
