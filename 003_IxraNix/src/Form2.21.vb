@@ -150,33 +150,12 @@ Partial Friend Class Form2
         change()
     End Sub
 
-    Private Sub Anom_KeyPress(ByVal eventSender As Object, ByVal eventArgs As KeyPressEventArgs) Handles Anom.KeyPress
-        Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-        If KeyAscii = 34 Then KeyAscii = 39
-        eventArgs.KeyChar = Chr(KeyAscii)
-        If KeyAscii = 0 Then eventArgs.Handled = True
-    End Sub
-
     Private Sub Aprenom_TextChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Aprenom.TextChanged
         change()
     End Sub
 
-    Private Sub Aprenom_KeyPress(ByVal eventSender As Object, ByVal eventArgs As KeyPressEventArgs) Handles Aprenom.KeyPress
-        Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-        If KeyAscii = 34 Then KeyAscii = 39
-        eventArgs.KeyChar = Chr(KeyAscii)
-        If KeyAscii = 0 Then eventArgs.Handled = True
-    End Sub
-
     Private Sub Aregime_TextChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Aregime.TextChanged
         change()
-    End Sub
-
-    Private Sub Aregime_KeyPress(ByVal eventSender As Object, ByVal eventArgs As KeyPressEventArgs) Handles Aregime.KeyPress
-        Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-        If KeyAscii = 34 Then KeyAscii = 39
-        eventArgs.KeyChar = Chr(KeyAscii)
-        If KeyAscii = 0 Then eventArgs.Handled = True
     End Sub
 
     Private Sub Asecu_TextChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Asecu.TextChanged
@@ -187,26 +166,12 @@ Partial Friend Class Form2
         Check_Mode_Modif()
     End Sub
 
-    Private Sub Asecu_KeyPress(ByVal eventSender As Object, ByVal eventArgs As KeyPressEventArgs) Handles Asecu.KeyPress
-        Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-        If KeyAscii = 34 Then KeyAscii = 39
-        eventArgs.KeyChar = Chr(KeyAscii)
-        If KeyAscii = 0 Then eventArgs.Handled = True
-    End Sub
-
     Private Sub CP_TextChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles CP.TextChanged
         change()
     End Sub
 
     Private Sub CP_Enter(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles CP.Enter
         Check_Mode_Modif()
-    End Sub
-
-    Private Sub CP_KeyPress(ByVal eventSender As Object, ByVal eventArgs As KeyPressEventArgs) Handles CP.KeyPress
-        Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-        If KeyAscii = 34 Then KeyAscii = 39
-        eventArgs.KeyChar = Chr(KeyAscii)
-        If KeyAscii = 0 Then eventArgs.Handled = True
     End Sub
 
     Private Sub TextBox_INS_TextChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles TextBox_INS.TextChanged
@@ -241,26 +206,12 @@ Partial Friend Class Form2
         Check_Mode_Modif()
     End Sub
 
-    Private Sub TextBox_prenom_utilise_KeyPress(ByVal eventSender As Object, ByVal eventArgs As KeyPressEventArgs) Handles TextBox_prenom_utilise.KeyPress
-        Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-        If KeyAscii = 34 Then KeyAscii = 39
-        eventArgs.KeyChar = Chr(KeyAscii)
-        If KeyAscii = 0 Then eventArgs.Handled = True
-    End Sub
-
     Private Sub TextBox_prenoms_TextChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles TextBox_prenoms.TextChanged
         change()
     End Sub
 
     Private Sub TextBox_prenoms_Enter(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles TextBox_prenoms.Enter
         Check_Mode_Modif()
-    End Sub
-
-    Private Sub TextBox_prenoms_KeyPress(ByVal eventSender As Object, ByVal eventArgs As KeyPressEventArgs) Handles TextBox_prenoms.KeyPress
-        Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-        If KeyAscii = 34 Then KeyAscii = 39
-        eventArgs.KeyChar = Chr(KeyAscii)
-        If KeyAscii = 0 Then eventArgs.Handled = True
     End Sub
 
     Private Sub _textinf2_0_TextChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles _textinf2_0.TextChanged
@@ -299,13 +250,6 @@ Partial Friend Class Form2
         Check_Mode_Modif()
     End Sub
 
-    Private Sub allergies_KeyPress(ByVal eventSender As Object, ByVal eventArgs As KeyPressEventArgs) Handles allergies.KeyPress
-        Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-        If KeyAscii = 34 Then KeyAscii = 39
-        eventArgs.KeyChar = Chr(KeyAscii)
-        If KeyAscii = 0 Then eventArgs.Handled = True
-    End Sub
-
     Private Sub ante5_TextChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles ante5.TextChanged
         change()
     End Sub
@@ -322,26 +266,12 @@ Partial Friend Class Form2
         Check_Mode_Modif()
     End Sub
 
-    Private Sub antecedent_KeyPress(ByVal eventSender As Object, ByVal eventArgs As KeyPressEventArgs) Handles antecedent.KeyPress
-        Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-        If KeyAscii = 34 Then KeyAscii = 39
-        eventArgs.KeyChar = Chr(KeyAscii)
-        If KeyAscii = 0 Then eventArgs.Handled = True
-    End Sub
-
     Private Sub antechi_TextChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles antechi.TextChanged
         change()
     End Sub
 
     Private Sub antechi_Enter(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles antechi.Enter
         Check_Mode_Modif()
-    End Sub
-
-    Private Sub antechi_KeyPress(ByVal eventSender As Object, ByVal eventArgs As KeyPressEventArgs) Handles antechi.KeyPress
-        Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-        If KeyAscii = 34 Then KeyAscii = 39
-        eventArgs.KeyChar = Chr(KeyAscii)
-        If KeyAscii = 0 Then eventArgs.Handled = True
     End Sub
 
     Private Sub antefa_TextChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles antefa.TextChanged
@@ -352,26 +282,12 @@ Partial Friend Class Form2
         Check_Mode_Modif()
     End Sub
 
-    Private Sub antefa_KeyPress(ByVal eventSender As Object, ByVal eventArgs As KeyPressEventArgs) Handles antefa.KeyPress
-        Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-        If KeyAscii = 34 Then KeyAscii = 39
-        eventArgs.KeyChar = Chr(KeyAscii)
-        If KeyAscii = 0 Then eventArgs.Handled = True
-    End Sub
-
     Private Sub anteobste_TextChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles anteobste.TextChanged
         change()
     End Sub
 
     Private Sub anteobste_Enter(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles anteobste.Enter
         Check_Mode_Modif()
-    End Sub
-
-    Private Sub anteobste_KeyPress(ByVal eventSender As Object, ByVal eventArgs As KeyPressEventArgs) Handles anteobste.KeyPress
-        Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-        If KeyAscii = 34 Then KeyAscii = 39
-        eventArgs.KeyChar = Chr(KeyAscii)
-        If KeyAscii = 0 Then eventArgs.Handled = True
     End Sub
 
     Private Sub antetrans_TextChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles antetrans.TextChanged
@@ -386,26 +302,12 @@ Partial Friend Class Form2
         change()
     End Sub
 
-    Private Sub datesitu_KeyPress(ByVal eventSender As Object, ByVal eventArgs As KeyPressEventArgs) Handles datesitu.KeyPress
-        Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-        If KeyAscii = 34 Then KeyAscii = 39
-        eventArgs.KeyChar = Chr(KeyAscii)
-        If KeyAscii = 0 Then eventArgs.Handled = True
-    End Sub
-
     Private Sub divers_TextChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles divers.TextChanged
         change()
     End Sub
 
     Private Sub divers_Enter(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles divers.Enter
         Check_Mode_Modif()
-    End Sub
-
-    Private Sub divers_KeyPress(ByVal eventSender As Object, ByVal eventArgs As KeyPressEventArgs) Handles divers.KeyPress
-        Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-        If KeyAscii = 34 Then KeyAscii = 39
-        eventArgs.KeyChar = Chr(KeyAscii)
-        If KeyAscii = 0 Then eventArgs.Handled = True
     End Sub
 
     Private Sub dnaiss_TextChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles dnaiss.TextChanged
@@ -416,26 +318,12 @@ Partial Friend Class Form2
         Check_Mode_Modif()
     End Sub
 
-    Private Sub dnaiss_KeyPress(ByVal eventSender As Object, ByVal eventArgs As KeyPressEventArgs) Handles dnaiss.KeyPress
-        Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-        If KeyAscii = 34 Then KeyAscii = 39
-        eventArgs.KeyChar = Chr(KeyAscii)
-        If KeyAscii = 0 Then eventArgs.Handled = True
-    End Sub
-
     Private Sub nom_TextChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles nom.TextChanged
         change()
     End Sub
 
     Private Sub nom_Enter(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles nom.Enter
         Check_Mode_Modif()
-    End Sub
-
-    Private Sub nom_KeyPress(ByVal eventSender As Object, ByVal eventArgs As KeyPressEventArgs) Handles nom.KeyPress
-        Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-        If KeyAscii = 34 Then KeyAscii = 39
-        eventArgs.KeyChar = Chr(KeyAscii)
-        If KeyAscii = 0 Then eventArgs.Handled = True
     End Sub
 
     Private Sub nomjf_TextChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles nomjf.TextChanged
@@ -446,22 +334,8 @@ Partial Friend Class Form2
         Check_Mode_Modif()
     End Sub
 
-    Private Sub nomjf_KeyPress(ByVal eventSender As Object, ByVal eventArgs As KeyPressEventArgs) Handles nomjf.KeyPress
-        Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-        If KeyAscii = 34 Then KeyAscii = 39
-        eventArgs.KeyChar = Chr(KeyAscii)
-        If KeyAscii = 0 Then eventArgs.Handled = True
-    End Sub
-
     Private Sub notesitu_TextChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles notesitu.TextChanged
         change()
-    End Sub
-
-    Private Sub notesitu_KeyPress(ByVal eventSender As Object, ByVal eventArgs As KeyPressEventArgs) Handles notesitu.KeyPress
-        Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-        If KeyAscii = 34 Then KeyAscii = 39
-        eventArgs.KeyChar = Chr(KeyAscii)
-        If KeyAscii = 0 Then eventArgs.Handled = True
     End Sub
 
     Private Sub numdossier_TextChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles numdossier.TextChanged
@@ -482,13 +356,6 @@ Partial Friend Class Form2
 
     Private Sub Combo4_Enter(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Combo4.Enter
         Check_Mode_Modif()
-    End Sub
-
-    Private Sub Combo4_KeyPress(ByVal eventSender As Object, ByVal eventArgs As KeyPressEventArgs) Handles Combo4.KeyPress
-        Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-        If KeyAscii = 34 Then KeyAscii = 39
-        eventArgs.KeyChar = Chr(KeyAscii)
-        If KeyAscii = 0 Then eventArgs.Handled = True
     End Sub
 
     Private Sub Combo4_SelectedIndexChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Combo4.SelectedIndexChanged
@@ -515,13 +382,6 @@ Partial Friend Class Form2
         Check_Mode_Modif()
     End Sub
 
-    Private Sub Combopro_KeyPress(ByVal eventSender As Object, ByVal eventArgs As KeyPressEventArgs) Handles Combopro.KeyPress
-        Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-        If KeyAscii = 34 Then KeyAscii = 39
-        eventArgs.KeyChar = Chr(KeyAscii)
-        If KeyAscii = 0 Then eventArgs.Handled = True
-    End Sub
-
     Private Sub Combopro_SelectedIndexChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Combopro.SelectedIndexChanged
         change()
     End Sub
@@ -534,19 +394,8 @@ Partial Friend Class Form2
         Check_Mode_Modif()
     End Sub
 
-    Private Sub ComboAville_KeyPress(ByVal eventSender As Object, ByVal eventArgs As KeyPressEventArgs) Handles ComboAville.KeyPress
-        Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-        If KeyAscii = 34 Then KeyAscii = 39
-        eventArgs.KeyChar = Chr(KeyAscii)
-        If KeyAscii = 0 Then eventArgs.Handled = True
-    End Sub
-
     Private Sub ComboAville_SelectedIndexChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles ComboAville.SelectedIndexChanged
         change()
-    End Sub
-
-    Private Sub Comboallergies_DropDown(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Comboallergies.DropDown
-        vdowncombo = -1
     End Sub
 
     Private Sub Comboallergies_SelectedIndexChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Comboallergies.SelectedIndexChanged
@@ -560,25 +409,6 @@ Partial Friend Class Form2
         If eventArgs.KeyCode = Keys.Enter Then ajoute_texte_combo(Comboallergies, allergies)
     End Sub
 
-    Private Sub Comboallergies_KeyPress(ByVal eventSender As Object, ByVal eventArgs As KeyPressEventArgs) Handles Comboallergies.KeyPress
-        Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-        If KeyAscii = 34 Then KeyAscii = 39
-        eventArgs.KeyChar = Chr(KeyAscii)
-        If KeyAscii = 0 Then eventArgs.Handled = True
-    End Sub
-
-    Private Sub Comboallergies_DropDownClosed(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Comboallergies.DropDownClosed
-        vdowncombo = 0
-    End Sub
-
-    Private Sub Comboallergies_Leave(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Comboallergies.Leave
-        vdowncombo = 0
-    End Sub
-
-    Private Sub Comboante5_DropDown(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Comboante5.DropDown
-        vdowncombo = -1
-    End Sub
-
     Private Sub Comboante5_SelectedIndexChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Comboante5.SelectedIndexChanged
         If vdowncombo Then
             vdowncombo = 0
@@ -588,25 +418,6 @@ Partial Friend Class Form2
 
     Private Sub Comboante5_KeyDown(ByVal eventSender As Object, ByVal eventArgs As KeyEventArgs) Handles Comboante5.KeyDown
         If eventArgs.KeyCode = Keys.Enter Then ajoute_texte_combo(Comboante5, ante5)
-    End Sub
-
-    Private Sub Comboante5_KeyPress(ByVal eventSender As Object, ByVal eventArgs As KeyPressEventArgs) Handles Comboante5.KeyPress
-        Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-        If KeyAscii = 34 Then KeyAscii = 39
-        eventArgs.KeyChar = Chr(KeyAscii)
-        If KeyAscii = 0 Then eventArgs.Handled = True
-    End Sub
-
-    Private Sub Comboante5_DropDownClosed(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Comboante5.DropDownClosed
-        vdowncombo = 0
-    End Sub
-
-    Private Sub Comboante5_Leave(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Comboante5.Leave
-        vdowncombo = 0
-    End Sub
-
-    Private Sub Comboantecedent_DropDown(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Comboantecedent.DropDown
-        vdowncombo = -1
     End Sub
 
     Private Sub Comboantecedent_SelectedIndexChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Comboantecedent.SelectedIndexChanged
@@ -620,25 +431,6 @@ Partial Friend Class Form2
         If eventArgs.KeyCode = Keys.Enter Then ajoute_texte_combo(Comboantecedent, antecedent)
     End Sub
 
-    Private Sub Comboantecedent_KeyPress(ByVal eventSender As Object, ByVal eventArgs As KeyPressEventArgs) Handles Comboantecedent.KeyPress
-        Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-        If KeyAscii = 34 Then KeyAscii = 39
-        eventArgs.KeyChar = Chr(KeyAscii)
-        If KeyAscii = 0 Then eventArgs.Handled = True
-    End Sub
-
-    Private Sub Comboantecedent_DropDownClosed(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Comboantecedent.DropDownClosed
-        vdowncombo = 0
-    End Sub
-
-    Private Sub Comboantecedent_Leave(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Comboantecedent.Leave
-        vdowncombo = 0
-    End Sub
-
-    Private Sub Comboantechi_DropDown(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Comboantechi.DropDown
-        vdowncombo = -1
-    End Sub
-
     Private Sub Comboantechi_SelectedIndexChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Comboantechi.SelectedIndexChanged
         If vdowncombo Then
             vdowncombo = 0
@@ -648,25 +440,6 @@ Partial Friend Class Form2
 
     Private Sub Comboantechi_KeyDown(ByVal eventSender As Object, ByVal eventArgs As KeyEventArgs) Handles Comboantechi.KeyDown
         If eventArgs.KeyCode = Keys.Enter Then ajoute_texte_combo(Comboantechi, antechi)
-    End Sub
-
-    Private Sub Comboantechi_KeyPress(ByVal eventSender As Object, ByVal eventArgs As KeyPressEventArgs) Handles Comboantechi.KeyPress
-        Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-        If KeyAscii = 34 Then KeyAscii = 39
-        eventArgs.KeyChar = Chr(KeyAscii)
-        If KeyAscii = 0 Then eventArgs.Handled = True
-    End Sub
-
-    Private Sub Comboantechi_DropDownClosed(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Comboantechi.DropDownClosed
-        vdowncombo = 0
-    End Sub
-
-    Private Sub Comboantechi_Leave(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Comboantechi.Leave
-        vdowncombo = 0
-    End Sub
-
-    Private Sub Comboantefa_DropDown(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Comboantefa.DropDown
-        vdowncombo = -1
     End Sub
 
     Private Sub Comboantefa_SelectedIndexChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Comboantefa.SelectedIndexChanged
@@ -680,25 +453,6 @@ Partial Friend Class Form2
         If eventArgs.KeyCode = Keys.Enter Then ajoute_texte_combo(Comboantefa, antefa)
     End Sub
 
-    Private Sub Comboantefa_KeyPress(ByVal eventSender As Object, ByVal eventArgs As KeyPressEventArgs) Handles Comboantefa.KeyPress
-        Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-        If KeyAscii = 34 Then KeyAscii = 39
-        eventArgs.KeyChar = Chr(KeyAscii)
-        If KeyAscii = 0 Then eventArgs.Handled = True
-    End Sub
-
-    Private Sub Comboantefa_DropDownClosed(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Comboantefa.DropDownClosed
-        vdowncombo = 0
-    End Sub
-
-    Private Sub Comboantefa_Leave(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Comboantefa.Leave
-        vdowncombo = 0
-    End Sub
-
-    Private Sub Comboobste_DropDown(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Comboobste.DropDown
-        vdowncombo = -1
-    End Sub
-
     Private Sub Comboobste_SelectedIndexChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Comboobste.SelectedIndexChanged
         If vdowncombo Then
             vdowncombo = 0
@@ -710,25 +464,6 @@ Partial Friend Class Form2
         If eventArgs.KeyCode = Keys.Enter Then ajoute_texte_combo(Comboobste, anteobste)
     End Sub
 
-    Private Sub Comboobste_KeyPress(ByVal eventSender As Object, ByVal eventArgs As KeyPressEventArgs) Handles Comboobste.KeyPress
-        Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-        If KeyAscii = 34 Then KeyAscii = 39
-        eventArgs.KeyChar = Chr(KeyAscii)
-        If KeyAscii = 0 Then eventArgs.Handled = True
-    End Sub
-
-    Private Sub Comboobste_DropDownClosed(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Comboobste.DropDownClosed
-        vdowncombo = 0
-    End Sub
-
-    Private Sub Comboobste_Leave(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Comboobste.Leave
-        vdowncombo = 0
-    End Sub
-
-    Private Sub Combotrans_DropDown(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Combotrans.DropDown
-        vdowncombo = -1
-    End Sub
-
     Private Sub Combotrans_SelectedIndexChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Combotrans.SelectedIndexChanged
         If vdowncombo Then
             vdowncombo = 0
@@ -738,21 +473,6 @@ Partial Friend Class Form2
 
     Private Sub Combotrans_KeyDown(ByVal eventSender As Object, ByVal eventArgs As KeyEventArgs) Handles Combotrans.KeyDown
         If eventArgs.KeyCode = Keys.Enter Then ajoute_texte_combo(Combotrans, antetrans)
-    End Sub
-
-    Private Sub Combotrans_KeyPress(ByVal eventSender As Object, ByVal eventArgs As KeyPressEventArgs) Handles Combotrans.KeyPress
-        Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
-        If KeyAscii = 34 Then KeyAscii = 39
-        eventArgs.KeyChar = Chr(KeyAscii)
-        If KeyAscii = 0 Then eventArgs.Handled = True
-    End Sub
-
-    Private Sub Combotrans_DropDownClosed(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Combotrans.DropDownClosed
-        vdowncombo = 0
-    End Sub
-
-    Private Sub Combotrans_Leave(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Combotrans.Leave
-        vdowncombo = 0
     End Sub
 
     Public Sub masculin_CheckedChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles masculin.CheckedChanged
@@ -840,4 +560,22 @@ Partial Friend Class Form2
         If ListViewVirtualMode.SelectedIndices.Count = 0 Then Exit Sub
         LVVM_Affiche_Fiche(CStr(ListViewVirtualMode.SelectedIndices(0)))
     End Sub
+
+    ''' <summary>A list of the history fields opened: its choice is taken by SelectedIndexChanged.</summary>
+    Private Sub Combohisto_DropDown(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Comboallergies.DropDown, Comboante5.DropDown, Comboantecedent.DropDown, Comboantechi.DropDown, Comboantefa.DropDown, Comboobste.DropDown, Combotrans.DropDown
+        vdowncombo = -1
+    End Sub
+
+    Private Sub Combohisto_Ferme(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Comboallergies.DropDownClosed, Comboallergies.Leave, Comboante5.DropDownClosed, Comboante5.Leave, Comboantecedent.DropDownClosed, Comboantecedent.Leave, Comboantechi.DropDownClosed, Comboantechi.Leave, Comboantefa.DropDownClosed, Comboantefa.Leave, Comboobste.DropDownClosed, Comboobste.Leave, Combotrans.DropDownClosed, Combotrans.Leave
+        vdowncombo = 0
+    End Sub
+
+    ''' <summary>A double quote typed in a field is stored as a single quote.</summary>
+    Private Sub Champ_KeyPress(ByVal eventSender As Object, ByVal eventArgs As KeyPressEventArgs) Handles Anom.KeyPress, Aprenom.KeyPress, Aregime.KeyPress, Asecu.KeyPress, CP.KeyPress, TextBox_prenom_utilise.KeyPress, TextBox_prenoms.KeyPress, allergies.KeyPress, antecedent.KeyPress, antechi.KeyPress, antefa.KeyPress, anteobste.KeyPress, datesitu.KeyPress, divers.KeyPress, dnaiss.KeyPress, nom.KeyPress, nomjf.KeyPress, notesitu.KeyPress, Combo4.KeyPress, Combopro.KeyPress, ComboAville.KeyPress, Comboallergies.KeyPress, Comboante5.KeyPress, Comboantecedent.KeyPress, Comboantechi.KeyPress, Comboantefa.KeyPress, Comboobste.KeyPress, Combotrans.KeyPress
+        Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
+        If KeyAscii = 34 Then KeyAscii = 39
+        eventArgs.KeyChar = Chr(KeyAscii)
+        If KeyAscii = 0 Then eventArgs.Handled = True
+    End Sub
+
 End Class
