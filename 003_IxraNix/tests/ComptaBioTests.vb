@@ -17,65 +17,11 @@ Public Class ComptaBioTests
         Return IxraNix.My.MyProject.Forms.Formcptabilisation
     End Function
 
-    ' A patient written into the base and made the current one as Form2 makes it.
-    Private Shared Function patientCourant(ByVal nom As String, ByVal prenom As String) As Integer
-        Dim rs As DAO.Recordset = mydb.OpenRecordset("select * from patient", DAO.RecordsetTypeEnum.dbOpenDynaset)
-        rs.AddNew()
-        rs.Fields("nom").Value = nom
-        rs.Fields("prenom").Value = prenom
-        rs.Fields("archivage").Value = False
-        rs.Update()
-        rs.Close()
-        rs = mydb.OpenRecordset("select max(identifiant) as id from patient", DAO.RecordsetTypeEnum.dbOpenSnapshot)
-        Dim id As Integer = CInt(rs.Fields("id").Value)
-        rs.Close()
-        identgene = CStr(id)
-        F2.nom.Text = nom
-        F2.Prenom.Text = prenom
-        Return id
-    End Function
-
     ' Answers Yes / OK to the message boxes the jobs ask while the test waits.
-    Private Shared Function repondeur() As Timer
+    Private Shared Function repondeur() As Repondeur
         ' The idle lock of the main window (Timer2) would ask the password again while the test waits.
         IxraNix.My.MyProject.Forms.MDIForm1.Timer2.Enabled = False
-        Dim t As New Timer With {.Interval = 200}
-        AddHandler t.Tick, Sub()
-                               For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                                   If f.GetType().Name = "MessageBoxForm" Then f.DialogResult = DialogResult.Yes
-                                   ' The password the start asks again when the main window opens (the first use of Form2).
-                                   If TypeOf f Is FormMpas AndAlso f.Visible Then
-                                       DirectCast(f, FormMpas).Text1.Text = "medecin"
-                                       DirectCast(f, FormMpas).BtOk.PerformClick()
-                                   End If
-                               Next
-                           End Sub
-        t.Start()
-        Return t
-    End Function
-
-    ' The screens the test opened; the main window and the patient screen (opened by the start) stay for the next test.
-    Private Shared Sub fermerTout()
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            If Not (TypeOf f Is MDIForm1 Or TypeOf f Is Form2) Then f.Dispose()
-        Next
-    End Sub
-
-    ' A key typed into a control, as the keyboard gives it to the control's KeyPress handlers.
-    Private Shared Sub taper(ByVal c As Control, ByVal k As Char)
-        c.GetType().GetMethod("OnKeyPress", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, New Object() {New KeyPressEventArgs(k)})
-    End Sub
-
-    ' A click on a button, as the mouse gives it (PerformClick needs the button shown on screen).
-    Private Shared Sub cliquer(ByVal c As Control)
-        c.GetType().GetMethod("OnClick", BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(c, New Object() {EventArgs.Empty})
-    End Sub
-
-    Private Shared Function lire(ByVal sql As String, ByVal champ As String) As Object
-        Dim rs As DAO.Recordset = mydbc.OpenRecordset(sql, DAO.RecordsetTypeEnum.dbOpenSnapshot)
-        Dim v As Object = If(rs.EOF, Nothing, rs.Fields(champ).Value)
-        rs.Close()
-        Return v
+        Return New Repondeur(DialogResult.Yes)
     End Function
 
     <Fact>
@@ -83,10 +29,12 @@ Public Class ComptaBioTests
         ' The program runs in French (start.sh sets LANG=fr_FR): dates and amounts as a French system writes them.
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
         ouvrirSession()
-        Dim t As Timer = repondeur()
+        Dim t As Repondeur = repondeur()
         Try
             mydbc.Execute("INSERT INTO ACTES (nomacte, RANG) VALUES ('Consultation', 1)")
             Dim id As Integer = patientCourant("DURAND", "Anne")
+            F2.nom.Text = "DURAND"
+            F2.Prenom.Text = "Anne"
             FC.Show()
             Application.DoEvents()
             FC.TSMI_Nouveau.PerformClick()
@@ -101,15 +49,15 @@ Public Class ComptaBioTests
             ' The patient pays less than is due: the balance shown after the save is what he still owes.
             FC.TextMPE.Text = "20,00"
             cliquer(FC.btenregistrer)
-            Assert.Equal(25.5, CDbl(lire("select * from PAIEMENT where identpatient = '" & id & "'", "MontantDu")))
-            Assert.Equal(20.0, CDbl(lire("select * from PAIEMENT", "Montantpaye")))
-            Assert.Equal("C", lire("select * from PAIEMENT", "CODEPAIEMENT"))
+            Assert.Equal(25.5, CDbl(lire("select * from PAIEMENT where identpatient = '" & id & "'", "MontantDu", mydbc)))
+            Assert.Equal(20.0, CDbl(lire("select * from PAIEMENT", "Montantpaye", mydbc)))
+            Assert.Equal("C", lire("select * from PAIEMENT", "CODEPAIEMENT", mydbc))
             Assert.Equal("-5,5", FC.Label3.Text)
-            Assert.Equal("Consultation", lire("select * from ACTESPAIEMENTS", "LIBACTE"))
+            Assert.Equal("Consultation", lire("select * from ACTESPAIEMENTS", "LIBACTE", mydbc))
             Assert.Equal(0, FC.Grid1.Items.Count)
         Finally
             t.Dispose()
-            fermerTout()
+            fermerTout(True)
         End Try
     End Sub
 
@@ -141,7 +89,7 @@ Public Class ComptaBioTests
     Public Sub Etat_des_recettes_sur_une_periode()
         ouvrirSession()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
-        Dim t As Timer = repondeur()
+        Dim t As Repondeur = repondeur()
         Dim f As New formetat
         Try
             ' The organisms the statements offer (absent from the shipped base: see notes/comptabio-data.md).
@@ -161,7 +109,7 @@ Public Class ComptaBioTests
         Finally
             t.Dispose()
             f.Dispose()
-            fermerTout()
+            fermerTout(True)
         End Try
     End Sub
 
@@ -169,7 +117,7 @@ Public Class ComptaBioTests
     Public Sub Resultat_de_biologie_enregistre_et_relu_dans_l_historique()
         ouvrirSession()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
-        Dim t As Timer = repondeur()
+        Dim t As Repondeur = repondeur()
         Try
             ' The LOINC base the exam display looks types up in (not shipped: see notes/comptabio-data.md), empty here.
             Dim loinc As String = Path.Combine(Environment.CurrentDirectory, "loincFR.mdb")
@@ -181,6 +129,8 @@ Public Class ComptaBioTests
                 End Using
             End Using
             Dim id As Integer = patientCourant("LEROY", "Marc")
+            F2.nom.Text = "LEROY"
+            F2.Prenom.Text = "Marc"
             Dim b As Bio_Form = IxraNix.My.MyProject.Forms.Bio_Form
             b.Show()
             Application.DoEvents()
@@ -202,7 +152,7 @@ Public Class ComptaBioTests
             Assert.Equal("Bilan glycémique", b.CmbLibelEx.Text)
         Finally
             t.Dispose()
-            fermerTout()
+            fermerTout(True)
         End Try
     End Sub
 

@@ -8,41 +8,11 @@ Imports IxraNix
 ''' </summary>
 Public Class ConsultationCourrierTests
 
-    ' Answers the program's message boxes and the main window's password question while a test runs.
-    Private Class Repondeur
-        Implements IDisposable
-        Private WithEvents minuteur As New Timer With {.Interval = 100}
-        Friend reponse As DialogResult
-        Friend Sub New(ByVal r As DialogResult)
-            reponse = r
-            minuteur.Start()
-        End Sub
-        Private Sub minuteur_Tick(sender As Object, e As EventArgs) Handles minuteur.Tick
-            For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                If f.GetType().Name.Contains("MessageBox") Then
-                    f.DialogResult = reponse
-                ElseIf TypeOf f Is FormMpas AndAlso f.Visible Then
-                    CType(f, FormMpas).Text1.Text = "medecin"
-                    CType(f, FormMpas).BtOk.PerformClick()
-                End If
-            Next
-        End Sub
-        Public Sub Dispose() Implements IDisposable.Dispose
-            minuteur.Dispose()
-        End Sub
-    End Class
-
     Private Shared ReadOnly Property Fm As IxraNix.My.MyProject.MyForms
         Get
             Return IxraNix.My.MyProject.Forms
         End Get
     End Property
-
-    Private Shared Sub fermerTout()
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            f.Dispose()
-        Next
-    End Sub
 
     ' A session on the shipped data, the main window up, and a patient written into the base and made
     ' the current one as Form2 makes it (identgene and the identity fields the other screens read).
@@ -50,20 +20,11 @@ Public Class ConsultationCourrierTests
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
         ouvrirSession()
         Fm.MDIForm1.Timer2.Enabled = False
-        mydb.Execute("INSERT INTO patient (nom, prenom, archivage) VALUES ('MARTIN', 'Paul', 0)")
-        Dim id As Integer = CInt(lire("select max(identifiant) as id from patient", "id"))
-        identgene = CStr(id)
+        Dim id As Integer = patientCourant()
         Fm.Form2.nom.Text = "MARTIN"
         Fm.Form2.Prenom.Text = "Paul"
         Fm.Form2.masculin.Checked = True
         Return id
-    End Function
-
-    Private Shared Function lire(ByVal sql As String, ByVal champ As String) As Object
-        Dim rs As DAO.Recordset = mydb.OpenRecordset(sql, DAO.RecordsetTypeEnum.dbOpenSnapshot)
-        Dim v As Object = If(rs.EOF, Nothing, rs.Fields(champ).Value)
-        rs.Close()
-        Return v
     End Function
 
     <Fact>

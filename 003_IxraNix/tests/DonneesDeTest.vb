@@ -72,4 +72,81 @@ Friend Module DonneesDeTest
         Return run
     End Function
 
+    ''' <summary>Answers the program's message boxes with the given answer, and the password the main window's
+    ''' start asks, while a test waits; keeps the messages' texts and their titles.</summary>
+    Friend Class Repondeur
+        Implements IDisposable
+        Private WithEvents minuteur As New Timer With {.Interval = 100}
+        Friend reponse As DialogResult
+        Friend ReadOnly textes As New List(Of String)
+        Friend ReadOnly titres As New List(Of String)
+        Friend Sub New(Optional ByVal r As DialogResult = DialogResult.Yes)
+            reponse = r
+            minuteur.Start()
+        End Sub
+        Private Sub minuteur_Tick(sender As Object, e As EventArgs) Handles minuteur.Tick
+            For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                If f.GetType().Name.Contains("MessageBox") Then
+                    Dim champ = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+                    Dim texte As String = If(champ Is Nothing, f.Text, CStr(champ.GetValue(f)))
+                    textes.Add(texte)
+                    titres.Add(f.Text & ":" & texte)
+                    f.DialogResult = reponse
+                ElseIf TypeOf f Is FormMpas AndAlso f.Visible Then
+                    CType(f, FormMpas).Text1.Text = "medecin"
+                    CType(f, FormMpas).BtOk.PerformClick()
+                End If
+            Next
+        End Sub
+        Public Sub Dispose() Implements IDisposable.Dispose
+            minuteur.Dispose()
+        End Sub
+    End Class
+
+    ' Closes the screens a test opened; with garderPrincipal the main window and the patient screen stay.
+    Friend Sub fermerTout(Optional ByVal garderPrincipal As Boolean = False)
+        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+            If Not (garderPrincipal AndAlso (TypeOf f Is MDIForm1 OrElse TypeOf f Is Form2)) Then f.Dispose()
+        Next
+    End Sub
+
+    ' One field of the first row a query gives (Nothing when none), from the main base or the one given.
+    Friend Function lire(ByVal sql As String, ByVal champ As String, Optional ByVal base As DAO.Database = Nothing) As Object
+        Dim rs As DAO.Recordset = If(base, mydb).OpenRecordset(sql, DAO.RecordsetTypeEnum.dbOpenSnapshot)
+        Try
+            Return If(rs.EOF, Nothing, rs.Fields(champ).Value)
+        Finally
+            rs.Close()
+        End Try
+    End Function
+
+    ' A patient written into the base and made the current one as Form2 makes it.
+    Friend Function patientCourant(Optional ByVal nom As String = "MARTIN", Optional ByVal prenom As String = "Paul") As Integer
+        Dim rs As DAO.Recordset = mydb.OpenRecordset("select * from patient", DAO.RecordsetTypeEnum.dbOpenDynaset)
+        rs.AddNew()
+        rs.Fields("nom").Value = nom
+        rs.Fields("prenom").Value = prenom
+        rs.Fields("archivage").Value = False
+        rs.Update()
+        rs.Close()
+        Dim id As Integer = CInt(lire("select max(identifiant) as id from patient", "id"))
+        identgene = CStr(id)
+        Return id
+    End Function
+
+    ' A key or a click given to a control as the keyboard and the mouse give them to its handlers
+    ' (PerformClick needs the button shown on screen).
+    Friend Sub touche(ByVal c As Control, ByVal k As Keys)
+        appeler(c, "OnKeyDown", New KeyEventArgs(k))
+    End Sub
+    Friend Sub taper(ByVal c As Control, ByVal k As Char)
+        appeler(c, "OnKeyPress", New KeyPressEventArgs(k))
+    End Sub
+    Friend Sub cliquer(ByVal c As Control)
+        appeler(c, "OnClick", EventArgs.Empty)
+    End Sub
+    Private Sub appeler(ByVal c As Control, ByVal methode As String, ByVal e As EventArgs)
+        c.GetType().GetMethod(methode, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(c, New Object() {e})
+    End Sub
+
 End Module

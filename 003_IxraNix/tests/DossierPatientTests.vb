@@ -11,35 +11,6 @@ Public Class DossierPatientTests
         Return IxraNix.My.MyProject.Forms.Form2
     End Function
 
-    ' Answers the message boxes (Yes / OK) and the password the main window's start asks, while the
-    ' test waits; keeps the texts of the messages.
-    Private Class Repondeur
-        Implements IDisposable
-        Private WithEvents minuteur As New Timer With {.Interval = 100}
-        Friend ReadOnly textes As New List(Of String)
-        Friend Sub New()
-            minuteur.Start()
-        End Sub
-        Private Sub minuteur_Tick(sender As Object, e As EventArgs) Handles minuteur.Tick
-            For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                If f.GetType().Name.Contains("MessageBox") Then
-                    Dim champ = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                    textes.Add(If(champ Is Nothing, f.Text, CStr(champ.GetValue(f))))
-                    f.DialogResult = DialogResult.Yes
-                ElseIf TypeOf f Is FormMpas AndAlso f.Visible Then
-                    CType(f, FormMpas).Text1.Text = "medecin"
-                    CType(f, FormMpas).BtOk.PerformClick()
-                End If
-            Next
-        End Sub
-        Public Sub Dispose() Implements IDisposable.Dispose
-            minuteur.Dispose()
-            For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                f.Dispose()
-            Next
-        End Sub
-    End Class
-
     Private Shared Function ligne(ByVal sql As String) As DAO.Recordset
         Return mydb.OpenRecordset(sql, DAO.RecordsetTypeEnum.dbOpenSnapshot)
     End Function
@@ -92,6 +63,7 @@ Public Class DossierPatientTests
             rs.Close()
             Assert.Contains(r.textes, Function(m) m.Contains("saisir le nom et le prénom"))
         End Using
+        fermerTout()
     End Sub
 
     ' The search box as the keyboard fills it: its KeyUp starts the search through Timer1.

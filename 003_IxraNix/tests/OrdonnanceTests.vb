@@ -6,56 +6,6 @@ Imports IxraNix
 ''' date and renewed; the structured prescription; the dictionaries; the rules they rest on.</summary>
 Public Class OrdonnanceTests
 
-    ' Answers the message boxes the program shows while a test runs (the start's licence message, the
-    ' screen's questions) and keeps their texts.
-    Private Class Repondeur
-        Implements IDisposable
-        Private WithEvents minuteur As New Timer With {.Interval = 100}
-        Friend reponse As DialogResult
-        Friend ReadOnly textes As New List(Of String)
-        Friend Sub New(ByVal r As DialogResult)
-            reponse = r
-            minuteur.Start()
-        End Sub
-        Private Sub minuteur_Tick(sender As Object, e As EventArgs) Handles minuteur.Tick
-            For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                If f.GetType().Name.Contains("MessageBox") Then
-                    Dim champ = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                    textes.Add(If(champ Is Nothing, f.Text, CStr(champ.GetValue(f))))
-                    f.DialogResult = reponse
-                ElseIf TypeOf f Is FormMpas AndAlso f.Visible Then
-                    ' The main window's start asks the shipped user's password.
-                    CType(f, FormMpas).Text1.Text = "medecin"
-                    CType(f, FormMpas).BtOk.PerformClick()
-                End If
-            Next
-        End Sub
-        Public Sub Dispose() Implements IDisposable.Dispose
-            minuteur.Dispose()
-        End Sub
-    End Class
-
-    Private Shared Sub fermerTout()
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            f.Dispose()
-        Next
-    End Sub
-
-    ' A patient written into the base and made the current one.
-    Private Shared Function patientCourant() As Integer
-        mydb.Execute("INSERT INTO patient (nom, prenom, archivage) VALUES ('MARTIN', 'Paul', 0)")
-        Dim rs As DAO.Recordset = mydb.OpenRecordset("select max(identifiant) as id from patient", DAO.RecordsetTypeEnum.dbOpenSnapshot)
-        Dim id As Integer = CInt(rs.Fields("id").Value)
-        rs.Close()
-        identgene = CStr(id)
-        Return id
-    End Function
-
-    ' A key pressed in a control, as the keyboard gives it to its KeyDown handlers.
-    Private Shared Sub touche(ByVal c As Control, ByVal k As Keys)
-        c.GetType().GetMethod("OnKeyDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(c, New Object() {New KeyEventArgs(k)})
-    End Sub
-
     ' A drug and its posology written in the screen's lists, each confirmed with Enter.
     Private Shared Sub ligne(ByVal f As Form4ord, ByVal medicament As String, ByVal posologie As String)
         f.Comboordonnance.Text = medicament
@@ -63,13 +13,6 @@ Public Class OrdonnanceTests
         f.comboposologie.Text = posologie
         touche(f.comboposologie, Keys.Enter)
     End Sub
-
-    Private Shared Function lire(ByVal sql As String, ByVal champ As String) As Object
-        Dim rs As DAO.Recordset = mydb.OpenRecordset(sql, DAO.RecordsetTypeEnum.dbOpenSnapshot)
-        Dim v As Object = If(rs.EOF, Nothing, rs.Fields(champ).Value)
-        rs.Close()
-        Return v
-    End Function
 
     <Fact>
     Public Sub Ordonnance_de_deux_lignes_enregistree_relue_renouvelee_et_supprimee()

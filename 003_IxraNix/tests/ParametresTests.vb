@@ -8,46 +8,6 @@ Imports IxraNix
 ''' </summary>
 Public Class ParametresTests
 
-    ' Answers the program's message boxes (MsgBox) with the given answer while the test runs; the titles seen are kept.
-    Private Class Repondeur
-        Implements IDisposable
-        Private WithEvents minuteur As New Timer With {.Interval = 100}
-        Private ReadOnly reponse As DialogResult
-        Friend ReadOnly titres As New List(Of String)
-        Friend Sub New(ByVal r As DialogResult)
-            reponse = r
-            minuteur.Start()
-        End Sub
-        Private Sub minuteur_Tick(sender As Object, e As EventArgs) Handles minuteur.Tick
-            For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                If f.GetType().Name.Contains("MessageBox") Then
-                    Dim champ = f.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
-                    titres.Add(f.Text & ":" & If(champ Is Nothing, "", CStr(champ.GetValue(f))))
-                    f.DialogResult = reponse
-                End If
-            Next
-        End Sub
-        Public Sub Dispose() Implements IDisposable.Dispose
-            minuteur.Dispose()
-        End Sub
-    End Class
-
-    Private Shared Sub fermerTout()
-        For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-            f.Dispose()
-        Next
-    End Sub
-
-    Private Shared Function valeur(ByVal sql As String, ByVal champ As String) As Object
-        Dim rs As DAO.Recordset = mydb.OpenRecordset(sql, DAO.RecordsetTypeEnum.dbOpenSnapshot)
-        Try
-            If rs.EOF Then Return Nothing
-            Return rs.Fields(champ).Value
-        Finally
-            rs.Close()
-        End Try
-    End Function
-
     Private Shared ReadOnly Property Fm As IxraNix.My.MyProject.MyForms
         Get
             Return IxraNix.My.MyProject.Forms
@@ -158,9 +118,9 @@ Public Class ParametresTests
             Using New Repondeur(DialogResult.OK)
                 u._SSCommand1_1.PerformClick()
             End Using
-            Assert.Equal(Utilisateurs.droits_defaut(), CStr(valeur("select * from utilisateurs where nomuti = 'remplacant'", "droits")))
-            Assert.Equal("10001234567", CStr(valeur("select * from utilisateurs where nomuti = 'remplacant'", "rpps")))
-            Dim ini As String = CStr(valeur("select * from utilisateurs where nomuti = 'remplacant'", "Ini"))
+            Assert.Equal(Utilisateurs.droits_defaut(), CStr(lire("select * from utilisateurs where nomuti = 'remplacant'", "droits")))
+            Assert.Equal("10001234567", CStr(lire("select * from utilisateurs where nomuti = 'remplacant'", "rpps")))
+            Dim ini As String = CStr(lire("select * from utilisateurs where nomuti = 'remplacant'", "Ini"))
             Dim b As String = Space(255)
             Assert.Equal("ESSAI", Strings.Left(b, GetPrivateProfileString("licence", "nom", "", b, 255, ini)))
             Assert.Contains(u.ListView1.Items.Cast(Of ListViewItem)(), Function(i) i.Text = "remplacant")
