@@ -339,7 +339,9 @@ Partial Module Divers
     ''' <summary>Stores today as the date of the last change of the patient's file.</summary>
     Public Sub majdategene(ByVal l_ident As Object)
         If Val(l_ident) = 0 Then Exit Sub
-        Dim rs As Recordset = mydb.OpenRecordset("select * from patient where identifiant = " & Val(l_ident), RecordsetTypeEnum.dbOpenDynaset, dbOptions)
+        Dim qd As QueryDef = mydb.CreateQueryDef("", "PARAMETERS pIdent Long; select * from patient where identifiant = pIdent")
+        qd.Parameters("pIdent").Value = CLng(Val(l_ident))
+        Dim rs As Recordset = qd.OpenRecordset(RecordsetTypeEnum.dbOpenDynaset, dbOptions)
         If Not rs.EOF Then
             rs.Edit()
             rs.Fields("datemajgene").Value = Now.ToString("dd/MM/yyyy HH:mm:ss")
@@ -354,6 +356,7 @@ Partial Module Divers
     Public Sub golist(ByVal l_liste As Boolean)
         If Not is_form_load("Form2", False) Then Exit Sub
         varnouveau = 0
+        Choix_Column_TLP0(False, True, False, True)
         If l_liste Then
             identunique = identgene
             Form2.LVVM_loadList("", "")
@@ -364,7 +367,9 @@ Partial Module Divers
     ''' <summary>Copies an object (objet row) of one patient to another; False when it can't be copied.</summary>
     Public Function duplicobjet(ByVal l_identobjet As Object, ByVal l_numenreg As Object, ByVal l_identpatient As Object) As Boolean
         Try
-            Dim rs As Recordset = mydb.OpenRecordset("select * from objet where identobjet = " & Val(l_identobjet), RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
+            Dim qd As QueryDef = mydb.CreateQueryDef("", "PARAMETERS pIdent Long; select * from objet where identobjet = pIdent")
+            qd.Parameters("pIdent").Value = CLng(Val(l_identobjet))
+            Dim rs As Recordset = qd.OpenRecordset(RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
             If rs.EOF Then
                 rs.Close()
                 Return True
@@ -405,7 +410,7 @@ Partial Module Divers
 
     ''' <summary>
     ''' The value of a mail-merge mark (%name) of a letter for patient l_ident: the date, the
-    ''' agreement marks e / es / le (for a woman), the doctor, or the patient's field of that name.
+    ''' agreement marks e / es / le (for a woman), the numbering's %space (nothing), the doctor, or the patient's field of that name.
     ''' An unknown mark is kept as written.
     ''' </summary>
     Public Function replace_new_rtf(ByVal l_nom As String, ByVal l_id_dest As Integer, ByVal l_nbr_dest As Integer, ByVal l_type_mail As Integer, ByVal l_ident As Object, ByVal l_ecran As String) As String
@@ -413,11 +418,14 @@ Partial Module Divers
         Dim rs As Recordset = Nothing
         Try
             If Val(l_ident) <> 0 Then
-                rs = mydb.OpenRecordset("select * from patient where identifiant = " & Val(l_ident), RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
+                Dim qd As QueryDef = mydb.CreateQueryDef("", "PARAMETERS pIdent Long; select * from patient where identifiant = pIdent")
+                qd.Parameters("pIdent").Value = CLng(Val(l_ident))
+                rs = qd.OpenRecordset(RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
                 If Not rs.EOF Then feminin = (UCase(Trim(fonctionsCommunes.videsinull(rs.Fields("sexe")))) = "F")
             End If
             Select Case LCase(l_nom)
                 Case "date" : Return Now.ToString("dd/MM/yyyy")
+                Case "space" : Return ""
                 Case "e" : Return If(feminin, "e", "")
                 Case "es" : Return If(feminin, "es", "s")
                 Case "le" : Return If(feminin, "la", "le")

@@ -362,7 +362,9 @@ Partial Friend Class MDIForm1
     ' The vaccination object of this workstation (typeobjet "vaccin", the one that shows this item) started for the patient.
     Private Sub SynchroniserLesVaccins_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SynchroniserLesVaccinsToolStripMenuItem.Click
         If Val(identgene) <= 0 Then Exit Sub
-        Dim rs As DAO.Recordset = mydb.OpenRecordset("select * from typeobjet where typeobjet.tjs=1 and typeobjet.typeobjet = ""vaccin"" and typeobjet.poste = """ & Replace(Trim(varposte), """", """""") & """", DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
+        Dim qd As DAO.QueryDef = mydb.CreateQueryDef("", "PARAMETERS pPoste Text ( 255 ); select * from typeobjet where typeobjet.tjs=1 and typeobjet.typeobjet = ""vaccin"" and typeobjet.poste = pPoste")
+        qd.Parameters("pPoste").Value = Trim(varposte)
+        Dim rs As DAO.Recordset = qd.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
         Dim nom As String = ""
         If Not rs.EOF Then nom = Trim(fonctionsCommunes.videsinull(rs.Fields("nomcour")))
         rs.Close()

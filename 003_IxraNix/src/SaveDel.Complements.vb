@@ -55,12 +55,20 @@ Partial Module SaveDel
             rs.Fields("identifiant").Value = Val(identgene)
             rs.Fields("Texte").Value = Form4ord.ordonnance.Text
             rs.Fields("Rtf").Value = Form4ord.ordonnance.Rtf
+            ' The date and the second part as Form4ord's own save writes them (Combodateordo lists by date).
+            rs.Fields("Date").Value = Form4ord.Text1.Value
+            If Trim(Form4ord.ordo2.Text) <> "" Then
+                rs.Fields("texte2").Value = Form4ord.ordo2.Text
+                rs.Fields("rtf2").Value = Form4ord.ordo2.Rtf
+            End If
             rs.Fields("consultant").Value = varconsultant
             rs.Fields("Datemaj").Value = Now.ToString("dd/MM/yyyy HH:mm:ss")
             rs.Update()
             rs.Close()
             DAODBEngine_definst.CommitTrans()
-            rs = mydb.OpenRecordset("select max(identordonnance) as dernier from ordonnance where identifiant = " & Val(identgene), RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
+            Dim qd As QueryDef = mydb.CreateQueryDef("", "PARAMETERS pIdent Long; select max(identordonnance) as dernier from ordonnance where identifiant = pIdent")
+            qd.Parameters("pIdent").Value = CLng(Val(identgene))
+            rs = qd.OpenRecordset(RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
             Dim nouveau As Integer = CInt(Val(fonctionsCommunes.videsinull(rs.Fields("dernier"))))
             rs.Close()
             OBJET.createobjet(nouveau, 0, "ordonnance")
@@ -105,11 +113,11 @@ Partial Module SaveDel
         Try
             DBEngine.BeginTrans()
             For Each t As String In {"consultation", "ordonnance", "courrier", "cro", "correspondance", "tld"}
-                If VerifierExistanceTable(mydb, t) Then mydb.Execute("delete from " & t & " where identifiant = " & id)
+                If VerifierExistanceTable(mydb, t) Then supprimer_du_patient(id, "delete from " & t & " where identifiant = pIdent")
             Next
-            If VerifierExistanceTable(mydb, "objet") Then mydb.Execute("delete from objet where identpatient = " & id)
-            If VerifierExistanceTable(mydb, "famille_lien") Then mydb.Execute("delete from famille_lien where ident_o = " & id & " or ident_d = " & id)
-            mydb.Execute("delete from patient where identifiant = " & id)
+            If VerifierExistanceTable(mydb, "objet") Then supprimer_du_patient(id, "delete from objet where identpatient = pIdent")
+            If VerifierExistanceTable(mydb, "famille_lien") Then supprimer_du_patient(id, "delete from famille_lien where ident_o = pIdent or ident_d = pIdent")
+            supprimer_du_patient(id, "delete from patient where identifiant = pIdent")
             DBEngine.CommitTrans()
         Catch ex As Exception
             DBEngine.Rollback()
@@ -122,6 +130,13 @@ Partial Module SaveDel
         LISTPATIENT.griseobjet()
     End Sub
 
+    ' Runs a delete whose patient number is the parameter pIdent.
+    Private Sub supprimer_du_patient(ByVal l_id As Long, ByVal l_sql As String)
+        Dim qd As QueryDef = mydb.CreateQueryDef("", "PARAMETERS pIdent Long; " & l_sql)
+        qd.Parameters("pIdent").Value = l_id
+        qd.Execute()
+    End Sub
+
     ''' <summary>Saves the fees of the accounting screen (its save button).</summary>
     Public Sub savecomptabilisation()
         Formcptabilisation.enregistrer_paiement()
@@ -131,7 +146,9 @@ Partial Module SaveDel
     Public Sub save_prix_acte(ByVal l_montant As String, ByVal l_actes As String, ByVal l_date As String)
         Try
             If Val(identgene) <= 0 Or Not IsDate(l_date) Then Exit Sub
-            Dim rs As Recordset = mydb.OpenRecordset("select * from consultation where consultation.identifiant = " & CLng(Val(identgene)) & " order by consultation.date DESC", RecordsetTypeEnum.dbOpenDynaset, dbOptions)
+            Dim qd As QueryDef = mydb.CreateQueryDef("", "PARAMETERS pIdent Long; select * from consultation where consultation.identifiant = pIdent order by consultation.date DESC")
+            qd.Parameters("pIdent").Value = CLng(Val(identgene))
+            Dim rs As Recordset = qd.OpenRecordset(RecordsetTypeEnum.dbOpenDynaset, dbOptions)
             Do While Not rs.EOF
                 If IsDate(fonctionsCommunes.videsinull(rs.Fields("date"))) AndAlso CDate(rs.Fields("date").Value).Date = CDate(l_date).Date Then
                     rs.Edit()

@@ -195,7 +195,9 @@ Public Class frmUser
             Dim cps As t_CPS = LireCPS_IxraNix(False)
             Dim idnat As String = Trim(If(cps.rpps <> "", cps.rpps, cps.adeli))
             If idnat = "" Then Exit Sub
-            rs = mydb.OpenRecordset("select * from utilisateurs  where noidentnat = """ & Replace(idnat, """", """""") & """", RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
+            Dim qd As QueryDef = mydb.CreateQueryDef("", "PARAMETERS pIdNat Text ( 255 ); select * from utilisateurs where noidentnat = pIdNat")
+            qd.Parameters("pIdNat").Value = idnat
+            rs = qd.OpenRecordset(RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
             If Not rs.EOF Then
                 G_IdentUser = CStr(rs.Fields("Identifiant").Value)
                 G_profilUser = Trim(fonctionsCommunes.videsinull(rs.Fields("nomuti")))

@@ -1,68 +1,86 @@
-Imports System.IO
 Imports Xunit
 Imports IxraNix
 
 ''' <summary>
-''' The start of the program behind its licence check, on the shipped data (003_IxraNix/data):
-''' the connection window, the password check and the opening of the main and accounting bases.
+''' The start of the program behind its licence check, on the shipped data (003_IxraNix/data): the
+''' connection window and the main and accounting bases; then the main window's start as the program
+''' runs it (password, menus, tool bar, status bar, the patient screen) and the screens its menus open.
 ''' </summary>
 Public Class DemarrageTests
 
+    Private Shared Function principal() As MDIForm1
+        Return IxraNix.My.MyProject.Forms.MDIForm1
+    End Function
+
     <Fact>
-    Public Sub Connexion_mot_de_passe_et_bases_ouvertes()
-        Dim run As String = dossierDeTravail()
-        Dim ici As String = Environment.CurrentDirectory
-        Environment.CurrentDirectory = run
-        Try
-            demarrer(run)
-        Finally
-            ' No window is left behind for the test host to close.
-            For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                f.Dispose()
-            Next
-            Environment.CurrentDirectory = ici
-        End Try
+    Public Sub Connexion_et_bases_ouvertes()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
+        Using r As New Repondeur
+            ' frmUser takes the only user and makes his ini the program's; the bases it names are opened.
+            ouvrirSession()
+            Assert.Equal("1", G_IdentUser)
+            Assert.EndsWith("ixranix.ini", Filenameini)
+            Assert.Equal("medecin", CStr(lire("select nomuti from utilisateurs", "nomuti")).Trim())
+            Assert.NotNull(lire("select count(*) as n from ACTES", "n", mydbc))
+        End Using
     End Sub
 
-    Private Sub demarrer(ByVal run As String)
-        FileNameUser = Path.Combine(run, "ixranix.ini")
-
-        ' The library is given the program's services, as MDIForm1_Load does before the login.
-        Teleservices.structures_publiques_generalesVB.teleservices_dossier_patient = New Interface_teleservices_dossier_patient_entree
-        Teleservices.interface_entree_TLSI.initialiser_librairie(New Interface_teleservices_entree)
-
-        ' The connection window takes the only user of the base and makes his ini the program's.
-        Dim connexion As New frmUser
-        connexion.Show()
-        Dim limite As Date = Now.AddSeconds(30)
-        While Not connexion.IsDisposed AndAlso connexion.Visible AndAlso Now < limite
+    ' The main window's start runs once a process, so its jobs follow one another here.
+    <Fact>
+    Public Sub Fenetre_principale_mot_de_passe_menus_et_barre()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
+        Using r As New Repondeur
+            ouvrirSession()
+            ' The main window's Load: connection window, password, bases, then the patient screen. Its
+            ' password window is given a wrong password first: refused and asked again; the user's
+            ' (typed by the Repondeur) is accepted.
+            Dim mpas As FormMpas = IxraNix.My.MyProject.Forms.FormMpas
+            AddHandler mpas.Shown, Sub()
+                                       mpas.Text1.Text = "faux"
+                                       mpas.BtOk.PerformClick()
+                                   End Sub
+            Dim m As MDIForm1 = principal()
+            m.Show()
+            Dim limite As Date = Now.AddSeconds(60)
+            While Not (is_form_load("Form2", False) AndAlso IxraNix.My.MyProject.Forms.Form2.Visible) AndAlso Now < limite
+                Application.DoEvents()
+            End While
             Application.DoEvents()
-        End While
-        Assert.Equal("1", G_IdentUser)
-        Assert.EndsWith("ixranix.ini", Filenameini)
-        Assert.NotNull(mydb)
+            m.Timer2.Enabled = False
+            Assert.Contains("Mot de passe incorrect, recommencez.", r.textes)
+            Assert.False(mpas.Visible)
+            ' No step of the start failed, and the main window is there around the patient screen.
+            Assert.DoesNotContain(r.titres, Function(t) t.Contains("a été générée par"))
+            Assert.True(m.Visible AndAlso m.Enabled, String.Join(" | ", r.textes))
+            Assert.Contains(m.MainMenu1.Items.Cast(Of ToolStripItem)(), Function(i) i.Text.Replace("&", "") = "Fichier")
+            Assert.Contains(m.ToolStrip1.Items.Cast(Of ToolStripItem)(), Function(i) i.Text = "Consultation")
+            Assert.True(m.Statusbar1.Visible)
+            Assert.Same(m, IxraNix.My.MyProject.Forms.Form2.MdiParent)
 
-        ' The password mot_de_passe expects is the user's, as the base keeps it: a wrong one is refused.
-        MODUL_MP.loadxword()
-        Dim rs As DAO.Recordset = mydb.OpenRecordset("select * from utilisateurs  where identifiant = 1", DAO.RecordsetTypeEnum.dbOpenSnapshot)
-        varmp = MODUL_MP.decodage(Trim(rs.Fields("mdp").Value))
-        rs.Close()
-        Dim mpas As New FormMpas
-        Assert.False(mpas.verifier("faux"))
-        Assert.True(mpas.verifier("medecin"))
+            ' Without a current patient the screens of a patient stay closed.
+            identgene = "0"
+            m._menuecran_2.PerformClick()
+            Assert.False(is_form_load("Form5cer", False))
 
-        ' The bases named by the user's ini, opened as the start opens them.
-        varpathdb = lireIni("path", "mdb")
-        varpathcdb = varpathdb
-        varpathdbc = lireIni("path", "mdbc")
-        ouvrir_les_bases_de_données()
-        Assert.NotNull(mydb)
-        Assert.NotNull(mydbc)
-        rs = mydbc.OpenRecordset("select * from ACTES", DAO.RecordsetTypeEnum.dbOpenSnapshot)
-        rs.Close()
-        rs = mydb.OpenRecordset("select * from utilisateurs", DAO.RecordsetTypeEnum.dbOpenSnapshot)
-        Assert.False(rs.EOF)
-        rs.Close()
+            ' With one (offered again as Form2 offers them), the menu item opens its screen...
+            patientCourant()
+            LISTPATIENT.griseobjet()
+            m._menuecran_2.PerformClick()
+            Application.DoEvents()
+            Assert.True(is_form_load("Form5cer", False), String.Join(" | ", r.textes))
+            Assert.Same(IxraNix.My.MyProject.Forms.Form5cer, m.ActiveMdiChild)
+
+            ' ... and so does the bar's button, clicked with the mouse (under Mono PerformClick does not
+            ' raise the bar's ItemClicked).
+            Dim bouton As ToolStripItem = m.ToolStrip1.Items.Cast(Of ToolStripItem)().First(Function(i) i.Text = "Courrier")
+            Dim e As New MouseEventArgs(MouseButtons.Left, 1, bouton.Bounds.X + bouton.Width \ 2, bouton.Bounds.Y + bouton.Height \ 2, 0)
+            For Each souris As String In {"OnMouseMove", "OnMouseDown", "OnMouseUp"}
+                GetType(Control).GetMethod(souris, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(m.ToolStrip1, New Object() {e})
+            Next
+            Application.DoEvents()
+            Assert.True(is_form_load("Form7cou", False), String.Join(" | ", r.textes))
+        End Using
+        fermerTout(True)
     End Sub
 
 End Class
