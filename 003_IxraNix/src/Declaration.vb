@@ -291,7 +291,9 @@ Module Declaration
     Public g_lectureCPS As Boolean
     Public g_DMP As Boolean
     Public g_INSI As Boolean
-    Public g_droitINS As Boolean
+    ' The right to see a patient's identity (names, birth date) unmasked: allowed, as every right the
+    ' user's rights don't refuse (see Utilisateurs).
+    Public g_droitINS As Boolean = True
     Public g_MAIL As Boolean
     Public g_MsSante As Integer
     Public g_MsOrdo As Integer
