@@ -35,6 +35,11 @@ base() {
 }
 base ixranix.mdb schema-main.sql data-main.sql
 base ixranixc.mdb schema-compta.sql
+# The LOINC base the biology screens read beside the program (loincFR.mdb): its tables, empty.
+[ -f "$(dirname "$exe")/loincFR.mdb" ] || sqlite3 -bail "$(dirname "$exe")/loincFR.mdb" < "$data/schema-loinc.sql"
+# The reference folders a new user (Options, users) is made from: templates and an empty accounting base.
+mkdir -p "$run/ref/bd" "$run/ref/modele"
+base ref/bd/ixranixc.mdb schema-compta.sql
 
 for f in ixranix.ini fisimuse.ini fhprim.ini toolbar/toolbar.ini; do
   if [ ! -f "$run/$f" ]; then

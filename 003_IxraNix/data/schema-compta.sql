@@ -23,12 +23,23 @@ CREATE TABLE ACTESPAIEMENTS (
 );
 
 CREATE TABLE BANQUEMEDECIN (
-  CompteComptable TEXT(255) COLLATE NOCASE
+  CompteComptable TEXT(255) COLLATE NOCASE,
+  -- the bank's details (accounting settings, banks tab), for the remittance statement's header
+  Titulaire TEXT(100) COLLATE NOCASE,
+  NomBanque TEXT(100) COLLATE NOCASE,
+  Domiciliation TEXT(100) COLLATE NOCASE,
+  CodeBanque TEXT(5) COLLATE NOCASE,
+  CodeGuichet TEXT(5) COLLATE NOCASE,
+  NumeroCompte TEXT(11) COLLATE NOCASE,
+  CleRib TEXT(2) COLLATE NOCASE
 );
 
 CREATE TABLE ORGANISMES (
   NOMORGANISME TEXT(255) COLLATE NOCASE
 );
+-- The patient's own share: each fee recorded on the accounting screen is his (REPARTITIONREGLEMENTS), and the
+-- statements offer the organisms of this table.
+INSERT INTO ORGANISMES (NOMORGANISME) VALUES ('Patient');
 
 CREATE TABLE PAIEMENT (
   IDENTPAIEMENT INTEGER PRIMARY KEY AUTOINCREMENT,

@@ -303,6 +303,8 @@ CREATE TABLE courrierType (
 
 CREATE TABLE cro (
   identcro INTEGER PRIMARY KEY AUTOINCREMENT,
+  consultant TEXT(255) COLLATE NOCASE,
+  Date DATETIME,
   datemaj DATETIME,
   identifiant INTEGER,
   nom TEXT(255) COLLATE NOCASE,
@@ -403,7 +405,7 @@ CREATE TABLE patient (
   couleur TEXT(255) COLLATE NOCASE,
   CP TEXT(255) COLLATE NOCASE,
   cpassu TEXT(255) COLLATE NOCASE,
-  Creatinine DOUBLE,
+  Creatinine TEXT(10) COLLATE NOCASE,
   dateAllait DATETIME,
   DateAmeno DATETIME,
   datecoche DATETIME,

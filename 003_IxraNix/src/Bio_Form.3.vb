@@ -98,8 +98,8 @@ Partial Friend Class Bio_Form
                 BioDs.movenext()
             Loop
             ' The label depends on the code kept from the first coded line. It stays hidden when
-            ' no line had a code.
-            Bio_Histo.LabeComparable.Visible = CommunBiologie.getComparabiliteUnite(codeLoinc) = 2
+            ' no line had a code (no comparability read: Val of "" is 0).
+            Bio_Histo.LabeComparable.Visible = Val(CommunBiologie.getComparabiliteUnite(codeLoinc)) = 2
 
             With Bio_Histo.FisiHisto
                 .Columns(0).Text = "Libellé"

@@ -172,7 +172,9 @@ Partial Friend Class Bio_Form
         CmbLibelEx.Items.Clear()
         FisiOldPresc.Items.Clear()
         TxtComGenOld.Text = ""
-        rs = BioBd.OpenRecordset("select * from bioexamen where bioexamen.id_patient = " & Val(identgene) & " order by bioexamen.date_presc desc, bioexamen.id_ex desc", DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
+        Dim qd As DAO.QueryDef = BioBd.CreateQueryDef("", "PARAMETERS pPatient Long; select * from bioexamen where bioexamen.id_patient = pPatient order by bioexamen.date_presc desc, bioexamen.id_ex desc")
+        qd.Parameters("pPatient").Value = CLng(Val(identgene))
+        rs = qd.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
         Do While Not rs.EOF
             Dim id As Object = rs.Fields("id_ex").Value
             Dim d As String = ""
@@ -183,7 +185,8 @@ Partial Friend Class Bio_Form
             CmbLibelEx.Items.Add(New ValueDescriptionPair(id, libelle))
             rs.MoveNext()
         Loop
-        rs.Close()
+        ' The patient's exams stay in BioDs: the history of a line goes through them.
+        BioDs = rs
         EnCouRequet = False
         ModifOldPresc = False
         If CmbLibelEx.Items.Count > 0 Then
@@ -245,10 +248,12 @@ Partial Friend Class Bio_Form
         rs.Update()
         rs.Close()
         ' The new exam is the patient's highest number.
-        rs = BioBd.OpenRecordset("select max(id_ex) as dernier from bioexamen where id_patient = " & Val(identgene), DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
+        Dim qd As DAO.QueryDef = BioBd.CreateQueryDef("", "PARAMETERS pPatient Long; select max(id_ex) as dernier from bioexamen where id_patient = pPatient")
+        qd.Parameters("pPatient").Value = CLng(Val(identgene))
+        rs = qd.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
         idExam = rs.Fields("dernier").Value
         rs.Close()
-        rs = BioBd.OpenRecordset("select * from bioligneexamen where id_exam = " & Val(idExam), DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
+        rs = BioBd.OpenRecordset("select * from bioligneexamen where id_exam = 0", DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
         For Each item As ListViewItem In FisiPresc.Items
             rs.AddNew()
             rs.Fields("id_exam").Value = idExam
@@ -276,7 +281,9 @@ Partial Friend Class Bio_Form
             If t.Etat <> "S" And t.Etat <> "AS" Then restants.Add(t)
         Next
         Teleservices.CommunBiologie.sauvegardeBiologie(BioBd, restants, restants.Count, idExam)
-        Dim rs As DAO.Recordset = BioBd.OpenRecordset("select * from bioexamen where id_ex = " & idExam, DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
+        Dim qd As DAO.QueryDef = BioBd.CreateQueryDef("", "PARAMETERS pExam Long; select * from bioexamen where id_ex = pExam")
+        qd.Parameters("pExam").Value = idExam
+        Dim rs As DAO.Recordset = qd.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
         If Not rs.EOF Then
             rs.Edit()
             rs.Fields("Commentaire").Value = TxtComGenOld.Text
@@ -295,8 +302,11 @@ Partial Friend Class Bio_Form
         If CmbLibelEx.SelectedIndex < 0 Then Exit Sub
         If Not controle_droit(Me.Name, "Suppression") Then Exit Sub
         Dim idExam As Integer = CType(CmbLibelEx.SelectedItem, ValueDescriptionPair).Value
-        BioBd.Execute("delete from bioligneexamen where id_exam = " & idExam)
-        BioBd.Execute("delete from bioexamen where id_ex = " & idExam)
+        For Each sql As String In New String() {"PARAMETERS pExam Long; delete from bioligneexamen where id_exam = pExam", "PARAMETERS pExam Long; delete from bioexamen where id_ex = pExam"}
+            Dim qd As DAO.QueryDef = BioBd.CreateQueryDef("", sql)
+            qd.Parameters("pExam").Value = idExam
+            qd.Execute()
+        Next
         ModifOldPresc = False
         load_function_patient()
     End Sub

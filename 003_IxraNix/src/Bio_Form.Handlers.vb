@@ -58,7 +58,9 @@ Partial Class Bio_Form
         vdowncombo = False
         Cursor.Current = Cursors.WaitCursor
         FisiPresent.Items.Clear()
-        BioPs = BioBd.OpenRecordset("select * from BioLigneExamenType where BioLigneExamenType.id_fam = " & CLng(CType(CmbFamille.SelectedItem, ValueDescriptionPair).Value) & " order by BioLigneExamenType.libelle_lign_ex_type", DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
+        Dim qd As DAO.QueryDef = BioBd.CreateQueryDef("", "PARAMETERS pFam Long; select * from BioLigneExamenType where BioLigneExamenType.id_fam = pFam order by BioLigneExamenType.libelle_lign_ex_type")
+        qd.Parameters("pFam").Value = CLng(CType(CmbFamille.SelectedItem, ValueDescriptionPair).Value)
+        BioPs = qd.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
         If Not BioPs.EOF And Not BioPs.BOF Then RemplirGrilleAvecResultats(BioPs, FisiPresent)
         RendreBo()
         Cursor.Current = Cursors.Default

@@ -71,7 +71,9 @@ Public Class CPrintReportString
         Public Sub PrintGrid(ByVal l_list As ListView, ByVal l_colonnes As PrintListViewCollection, ByVal l_options As PrintOptions, ByVal l_entete As Boolean)
             options = l_options
             lignes = New List(Of String)
-            For Each it As ListViewItem In l_list.Items
+            ' The rows are read by index: a list in virtual mode (the patient list) can't be enumerated.
+            For i As Integer = 0 To l_list.Items.Count - 1
+                Dim it As ListViewItem = l_list.Items(i)
                 Dim sb As New System.Text.StringBuilder
                 For Each c As PrintStructureListView In l_colonnes
                     If c.PrintColumnWidth <= 0 Then Continue For
@@ -94,16 +96,17 @@ Public Class CPrintReportString
 
             Dim doc As New PrintDocument
             doc.DocumentName = options.Title
-            doc.DefaultPageSettings.Landscape = (options.Portrait = PrintOrientation.Landscape)
-            With doc.DefaultPageSettings.Margins
-                .Left += options.LeftMarginExtender
-                .Right += options.RightMarginExtender
-                .Top += options.TopMarginExtender
-                .Bottom += options.BottomMarginExtender
-            End With
             AddHandler doc.BeginPrint, Sub(s, e) prochaineLigne = 0
             AddHandler doc.PrintPage, AddressOf imprimerPage
             Try
+                ' The page settings come from the printer: without one, the message below says so.
+                doc.DefaultPageSettings.Landscape = (options.Portrait = PrintOrientation.Landscape)
+                With doc.DefaultPageSettings.Margins
+                    .Left += options.LeftMarginExtender
+                    .Right += options.RightMarginExtender
+                    .Top += options.TopMarginExtender
+                    .Bottom += options.BottomMarginExtender
+                End With
                 If options.PrintOrPreview = PrintPreview.Preview Then
                     Using apercu As New PrintPreviewDialog
                         apercu.Document = doc

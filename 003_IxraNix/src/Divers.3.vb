@@ -89,7 +89,7 @@ Partial Module Divers
                 Else
                     l_file = l_path_file
                 End If
-                rs.MoveFirst()
+                If Not (rs.BOF And rs.EOF) Then rs.MoveFirst()
                 l_ttx = findexename(l_path_file)
 
                 DAODBEngine_definst.BeginTrans()

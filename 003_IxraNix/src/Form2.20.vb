@@ -1,4 +1,4 @@
-Option Strict Off
+﻿Option Strict Off
 Option Explicit On
 
 ''' <summary>
@@ -116,10 +116,16 @@ Partial Friend Class Form2
         Dim rs As DAO.Recordset
         Dim l_sql As String
         Dim l_liste As String = ""
-        l_sql = "select nom, prenom, dnaiss, numdossier from patient where nom like """ & PrepaSQLaccents(Trim(l_nom)) & """ and prenom like """ & PrepaSQLaccents(Trim(l_prenom)) & """"
-        If IsDate(l_dnaiss) Then l_sql = l_sql & " and dnaiss = #" & Format(CDate(l_dnaiss), "MM/dd/yyyy") & "#"
-        If Val(identgene) > 0 And varnouveau = 0 Then l_sql = l_sql & " and identifiant <> " & Val(identgene)
-        rs = mydb.OpenRecordset(l_sql, DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
+        Dim qd As DAO.QueryDef
+        l_sql = "PARAMETERS pNom Text, pPrenom Text, pDnaiss DateTime, pIdent Long; select nom, prenom, dnaiss, numdossier from patient where nom like pNom and prenom like pPrenom"
+        If IsDate(l_dnaiss) Then l_sql = l_sql & " and dnaiss = pDnaiss"
+        If Val(identgene) > 0 And varnouveau = 0 Then l_sql = l_sql & " and identifiant <> pIdent"
+        qd = mydb.CreateQueryDef("", l_sql)
+        qd.Parameters("pNom").Value = PrepaSQLaccents(Trim(l_nom))
+        qd.Parameters("pPrenom").Value = PrepaSQLaccents(Trim(l_prenom))
+        If IsDate(l_dnaiss) Then qd.Parameters("pDnaiss").Value = CDate(l_dnaiss)
+        qd.Parameters("pIdent").Value = CLng(Val(identgene))
+        rs = qd.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
         Do While Not rs.EOF
             l_liste = l_liste & vbCrLf & Trim(videsinull(rs.Fields("nom")) & " " & videsinull(rs.Fields("prenom")))
             If IsDate(rs.Fields("dnaiss").Value) Then l_liste = l_liste & " né(e) le " & Format(rs.Fields("dnaiss").Value, "dd/MM/yyyy")
@@ -217,7 +223,9 @@ Partial Friend Class Form2
         If Listrecherchetype.SelectedIndex < 0 Then Exit Sub
         Dim l_vd As ValueDescriptionPair = CType(Listrecherchetype.SelectedItem, ValueDescriptionPair)
         If MsgBox("Supprimer la recherche """ & l_vd.Description & """ ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Recherche") <> MsgBoxResult.Yes Then Exit Sub
-        mydb.Execute("delete from " & vtb_recherchetype & " where identrecherche = " & Val(l_vd.Value))
+        Dim qd As DAO.QueryDef = mydb.CreateQueryDef("", "PARAMETERS pId Long; delete from " & vtb_recherchetype & " where identrecherche = pId")
+        qd.Parameters("pId").Value = CLng(Val(l_vd.Value))
+        qd.Execute()
         loadrecherchetype("")
     End Sub
 
@@ -228,7 +236,9 @@ Partial Friend Class Form2
         Dim itm As ListViewItem
         ListView1.Items.Clear()
         If Val(identgene) = 0 Then Exit Sub
-        rs = mydb.OpenRecordset("select medtraitant.*, confrere.nom, confrere.prenom, specialites.specialite from (medtraitant inner join confrere on medtraitant.identconfrere = confrere.identconfrere) left join specialites on confrere.identspe = specialites.identspe where medtraitant.identgene = " & Val(identgene), DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
+        Dim qd As DAO.QueryDef = mydb.CreateQueryDef("", "PARAMETERS pIdent Long; select medtraitant.*, confrere.nom, confrere.prenom, specialites.specialite from (medtraitant inner join confrere on medtraitant.identconfrere = confrere.identconfrere) left join specialites on confrere.identspe = specialites.identspe where medtraitant.identgene = pIdent")
+        qd.Parameters("pIdent").Value = CLng(Val(identgene))
+        rs = qd.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
         Do While Not rs.EOF
             itm = ListView1.Items.Add(Trim(videsinull(rs.Fields("nom")) & " " & videsinull(rs.Fields("prenom"))))
             itm.SubItems.Add(videsinull(rs.Fields("specialite")))
@@ -327,9 +337,14 @@ Partial Friend Class Form2
         ToolTip1.SetToolTip(PictureBox_INS, IIf(insUtilise, "INS : " & TextBox_INS.Text, "Pas d'INS"))
     End Sub
 
-    ''' <summary>A field of the record was edited: the record can be saved (savedel greys these again
-    ''' after a save).</summary>
+    ''' <summary>A field of the record was edited: the record is marked as modified (Tag 1, which
+    ''' savefichedescriptive and the closing read) and can be saved (savedel greys these again after a
+    ''' save). While the form is made or the list is shown (column 3 of TLP0 open) the fields are being
+    ''' filled, not edited.</summary>
     Public Sub change()
+        If TLP0.ColumnStyles.Count < 4 OrElse TLP0.ColumnStyles(3).Width <> 0 Then Exit Sub
+        Me.Tag = 1
+        MDIForm1._menufichier_2.Enabled = True
         BTenregistrer2.Enabled = True
         ToolStripButton_Module.TSB_Button_enabled(My.Forms.MDIForm1.ToolStrip1, "enregistrer", True)
     End Sub

@@ -96,6 +96,8 @@ Partial Friend Class Form2
         Dim l_pos As Point = Me.PointToClient(Bt_liens.Parent.PointToScreen(Bt_liens.Location))
         Panel_liens.Left = Math.Max(0, l_pos.X + Bt_liens.Width - Panel_liens.Width)
         Panel_liens.Top = l_pos.Y + Bt_liens.Height
+        ' Its Modifier button (hidden in the designer) opens the links screen.
+        SSCommand10.Visible = True
         Panel_liens.Visible = True
         Panel_liens.BringToFront()
     End Sub
@@ -571,7 +573,7 @@ Partial Friend Class Form2
     End Sub
 
     ''' <summary>A double quote typed in a field is stored as a single quote.</summary>
-    Private Sub Champ_KeyPress(ByVal eventSender As Object, ByVal eventArgs As KeyPressEventArgs) Handles Anom.KeyPress, Aprenom.KeyPress, Aregime.KeyPress, Asecu.KeyPress, CP.KeyPress, TextBox_prenom_utilise.KeyPress, TextBox_prenoms.KeyPress, allergies.KeyPress, antecedent.KeyPress, antechi.KeyPress, antefa.KeyPress, anteobste.KeyPress, datesitu.KeyPress, divers.KeyPress, dnaiss.KeyPress, nom.KeyPress, nomjf.KeyPress, notesitu.KeyPress, Combo4.KeyPress, Combopro.KeyPress, ComboAville.KeyPress, Comboallergies.KeyPress, Comboante5.KeyPress, Comboantecedent.KeyPress, Comboantechi.KeyPress, Comboantefa.KeyPress, Comboobste.KeyPress, Combotrans.KeyPress
+    Private Sub Champ_KeyPress(ByVal eventSender As Object, ByVal eventArgs As KeyPressEventArgs) Handles Anom.KeyPress, Aprenom.KeyPress, Aregime.KeyPress, Asecu.KeyPress, CP.KeyPress, TextBox_prenom_utilise.KeyPress, TextBox_prenoms.KeyPress, allergies.KeyPress, antecedent.KeyPress, antechi.KeyPress, antefa.KeyPress, anteobste.KeyPress, datesitu.KeyPress, divers.KeyPress, dnaiss.KeyPress, nom.KeyPress, nomjf.KeyPress, notesitu.KeyPress, Combo4.KeyPress, Combopro.KeyPress, ComboAville.KeyPress, Comboallergies.KeyPress, Comboante5.KeyPress, Comboantecedent.KeyPress, Comboantechi.KeyPress, Comboantefa.KeyPress, Comboobste.KeyPress, Combotrans.KeyPress, recherche_dnaiss.KeyPress, Combomedtrait.KeyPress, _combo_free_0.KeyPress, _combo_free_1.KeyPress, _combo_free_2.KeyPress, _combo_free_3.KeyPress, Combo1.KeyPress, Combo2.KeyPress
         Dim KeyAscii As Short = Asc(eventArgs.KeyChar)
         If KeyAscii = 34 Then KeyAscii = 39
         eventArgs.KeyChar = Chr(KeyAscii)

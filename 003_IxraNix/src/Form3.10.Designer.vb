@@ -852,5 +852,9 @@ Partial Class Form3
         Me.ComboHepatique.Margin = New System.Windows.Forms.Padding(0, 1, 0, 0)
         Me.ComboHepatique.TabIndex = 325
         Me.ComboHepatique.Name = "ComboHepatique"
+        ' The stages of Form2's list: loadphysio takes Form2's index, save_physio reads the letter.
+        Me.ComboHepatique.Items.AddRange(New Object() {"(aucune)", "Stade A", "Stade B", "Stade C"})
+        ' Command3D2's picture (Form3.resx is not in the sources) is a blank placeholder: the load copies it.
+        Me.Command3D2.Image = New System.Drawing.Bitmap(16, 16)
     End Sub
 End Class

@@ -245,7 +245,9 @@ Partial Friend Class Form3
             loadphysio(False)
             Exit Sub
         End If
-        rs = mydb.OpenRecordset("select * from patient where identifiant = " & identgene, DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
+        Dim qdf As DAO.QueryDef = mydb.CreateQueryDef("", "PARAMETERS pIdent Long; select * from patient where identifiant = pIdent")
+        qdf.Parameters("pIdent").Value = Val(identgene)
+        rs = qdf.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
         If Not (rs.BOF And rs.EOF) Then
             UpgradeSupport.DAODBEngine_definst.BeginTrans()
             rs.Edit()

@@ -21,7 +21,9 @@ Partial Friend Class Form3
         varcomboconsultdate = l_idx
         Cursor.Current = Cursors.WaitCursor
         Text3.Clear()
-        rs = mydb.OpenRecordset("select * from consultation where identconsultation = " & Val(arrayidentconsult(l_idx)), DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
+        Dim qdf As DAO.QueryDef = mydb.CreateQueryDef("", "PARAMETERS pIdent Long; select * from consultation where identconsultation = pIdent")
+        qdf.Parameters("pIdent").Value = Val(arrayidentconsult(l_idx))
+        rs = qdf.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
         If Not rs.EOF Then
             If Not IsDBNull(rs.Fields("consultant").Value) AndAlso Trim(rs.Fields("consultant").Value) <> "" Then
                 add_richtextbox(Text3, "", FlashScreen.ChargerRessource(162) & Trim(rs.Fields("consultant").Value), True, 0, 0)
@@ -55,7 +57,9 @@ Partial Friend Class Form3
         Dim rs As DAO.Recordset
         Dim l_titre As String = Trim(Comboconsultype.Text)
         If l_titre = "" Then Exit Sub
-        rs = mydb.OpenRecordset("select * from " & vtb_comboconsultype & " where titre = """ & Replace(l_titre, """", """""") & """", DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
+        Dim qdf As DAO.QueryDef = mydb.CreateQueryDef("", "PARAMETERS pTitre Text ( 255 ); select * from " & vtb_comboconsultype & " where titre = pTitre")
+        qdf.Parameters("pTitre").Value = l_titre
+        rs = qdf.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
         If Not rs.EOF Then
             add_richtextbox(consultation, videsinull(rs.Fields("Rtf")), videsinull(rs.Fields("Texte")), True, 0, 0)
             consultation.Focus()

@@ -495,6 +495,7 @@ Partial Class Form4ord
         Me.command3d2.Enabled = False
         Me.command3d2.ForeColor = System.Drawing.SystemColors.ControlText
         Me.command3d2.Image = CType(resources.GetObject("command3d2.Image"), System.Drawing.Image)
+        If Me.command3d2.Image Is Nothing Then Me.command3d2.Image = New System.Drawing.Bitmap(16, 16)
         Me.command3d2.Location = New System.Drawing.Point(201, 21)
         Me.command3d2.Margin = New System.Windows.Forms.Padding(0)
         Me.command3d2.Name = "command3d2"

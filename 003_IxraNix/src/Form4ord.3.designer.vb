@@ -854,6 +854,8 @@ Partial Class Form4ord
         Me.TLP3_1.SetColumnSpan(Me.Text1, 2)
         Me.Text1.Dock = System.Windows.Forms.DockStyle.Fill
         Me.Text1.Format = System.Windows.Forms.DateTimePickerFormat.Custom
+        ' Windows shows the short date when CustomFormat is empty; Mono shows nothing.
+        Me.Text1.CustomFormat = "dd/MM/yyyy"
         Me.Text1.Location = New System.Drawing.Point(388, 2)
         Me.Text1.Margin = New System.Windows.Forms.Padding(0, 2, 0, 0)
         Me.Text1.Name = "Text1"

@@ -40,6 +40,14 @@ Partial Friend Class Form4ord
         FermerListe(TLP_Combo_Poso)
     End Sub
 
+    ''' <summary>
+    ''' Enter adds the text typed (the lists' own KeyDown): the list opened for typing then gives no second
+    ''' pick when it closes (Mono commits the highlighted item only then).
+    ''' </summary>
+    Private Sub Liste_Entree(sender As Object, e As KeyEventArgs) Handles Comboordonnance.KeyDown, comboposologie.KeyDown, Comboexamen.KeyDown
+        If e.KeyCode = Keys.Enter Then vdowncombo = 0
+    End Sub
+
     ''' <summary>A posology picked with the mouse is added as Enter adds it.</summary>
     Private Sub comboposologie_SelectedIndexChanged(sender As Object, e As EventArgs) Handles comboposologie.SelectedIndexChanged
         If (vdowncombo And vkeycombo) And comboposologie.SelectedIndex >= 0 Then
@@ -230,6 +238,35 @@ Partial Friend Class Form4ord
     ''' <summary>Shows the DMP column of the left panel, as the other panel buttons do.</summary>
     Private Sub Bt_DMP_Click(sender As Object, e As EventArgs) Handles Bt_DMP.Click
         Choix_Column_TLP2_2(6)
+    End Sub
+
+    ''' <summary>The prescription models (the .rtf files of [path] modele), offered when a model list opens.</summary>
+    Private Sub Combo_listeordo_DropDown(sender As Object, e As EventArgs) Handles Combo_listeordo1.DropDown, Combo_listeordo2.DropDown, Combo_listeordo3.DropDown
+        Dim l_combo As ComboBox = CType(sender, ComboBox)
+        l_combo.Items.Clear()
+        If varpathmod = "" OrElse Not System.IO.Directory.Exists(varpathmod) Then Exit Sub
+        For Each l_file As String In System.IO.Directory.GetFiles(varpathmod, "*.rtf")
+            l_combo.Items.Add(System.IO.Path.GetFileNameWithoutExtension(l_file))
+        Next
+    End Sub
+
+    ''' <summary>
+    ''' The prescription printed on the model chosen: a copy of the model for this workstation gets the
+    ''' prescription in its %texte and %texte2 (and the letterhead in %T0 to %T14) and the patient's marks,
+    ''' then is opened.
+    ''' </summary>
+    Private Sub Combo_listeordo_SelectedIndexChanged(sender As Object, e As EventArgs) Handles Combo_listeordo1.SelectedIndexChanged, Combo_listeordo2.SelectedIndexChanged, Combo_listeordo3.SelectedIndexChanged
+        Dim l_combo As ComboBox = CType(sender, ComboBox)
+        If l_combo.SelectedIndex < 0 Then Exit Sub
+        Dim l_modele As String = Trim(varpathmod & l_combo.Text & ".rtf")
+        Dim l_fusion As String = Trim(varpathmod & "f" & varposte & "ordo.rtf")
+        Dim l_resultat As String = Trim(varpathmod & "c" & varposte & "ordo.rtf")
+        l_combo.SelectedIndex = -1
+        If addfont_rtf(l_modele, l_fusion, Me.Name, IIf(GetPrivateProfileInt("Entête", "formatIMP", 0, Filenameini) <> 0, 1, 0), 0, 1, Val(identgene)) Then
+            ' The patient's marks of the model (and the numbering's %space) are then filled in.
+            rereplace_rtf(l_fusion, l_resultat, 0, 0, 0, Val(identgene), Me.Name)
+            executefichier("", l_resultat, Me.Handle.ToInt32)
+        End If
     End Sub
 
 End Class

@@ -232,6 +232,9 @@ Partial Friend Class Form4ord
             Os.EnregistrerOrdonnance()
         End If
         comboordoprecedente()
+        ' Saved: nothing left to save (closing, printing) until the prescription changes again.
+        BTenregistrer.Enabled = False
+        Me.Tag = "0"
         Return False
     End Function
 
@@ -268,7 +271,13 @@ Partial Friend Class Form4ord
                                   End Sub
         Dim pd As New PrintDialog()
         pd.Document = doc
-        If pd.ShowDialog() = DialogResult.OK Then doc.Print()
+        If pd.ShowDialog() <> DialogResult.OK Then Exit Sub
+        ' Without a printer (none installed, or none chosen) the print stops with a message.
+        Try
+            doc.Print()
+        Catch ex As System.Drawing.Printing.InvalidPrinterException
+            MsgBox("Impression impossible : " & ex.Message, MsgBoxStyle.Exclamation, Me.Text)
+        End Try
     End Sub
 
     ''' <summary>The text printed: date, then the two parts of the prescription.</summary>
@@ -285,7 +294,8 @@ Partial Friend Class Form4ord
 
     Private Sub BTimprimer_Click(sender As Object, e As EventArgs) Handles BTimprimer.Click, Btdirectprint.Click
         imprimer_ordo()
-        enregistrerOrdonnance(vmsgsave)
+        ' A prescription already saved (nothing changed since) is not saved a second time.
+        If BTenregistrer.Enabled Then enregistrerOrdonnance(vmsgsave)
     End Sub
 
     Private Sub BTfermer_Click(sender As Object, e As EventArgs) Handles BTfermer.Click

@@ -161,7 +161,9 @@ Partial Friend Class Form5cer
         Dim itm As ListViewItem = modele_choisi()
         If itm Is Nothing Then Exit Sub
         If MsgBox("Supprimer le modèle """ & itm.Text & """ ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Certificat") <> MsgBoxResult.Yes Then Exit Sub
-        mydb.Execute("delete from " & vtb_combocertif & " where identcombocertif = " & Val(itm.SubItems(2).Text))
+        Dim qdf As DAO.QueryDef = mydb.CreateQueryDef("", "PARAMETERS pIdent Long; delete from " & vtb_combocertif & " where identcombocertif = pIdent")
+        qdf.Parameters("pIdent").Value = Val(itm.SubItems(2).Text)
+        qdf.Execute()
         loadlistcertif()
     End Sub
 

@@ -97,6 +97,10 @@ Partial Friend Class Form6cor
         Me.ImageList3.ColorDepth = System.Windows.Forms.ColorDepth.Depth32Bit
         Me.ImageList3.ImageSize = New System.Drawing.Size(16, 16)
         Me.ImageList3.TransparentColor = System.Drawing.Color.Transparent
+        ' Blank placeholders for the four list views Button1 cycles through (its ImageIndex is the view).
+        For i As Integer = 0 To 3
+            Me.ImageList3.Images.Add(New System.Drawing.Bitmap(16, 16))
+        Next
         '
         'ImageListType
         '

@@ -191,7 +191,10 @@ Partial Friend Class Form6cor
 
     ''' <summary>Puts the document l_doc in the folder l_type (0: no folder).</summary>
     Private Sub classer_document(ByVal l_doc As ListViewItem, ByVal l_type As Integer)
-        mydb.Execute("update correspondance set type = " & l_type & " where identcorrespondance = " & Val(l_doc.SubItems(2).Text))
+        Dim qdf As DAO.QueryDef = mydb.CreateQueryDef("", "PARAMETERS pType Long, pIdent Long; update correspondance set type = pType where identcorrespondance = pIdent")
+        qdf.Parameters("pType").Value = l_type
+        qdf.Parameters("pIdent").Value = Val(l_doc.SubItems(2).Text)
+        qdf.Execute()
         loadlistview1()
     End Sub
 
@@ -217,7 +220,10 @@ Partial Friend Class Form6cor
         If ListView1.SelectedItems.Count = 0 Then Exit Sub
         Dim l_nom As String = Trim(InputBox("Nouveau nom du document :", Me.Text, ListView1.SelectedItems(0).Text))
         If l_nom = "" Then Exit Sub
-        mydb.Execute("update correspondance set nom = """ & Replace(Microsoft.VisualBasic.Left(l_nom, 100), """", """""") & """ where identcorrespondance = " & Val(ListView1.SelectedItems(0).SubItems(2).Text))
+        Dim qdf As DAO.QueryDef = mydb.CreateQueryDef("", "PARAMETERS pNom Text ( 100 ), pIdent Long; update correspondance set nom = pNom where identcorrespondance = pIdent")
+        qdf.Parameters("pNom").Value = Microsoft.VisualBasic.Left(l_nom, 100)
+        qdf.Parameters("pIdent").Value = Val(ListView1.SelectedItems(0).SubItems(2).Text)
+        qdf.Execute()
         loadlistview1()
     End Sub
 
@@ -272,7 +278,9 @@ Partial Friend Class Form6cor
         If ListView1.SelectedItems.Count = 0 Then Exit Sub
         Dim l_item As ListViewItem = ListView1.SelectedItems(0)
         If MsgBox("Supprimer le document """ & l_item.Text & """ ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, Me.Text) <> MsgBoxResult.Yes Then Exit Sub
-        mydb.Execute("delete from correspondance where identcorrespondance = " & Val(l_item.SubItems(2).Text))
+        Dim qdf As DAO.QueryDef = mydb.CreateQueryDef("", "PARAMETERS pIdent Long; delete from correspondance where identcorrespondance = pIdent")
+        qdf.Parameters("pIdent").Value = Val(l_item.SubItems(2).Text)
+        qdf.Execute()
         loadlistview1()
     End Sub
 

@@ -174,7 +174,9 @@ Partial Friend Class Form7cou
         Dim rs As DAO.Recordset
         Dim itm As ListViewItem
         combomedtrait.Items.Clear()
-        rs = mydb.OpenRecordset("select confrere.identconfrere, confrere.nom, confrere.prenom from medtraitant inner join confrere on medtraitant.identconfrere = confrere.identconfrere where medtraitant.identgene = " & Val(identgene) & " order by confrere.nom", DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
+        Dim qdf As DAO.QueryDef = mydb.CreateQueryDef("", "PARAMETERS pIdent Long; select confrere.identconfrere, confrere.nom, confrere.prenom from medtraitant inner join confrere on medtraitant.identconfrere = confrere.identconfrere where medtraitant.identgene = pIdent order by confrere.nom")
+        qdf.Parameters("pIdent").Value = Val(identgene)
+        rs = qdf.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
         Do While Not rs.EOF
             itm = combomedtrait.Items.Add(Trim(videsinull(rs.Fields("nom")) & " " & videsinull(rs.Fields("prenom"))), 5)
             itm.SubItems.Add("")
@@ -289,7 +291,9 @@ Partial Friend Class Form7cou
         If Combocourrier.SelectedItems.Count = 0 Then Exit Sub
         Dim l_item As ListViewItem = Combocourrier.SelectedItems(0)
         If MsgBox("Supprimer """ & l_item.Text & """ ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, Me.Text) <> MsgBoxResult.Yes Then Exit Sub
-        mydb.Execute("delete from " & l_formname & " where ident" & l_formname & " = " & Val(l_item.SubItems(2).Text))
+        Dim qdf As DAO.QueryDef = mydb.CreateQueryDef("", "PARAMETERS pIdent Long; delete from " & l_formname & " where ident" & l_formname & " = pIdent")
+        qdf.Parameters("pIdent").Value = Val(l_item.SubItems(2).Text)
+        qdf.Execute()
         majcombocourrier()
     End Sub
 

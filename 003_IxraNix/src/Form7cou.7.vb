@@ -25,11 +25,16 @@ Partial Friend Class Form7cou
             If l_ancien = "" Then Exit Sub
             l_nouveau = Trim(InputBox("Titre de courrier :", Me.Text, l_ancien))
             If l_nouveau = "" Or l_nouveau = l_ancien Then Exit Sub
-            mydb.Execute("update " & vtb_combocourrier & " set Texte = """ & Replace(l_nouveau, """", """""") & """ where Texte = """ & Replace(l_ancien, """", """""") & """")
+            Dim qdf As DAO.QueryDef = mydb.CreateQueryDef("", "PARAMETERS pNouveau Text ( 255 ), pAncien Text ( 255 ); update " & vtb_combocourrier & " set Texte = pNouveau where Texte = pAncien")
+            qdf.Parameters("pNouveau").Value = l_nouveau
+            qdf.Parameters("pAncien").Value = l_ancien
+            qdf.Execute()
         ElseIf e.ClickedItem Is TSMI_Supprimer Then
             If l_ancien = "" Then Exit Sub
             If MsgBox("Supprimer le titre """ & l_ancien & """ ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, Me.Text) <> MsgBoxResult.Yes Then Exit Sub
-            mydb.Execute("delete from " & vtb_combocourrier & " where Texte = """ & Replace(l_ancien, """", """""") & """")
+            Dim qdf As DAO.QueryDef = mydb.CreateQueryDef("", "PARAMETERS pAncien Text ( 255 ); delete from " & vtb_combocourrier & " where Texte = pAncien")
+            qdf.Parameters("pAncien").Value = l_ancien
+            qdf.Execute()
         Else
             Exit Sub
         End If
@@ -57,7 +62,10 @@ Partial Friend Class Form7cou
             Dim l_item As ListViewItem = Combocourrier.SelectedItems(0)
             Dim l_nom As String = Trim(InputBox("Nouveau nom :", Me.Text, l_item.Text))
             If l_nom = "" Then Exit Sub
-            mydb.Execute("update " & l_formname & " set nom = """ & Replace(Microsoft.VisualBasic.Left(l_nom, 50), """", """""") & """ where ident" & l_formname & " = " & Val(l_item.SubItems(2).Text))
+            Dim qdf As DAO.QueryDef = mydb.CreateQueryDef("", "PARAMETERS pNom Text ( 50 ), pIdent Long; update " & l_formname & " set nom = pNom where ident" & l_formname & " = pIdent")
+            qdf.Parameters("pNom").Value = Microsoft.VisualBasic.Left(l_nom, 50)
+            qdf.Parameters("pIdent").Value = Val(l_item.SubItems(2).Text)
+            qdf.Execute()
             majcombocourrier()
         ElseIf e.ClickedItem Is TSMI2_Dupliquer Then
             ' The copy is a new letter of the record, made from the file of the letter chosen.

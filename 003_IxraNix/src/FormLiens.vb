@@ -52,7 +52,9 @@ Partial Friend Class FormLiens
         Dim rs As DAO.Recordset
         Dim itm As ListViewItem
         ListLiens.Items.Clear()
-        rs = mydb.OpenRecordset("select famille_lien.ident_d, famille_lien.code, patient.nom, patient.prenom, famille_type.libelle from (famille_lien inner join patient on famille_lien.ident_d = patient.identifiant) left join famille_type on famille_lien.code = famille_type.code where famille_lien.ident_o = " & identgene & " order by patient.nom", DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
+        Dim qd As DAO.QueryDef = mydb.CreateQueryDef("", "PARAMETERS pIdent Long; select famille_lien.ident_d, famille_lien.code, patient.nom, patient.prenom, famille_type.libelle from (famille_lien inner join patient on famille_lien.ident_d = patient.identifiant) left join famille_type on famille_lien.code = famille_type.code where famille_lien.ident_o = pIdent order by patient.nom")
+        qd.Parameters("pIdent").Value = CLng(Val(identgene))
+        rs = qd.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
         Do While Not rs.EOF
             itm = ListLiens.Items.Add(Trim(videsinull(rs.Fields("nom")) & " " & videsinull(rs.Fields("prenom"))))
             itm.SubItems.Add(videsinull(rs.Fields("libelle")))
@@ -69,7 +71,10 @@ Partial Friend Class FormLiens
         Dim itm As ListViewItem
         ListPatients.Items.Clear()
         If Trim(TextRecherche.Text) = "" Then Exit Sub
-        rs = mydb.OpenRecordset("select identifiant, nom, prenom, dnaiss from patient where nom like """ & Replace(Trim(TextRecherche.Text), """", """""") & "*"" and identifiant <> " & identgene & " order by nom, prenom", DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
+        Dim qd As DAO.QueryDef = mydb.CreateQueryDef("", "PARAMETERS pNom Text, pIdent Long; select identifiant, nom, prenom, dnaiss from patient where nom like pNom and identifiant <> pIdent order by nom, prenom")
+        qd.Parameters("pNom").Value = Trim(TextRecherche.Text) & "*"
+        qd.Parameters("pIdent").Value = CLng(Val(identgene))
+        rs = qd.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
         Do While Not rs.EOF And ListPatients.Items.Count < 200
             itm = ListPatients.Items.Add(videsinull(rs.Fields("nom")))
             itm.SubItems.Add(videsinull(rs.Fields("prenom")))
@@ -85,7 +90,10 @@ Partial Friend Class FormLiens
         Dim l_ident As Integer
         If ListPatients.SelectedItems.Count = 0 Or ComboType.SelectedItem Is Nothing Then Exit Sub
         l_ident = Val(ListPatients.SelectedItems(0).SubItems(3).Text)
-        rs = mydb.OpenRecordset("select * from famille_lien where ident_o = " & identgene & " and ident_d = " & l_ident, DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
+        Dim qd As DAO.QueryDef = mydb.CreateQueryDef("", "PARAMETERS pO Long, pD Long; select * from famille_lien where ident_o = pO and ident_d = pD")
+        qd.Parameters("pO").Value = CLng(Val(identgene))
+        qd.Parameters("pD").Value = l_ident
+        rs = qd.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
         If rs.EOF Then
             rs.AddNew()
             rs.Fields("ident_o").Value = identgene
@@ -102,7 +110,10 @@ Partial Friend Class FormLiens
     Private Sub BTsupprimer_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BTsupprimer.Click
         If ListLiens.SelectedItems.Count = 0 Then Exit Sub
         If MsgBox("Supprimer le lien avec " & ListLiens.SelectedItems(0).Text & " ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Liens") <> MsgBoxResult.Yes Then Exit Sub
-        mydb.Execute("delete from famille_lien where ident_o = " & identgene & " and ident_d = " & Val(ListLiens.SelectedItems(0).SubItems(2).Text))
+        Dim qd As DAO.QueryDef = mydb.CreateQueryDef("", "PARAMETERS pO Long, pD Long; delete from famille_lien where ident_o = pO and ident_d = pD")
+        qd.Parameters("pO").Value = CLng(Val(identgene))
+        qd.Parameters("pD").Value = CLng(Val(ListLiens.SelectedItems(0).SubItems(2).Text))
+        qd.Execute()
         loadliens()
     End Sub
 

@@ -97,7 +97,9 @@ Partial Friend Class FormParamUsers
 			repertoire_rac = VB.Left(repertoire_rac, Len(repertoire_rac) - 1)
 			repertoire_rac = jusquainverse(repertoire_rac, "\")
 			repertoire_rac = repertoire_rac & "user"
-			If Dir(repertoire_rac, FileAttribute.Directory) = "" Then MkDir(repertoire_rac)
+			' Folders are made and listed with the platform's separator (under Mono a backslash would
+			' stay in the folder's name); files reach them through the Windows paths built here.
+			If Dir(repertoire_rac, FileAttribute.Directory) = "" Then MkDir(repertoire_rac.Replace("\"c, IO.Path.DirectorySeparatorChar))
 			
 			' Single-digit ids are zero-padded to keep two characters: id 7 gives user\07 and id
 			' 12 gives user\12. Ids of 100 or more keep all their digits.
@@ -106,13 +108,13 @@ Partial Friend Class FormParamUsers
 			Else
 				repertoire_rac = repertoire_rac & "\" & identutils
 			End If
-			If Dir(repertoire_rac, FileAttribute.Directory) = "" Then MkDir(repertoire_rac)
+			If Dir(repertoire_rac, FileAttribute.Directory) = "" Then MkDir(repertoire_rac.Replace("\"c, IO.Path.DirectorySeparatorChar))
 			dossier_model = repertoire_rac & "\modele\"
-			If Dir(dossier_model, FileAttribute.Directory) = "" Then MkDir(dossier_model)
+			If Dir(dossier_model, FileAttribute.Directory) = "" Then MkDir(dossier_model.Replace("\"c, IO.Path.DirectorySeparatorChar))
 			dossier_toolbar = repertoire_rac & "\toolbar\"
-			If Dir(dossier_toolbar, FileAttribute.Directory) = "" Then MkDir(dossier_toolbar)
+			If Dir(dossier_toolbar, FileAttribute.Directory) = "" Then MkDir(dossier_toolbar.Replace("\"c, IO.Path.DirectorySeparatorChar))
 			dossier_db = repertoire_rac & "\bd"
-			If Dir(dossier_db, FileAttribute.Directory) = "" Then MkDir(dossier_db)
+			If Dir(dossier_db, FileAttribute.Directory) = "" Then MkDir(dossier_db.Replace("\"c, IO.Path.DirectorySeparatorChar))
 			ident_modele = CType(Combo_ini.SelectedItem, Declaration.ValueDescriptionPair).Value
 			' This is the same root derivation as repertoire_rac above, so the ref and user
 			' folders are looked up side by side.
@@ -142,7 +144,7 @@ Partial Friend Class FormParamUsers
 				db = VB.Left(Data, result)
 			End If
 			If _Option_comp_0.Checked = True Then
-				dossier_toolbar_ref = repertoire_ref & "\toolbar"
+				dossier_toolbar_ref = repertoire_ref & "toolbar"
 			Else
 				Dim Data As String
 				Data = Space(255)
@@ -151,9 +153,9 @@ Partial Friend Class FormParamUsers
 				dossier_toolbar_ref = RecupererPath(dossier_toolbar_ref)
 			End If
 			'copy fichier de modèle
-			repfilescopy(dossier_model_ref, dossier_model)
+			repfilescopy(dossier_model_ref.Replace("\"c, IO.Path.DirectorySeparatorChar), dossier_model)
 			'copy toolbar
-			CopyDir(dossier_toolbar_ref, dossier_toolbar)
+			CopyDir(dossier_toolbar_ref.Replace("\"c, IO.Path.DirectorySeparatorChar), dossier_toolbar.Replace("\"c, IO.Path.DirectorySeparatorChar))
 			Dim dbc_user As String
 			dbc_user = dossier_db & "\ixranixc.mdb"
 			copyfile(db, dbc_user, 1)
@@ -244,7 +246,7 @@ Partial Friend Class FormParamUsers
 				Dim sdata2 As String
 				sdata2 = Space(255)
 				'on recupére le fichier ini de composant spécifié
-				result = GetPrivateProfileString("licence", "mdp", "fisiposo.ini", sdata2, 255, iniuser)
+				result = GetPrivateProfileString("licence", "mdp", "", sdata2, 255, iniuser)
 				'et son mot de passe
 				sdata2 = VB.Left(sdata2, result)
 				'on fait bien attention que ça n'est pas le nom de la base d'origine
@@ -320,7 +322,7 @@ gestion_erreur:
 			' ignored and the row is still deleted.
 			If InStr(1, iniuser, "user") <> 0 Then
 				Try
-					System.IO.Directory.Delete(rac_path, True)
+					System.IO.Directory.Delete(rac_path.Replace("\"c, IO.Path.DirectorySeparatorChar), True)
 				Catch
 				End Try
 			End If

@@ -571,7 +571,8 @@ Partial Class FormParamUsers
         Me.ListView1.Columns.Add("N°", 40)
         Me.Combo_ini.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.TreeView1.ImageList = Me.ImageList2
-        Me.TreeView1.Size = New System.Drawing.Size(260, 220)
+        ' The rights tree stops above the Fermer button (btOK, at 6,256 in the same frame).
+        Me.TreeView1.Size = New System.Drawing.Size(220, 170)
         '
         'FormParamUsers
         '

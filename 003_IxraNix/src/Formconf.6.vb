@@ -99,7 +99,9 @@ Partial Friend Class Formconf
             rs.AddNew()
         Else
             l_ident = Val(ListView1.SelectedItems(0).SubItems(5).Text)
-            rs = mydb.OpenRecordset("select * from " & l_table & " where identconfrere = " & l_ident, DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
+            Dim qd As DAO.QueryDef = mydb.CreateQueryDef("", "PARAMETERS pId Long; select * from " & l_table & " where identconfrere = pId")
+            qd.Parameters("pId").Value = CLng(l_ident)
+            rs = qd.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
             If rs.EOF Then
                 rs.Close()
                 Exit Sub
@@ -131,7 +133,7 @@ Partial Friend Class Formconf
         End If
         ' For the treating practitioners of the patient, the note and the agreement go with the link.
         If CStr(Me.Tag) = "traitant" And Val(identgene) > 0 Then
-            rs = mydb.OpenRecordset("select * from medtraitant where identconfrere = " & l_ident & " and identgene = " & Val(identgene), DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
+            rs = medtraitantDe(l_ident)
             If Not rs.EOF Then
                 rs.Edit()
                 rs.Fields("Texte").Value = Anote.Text
@@ -170,7 +172,7 @@ Partial Friend Class Formconf
         Dim rs As DAO.Recordset
         If ListView1.SelectedItems.Count = 0 Or Val(identgene) = 0 Then Exit Sub
         Dim l_ident As Integer = Val(ListView1.SelectedItems(0).SubItems(5).Text)
-        rs = mydb.OpenRecordset("select * from medtraitant where identconfrere = " & l_ident & " and identgene = " & Val(identgene), DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
+        rs = medtraitantDe(l_ident)
         If rs.EOF Then
             rs.AddNew()
             rs.Fields("identgene").Value = Val(identgene)
@@ -203,5 +205,13 @@ Partial Friend Class Formconf
     Private Sub Bt_exporterliste_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Bt_exporterliste.Click
         ExportDossiers.ExporterDossiers(Filenameini, "select * from confrere order by " & varsorted)
     End Sub
+
+    ''' <summary>The link (medtraitant) between the colleague l_ident and the current patient, to edit.</summary>
+    Private Function medtraitantDe(ByVal l_ident As Integer) As DAO.Recordset
+        Dim qd As DAO.QueryDef = mydb.CreateQueryDef("", "PARAMETERS pConf Long, pIdent Long; select * from medtraitant where identconfrere = pConf and identgene = pIdent")
+        qd.Parameters("pConf").Value = CLng(l_ident)
+        qd.Parameters("pIdent").Value = CLng(Val(identgene))
+        Return qd.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
+    End Function
 
 End Class

@@ -89,10 +89,12 @@ Partial Class Formcptabilisation
         btenregistrer.Enabled = False
     End Sub
 
-    ''' <summary>The screen's opening: its settings, then the current patient and his balance.</summary>
+    ''' <summary>The screen's opening: its settings, then the current patient and his balance; its panel (hidden in the
+    ''' designer while the screen is laid out) is then shown.</summary>
     Private Sub Formcptabilisation_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         load_function_form()
         load_function_patient()
+        TLP0.Visible = True
         calculpassifcompta(Option_f_e(1).Visible)
     End Sub
 

@@ -109,7 +109,9 @@ Partial Friend Class Formexam
     Private Sub BTsupprimexam_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BTsupprimexam.Click
         If List1.SelectedIndex < 0 Or Text3.Text = "" Or Text3.Text = "N" Then Exit Sub
         If MsgBox("Supprimer """ & Trim(Text1.Text) & """ ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question + MsgBoxStyle.DefaultButton2, Me.Text) <> MsgBoxResult.Yes Then Exit Sub
-        mydb.Execute("delete from " & vtb_tableorigine & " where ident = " & Val(Text3.Text))
+        Dim qd As DAO.QueryDef = mydb.CreateQueryDef("", "PARAMETERS pId Long; delete from " & vtb_tableorigine & " where ident = pId")
+        qd.Parameters("pId").Value = CLng(Val(Text3.Text))
+        qd.Execute()
         varsauve = False
         loadlists()
         If List1.Items.Count > 0 Then List1.SelectedIndex = 0

@@ -313,7 +313,7 @@ erreur:
         Resume Next
 
     End Sub
-    Private Sub formparamConsult_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub formparamConsult_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim Cancel As Boolean = eventArgs.Cancel
         Dim Unload As System.Windows.Forms.CloseReason = eventArgs.CloseReason
 
@@ -407,23 +407,23 @@ erreur:
         RichTextBox.Item(Index).Text = Trim(RichTextBox.Item(Index).Text)
     End Sub
 
-    Private Sub RichTextBoxsep_TextChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs)
+    Private Sub RichTextBoxsep_TextChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles RichTextBoxsep.TextChanged
 
         btOK.Tag = True
     End Sub
 
-    Private Sub SSCommand_police_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub SSCommand_police_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SSCommand_police.Click
         formatRTF(8, _RichTextBox_2, True)
     End Sub
 
-    Private Sub SSCommand1_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub SSCommand1_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SSCommand1.Click
         formatRTF(1, _RichTextBox_2, True)
     End Sub
-    Private Sub SSCommand10_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub SSCommand10_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SSCommand10.Click
 
         formatRTF(8, RichTextBoxsep, True)
     End Sub
-    Private Sub SSCommand12_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub SSCommand12_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SSCommand12.Click
         If Not RichTextBoxsep.Visible Then
             Exit Sub
         End If
@@ -432,14 +432,14 @@ erreur:
 
     End Sub
 
-    Private Sub SSCommand13_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub SSCommand13_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SSCommand13.Click
         If Not RichTextBoxsep.Visible Then
             Exit Sub
         End If
         formatRTF(1, (RichTextBoxsep), True)
     End Sub
 
-    Private Sub SSCommand14_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub SSCommand14_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SSCommand14.Click
         If Not RichTextBoxsep.Visible Then
             Exit Sub
         End If
@@ -447,7 +447,7 @@ erreur:
 
     End Sub
 
-    Private Sub SSCommand2_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub SSCommand2_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SSCommand2.Click
         If Not _RichTextBox_2.Enabled Then
             Exit Sub
         End If
@@ -455,47 +455,47 @@ erreur:
 
     End Sub
 
-    Private Sub SSCommand3_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub SSCommand3_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SSCommand3.Click
         If Not RichTextBoxsep.Visible Then
             Exit Sub
         End If
         Aligment_RichTextBox(RichTextBoxsep, 1)
     End Sub
 
-    Private Sub SSCommand4_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub SSCommand4_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SSCommand4.Click
         If Not _RichTextBox_2.Enabled Then
             Exit Sub
         End If
         formatRTF(6, _RichTextBox_2, False)
     End Sub
 
-    Private Sub SSCommand5_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub SSCommand5_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SSCommand5.Click
         formatRTF(2, _RichTextBox_2, True)
     End Sub
 
-    Private Sub SSCommand6_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub SSCommand6_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SSCommand6.Click
         formatRTF(5, _RichTextBox_2, True)
     End Sub
 
-    Private Sub SSCommand7_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub SSCommand7_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SSCommand7.Click
         formatRTF(0, _RichTextBox_2, True)
     End Sub
 
-    Private Sub SSCommand8_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub SSCommand8_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SSCommand8.Click
         If Not RichTextBoxsep.Visible Then
             Exit Sub
         End If
         Aligment_RichTextBox(RichTextBoxsep, 2)
     End Sub
 
-    Private Sub SSCommand9_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub SSCommand9_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SSCommand9.Click
         If Not RichTextBoxsep.Visible Then
             Exit Sub
         End If
         Aligment_RichTextBox(RichTextBoxsep, 0)
     End Sub
 
-    Private Sub SSPanel8_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub SSPanel8_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SSPanel8.Click
         On Error GoTo erreur
         Dim temp1 As Object
         ' Keeps the previous colour as an OLE integer, so that only a real colour change sets the
@@ -563,12 +563,12 @@ relocate:
         End If
     End Sub
 
-    Private Sub Text37_TextChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs)
+    Private Sub Text37_TextChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Text37.TextChanged
 
         btOK.Tag = True
     End Sub
 
-    Private Sub Text37_Leave(ByVal eventSender As Object, ByVal eventArgs As EventArgs)
+    Private Sub Text37_Leave(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Text37.Leave
 
         ' An empty, non-numeric or zero count resets the box to 10 and selects option 0, whose
         ' CheckedChanged then disables Text37.
@@ -578,7 +578,7 @@ relocate:
         End If
     End Sub
 
-    Private Sub CheckAante_Click(ByVal sender As Object, ByVal e As EventArgs)
+    Private Sub CheckAante_Click(ByVal sender As Object, ByVal e As EventArgs) Handles _CheckAante_0.Click, _CheckAante_1.Click
         btOK.Tag = True
     End Sub
 
@@ -611,7 +611,7 @@ relocate:
         End If
     End Sub
 
-    Private Sub SSCommand11_MouseDown(ByVal Sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub SSCommand11_MouseDown(ByVal Sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles SSCommand11.MouseDown
 
         If Not RichTextBoxsep.Visible Then
             Exit Sub
@@ -629,7 +629,7 @@ relocate:
         End If
 
     End Sub
-    Private Sub sCommand1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub sCommand1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles sCommand1.MouseDown
 
         If e.Button = System.Windows.Forms.MouseButtons.Right Then
             formatRTF(10, _RichTextBox_2, True)
@@ -640,7 +640,7 @@ relocate:
         End If
     End Sub
 
-    Private Sub formparamConsult_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs)
+    Private Sub formparamConsult_FormClosed(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' The form is disposed as soon as it is closed.
         MyBase.Dispose()
     End Sub

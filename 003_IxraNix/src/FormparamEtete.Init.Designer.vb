@@ -1615,7 +1615,9 @@ Partial Class FormparamEtete
         '
         'FormparamEtete
         '
-        Me.ClientSize = New System.Drawing.Size(2792, 530)
+        ' Wider than a screen: the window keeps a screen's width and scrolls to the rest.
+        Me.AutoScroll = True
+        Me.ClientSize = New System.Drawing.Size(1260, 530)
         Me.Controls.Add(Me.sstab1)
         Me.Controls.Add(Me.fraSample4)
         Me.Controls.Add(Me._picOptions_3)

@@ -17,3 +17,12 @@ Partial Class Formparamfliens
     End Sub
 
 End Class
+
+Partial Class Formparamfliens
+
+    ' The bank file typed: Apply becomes available.
+    Private Sub Textbanque_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Textbanque.KeyUp
+        cmdApply.Enabled = True
+        cmdOK.Enabled = True
+    End Sub
+End Class

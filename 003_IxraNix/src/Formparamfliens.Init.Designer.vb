@@ -1345,7 +1345,9 @@ Partial Class Formparamfliens
         '
         'Formparamfliens
         '
-        Me.ClientSize = New System.Drawing.Size(2634, 534)
+        ' Wider than a screen: the window keeps a screen's width and scrolls to the rest.
+        Me.AutoScroll = True
+        Me.ClientSize = New System.Drawing.Size(1260, 534)
         Me.Controls.Add(Me.SSPanelAlertesBCB)
         Me.Controls.Add(Me.FrameBCB)
         Me.Controls.Add(Me.SSPanel4)

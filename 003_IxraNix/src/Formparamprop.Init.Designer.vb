@@ -2105,7 +2105,9 @@ Partial Class Formparamprop
         '
         'Formparamprop
         '
-        Me.ClientSize = New System.Drawing.Size(2022, 533)
+        ' Wider than a screen: the window keeps a screen's width and scrolls to the rest.
+        Me.AutoScroll = True
+        Me.ClientSize = New System.Drawing.Size(1260, 533)
         Me.Controls.Add(Me.SSTab1)
         Me.Controls.Add(Me.GroupBox1)
         Me.Controls.Add(Me.Panel1)

@@ -215,9 +215,10 @@ Partial Module Function_Renamed
 
             Dim myRegistry As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.CurrentUser.OpenSubKey("SOFTWARE\Microsoft\Windows\CurrentVersion\Run", True)
             ' The removal uses whatever name SaveToolbarSubKey_doc already holds; that name is
-            ' only built in the start branch. Passing False means a missing value raises no error.
-            myRegistry.DeleteValue(SaveToolbarSubKey_doc, False)
-            myRegistry.Close()
+            ' only built in the start branch. Passing False means a missing value raises no error,
+            ' and a missing Run key (OpenSubKey gives Nothing) raises none either.
+            myRegistry?.DeleteValue(SaveToolbarSubKey_doc, False)
+            myRegistry?.Close()
         End If
 
     End Sub

@@ -436,7 +436,7 @@ Partial Module Function_Renamed
                     If InStr(ltext, "{\rtf1", CompareMethod.Binary) = 0 Then
                         l_control.SelectedText = ltext
                     Else
-                        l_control.SelectedRtf = ltext
+                        l_control.SelectedRtf = rtf_unicode(ltext)
                     End If
                     ' In an empty control the caret is moved to the end, so later additions
                     ' append.
@@ -445,7 +445,7 @@ Partial Module Function_Renamed
                     If InStr(ltext, "{\rtf1", CompareMethod.Binary) = 0 Then
                         l_control.SelectedText = ltext
                     Else
-                        l_control.SelectedRtf = ltext
+                        l_control.SelectedRtf = rtf_unicode(ltext)
                     End If
                 End If
                 If l_control.Visible = True Then
@@ -471,11 +471,11 @@ Partial Module Function_Renamed
                 End If
             Else
                 If l_formattext_def = True Then
-                    l_control.SelectedRtf = ltext
+                    l_control.SelectedRtf = rtf_unicode(ltext)
                 Else
                     ' The raw text is wrapped as RTF, so backslashes and braces in it are read as
                     ' RTF control codes.
-                    l_control.SelectedRtf = "{\rtf1\ansi\ansicpg1252\deff0\deflang1036\uc1 " & ltext & "\par}"
+                    l_control.SelectedRtf = rtf_unicode("{\rtf1\ansi\ansicpg1252\deff0\deflang1036\uc1 " & ltext & "\par}")
                 End If
             End If
 
@@ -488,6 +488,16 @@ L_RETOUR_AR:
         End If
 
     End Sub
+
+    ' Characters beyond ASCII written as RTF \uN? escapes: Mono's RTF reader turns a raw accented letter
+    ' (or the numbering mark Chr(g_asc_num)) into "?", where Windows reads it in the ANSI code page.
+    Private Function rtf_unicode(ByVal l_rtf As String) As String
+        Dim l_sb As New System.Text.StringBuilder
+        For Each c As Char In l_rtf
+            If AscW(c) > 127 Then l_sb.Append("\u" & CShort(AscW(c) - If(AscW(c) > 32767, 65536, 0)) & "?") Else l_sb.Append(c)
+        Next
+        Return l_sb.ToString()
+    End Function
 
     Public Function initprinter() As Boolean
 

@@ -415,8 +415,9 @@ erropen:
         ' Each "\'d1" is a four-character RTF hex escape standing for one marker, so i + 3 drops
         ' the whole escape. It is replaced by a space-led placeholder and the running number, so
         ' the number is not read as the parameter of a preceding control word.
-        Do While InStr(l_chrline, "\'d1") <> 0
-            i = InStr(l_chrline, "\'d1")
+        ' The hex digits are read in either case (Mono's RichTextBox writes "\'D1").
+        Do While InStr(1, l_chrline, "\'d1", CompareMethod.Text) <> 0
+            i = InStr(1, l_chrline, "\'d1", CompareMethod.Text)
             nbpos = nbpos + 1
             If Mid(l_chrline, i - 1, 1) <> " " Then
                 substchr = " %space "
@@ -459,8 +460,9 @@ erropen:
             l_chrline = l_var
         End If
         nbpos = 0
-        Do While InStr(l_chrline, "\'d1") <> 0
-            i = InStr(l_chrline, "\'d1")
+        ' The hex digits are read in either case (Mono's RichTextBox writes "\'D1").
+        Do While InStr(1, l_chrline, "\'d1", CompareMethod.Text) <> 0
+            i = InStr(1, l_chrline, "\'d1", CompareMethod.Text)
             nbpos = nbpos + 1
             If Mid(l_chrline, i - 1, 1) <> " " Then
                 substchr = " %space "

@@ -138,16 +138,14 @@ Public Module LISTPATIENT
     ''' <summary>Shows, under the patient's file, the patients linked to him (famille_lien) with the kind of link.</summary>
     Public Sub loadliens()
         Try
-            Dim tlp As TableLayoutPanel = Form2.TLP_lien1
-            tlp.Controls.Clear()
+            ' The links go into the panel's tree (its Ok and Modifier buttons stay).
+            Dim tv As TreeView = Form2.TreeView1
+            tv.Nodes.Clear()
             If Val(identgene) <= 0 Then Exit Sub
+            Form2.Bt_liens.Enabled = True
             Dim rs As Recordset = mydb.OpenRecordset("select famille_lien.ident_d, patient.nom, patient.prenom, famille_type.libelle from (famille_lien inner join patient on famille_lien.ident_d = patient.identifiant) left join famille_type on famille_lien.code = famille_type.code where famille_lien.ident_o = " & Val(identgene) & " order by patient.nom", RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
             Do While Not rs.EOF
-                Dim l As New Label
-                l.AutoSize = True
-                l.Text = Trim(fonctionsCommunes.videsinull(rs.Fields("libelle")) & " : " & fonctionsCommunes.videsinull(rs.Fields("nom")) & " " & fonctionsCommunes.videsinull(rs.Fields("prenom")))
-                l.Tag = CStr(rs.Fields("ident_d").Value)
-                tlp.Controls.Add(l)
+                tv.Nodes.Add(CStr(rs.Fields("ident_d").Value), Trim(fonctionsCommunes.videsinull(rs.Fields("libelle")) & " : " & fonctionsCommunes.videsinull(rs.Fields("nom")) & " " & fonctionsCommunes.videsinull(rs.Fields("prenom"))))
                 rs.MoveNext()
             Loop
             rs.Close()

@@ -145,6 +145,7 @@ Module OBJET
         Try
             Select Case l_form
                 Case "Form2", "dossier" : Form2.l_controlobjet()
+                Case "Form4ord", "ordonnance" : Form4ord.l_controlobjet()
             End Select
             initmenuobjet()
         Catch ex As Exception

@@ -89,6 +89,7 @@ Public Module Utilisateurs
             If l_ecran = "Form2" Then
                 MDIForm1._menufichier_3.Enabled = creation
                 MDIForm1._menufichier_11.Enabled = suppression
+                Form2.BTsupprimer.Enabled = suppression
             End If
         Catch ex As Exception
             Divers.Log("active_control_droit : " & ex.Message)

@@ -222,11 +222,11 @@ Partial Friend Class formetat
     ''' A click always leaves the box checked. Only the other box's CheckedChanged unchecks it, so
     ''' the pair acts like radio buttons.
     ''' </summary>
-    Private Sub CheckBox_periode1_Click(sender As Object, e As EventArgs)
+    Private Sub CheckBox_periode1_Click(sender As Object, e As EventArgs) Handles CheckBox_periode1.Click
         CheckBox_periode1.Checked = True
     End Sub
 
-    Private Sub CheckBox_periode2_Click(sender As Object, e As EventArgs)
+    Private Sub CheckBox_periode2_Click(sender As Object, e As EventArgs) Handles CheckBox_periode2.Click
         CheckBox_periode2.Checked = True
     End Sub
 
@@ -234,7 +234,7 @@ Partial Friend Class formetat
 
     End Sub
 
-    Private Sub CheckBox_periode1_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub CheckBox_periode1_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox_periode1.CheckedChanged
         If CheckBox_periode1.Checked = False Then Exit Sub
         CheckBox_periode2.Checked = False
         ' Both dates are set to today and "1" is stored under FormEtatSuppr/date. The year option
@@ -244,7 +244,7 @@ Partial Friend Class formetat
         x = WritePrivateProfileString("FormEtatSuppr", "date", "1", Filenameini)
     End Sub
 
-    Private Sub CheckBox_periode2_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub CheckBox_periode2_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox_periode2.CheckedChanged
         If CheckBox_periode2.Checked = False Then Exit Sub
         CheckBox_periode1.Checked = False
         Text10.Text = Now.ToString("dd/MM/yyyy")
@@ -254,7 +254,7 @@ Partial Friend Class formetat
         x = WritePrivateProfileString("FormEtatSuppr", "date", "0", Filenameini)
     End Sub
 
-    Private Sub DBGrid1_RowEnter(sender As Object, e As DataGridViewCellEventArgs)
+    Private Sub DBGrid1_RowEnter(sender As Object, e As DataGridViewCellEventArgs) Handles DBGrid1.RowEnter
         ' SSPanel2 is cleared at the start of each reload and filled after it, so an empty panel
         ' skips the payment lookup while the grid is being refilled.
         DBGrid1.Rows(e.RowIndex).Selected = True
@@ -297,7 +297,7 @@ Partial Friend Class formetat
 
         End If
     End Sub
-    Private Sub TLP0_Resize(sender As Object, e As EventArgs)
+    Private Sub TLP0_Resize(sender As Object, e As EventArgs) Handles TLP0.Resize
         If TLP0.ColumnStyles(1).Width = 0 Then
             Panelreglement.Visible = False
         Else
@@ -305,7 +305,7 @@ Partial Friend Class formetat
         End If
     End Sub
 
-    Private Sub grid1_SizeChanged(sender As Object, e As EventArgs)
+    Private Sub grid1_SizeChanged(sender As Object, e As EventArgs) Handles grid1.SizeChanged
         If grid1.Columns.Count > 2 Then
             ' This uses the same 2/3, 1/6, 1/6 split with 4 px removed in total. It runs only when
             ' all three columns exist.

@@ -37,9 +37,19 @@ Partial Class formetat
         mydbc.Execute("UPDATE PAIEMENT SET crystal = Null WHERE crystal = ""X""")
     End Sub
 
+    ''' <summary>True when l_date is within the period l_du .. l_au (a bound that is not a date is no bound).</summary>
+    Private Function dans_periode(ByVal l_date As Object, ByVal l_du As String, ByVal l_au As String) As Boolean
+        If IsDBNull(l_date) OrElse l_date Is Nothing Then Return Not (IsDate(l_du) Or IsDate(l_au))
+        Dim d As Date = CDate(l_date).Date
+        If IsDate(l_du) AndAlso d < CDate(l_du) Then Return False
+        If IsDate(l_au) AndAlso d > CDate(l_au) Then Return False
+        Return True
+    End Function
+
     ''' <summary>
-    ''' The cheques received (CODEPAIEMENT "C") in the currency chosen and not yet remitted (no ledger account),
-    ''' for the remittance list (ListView1): all picked (image 0) at first. Text3 counts the picked ones.
+    ''' The cheques received (CODEPAIEMENT "C") in the currency chosen, paid within the period Text4 .. Text6 and not
+    ''' yet remitted (no ledger account), for the remittance list (ListView1: S, payer, bank, date, ledger account, HP,
+    ''' amount): all picked (image 0) at first. Text3 counts the picked ones.
     ''' </summary>
     Private Sub loadlistviewcheque()
         Dim rs As DAO.Recordset
@@ -51,22 +61,19 @@ Partial Class formetat
         End If
         sql = sql & " ORDER BY Datepaiement"
         ListView1.Items.Clear()
-        If ListView1.Columns.Count = 0 Then
-            ListView1.Columns.Add("S", 24)
-            ListView1.Columns.Add("Date", 80)
-            ListView1.Columns.Add("Payeur", 140)
-            ListView1.Columns.Add("Banque", 100)
-            ListView1.Columns.Add("Montant", 70, HorizontalAlignment.Right)
-        End If
         rs = mydbc.OpenRecordset(sql, DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
         Do While Not rs.EOF
-            Dim item As ListViewItem = ListView1.Items.Add("")
-            item.SubItems.Add(IIf(IsDBNull(rs.Fields("Datepaiement").Value), "", Format(rs.Fields("Datepaiement").Value, "dd/MM/yyyy")))
-            item.SubItems.Add(Teleservices.fonctionsCommunes.videsinull(rs.Fields("PAYEUR")))
-            item.SubItems.Add(Teleservices.fonctionsCommunes.videsinull(rs.Fields("BANQUEPAYEUR")))
-            item.SubItems.Add(Format(Val(Teleservices.fonctionsCommunes.videsinull(rs.Fields("Montantpaye"))), "Fixed"))
-            item.Tag = rs.Fields("identpaiement").Value
-            item.ImageIndex = 0
+            If dans_periode(rs.Fields("Datepaiement").Value, Text4.Text, Text6.Text) Then
+                Dim item As ListViewItem = ListView1.Items.Add("")
+                item.SubItems.Add(Teleservices.fonctionsCommunes.videsinull(rs.Fields("PAYEUR")))
+                item.SubItems.Add(Teleservices.fonctionsCommunes.videsinull(rs.Fields("BANQUEPAYEUR")))
+                item.SubItems.Add(IIf(IsDBNull(rs.Fields("Datepaiement").Value), "", Format(rs.Fields("Datepaiement").Value, "dd/MM/yyyy")))
+                item.SubItems.Add(Teleservices.fonctionsCommunes.videsinull(rs.Fields("Comptecomptable")))
+                item.SubItems.Add(Teleservices.fonctionsCommunes.videsinull(rs.Fields("HP")))
+                item.SubItems.Add(Format(Val(Teleservices.fonctionsCommunes.videsinull(rs.Fields("Montantpaye"))), "Fixed"))
+                item.Tag = rs.Fields("identpaiement").Value
+                item.ImageIndex = 0
+            End If
             rs.MoveNext()
         Loop
         rs.Close()
@@ -74,12 +81,14 @@ Partial Class formetat
     End Sub
 
     ''' <summary>
-    ''' The payments of the currency chosen, for their settlement (ListView2 of Panelreglement): those with an
-    ''' amount still due, or all of them when Checkregle is ticked, the settled ones locked (image 2).
+    ''' The shares of the third-party payers (REPARTITIONREGLEMENTS other than the patient, or the organism of Comboorga)
+    ''' in the currency chosen, for their settlement (ListView2 of Panelreglement: S, organism, patient, visit date, DR,
+    ''' ledger account, amount due): those still due, or all of them when Checkregle is ticked, the settled ones locked
+    ''' (image 2, DR "X"); the visits within the period Text7 .. Text8.
     ''' </summary>
     Private Sub loadlistviewreglement()
         Dim rs As DAO.Recordset
-        Dim sql As String = "SELECT * FROM PAIEMENT WHERE "
+        Dim sql As String = "SELECT PAIEMENT.*, REPARTITIONREGLEMENTS.NOMORGANISME FROM PAIEMENT INNER JOIN REPARTITIONREGLEMENTS ON PAIEMENT.identifiantrepartition = REPARTITIONREGLEMENTS.Identifiantrepartition WHERE "
         If _Option_f_e_r_1.Checked Then
             sql = sql & "PAIEMENT.devise = 'E'"
         Else
@@ -88,25 +97,22 @@ Partial Class formetat
         If Not Checkregle.Checked Then sql = sql & " AND MontantDu > 0"
         sql = sql & " ORDER BY DateVISITE"
         ListView2.Items.Clear()
-        If ListView2.Columns.Count = 0 Then
-            ListView2.Columns.Add("S", 24)
-            ListView2.Columns.Add("Date", 80)
-            ListView2.Columns.Add("Patient", 140)
-            ListView2.Columns.Add("Payeur", 120)
-            ListView2.Columns.Add("Total", 70, HorizontalAlignment.Right)
-            ListView2.Columns.Add("Dû", 70, HorizontalAlignment.Right)
-        End If
         rs = mydbc.OpenRecordset(sql, DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
         Do While Not rs.EOF
-            Dim item As ListViewItem = ListView2.Items.Add("")
-            item.SubItems.Add(IIf(IsDBNull(rs.Fields("DateVISITE").Value), "", Format(rs.Fields("DateVISITE").Value, "dd/MM/yyyy")))
-            item.SubItems.Add(Teleservices.fonctionsCommunes.videsinull(rs.Fields("Patient")))
-            item.SubItems.Add(Teleservices.fonctionsCommunes.videsinull(rs.Fields("PAYEUR")))
-            item.SubItems.Add(Format(Val(Teleservices.fonctionsCommunes.videsinull(rs.Fields("Montanttotal"))), "Fixed"))
-            Dim du As Double = Val(Teleservices.fonctionsCommunes.videsinull(rs.Fields("MontantDu")))
-            item.SubItems.Add(Format(du, "Fixed"))
-            item.Tag = rs.Fields("identpaiement").Value
-            item.ImageIndex = IIf(du > 0, 1, 2)
+            Dim orga As String = Trim(Teleservices.fonctionsCommunes.videsinull(rs.Fields("NOMORGANISME")))
+            Dim pris As Boolean = IIf(Comboorga.Text = "" Or Comboorga.Text = "Tous", orga <> "Patient", orga = Comboorga.Text)
+            If pris AndAlso dans_periode(rs.Fields("DateVISITE").Value, Text7.Text, Text8.Text) Then
+                Dim du As Double = Val(Teleservices.fonctionsCommunes.videsinull(rs.Fields("MontantDu")))
+                Dim item As ListViewItem = ListView2.Items.Add("")
+                item.SubItems.Add(orga)
+                item.SubItems.Add(Teleservices.fonctionsCommunes.videsinull(rs.Fields("Patient")))
+                item.SubItems.Add(IIf(IsDBNull(rs.Fields("DateVISITE").Value), "", Format(rs.Fields("DateVISITE").Value, "dd/MM/yyyy")))
+                item.SubItems.Add(IIf(du > 0, "", "X"))
+                item.SubItems.Add(Teleservices.fonctionsCommunes.videsinull(rs.Fields("Comptecomptable")))
+                item.SubItems.Add(Format(du, "Fixed"))
+                item.Tag = rs.Fields("identpaiement").Value
+                item.ImageIndex = IIf(du > 0, 1, 2)
+            End If
             rs.MoveNext()
         Loop
         rs.Close()

@@ -33,6 +33,8 @@ Partial Class formparamCompta
         Checkprintetat.Checked = (lireini("comptabilisation", "printdef", "1") = "1")
         Checkpaysage.Checked = (Val(lireini("comptabilisation", "printpaysage", "0")) = 1)
         ComboZoom.Text = lireini("comptabilisation", "previewZoom", "100%")
+        loadbanques()
+        loadappareils()
         btOK.Tag = False
     End Sub
 

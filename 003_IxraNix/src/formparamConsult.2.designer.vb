@@ -1367,6 +1367,7 @@ Partial Class formparamConsult
 		'ImageList1
 		'
 		Me.ImageList1.ImageStream = CType(resources.GetObject("ImageList1.ImageStream"), System.Windows.Forms.ImageListStreamer)
+		If Me.ImageList1.Images.Count = 0 Then For i As Integer = 1 To 3 : Me.ImageList1.Images.Add(New System.Drawing.Bitmap(16, 16)) : Next
 		Me.ImageList1.TransparentColor = System.Drawing.Color.Transparent
 		Me.ImageList1.Images.SetKeyName(0, "consult_new_16-16.bmp")
 		Me.ImageList1.Images.SetKeyName(1, "consult_old_16-16.bmp")

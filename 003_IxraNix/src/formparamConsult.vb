@@ -36,14 +36,14 @@ Partial Friend Class formparamConsult
     ''' <summary>
     ''' btOK.Tag is left as it is, so after closing it still says whether any option was changed.
     ''' </summary>
-    Private Sub btOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub btOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btOK.Click
         Me.Close()
     End Sub
     ''' <summary>
     ''' Trims one space from each end of the separator text, but only when it is visible and starts
     ''' and ends with a space. btspaceplus.Tag counts the padding, and Val of an empty Tag gives 0.
     ''' </summary>
-    Private Sub btspacemoin_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub btspacemoin_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btspacemoin.Click
         If Not Me.RichTextBoxsep.Visible Then
             Exit Sub
         End If
@@ -66,7 +66,7 @@ Partial Friend Class formparamConsult
     ''' Pads the separator text with one space on each side, for example "ab" becomes " ab ". It
     ''' runs even while the box is hidden.
     ''' </summary>
-    Private Sub btspaceplus_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub btspaceplus_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btspaceplus.Click
         Dim bef As String
         Dim aft As String
         bef = Me.RichTextBoxsep.Text
@@ -87,16 +87,16 @@ Partial Friend Class formparamConsult
         End If
 
     End Sub
-    Private Sub Check10_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Check10_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Check10.CheckStateChanged
         Me.btOK.Tag = True
     End Sub
-    Private Sub Check14_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Check14_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Check14.CheckStateChanged
         Me.btOK.Tag = True
     End Sub
     ''' <summary>
     ''' Check3 and Check8 depend on Check17 and are disabled when it is cleared.
     ''' </summary>
-    Private Sub Check17_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Check17_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Check17.CheckStateChanged
         Me.btOK.Tag = True
         If Me.Check17.CheckState = System.Windows.Forms.CheckState.Checked Then
             Me.Check3.Enabled = True
@@ -116,7 +116,7 @@ Partial Friend Class formparamConsult
     ''' <summary>
     ''' The panel of ordonnance choices is shown only while Check4 is checked.
     ''' </summary>
-    Private Sub Check4_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Check4_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Check4.CheckStateChanged
         Me.btOK.Tag = True
         If Me.Check4.CheckState = System.Windows.Forms.CheckState.Checked Then
             Me.SSPanel_choix_ordo.Visible = True
@@ -124,13 +124,13 @@ Partial Friend Class formparamConsult
             Me.SSPanel_choix_ordo.Visible = False
         End If
     End Sub
-    Private Sub Check5_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Check5_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Check5.CheckStateChanged
         Me.btOK.Tag = True
     End Sub
-    Private Sub Check6_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Check6_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Check6.CheckStateChanged
         Me.btOK.Tag = True
     End Sub
-    Private Sub Check7_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Check7_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Check7.CheckStateChanged
         Me.btOK.Tag = True
     End Sub
     Private Sub Check8_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Check8.CheckStateChanged
@@ -147,7 +147,7 @@ Partial Friend Class formparamConsult
     ''' CheckMemoChrono has no effect without CheckChrono, so it is disabled when CheckChrono is
     ''' cleared.
     ''' </summary>
-    Private Sub CheckChrono_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub CheckChrono_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CheckChrono.CheckStateChanged
         Me.btOK.Tag = True
         If Me.CheckChrono.CheckState = System.Windows.Forms.CheckState.Checked Then
             Me.CheckMemoChrono.Enabled = True
@@ -163,10 +163,9 @@ Partial Friend Class formparamConsult
 
     End Sub
     ''' <summary>
-    ''' The separator preview and Checkicosep follow this box. loadini repeats the same rule,
-    ''' because this handler has no Handles clause.
+    ''' The separator preview and Checkicosep follow this box. loadini repeats the same rule.
     ''' </summary>
-    Private Sub Checkformatsep_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Checkformatsep_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Checkformatsep.CheckStateChanged
         Me.btOK.Tag = True
         If Me.Checkformatsep.CheckState = System.Windows.Forms.CheckState.Checked Then
             Me.RichTextBoxsep.Visible = True
@@ -176,7 +175,7 @@ Partial Friend Class formparamConsult
             Me.Checkicosep.Enabled = False
         End If
     End Sub
-    Private Sub Checkicosep_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Checkicosep_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Checkicosep.CheckStateChanged
         Me.btOK.Tag = True
 
     End Sub
@@ -184,7 +183,7 @@ Partial Friend Class formparamConsult
         Me.btOK.Tag = True
 
     End Sub
-    Private Sub CheckMemoChrono_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub CheckMemoChrono_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CheckMemoChrono.CheckStateChanged
         Me.btOK.Tag = True
 
 
@@ -198,21 +197,21 @@ Partial Friend Class formparamConsult
     ''' <summary>
     ''' Setting Tag to False makes the window read as unchanged, whatever was edited before Cancel.
     ''' </summary>
-    Private Sub cmdCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub cmdCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCancel.Click
         Me.btOK.Tag = False
         Me.Close()
     End Sub
-    Private Sub Comboresume_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub Comboresume_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Comboresume.SelectedIndexChanged
         Me.btOK.Tag = True
     End Sub
-    Private Sub ComboZone_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub ComboZone_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ComboZone.SelectedIndexChanged
         Me.btOK.Tag = True
     End Sub
     ''' <summary>
     ''' loadini must run first. Setting Checked during loading fires the handlers that set btOK.Tag,
     ''' so the flag is cleared after it.
     ''' </summary>
-    Private Sub formparamConsult_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub formparamConsult_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         loadini()
         l_rtf_index = 2
         Me.btOK.Tag = False

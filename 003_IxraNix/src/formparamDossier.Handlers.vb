@@ -23,4 +23,16 @@ Partial Class formparamDossier
         If Not Char.IsDigit(e.KeyChar) And Not Char.IsControl(e.KeyChar) Then e.Handled = True
     End Sub
 
+    ' A click on a line of List2 opens Text9 over it, with the line's number (its first three
+    ' characters); Text9_Leave writes the number typed back into the line.
+    Private Sub List2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles List2.Click
+        If List2.SelectedIndex < 0 Then Exit Sub
+        Text9.Tag = List2.SelectedIndex
+        Text9.Text = Strings.Left(List2.Items(List2.SelectedIndex).ToString, 3)
+        Text9.SetBounds(List2.Left, List2.Top + List2.GetItemRectangle(List2.SelectedIndex).Top, 40, Text9.Height)
+        Text9.Visible = True
+        Text9.BringToFront()
+        Text9.Focus()
+    End Sub
+
 End Class

@@ -1790,7 +1790,9 @@ Partial Class formparamDossier
         '
         'formparamDossier
         '
-        Me.ClientSize = New System.Drawing.Size(1428, 528)
+        ' Wider than a screen: the window keeps a screen's width and scrolls to the rest.
+        Me.AutoScroll = True
+        Me.ClientSize = New System.Drawing.Size(1260, 528)
         Me.Controls.Add(Me.SSTab3)
         Me.Controls.Add(Me.cbAffMajAutoVSM)
         Me.Controls.Add(Me.lblAffMajAutoVSM)
@@ -1810,6 +1812,22 @@ Partial Class formparamDossier
         Me.Controls.Add(Me.CheckLieuNaissMaj)
         Me.Controls.Add(Me.CheckLieuNaissNew)
         Me.Name = "formparamDossier"
+        ' The items of the lists loadini selects in (by index, as stored in the ini).
+        ' Tab of the patient screen shown at its opening (Form2 restores tabs 0 to 3).
+        Me.Combo_onglet.Items.AddRange(New Object() {"Antécédents", "Assuré", "Trait. Longue durée", "Données Physiologiques"})
+        Me.Combo2.Items.AddRange(New Object() {"0"})
+        ' The patient lists in normal or bold characters ([option] stylelist).
+        Me.Combo9.Items.AddRange(New Object() {"Normal", "Gras"})
+        ' What follows a record's save ([option] aftersave, modes 0 to 8 of savedel).
+        Me.Combo3.Items.AddRange(New Object() {"0", "1", "2", "3", "4", "5", "6", "7", "8"})
+        ' Third column of the patient list, in the order of loadini's resources (347, 343, 348, 346, 345, 344).
+        Me.Combo4.Items.AddRange(New Object() {FlashScreen.ChargerRessource(347), FlashScreen.ChargerRessource(343), FlashScreen.ChargerRessource(348), FlashScreen.ChargerRessource(346), FlashScreen.ChargerRessource(345), FlashScreen.ChargerRessource(344)})
+        ' Characters typed before the patient list is searched ([option] nbrmovelist, from 1).
+        Me.Combo18.Items.AddRange(New Object() {"1", "2", "3", "4", "5"})
+        ' Automatic VSM update: every 0 (never), 7, 30, 183 or 365 days; ALD patients or all; display.
+        Me.cbFreqVSM.Items.AddRange(New Object() {"Jamais", "Toutes les semaines", "Tous les mois", "Tous les 6 mois", "Tous les ans"})
+        Me.cbPatientsVSM.Items.AddRange(New Object() {"Patients en ALD", "Tous les patients"})
+        Me.cbAffMajAutoVSM.Items.AddRange(New Object() {"0"})
         Me.TabPage1.ResumeLayout(False)
         Me.SSTab3.ResumeLayout(False)
         Me._SSTab3_TabPage5.ResumeLayout(False)

@@ -48,7 +48,7 @@ Partial Friend Class formparamLien
         btOK.Tag = True
     End Sub
 
-    Private Sub cbRecupDocsDMP_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub cbRecupDocsDMP_CheckedChanged(sender As Object, e As EventArgs) Handles cbRecupDocsDMP.CheckedChanged
         btOK.Tag = True
     End Sub
 
@@ -64,7 +64,7 @@ Partial Friend Class formparamLien
         btOK.Tag = True
     End Sub
 
-    Private Sub CheckBox_nbr_doc_dmp_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub CheckBox_nbr_doc_dmp_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBox_nbr_doc_dmp.CheckedChanged
         ' The type chooser is only usable while this box is checked.
         If CheckBox_nbr_doc_dmp.Checked Then
             Me.Button_choix_types.Enabled = True
@@ -73,7 +73,7 @@ Partial Friend Class formparamLien
         End If
     End Sub
 
-    Private Sub Button_choix_types_Click(sender As Object, e As EventArgs)
+    Private Sub Button_choix_types_Click(sender As Object, e As EventArgs) Handles Button_choix_types.Click
         Dim temp As Form_param_typesDMP = New Form_param_typesDMP
         Button_choix_types.Tag = "cancel"
         Me.SendToBack()
@@ -82,7 +82,7 @@ Partial Friend Class formparamLien
         Me.BringToFront()
     End Sub
 
-    Private Sub Checklecteur_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub Checklecteur_CheckedChanged(sender As Object, e As EventArgs) Handles Checklecteur.CheckedChanged
 
         btOK.Tag = True
         If Checklecteur.Checked Then
@@ -98,25 +98,25 @@ Partial Friend Class formparamLien
             Label14.ForeColor = Color.DimGray
         End If
     End Sub
-    Private Sub rbAPCVQualifie_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub rbAPCVQualifie_CheckedChanged(sender As Object, e As EventArgs) Handles rbAPCVQualifie.CheckedChanged
         btOK.Tag = True
 
     End Sub
 
-    Private Sub rbAPCVRecupere_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub rbAPCVRecupere_CheckedChanged(sender As Object, e As EventArgs) Handles rbAPCVRecupere.CheckedChanged
         btOK.Tag = True
     End Sub
 
-    Private Sub tbMdpSMTP_TextChanged(sender As Object, e As EventArgs)
+    Private Sub tbMdpSMTP_TextChanged(sender As Object, e As EventArgs) Handles tbMdpSMTP.TextChanged
         btOK.Tag = True
     End Sub
 
-    Private Sub cbSSL_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub cbSSL_CheckedChanged(sender As Object, e As EventArgs) Handles cbSSL.CheckedChanged
         btOK.Tag = True
 
     End Sub
 
-    Private Sub tbDelaiDMP_TextChanged(sender As Object, e As EventArgs)
+    Private Sub tbDelaiDMP_TextChanged(sender As Object, e As EventArgs) Handles tbDelaiDMP.TextChanged
         btOK.Tag = True
     End Sub
 
@@ -145,7 +145,7 @@ Partial Friend Class formparamLien
         btOK.Tag = True
     End Sub
 
-    Private Sub cbAutoDetectLecteurs_CheckedChanged(sender As Object, e As EventArgs)
+    Private Sub cbAutoDetectLecteurs_CheckedChanged(sender As Object, e As EventArgs) Handles cbAutoDetectLecteurs.CheckedChanged
         ' With auto-detection on, the manual reader lists and serial-number options are locked.
         ' Turning it off unlocks them.
         If cbAutoDetectLecteurs.Checked = True Then

@@ -1050,7 +1050,9 @@ Partial Class formparamLien
         '
         'formparamLien
         '
-        Me.ClientSize = New System.Drawing.Size(2240, 526)
+        ' Wider than a screen: the window keeps a screen's width and scrolls to the rest.
+        Me.AutoScroll = True
+        Me.ClientSize = New System.Drawing.Size(1260, 526)
         Me.Controls.Add(Me.SSTab1)
         Me.Controls.Add(Me.btOK)
         Me.Controls.Add(Me.Checklecteur)
@@ -1058,6 +1060,8 @@ Partial Class formparamLien
         Me.Controls.Add(Me.Button_choix_types)
         Me.Controls.Add(Me.cbAutoDetectLecteurs)
         Me.Name = "formparamLien"
+        ' Automatic update of the directory: every 0 (never), 7, 30, 183 or 365 days (getNbJoursMaj).
+        Me.cbFreqMajAutoAnnuaire.Items.AddRange(New Object() {"Jamais", "Toutes les semaines", "Tous les mois", "Tous les 6 mois", "Tous les ans"})
         Me.SSTab1.ResumeLayout(False)
         Me.TabRofim.ResumeLayout(False)
         Me.TabPageMail.ResumeLayout(False)

@@ -654,7 +654,7 @@ loadinildgs_Err:
         CheckColorAgenda.Enabled = SSCheck10.Checked
     End Sub
 
-    Private Sub CheckColorAgenda_CheckStateChanged(sender As Object, e As EventArgs)
+    Private Sub CheckColorAgenda_CheckStateChanged(sender As Object, e As EventArgs) Handles CheckColorAgenda.CheckStateChanged
         btOK.Tag = True
     End Sub
 
@@ -662,19 +662,19 @@ loadinildgs_Err:
 		btOK.Tag = True
 	End Sub
 	
-	Private Sub Text30_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub Text30_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text30.TextChanged
 		btOK.Tag = True
 	End Sub
 	
-	Private Sub Text31_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub Text31_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Text31.TextChanged
 		btOK.Tag = True
 	End Sub
 
-	Private Sub MaskedTextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub MaskedTextBox1_TextChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MaskedTextBox1.TextChanged
 		btOK.Tag = True
 	End Sub
 	
-	Private Sub SSCheck3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+	Private Sub SSCheck3_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SSCheck3.CheckedChanged
 		btOK.Tag = True
 	End Sub
 	
@@ -714,7 +714,7 @@ loadinildgs_Err:
     ''' This mirrors the enabling that loadini does for the reader checkbox, and also covers the CPS
     ''' and Vitale labels and combos.
     ''' </summary>
-    Private Sub Checklecteur_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Checklecteur_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Checklecteur.CheckStateChanged
         Dim Etat As Boolean
         Etat = False
         btOK.Tag = True
@@ -739,11 +739,11 @@ loadinildgs_Err:
         comboListeVitale.Enabled = Etat
 
     End Sub
-    Private Sub CheckMC_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub CheckMC_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles CheckMC.CheckStateChanged
         btOK.Tag = True
     End Sub
 
-    Private Sub Checkp_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub Checkp_CheckStateChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Checkp.CheckStateChanged
         btOK.Tag = True
     End Sub
 

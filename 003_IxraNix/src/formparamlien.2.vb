@@ -10,15 +10,15 @@ Partial Friend Class formparamLien
 	Inherits System.Windows.Forms.Form
 
 
-	Private Sub Checka_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub Checka_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Checka.CheckStateChanged
         btOK.Tag = True
     End Sub
 
-	Private Sub Checkcps_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub Checkcps_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Checkcps.CheckStateChanged
         btOK.Tag = True
     End Sub
 
-	Private Sub ComboLecteur_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub ComboLecteur_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles ComboLecteur.SelectedIndexChanged
         Dim Activer As Boolean
         Activer = False
         btOK.Tag = True
@@ -35,7 +35,7 @@ Partial Friend Class formparamLien
         comboListeVitale.Visible = Activer
 
     End Sub
-	Private Sub SSCheck3_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub SSCheck3_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SSCheck3.Click
         btOK.Tag = True
     End Sub
 
@@ -116,21 +116,21 @@ Partial Friend Class formparamLien
 		End Select
 	End Sub
 
-	Private Sub text_instanceDMP_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub text_instanceDMP_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles text_instanceDMP.TextChanged
         btOK.Tag = True
     End Sub
 
-	Private Sub text_posteDMP_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub text_posteDMP_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles text_posteDMP.TextChanged
         btOK.Tag = True
     End Sub
 
-	Private Sub text_instanceDMP_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+	Private Sub text_instanceDMP_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles text_instanceDMP.KeyPress
 		If Not Char.IsDigit(eventArgs.KeyChar) Then eventArgs.Handled = True
 	End Sub
-	Private Sub text_posteDMP_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs)
+	Private Sub text_posteDMP_KeyPress(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.KeyPressEventArgs) Handles text_posteDMP.KeyPress
 		If Not Char.IsDigit(eventArgs.KeyChar) Then eventArgs.Handled = True
 	End Sub
-	Private Sub text_posteDMP_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub text_posteDMP_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles text_posteDMP.Leave
 
 		If text_posteDMP.Text = "" Then text_posteDMP.Text = "1"
 
@@ -142,7 +142,7 @@ Partial Friend Class formparamLien
 		PictureBox2.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
 	End Sub
 
-	Private Sub CheckBox_MAIL_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub CheckBox_MAIL_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CheckBox_MAIL.Click
         Dim auth As Boolean = CheckBox_MAIL.Checked
         If auth Then
             Title = FlashScreen.ChargerRessource(103)
@@ -172,23 +172,23 @@ Partial Friend Class formparamLien
 
     End Sub
 
-    Private Sub TextBox_Adresse_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub TextBox_Adresse_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TextBox_Adresse.TextChanged
         btOK.Tag = True
     End Sub
 
-    Private Sub TextBox_Port_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub TextBox_Port_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TextBox_Port.TextChanged
         btOK.Tag = True
     End Sub
 
-    Private Sub TextBox_SMTP_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub TextBox_SMTP_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TextBox_SMTP.TextChanged
         btOK.Tag = True
     End Sub
 
-    Private Sub CheckBox_MAIL_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+    Private Sub CheckBox_MAIL_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CheckBox_MAIL.CheckedChanged
         btOK.Tag = True
     End Sub
 
-	Private Sub CheckBox_MAIL_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub CheckBox_MAIL_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CheckBox_MAIL.CheckStateChanged
         btOK.Tag = True
     End Sub
 	Private Sub TextBox_CPS_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
@@ -203,7 +203,7 @@ Partial Friend Class formparamLien
 	End Sub
 
  
-	Private Sub CheckBox_msordo_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub CheckBox_msordo_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CheckBox_msordo.CheckedChanged
         RadioButton_msordo1.Enabled = CheckBox_msordo.Checked
         RadioButton_msordo2.Enabled = CheckBox_msordo.Checked
         RadioButton_msordo3.Enabled = CheckBox_msordo.Checked
@@ -214,15 +214,15 @@ Partial Friend Class formparamLien
         btOK.Tag = True
     End Sub
 
-	Private Sub RadioButton_msordo1_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub RadioButton_msordo1_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles RadioButton_msordo1.CheckedChanged
     btOK.Tag = True
   End Sub
 
-	Private Sub RadioButton_msordo2_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub RadioButton_msordo2_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles RadioButton_msordo2.CheckedChanged
     btOK.Tag = True
   End Sub
 
-  Private Sub RadioButton_msordo3_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+  Private Sub RadioButton_msordo3_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles RadioButton_msordo3.CheckedChanged
     btOK.Tag = True
   End Sub
 
@@ -230,7 +230,7 @@ Partial Friend Class formparamLien
     btOK.Tag = True
   End Sub
 
-  Private Sub Button_msordo_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+  Private Sub Button_msordo_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Button_msordo.Click
 		With MDIForm1.CMDialog1FolderBrowser
 			.Description = "Dossier de MsOrdo"
 			.RootFolder = System.Environment.SpecialFolder.MyComputer
@@ -240,14 +240,14 @@ Partial Friend Class formparamLien
 		End With
 	End Sub
 
-	Private Sub TextBox_msordo_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub TextBox_msordo_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TextBox_msordo.TextChanged
         btOK.Tag = True
     End Sub
-	Private Sub TextBox_exemsordo_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub TextBox_exemsordo_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles TextBox_exemsordo.TextChanged
         btOK.Tag = True
     End Sub
 
-	Private Sub Button_exemsordo_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub Button_exemsordo_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Button_exemsordo.Click
 		With MDIForm1.CMDialog1FolderBrowser
 			.Description = "Ligne de commande de la Messagerie Santé"
 			.RootFolder = System.Environment.SpecialFolder.MyComputer
@@ -256,7 +256,7 @@ Partial Friend Class formparamLien
 			TextBox_exemsordo.Text = .SelectedPath
 		End With
 	End Sub
-	Private Sub CheckActiverINSI_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
+	Private Sub CheckActiverINSI_CheckedChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CheckActiverINSI.CheckedChanged
         btOK.Tag = True
     End Sub
 

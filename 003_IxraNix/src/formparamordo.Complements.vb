@@ -39,7 +39,7 @@ Partial Class formparamordo
         For idx = 0 To 2
             ecrire("formatFont" & idx, RichTextBox(idx).Font.Name)
             ecrire("formatSize" & idx, CStr(CInt(RichTextBox(idx).Font.SizeInPoints)))
-            ecrire("formatTEXTRTF" & idx, Replace(RichTextBox(idx).Rtf, vbCrLf, ""))
+            ecrire("formatTEXTRTF" & idx, forma_sans_sautpage(RichTextBox(idx).Rtf))
             ecrire("formatRTF" & idx, un(Checkformat(idx)))
         Next
         ecrire("formatIMPordo", un(Checkimp))
@@ -68,9 +68,11 @@ Partial Class formparamordo
         ecrire("ActiverRGPD", un(CheckBox_RGPD))
         ecrire("textRGPD", TextBoxRGPD.Text.Replace(vbCrLf, "\n"))
         ecrire("TextMedEx", TextBoxMedEx.Text)
-        ecrire("sepaposo", Text29.Text)
+        ' The start reads these separators framed (it drops the first and the last character, as of
+        ' its defaults "°) .3" and ".     .3"): they are written with the same frames.
+        ecrire("sepaposo", "°" & Text29.Text & "3")
         Vsepaposo = Text29.Text
-        ecrire("sepaposo2", Text42.Text)
+        ecrire("sepaposo2", "." & Text42.Text & "3")
         Vsepaposo2 = Text42.Text
         ecrire("nummedic", oui(Check19))
         g_num_medic = Check19.Checked
@@ -99,7 +101,7 @@ Partial Class formparamordo
             If anteo(idx).Text <> CStr(anteo(idx).Tag) Then DeclareCS32.WritePrivateProfileString("option", "LibAnte" & idx, anteo(idx).Text, Filenameini)
         Next
         For idx = 0 To 2
-            ecrire("formatsep" & idx, Replace(RichTextBoxsep(idx).Rtf, vbCrLf, ""))
+            ecrire("formatsep" & idx, forma_sans_sautpage(RichTextBoxsep(idx).Rtf))
         Next
         ecrire("Checkformatsep", un(Checkformatsep))
         ecrire("Checkicosep", un(Checkicosep))

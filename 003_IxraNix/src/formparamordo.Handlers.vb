@@ -94,13 +94,15 @@ Partial Class formparamordo
         qd.Execute()
         loadListViewOrdoType()
     End Sub
-End Class
 
-Partial Class Formparamfliens
+    ' The colour button of the separator (shown with it) and of the title block being edited, as the
+    ' consultation settings have them: the left button applies formatRTF's style 9, the right one 10.
+    Private Sub SSCommand11_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles SSCommand11.MouseDown
+        If Not RichTextBoxsep(0).Visible Then Exit Sub
+        formatRTF(IIf(e.Button = MouseButtons.Right, 10, 9), RichTextBoxsep(l_rtf_index), True)
+    End Sub
 
-    ' The bank file typed: Apply becomes available.
-    Private Sub Textbanque_KeyUp(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Textbanque.KeyUp
-        cmdApply.Enabled = True
-        cmdOK.Enabled = True
+    Private Sub sCommand1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles sCommand1.MouseDown
+        formatRTF(IIf(e.Button = MouseButtons.Right, 10, 9), RichTextBox(l_rtf_index), True)
     End Sub
 End Class

@@ -1431,7 +1431,9 @@ Partial Class formparamordo
         '
         'formparamordo
         '
-        Me.ClientSize = New System.Drawing.Size(2290, 541)
+        ' Wider than a screen: the window keeps a screen's width and scrolls to the rest.
+        Me.AutoScroll = True
+        Me.ClientSize = New System.Drawing.Size(1260, 541)
         Me.Controls.Add(Me.SSTab3)
         Me.Controls.Add(Me.GroupBoxOrdonnanceType)
         Me.Controls.Add(Me.Shape1)

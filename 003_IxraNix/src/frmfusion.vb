@@ -43,7 +43,9 @@ Partial Friend Class frmfusion
         Dim itm As ListViewItem
         l_lv.Items.Clear()
         If Trim(l_nom) = "" Then Exit Sub
-        rs = mydb.OpenRecordset("select identifiant, nom, prenom, dnaiss, Archivage from patient where nom like """ & Replace(Trim(l_nom), """", """""") & "*"" order by nom, prenom", DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
+        Dim qd As DAO.QueryDef = mydb.CreateQueryDef("", "PARAMETERS pNom Text; select identifiant, nom, prenom, dnaiss, Archivage from patient where nom like pNom order by nom, prenom")
+        qd.Parameters("pNom").Value = Trim(l_nom) & "*"
+        rs = qd.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
         Do While Not rs.EOF And l_lv.Items.Count < 300
             If videsinull(rs.Fields("Archivage")) <> "True" Then
                 itm = l_lv.Items.Add(videsinull(rs.Fields("nom")))

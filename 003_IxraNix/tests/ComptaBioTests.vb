@@ -61,95 +61,197 @@ Public Class ComptaBioTests
         End Try
     End Sub
 
-    ' A payment of the patient (his share in REPARTITIONREGLEMENTS), as the accounting screen records it.
-    Private Shared Sub paiement(ByVal patient As String, ByVal visite As Date, ByVal du As Double, ByVal rep As Integer)
-        Dim rs As DAO.Recordset = mydbc.OpenRecordset("REPARTITIONREGLEMENTS", DAO.RecordsetTypeEnum.dbOpenDynaset)
-        rs.AddNew()
-        rs.Fields("Identifiantrepartition").Value = rep
-        rs.Fields("NOMORGANISME").Value = "Patient"
-        rs.Update()
-        rs.Close()
-        rs = mydbc.OpenRecordset("PAIEMENT", DAO.RecordsetTypeEnum.dbOpenDynaset)
+    ' A payment of the patient (his share in REPARTITIONREGLEMENTS) as the accounting screen records it, in the
+    ' currency given (E euros, F francs).
+    Private Shared Sub paiement(ByVal patient As String, ByVal visite As Date, ByVal du As Double, ByVal paye As Double, ByVal devise As String)
+        Dim rep As Integer = CInt(Val(lire("select max(identifiantrepartition) as r from PAIEMENT", "r", mydbc) & "")) + 1
+        mydbc.Execute("INSERT INTO REPARTITIONREGLEMENTS (Identifiantrepartition, NOMORGANISME) VALUES (" & rep & ", 'Patient')")
+        Dim rs As DAO.Recordset = mydbc.OpenRecordset("PAIEMENT", DAO.RecordsetTypeEnum.dbOpenDynaset)
         rs.AddNew()
         rs.Fields("PATIENT").Value = patient
         rs.Fields("PAYEUR").Value = patient
         rs.Fields("DateVISITE").Value = visite
-        rs.Fields("Datepaiement").Value = visite
         rs.Fields("CODEPAIEMENT").Value = "E"
-        rs.Fields("devise").Value = "E"
+        rs.Fields("devise").Value = devise
         rs.Fields("Montanttotal").Value = du
         rs.Fields("MontantDu").Value = du
-        rs.Fields("Montantpaye").Value = du
+        rs.Fields("Montantpaye").Value = paye
         rs.Fields("identifiantrepartition").Value = rep
         rs.Update()
         rs.Close()
     End Sub
 
-    <Fact(Skip:="formetat can't be created yet: its ImageList1.ImageStream resource is missing (see notes/comptabio.md)")>
-    Public Sub Etat_des_recettes_sur_une_periode()
-        ouvrirSession()
+    ' The statements as the accounting screen opens them (its "Etats..." button), for the current patient.
+    Private Shared Function etats(ByVal nom As String, ByVal prenom As String) As formetat
+        patientCourant(nom, prenom)
+        F2.nom.Text = nom
+        F2.Prenom.Text = prenom
+        FC.Show()
+        Application.DoEvents()
+        cliquer(FC.Command3D2)
+        Application.DoEvents()
+        Return IxraNix.My.MyProject.Forms.formetat
+    End Function
+
+    ' The statement shown (grid2), one line per row, its cells joined by "|".
+    Private Shared Function lignes(ByVal f As formetat) As String
+        cliquer(f.BTvisu)
+        Return String.Join(vbLf, f.grid2.Items.Cast(Of ListViewItem).Select(Function(it) String.Join("|", it.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(c) c.Text))))
+    End Function
+
+    ' A fee recorded on the accounting screen, then the receipts statement of the day, opened from the
+    ' screen's "Etats..." button: the fee's line and the totals (paid by cheque, total due).
+    <Fact>
+    Public Sub Etat_des_recettes_du_jour_avec_l_honoraire_enregistre()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
+        ouvrirSession()
         Dim t As Repondeur = repondeur()
-        Dim f As New formetat
         Try
-            ' The organisms the statements offer (absent from the shipped base: see notes/comptabio-data.md).
-            mydbc.Execute("INSERT INTO ORGANISMES (NOMORGANISME) VALUES ('Patient')")
-            paiement("DUPONT Jean", New Date(2026, 1, 15), 30, 1)
-            paiement("MARTIN Paul", New Date(2026, 3, 2), 50, 2)
-            f.Show()
+            Dim f As formetat = etats("DUPONT", "Jean")
+            FC.TSMI_Nouveau.PerformClick()
+            FC.EditBox.Text = "Visite"
+            taper(FC.EditBox, ChrW(13))
+            FC.ContextMenuStrip1.Show(FC.Grid1, New Drawing.Point(1, 1))
             Application.DoEvents()
-            f.Comboorganisme.SelectedIndex = 0
-            f.Text1.Text = "01/01/2026"
-            f.Text2.Text = "31/01/2026"
-            cliquer(f.BTvisu)
-            Dim lignes As String = String.Join(vbLf, f.grid2.Items.Cast(Of ListViewItem).Select(Function(it) String.Join("|", it.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(c) c.Text))))
-            Assert.Contains("DUPONT Jean", lignes)
-            Assert.Contains("30,00", lignes)
-            Assert.DoesNotContain("MARTIN Paul", lignes)
+            FC.TSMI_Modifier_prix.PerformClick()
+            FC.EditBox.Text = "30"
+            taper(FC.EditBox, ChrW(13))
+            FC.Option3D2.Checked = True
+            cliquer(FC.btenregistrer)
+            Dim l As String = lignes(f)
+            Assert.Contains("|" & Format(Today, "dd/MM/yyyy") & "|DUPONT Jean|DUPONT Jean|30,00|30,00||30,00||", l)
+            Assert.EndsWith("||||TOTAUX :|30,00||||30,00", l)
         Finally
             t.Dispose()
-            f.Dispose()
             fermerTout(True)
         End Try
     End Sub
 
+    ' The rules of the receipts statement: only the visits of the period; a payment in francs converted to the
+    ' statement's euros (6,55957) and marked "*"; "Impayés" keeps the payments where less was paid than due.
     <Fact>
-    Public Sub Resultat_de_biologie_enregistre_et_relu_dans_l_historique()
-        ouvrirSession()
+    Public Sub Etat_des_recettes_periode_conversion_et_impayes()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
+        ouvrirSession()
         Dim t As Repondeur = repondeur()
         Try
-            ' The LOINC base the exam display looks types up in (not shipped: see notes/comptabio-data.md), empty here.
-            Dim loinc As String = Path.Combine(Environment.CurrentDirectory, "loincFR.mdb")
-            Using cn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & loinc)
-                cn.Open()
-                Using cmd = cn.CreateCommand()
-                    cmd.CommandText = "CREATE TABLE TableLoinc (CodeLOINC TEXT(10), Libelle TEXT(255), Echelle TEXT(50))"
-                    cmd.ExecuteNonQuery()
-                End Using
-            End Using
-            Dim id As Integer = patientCourant("LEROY", "Marc")
-            F2.nom.Text = "LEROY"
-            F2.Prenom.Text = "Marc"
-            Dim b As Bio_Form = IxraNix.My.MyProject.Forms.Bio_Form
-            b.Show()
+            Dim f As formetat = etats("DUPONT", "Jean")
+            paiement("DUPONT Jean", New Date(2026, 1, 15), 30, 30, "E")
+            paiement("LEROY Marc", New Date(2026, 1, 20), 65.6, 32.8, "F")
+            paiement("MARTIN Paul", New Date(2026, 3, 2), 50, 50, "E")
+            f.Text1.Text = "01/01/2026"
+            f.Text2.Text = "31/01/2026"
+            Dim l As String = lignes(f)
+            Assert.Contains("|15/01/2026|DUPONT Jean|DUPONT Jean|30,00|30,00|30,00|||", l)
+            Assert.Contains("|20/01/2026|LEROY Marc|LEROY Marc|*10,00|10,00|5,00|||", l)
+            Assert.DoesNotContain("MARTIN Paul", l)
+            Assert.EndsWith("||||TOTAUX :|40,00||||35,00", l)
+            f.Checkimpayés.Checked = True
+            l = lignes(f)
+            Assert.DoesNotContain("DUPONT Jean", l)
+            Assert.Contains("LEROY Marc", l)
+        Finally
+            t.Dispose()
+            fermerTout(True)
+        End Try
+    End Sub
+
+    ' The accounting settings as the accounting screen reads them back: a bank account created on the banks tab is
+    ' offered for the payments, the euro amounts turned off leave only the other currency.
+    <Fact>
+    Public Sub Parametres_comptables_relus_par_l_ecran_de_comptabilisation()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
+        ouvrirSession()
+        Dim t As Repondeur = repondeur()
+        Dim p As New formparamCompta
+        Try
+            p.Show()
             Application.DoEvents()
-            ' A line of the exam entered: name, result, unit, lower and upper bounds, comment.
-            Dim it As ListViewItem = b.FisiPresc.Items.Add("Glycémie")
-            For Each v As String In New String() {"1,05", "g/l", "0,70", "1,10", ""}
-                it.SubItems.Add(v)
+            cliquer(p.BTnouvbm)
+            p.Text16.Text = "512100"
+            p.Text18.Text = "Banque Populaire"
+            cliquer(p.BTenregistrebm)
+            Assert.Equal("Banque Populaire", lire("select * from BANQUEMEDECIN where CompteComptable = '512100'", "NomBanque", mydbc))
+            p.Checkeuro.Checked = False
+            cliquer(p.btOK)
+            Assert.Equal("0", lireIni("comptabilisation", "caseuro"))
+            patientCourant("DUPONT", "Jean")
+            FC.Show()
+            Application.DoEvents()
+            Assert.Contains("512100", FC.Combobanque.Items.Cast(Of Object).Select(Function(o) CStr(o)))
+            Assert.False(FC._Option_f_e_1.Visible)
+            Assert.True(FC._Option_f_e_0.Visible)
+        Finally
+            t.Dispose()
+            p.Dispose()
+            fermerTout(True)
+        End Try
+    End Sub
+
+    ' The biology screen of a new patient, with the LOINC base shipped (data/schema-loinc.sql) made in the run folder.
+    Private Shared Function biologie(ByVal nom As String, ByVal prenom As String) As Bio_Form
+        Dim loinc As String = Path.Combine(Environment.CurrentDirectory, "loincFR.mdb")
+        creerBase(loinc, Path.Combine(dossierData(), "schema-loinc.sql"))
+        patientCourant(nom, prenom)
+        F2.nom.Text = nom
+        F2.Prenom.Text = prenom
+        Dim b As Bio_Form = IxraNix.My.MyProject.Forms.Bio_Form
+        b.Show()
+        Application.DoEvents()
+        ' The start names it beside the program (here the test runner's folder): this run's copy instead.
+        Teleservices.structures_publiques_generalesVB.NomCompletBaseLoinc = loinc
+        Teleservices.structures_publiques_generalesVB.db_Loinc = Nothing
+        Return b
+    End Function
+
+    ' Lines of an exam entered: name, result, unit, lower and upper bounds (and an empty comment), then saved.
+    Private Shared Sub enregistrer(ByVal b As Bio_Form, ByVal libelle As String, ByVal ParamArray lignes()() As String)
+        For Each l As String() In lignes
+            Dim it As ListViewItem = b.FisiPresc.Items.Add(l(0))
+            For k As Integer = 1 To 4
+                it.SubItems.Add(l(k))
             Next
-            b.TxtLibEx.Text = "Bilan glycémique"
-            Teleservices.structures_publiques_generalesVB.NomCompletBaseLoinc = loinc
-            cliquer(b.BTenregistrer)
-            Dim rs As DAO.Recordset = mydb.OpenRecordset("select * from bioexamen where id_patient = " & id, DAO.RecordsetTypeEnum.dbOpenSnapshot)
-            Assert.False(rs.EOF)
-            Dim ex As Integer = CInt(rs.Fields("id_ex").Value)
-            rs.Close()
-            rs = mydb.OpenRecordset("select * from bioligneexamen where id_exam = " & ex, DAO.RecordsetTypeEnum.dbOpenSnapshot)
-            Assert.Equal("1,05", rs.Fields("valeur_lign_ex").Value)
-            rs.Close()
+            it.SubItems.Add("")
+        Next
+        b.TxtLibEx.Text = libelle
+        cliquer(b.BTenregistrer)
+    End Sub
+
+    <Fact>
+    Public Sub Resultat_de_biologie_enregistre_et_relu_dans_l_historique()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
+        ouvrirSession()
+        Dim t As Repondeur = repondeur()
+        Try
+            Dim b As Bio_Form = biologie("LEROY", "Marc")
+            enregistrer(b, "Bilan glycémique", New String() {"Glycémie", "1,05", "g/l", "0,70", "1,10"})
+            Assert.Equal("1,05", lire("select * from bioligneexamen", "valeur_lign_ex"))
             Assert.Equal("Bilan glycémique", b.CmbLibelEx.Text)
+            ' The history of the line: the exams of the patient where it stands.
+            b.FisiOldPresc.FocusedItem = b.FisiOldPresc.Items(0)
+            b.PP1_Historique.PerformClick()
+            Dim h As ListViewItem = IxraNix.My.MyProject.Forms.Bio_Histo.FisiHisto.Items(0)
+            Assert.Equal({"Glycémie", "1,05", "g/l", "0,7", "1,1"}, h.SubItems.Cast(Of ListViewItem.ListViewSubItem).Take(5).Select(Function(c) c.Text).ToArray())
+        Finally
+            t.Dispose()
+            fermerTout(True)
+        End Try
+    End Sub
+
+    ' The result ranges: a result within its bounds (bounds included) is shown green, above them red, below them blue.
+    <Fact>
+    Public Sub Resultats_de_biologie_colores_selon_leurs_bornes()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
+        ouvrirSession()
+        Dim t As Repondeur = repondeur()
+        Try
+            Dim b As Bio_Form = biologie("MARTIN", "Paul")
+            enregistrer(b, "Ionogramme", New String() {"Sodium", "145", "mmol/l", "135", "145"}, New String() {"Potassium", "5,8", "mmol/l", "3,5", "5"},
+                        New String() {"Calcium", "2,0", "mmol/l", "2,2", "2,6"})
+            Dim couleurs = b.FisiOldPresc.Items.Cast(Of ListViewItem).ToDictionary(Function(it) it.Text, Function(it) it.BackColor.ToArgb())
+            Assert.Equal(ColorTranslator.FromOle(&HC0FFC0).ToArgb(), couleurs("Sodium"))
+            Assert.Equal(ColorTranslator.FromOle(&HC0C0FF).ToArgb(), couleurs("Potassium"))
+            Assert.Equal(Color.LightBlue.ToArgb(), couleurs("Calcium"))
         Finally
             t.Dispose()
             fermerTout(True)

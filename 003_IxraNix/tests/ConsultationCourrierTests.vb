@@ -14,12 +14,25 @@ Public Class ConsultationCourrierTests
         End Get
     End Property
 
-    ' A session on the shipped data, the main window up, and a patient written into the base and made
-    ' the current one as Form2 makes it (identgene and the identity fields the other screens read).
+    ' One session for the class (the main window starts once a process), the document folders the
+    ' start makes, and a new patient made the current one, his identity in Form2 as the screens read it.
+    Private Shared ouverte As Boolean
     Private Shared Function session() As Integer
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
-        ouvrirSession()
-        Fm.MDIForm1.Timer2.Enabled = False
+        If Not ouverte Then
+            ouvrirSession()
+            ' The program's order: the main window starts (its Load opens the patient screen), then a screen.
+            Fm.MDIForm1.Show()
+            Dim limite As Date = Now.AddSeconds(60)
+            While Not (is_form_load("Form2", False) AndAlso Fm.Form2.Visible) AndAlso Now < limite
+                Application.DoEvents()
+            End While
+            Fm.MDIForm1.Timer2.Enabled = False
+            For Each d As String In {"courrier", "cro", "certif", "modele", "corres"}
+                Directory.CreateDirectory(d)
+            Next
+            ouverte = True
+        End If
         Dim id As Integer = patientCourant()
         Fm.Form2.nom.Text = "MARTIN"
         Fm.Form2.Prenom.Text = "Paul"
@@ -27,8 +40,12 @@ Public Class ConsultationCourrierTests
         Return id
     End Function
 
+    Private Shared Sub appeler(ByVal c As Control, ByVal methode As String, ByVal e As EventArgs)
+        c.GetType().GetMethod(methode, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(c, New Object() {e})
+    End Sub
+
     <Fact>
-    Public Sub Consultation_enregistree_et_relue()
+    Public Sub Consultation_enregistree_relue_par_date_et_supprimee()
         Using r As New Repondeur(DialogResult.Yes)
             Try
                 Dim id As Integer = session()
@@ -43,8 +60,75 @@ Public Class ConsultationCourrierTests
                 f.Tag = "1"
                 f.BTenregistrer.PerformClick()
                 Assert.Equal("Toux", lire("select * from consultation where identifiant = " & id, "motif"))
+
+                ' Found again by its date, then deleted once confirmed.
+                Assert.Equal(1, f.Combodate.Items.Count)
+                f.Combodate.SelectedIndex = 0
+                Assert.Contains("Examen normal", f.Text3.Text)
+                f.Commandsup.PerformClick()
+                Assert.Null(lire("select * from consultation where identifiant = " & id, "motif"))
+                Assert.False(r.titres.Any(Function(t) t.Contains("a été générée par")), String.Join(" | ", r.titres))
             Finally
-                fermerTout()
+                fermerTout(True)
+            End Try
+        End Using
+    End Sub
+
+    ' A letter from a model of [path] modele, chosen by a double click: filed in the record with the
+    ' patient's fields merged in, listed, then deleted.
+    <Fact>
+    Public Sub Courrier_fait_d_un_modele_avec_les_champs_du_patient()
+        Using r As New Repondeur(DialogResult.Yes)
+            Try
+                Dim id As Integer = session()
+                File.WriteAllText(Path.Combine(varpathmod, "modcourt.rtf"), "{\rtf1\ansi Cher confrere, je vois %nom %prenom.\par}" & vbCrLf)
+                Dim f As Form7cou = Fm.Form7cou
+                f.Show()
+                Application.DoEvents()
+                f.Grid2.Items(0).Selected = True
+                appeler(f.Grid2, "OnDoubleClick", EventArgs.Empty)
+                Dim fichier As String = CStr(lire("select * from courrier where identifiant = " & id, "NomFichier"))
+                Assert.Contains("je vois MARTIN Paul.", File.ReadAllText(fichier))
+                Assert.Equal(1, f.Combocourrier.Items.Count)
+                f.Combocourrier.Items(0).Selected = True
+                f.BTsupprimer.PerformClick()
+                Assert.Null(lire("select * from courrier where identifiant = " & id, "nom"))
+                Assert.False(r.titres.Any(Function(t) t.Contains("a été générée par")), String.Join(" | ", r.titres))
+            Finally
+                fermerTout(True)
+            End Try
+        End Using
+    End Sub
+
+    ' A file dropped on the documents list is filed in the record and listed; dragged onto a folder it
+    ' is classified there; then deleted.
+    <Fact>
+    Public Sub Document_importe_classe_et_supprime()
+        Using r As New Repondeur(DialogResult.Yes)
+            Try
+                Dim id As Integer = session()
+                mydb.Execute("INSERT INTO correstype (nom, abreviation) VALUES ('Radiologie', 'RX')")
+                Dim source As String = Path.Combine(Environment.CurrentDirectory, "radio thorax.pdf")
+                File.WriteAllText(source, "%PDF-1.4")
+                Dim f As Form6cor = Fm.Form6cor
+                f.Show()
+                Application.DoEvents()
+                appeler(f.ListView1, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {source}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+                Assert.Equal("radio thorax", f.ListView1.Items(0).Text)
+                Assert.True(File.Exists(f.ListView1.Items(0).SubItems(1).Text))
+
+                Dim dossier As ListViewItem = f.ListView2.FindItemWithText("Radiologie")
+                Dim p As Point = f.ListView2.PointToScreen(New Point(dossier.Bounds.X + 2, dossier.Bounds.Y + 2))
+                appeler(f.ListView2, "OnDragDrop", New DragEventArgs(New DataObject(f.ListView1.Items(0)), 0, p.X, p.Y, DragDropEffects.Move, DragDropEffects.Move))
+                Assert.Equal(CInt(dossier.SubItems(2).Text), CInt(lire("select * from correspondance where identifiant = " & id, "Type")))
+
+                f.ListView2.Items(0).Selected = True
+                f.ListView1.Items(0).Selected = True
+                f.BTsupprimer.PerformClick()
+                Assert.Null(lire("select * from correspondance where identifiant = " & id, "nom"))
+                Assert.False(r.titres.Any(Function(t) t.Contains("a été générée par")), String.Join(" | ", r.titres))
+            Finally
+                fermerTout(True)
             End Try
         End Using
     End Sub

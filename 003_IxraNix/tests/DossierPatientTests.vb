@@ -2,8 +2,9 @@ Imports Xunit
 Imports IxraNix
 
 ''' <summary>
-''' The patient record (Form2) on the shipped data: create, save, find, edit and delete a record
-''' through the screen's own buttons, and the rules they rest on.
+''' The patient record (Form2) from the main window on the shipped data: create, find, edit, cancel,
+''' archive, delete, duplicate, merge, export and print the list through the screen's own buttons and
+''' menus, then the rules they rest on (names, birth date, social-security number and its key).
 ''' </summary>
 Public Class DossierPatientTests
 
@@ -11,59 +12,32 @@ Public Class DossierPatientTests
         Return IxraNix.My.MyProject.Forms.Form2
     End Function
 
-    Private Shared Function ligne(ByVal sql As String) As DAO.Recordset
-        Return mydb.OpenRecordset(sql, DAO.RecordsetTypeEnum.dbOpenSnapshot)
+    Private Shared Function M() As MDIForm1
+        Return IxraNix.My.MyProject.Forms.MDIForm1
     End Function
 
-    ' The session of the shipped user, in French as the program runs (start.sh sets LANG=fr_FR.UTF-8).
-    Private Shared Sub ouvrir()
+    ' One session a process (a second does not start the main window again): the first test opens it,
+    ' in French as the program runs, and shows the main window, which opens the patient screen.
+    Private Shared Sub session()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
+        If mydb IsNot Nothing Then Exit Sub
         ouvrirSession()
+        M.Show()
+        Application.DoEvents()
+        M.Timer2.Enabled = False
     End Sub
 
-    ' The screen shown as the start shows it, then a new record filled and saved by its buttons.
+    ' A new record filled and saved by the screen's buttons.
     Private Shared Sub nouveauDossier(ByVal nom As String, ByVal prenom As String, ByVal dnaiss As String)
-        F2.Show()
-        Application.DoEvents()
-        IxraNix.My.MyProject.Forms.MDIForm1.Timer2.Enabled = False
         F2.BTnouveau.PerformClick()
         Application.DoEvents()
         F2.nom.Text = nom
         F2.Prenom.Text = prenom
         F2.dnaiss.Text = dnaiss
+        F2.adresse.Text = "3 rue des Lilas"
         F2.masculin.Checked = True
         F2.BTenregistrer2.PerformClick()
         Application.DoEvents()
-    End Sub
-
-    ' One session for the record's jobs: a second session in the same test process does not start
-    ' again (the main window's start runs once), so the jobs follow one another here.
-    <Fact>
-    Public Sub Dossier_cree_enregistre_relu_et_trouve()
-        Using r As New Repondeur
-            ouvrir()
-            ' Created by BTnouveau and saved by BTenregistrer2, then read back.
-            nouveauDossier("DURAND", "Alice", "12/03/1970")
-            Dim rs As DAO.Recordset = ligne("select * from patient where nom = 'DURAND'")
-            Assert.False(rs.EOF, String.Join(" | ", r.textes))
-            Assert.Equal("Alice", CStr(rs.Fields("prenom").Value).Trim())
-            Assert.Equal(New Date(1970, 3, 12), CDate(rs.Fields("dnaiss").Value).Date)
-            rs.Close()
-
-            ' Found by the start of its name, among others.
-            nouveauDossier("LEROUX", "Marc", "01/02/1980")
-            chercher("LER")
-            Assert.Equal(1, F2.ListViewVirtualMode.VirtualListSize)
-            Assert.Equal("LEROUX", F2.ListViewVirtualMode.Items(0).Text.Trim())
-
-            ' A new record needs a name and a first name: without a first name nothing is written.
-            nouveauDossier("MOREL", "", "05/06/1990")
-            rs = ligne("select * from patient where nom = 'MOREL'")
-            Assert.True(rs.EOF)
-            rs.Close()
-            Assert.Contains(r.textes, Function(m) m.Contains("saisir le nom et le prénom"))
-        End Using
-        fermerTout()
     End Sub
 
     ' The search box as the keyboard fills it: its KeyUp starts the search through Timer1.
@@ -75,6 +49,248 @@ Public Class DossierPatientTests
             Application.DoEvents()
         End While
         Application.DoEvents()
+    End Sub
+
+    ' The first patient the search finds, shown as the list shows it.
+    Private Shared Sub choisir(ByVal texte As String)
+        chercher(texte)
+        F2.ListViewVirtualMode.Items(0).Selected = True
+        F2.LVVM_Affiche_Fiche("0")
+    End Sub
+
+    Private Shared Function nombre(ByVal nom As String) As Integer
+        Return CInt(lire("select count(*) as n from patient where nom = '" & nom & "'", "n"))
+    End Function
+
+    <Fact>
+    Public Sub Dossier_cree_puis_trouve()
+        Using r As New Repondeur
+            session()
+            nouveauDossier("DURAND", "Alice", "12/03/1970")
+            Assert.Equal("Alice", CStr(lire("select prenom from patient where nom = 'DURAND'", "prenom")).Trim())
+            Assert.Equal(New Date(1970, 3, 12), CDate(lire("select dnaiss from patient where nom = 'DURAND'", "dnaiss")).Date)
+            ' Saved, the screen is back on the list, which finds it by the start of its name among others.
+            nouveauDossier("LEROUX", "Marc", "01/02/1980")
+            Assert.NotEqual(0.0F, F2.TLP0.ColumnStyles(3).Width)
+            chercher("LER")
+            Assert.Equal(1, F2.ListViewVirtualMode.VirtualListSize)
+            Assert.Equal("LEROUX", F2.ListViewVirtualMode.Items(0).Text.Trim())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Dossier_modifie_puis_modification_annulee()
+        Using r As New Repondeur
+            session()
+            nouveauDossier("BERNARD", "Luc", "05/05/1965")
+            ' Opened from the list (BTok), edited and saved again.
+            chercher("BERN")
+            F2.ListViewVirtualMode.Items(0).Selected = True
+            F2.BTok.PerformClick()
+            F2.Prenom.Text = "Lucien"
+            F2.BTenregistrer2.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("Lucien", CStr(lire("select prenom from patient where nom = 'BERNARD'", "prenom")))
+            Assert.Equal(1, nombre("BERNARD"))
+            ' An edit dropped by BTannuler leaves the base and shows the record as stored.
+            F2.ListViewVirtualMode.Items(0).Selected = True
+            F2.BTok.PerformClick()
+            F2.Prenom.Text = "Léon"
+            F2.BTannuler.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("Lucien", CStr(lire("select prenom from patient where nom = 'BERNARD'", "prenom")))
+            Assert.Equal("Lucien", F2.Prenom.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Dossier_archive_puis_rendu_et_rouvert_par_les_derniers_dossiers()
+        Using r As New Repondeur
+            session()
+            nouveauDossier("PERRIN", "Guy", "08/08/1988")
+            nouveauDossier("PETIT", "Anne", "07/07/1977")
+            choisir("PETIT")
+            Dim id As String = identgene
+            M._menuarchive_0.PerformClick()
+            Application.DoEvents()
+            Assert.True(CBool(lire("select archivage from patient where nom = 'PETIT'", "archivage")))
+            ' The archived list finds it, and gives it back to the active records.
+            M._menuarchiveliste_0.PerformClick()
+            Application.DoEvents()
+            Assert.True(varchive)
+            choisir("PETI")
+            Assert.Equal("PETIT", F2.nom.Text)
+            M._menuarchive_1.PerformClick()
+            Application.DoEvents()
+            Assert.False(CBool(lire("select archivage from patient where nom = 'PETIT'", "archivage")))
+            M._menuarchiveliste_1.PerformClick()
+            Application.DoEvents()
+            Assert.False(varchive)
+            ' The last records opened: choosing it there shows it again.
+            choisir("PERR")
+            Dim recent As ToolStripItem = M._menufichierlist_0.DropDownItems.Cast(Of ToolStripItem)().First(Function(i) CStr(i.Tag) = id)
+            Assert.Equal("PETIT Anne", recent.Text)
+            recent.PerformClick()
+            Application.DoEvents()
+            Assert.Equal(id, identgene)
+            Assert.Equal("PETIT", F2.nom.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Dossier_supprime()
+        Using r As New Repondeur
+            session()
+            nouveauDossier("ROUX", "Paul", "02/02/1952")
+            choisir("ROUX")
+            Dim id As Integer = CInt(identgene)
+            mydb.Execute("insert into consultation (identifiant, motif) values (" & id & ", 'toux')")
+            F2.BTsupprimer.PerformClick()
+            Application.DoEvents()
+            Assert.Contains(r.textes, Function(t) t.Contains("le dossier de ROUX Paul va être supprimé"))
+            Assert.Equal(0, nombre("ROUX"))
+            Assert.Equal(0, CInt(lire("select count(*) as n from consultation where identifiant = " & id, "n")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Dossier_duplique_garde_nom_et_adresse()
+        Using r As New Repondeur
+            session()
+            nouveauDossier("FABRE", "Jean", "03/03/1960")
+            choisir("FABRE")
+            M.mnu_outils_dupli.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("FABRE", F2.nom.Text)
+            Assert.Equal("", F2.Prenom.Text)
+            F2.Prenom.Text = "Julie"
+            F2.dnaiss.Text = "04/04/1990"
+            F2.BTenregistrer2.PerformClick()
+            Application.DoEvents()
+            Assert.Equal(2, CInt(lire("select count(*) as n from patient where nom = 'FABRE' and adresse = '3 rue des Lilas'", "n")))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Dossiers_fusionnes()
+        Using r As New Repondeur
+            session()
+            nouveauDossier("MERLE", "Jean", "02/02/1950")
+            nouveauDossier("MERLES", "Jean", "02/02/1950")
+            Dim maitre As Integer = CInt(lire("select identifiant from patient where nom = 'MERLE'", "identifiant"))
+            Dim copie As Integer = CInt(lire("select identifiant from patient where nom = 'MERLES'", "identifiant"))
+            mydb.Execute("insert into consultation (identifiant, motif) values (" & copie & ", 'toux')")
+            M.mnu_outils_fusion.PerformClick()
+            Dim f As frmfusion = IxraNix.My.MyProject.Forms.frmfusion
+            Try
+                f.TextMaitre.Text = "MERLE"
+                f.TextSlave.Text = "MERLES"
+                f.ListMaitre.Items.Cast(Of ListViewItem)().First(Function(i) i.Text = "MERLE").Selected = True
+                f.ListSlave.Items(0).Selected = True
+                f.BTfusionner.PerformClick()
+                Assert.Equal("toux", CStr(lire("select motif from consultation where identifiant = " & maitre, "motif")))
+                Assert.True(CBool(lire("select archivage from patient where identifiant = " & copie, "archivage")))
+            Finally
+                f.Dispose()
+            End Try
+        End Using
+    End Sub
+
+    ' The export hands the request of the list to the export program through the ini (the record's own
+    ' export button shows only where that program is installed); the list goes to the print preview.
+    <Fact>
+    Public Sub Dossier_et_liste_exportes_liste_imprimee()
+        Using r As New Repondeur
+            session()
+            nouveauDossier("GIRARD", "Eve", "09/09/1999")
+            choisir("GIRARD")
+            F2.Bt_exporterliste.PerformClick()
+            Assert.StartsWith("Select DISTINCTROW patient.identifiant", lireIni("ImportExport", "ExportAuto"))
+            Assert.Contains("nom Like ""GIRARD*""", lireIni("ImportExport", "ExportAuto"))
+            ' The list goes to the print preview; where no printer is installed the program says so.
+            Dim titre As String = Nothing
+            Using t As New Timer With {.Interval = 200}
+                AddHandler t.Tick, Sub()
+                                       For Each a As PrintPreviewDialog In Application.OpenForms.OfType(Of PrintPreviewDialog)().ToList()
+                                           titre = a.Document.DocumentName
+                                           a.Close()
+                                       Next
+                                   End Sub
+                t.Start()
+                F2.Bt_imprimerliste.PerformClick()
+            End Using
+            If Drawing.Printing.PrinterSettings.InstalledPrinters.Count > 0 Then
+                Assert.Equal("IxraNix - Liste Patient", titre)
+            Else
+                Assert.Contains("IxraNix - Liste Patient:Impression impossible : No printers are installed.", r.titres)
+            End If
+        End Using
+    End Sub
+
+    ' A new record needs a name and a first name; one of the same name and first name is pointed out.
+    <Fact>
+    Public Sub Nom_et_prenom_exiges_doublon_signale()
+        Using r As New Repondeur
+            session()
+            nouveauDossier("MOREL", "", "05/06/1990")
+            Assert.Equal(0, nombre("MOREL"))
+            Assert.Contains(r.textes, Function(m) m.Contains("saisir le nom et le prénom"))
+            F2.BTannuler.PerformClick()
+            nouveauDossier("MOREAU", "Lise", "05/06/1990")
+            F2.BTnouveau.PerformClick()
+            F2.Prenom.Text = "Lise"
+            F2.nom.Text = "MOREAU"
+            appeler(F2.nom, "OnLeave")
+            Assert.Contains(r.textes, Function(m) m.StartsWith("Attention, ce patient a peut-être déjà un dossier") AndAlso m.Contains("MOREAU Lise"))
+            F2.BTannuler.PerformClick()
+        End Using
+    End Sub
+
+    ' A birth date is checked when leaving it: written in full, refused when it is no date, a date to come
+    ' asked for and dropped on No.
+    <Fact>
+    Public Sub Date_de_naissance_controlee()
+        Using r As New Repondeur(DialogResult.No)
+            session()
+            F2.BTnouveau.PerformClick()
+            F2.dnaiss.Text = "1/2/1980"
+            appeler(F2.dnaiss, "OnLeave")
+            Assert.Equal("01/02/1980", F2.dnaiss.Text)
+            Dim n As Integer = r.textes.Count
+            F2.dnaiss.Text = "31/02/1980"
+            appeler(F2.dnaiss, "OnLeave")
+            Assert.Equal(n + 1, r.textes.Count)
+            F2.dnaiss.Text = Today.AddDays(3).ToString("dd/MM/yyyy")
+            appeler(F2.dnaiss, "OnLeave")
+            Assert.Equal("", F2.dnaiss.Text)
+            F2.BTannuler.PerformClick()
+        End Using
+    End Sub
+
+    ' The social-security number is laid out in its groups (13 digits, or 15 with the key), any other
+    ' length shown in red; the insured's key is 97 less the number modulo 97, a wrong one shown in red.
+    <Fact>
+    Public Sub Numero_de_securite_sociale_et_cle()
+        Using r As New Repondeur
+            session()
+            F2.BTnouveau.PerformClick()
+            F2.secu.Text = "1800175123456"
+            Assert.Equal("1 80 01 75 123 456", F2.secu.Text)
+            F2.secu.Text = "180017512345678"
+            Assert.Equal("1 80 01 75 123 456 78", F2.secu.Text)
+            F2.secu.Text = "18001"
+            Assert.Equal(ColorTranslator.FromOle(&HC0), F2.secu.ForeColor)
+            F2.Asecu.Text = "1800175123456"
+            F2.Aclefsecu.Text = CStr(97 - 1800175123456L Mod 97)
+            Assert.Equal(ColorTranslator.FromOle(0), F2.Aclefsecu.ForeColor)
+            F2.Aclefsecu.Text = "1"
+            Assert.Equal(ColorTranslator.FromOle(&HC0), F2.Aclefsecu.ForeColor)
+            F2.BTannuler.PerformClick()
+        End Using
+    End Sub
+
+    Private Shared Sub appeler(ByVal c As Control, ByVal methode As String)
+        c.GetType().GetMethod(methode, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(c, New Object() {EventArgs.Empty})
     End Sub
 
 End Class

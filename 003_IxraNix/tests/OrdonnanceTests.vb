@@ -3,11 +3,42 @@ Imports Xunit
 Imports IxraNix
 
 ''' <summary>The prescription screens on the shipped data: a prescription written, saved, reopened by
-''' date and renewed; the structured prescription; the dictionaries; the rules they rest on.</summary>
+''' date, renewed, printed on a model and deleted; the structured prescription; the dictionaries; the
+''' rules they rest on.</summary>
 Public Class OrdonnanceTests
 
-    ' A drug and its posology written in the screen's lists, each confirmed with Enter.
-    Private Shared Sub ligne(ByVal f As Form4ord, ByVal medicament As String, ByVal posologie As String)
+    ' Answers the program's input boxes (VB InputBox: a plain form with a text box and OK) in turn
+    ' with the given texts (Nothing keeps the text proposed), and keeps their questions.
+    Private Class RepondeurSaisie
+        Implements IDisposable
+        Private WithEvents minuteur As New Timer With {.Interval = 100}
+        Private ReadOnly reponses As Queue(Of String)
+        Private ReadOnly vues As New HashSet(Of Form)
+        Friend ReadOnly questions As New List(Of String)
+        Friend Sub New(ByVal ParamArray r() As String)
+            reponses = New Queue(Of String)(r)
+            minuteur.Start()
+        End Sub
+        Private Sub minuteur_Tick(sender As Object, e As EventArgs) Handles minuteur.Tick
+            For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                Dim zone As TextBox = f.Controls.OfType(Of TextBox)().FirstOrDefault()
+                If f.GetType() Is GetType(Form) AndAlso f.Visible AndAlso zone IsNot Nothing AndAlso reponses.Count > 0 AndAlso vues.Add(f) Then
+                    questions.Add(f.Controls.OfType(Of Label)().First().Text)
+                    Dim r As String = reponses.Dequeue()
+                    If r IsNot Nothing Then zone.Text = r
+                    f.DialogResult = DialogResult.OK
+                End If
+            Next
+        End Sub
+        Public Sub Dispose() Implements IDisposable.Dispose
+            minuteur.Dispose()
+        End Sub
+    End Class
+
+    ' A drug and its posology written in the screen's lists, each confirmed with Enter, in the part
+    ' (ALD or not) clicked first.
+    Private Shared Sub ligne(ByVal f As Form4ord, ByVal partie As RichTextBox, ByVal medicament As String, ByVal posologie As String)
+        cliquer(partie)
         f.Comboordonnance.Text = medicament
         touche(f.Comboordonnance, Keys.Enter)
         f.comboposologie.Text = posologie
@@ -15,7 +46,7 @@ Public Class OrdonnanceTests
     End Sub
 
     <Fact>
-    Public Sub Ordonnance_de_deux_lignes_enregistree_relue_renouvelee_et_supprimee()
+    Public Sub Ordonnance_de_deux_lignes_enregistree_relue_renouvelee_imprimee_et_supprimee()
         Dim ici As String = Environment.CurrentDirectory
         Using r As New Repondeur(DialogResult.OK)
             ' The program runs in a French locale (start.sh sets LANG=fr_FR.UTF-8).
@@ -24,31 +55,54 @@ Public Class OrdonnanceTests
             IxraNix.My.MyProject.Forms.MDIForm1.Timer2.Enabled = False
             Dim id As Integer = patientCourant()
             Dim f As Form4ord = IxraNix.My.MyProject.Forms.Form4ord
+            ' An object of this workstation (named once the main window has started) for the prescription screen.
+            Dim ro As DAO.Recordset = mydb.OpenRecordset("select * from typeobjet", DAO.RecordsetTypeEnum.dbOpenDynaset)
+            ro.AddNew()
+            ro.Fields("nomcour").Value = "Courbe"
+            ro.Fields("nomecran").Value = "ordonnance"
+            ro.Fields("poste").Value = Trim(varposte)
+            ro.Fields("tjs").Value = 1
+            ro.Update()
+            ro.Close()
             Try
                 f.Show()
                 Application.DoEvents()
-                ligne(f, "AMOXICILLINE 1 g", "1 comprime matin et soir pendant 6 jours")
-                ligne(f, "PARACETAMOL 500 mg", "2 gelules si douleur")
+                Assert.Contains("Courbe", f.Combo1.Items.Cast(Of Object)().Select(Function(o) CStr(o)))
+                ' One line in each part: the first box and the second (ALD) box.
+                ligne(f, f.ordonnance, "AMOXICILLINE 1 g", "1 comprimé matin et soir pendant 6 jours")
+                ligne(f, f.ordo2, "PARACETAMOL 500 mg", "2 gélules si douleur")
                 f.BTenregistrer.PerformClick()
-                Dim texte As String = CStr(lire("select * from ordonnance where identifiant = " & id, "Texte"))
-                Assert.Contains("AMOXICILLINE 1 g", texte)
-                Assert.Contains("2 gelules si douleur", texte)
-                Assert.NotNull(lire("select * from ordonnance where identifiant = " & id, "date"))
+                Dim sql As String = "select * from ordonnance where identifiant = " & id
+                Assert.Contains("AMOXICILLINE 1 g", CStr(lire(sql, "Texte")))
+                Assert.Contains("1 comprimé matin et soir", CStr(lire(sql, "Texte")))
+                Assert.DoesNotContain("PARACETAMOL", CStr(lire(sql, "Texte")))
+                Assert.Contains("2 gélules si douleur", CStr(lire(sql, "texte2")))
+                Assert.NotNull(lire(sql, "date"))
 
                 ' Found again by its date, then renewed into a new prescription.
                 f.ordonnance.Clear()
                 Assert.Equal(1, f.Combodateordo.Items.Count)
                 f.Combodateordo.SelectedIndex = 0
-                Assert.Contains("PARACETAMOL 500 mg", f.oldordonnance.Text)
+                Assert.Contains("AMOXICILLINE 1 g", f.oldordonnance.Text)
                 r.reponse = DialogResult.No
                 f.command3d20.GetType().GetMethod("OnMouseUp", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f.command3d20, New Object() {New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)})
                 Assert.Contains("AMOXICILLINE 1 g", f.ordonnance.Text)
+
+                ' Printed on a model of the model list: the copy gets the patient and the prescription, numbered.
+                Directory.CreateDirectory(varpathmod)
+                File.WriteAllText(varpathmod & "modordo.rtf", "{\rtf1\ansi\deff0{\fonttbl{\f0 Arial;}}\f0\fs20 ORDONNANCE %nom\par %texte\par}")
+                f.Combo_listeordo1.GetType().GetMethod("OnDropDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f.Combo_listeordo1, New Object() {EventArgs.Empty})
+                f.Combo_listeordo1.SelectedIndex = f.Combo_listeordo1.Items.IndexOf("modordo")
+                Dim imprime As String = File.ReadAllText(varpathmod & "c" & varposte & "ordo.rtf")
+                Assert.Contains("AMOXICILLINE 1 g", imprime)
+                Assert.Contains("MARTIN", imprime)
+                Assert.Contains(" 1) .AMOXICILLINE", imprime)
 
                 ' Deleted, once confirmed.
                 f.Combodateordo.SelectedIndex = 0
                 r.reponse = DialogResult.Yes
                 f.Commandsup.PerformClick()
-                Assert.Null(lire("select * from ordonnance where identifiant = " & id, "Texte"))
+                Assert.Null(lire(sql, "Texte"))
             Finally
                 f.Dispose()
                 fermerTout()
@@ -105,13 +159,13 @@ Public Class OrdonnanceTests
     End Sub
 
     <Fact>
-    Public Sub Ligne_structuree_ajoutee_a_cote_des_traitements_en_cours()
+    Public Sub Ligne_structuree_ajoutee_et_traitement_en_cours_arrete()
         Dim ici As String = Environment.CurrentDirectory
         Using r As New Repondeur(DialogResult.Yes)
             Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
             ouvrirSession()
             ' A current treatment of the patient, started last week by an earlier prescription.
-            Dim qdf As DAO.QueryDef = mydb.CreateQueryDef("", "PARAMETERS pDebut DateTime; INSERT INTO S_LigneOrdo (IdPatient, IdOrdo, Libelle, Posologie, DateDebut, Supprime, TLC) VALUES (7, 1, 'KARDEGIC 75 mg', '1 sachet par jour', pDebut, 0, 1)")
+            Dim qdf As DAO.QueryDef = mydb.CreateQueryDef("", "PARAMETERS pDebut DateTime; INSERT INTO S_LigneOrdo (IdPatient, IdOrdo, Libelle, Posologie, DateDebut, Supprime, TLC) VALUES (7, 1, 'KARDEGIC 75 mg', '1 sachet par jour', pDebut, 0, 0)")
             qdf.Parameters("pDebut").Value = Today.AddDays(-7)
             qdf.Execute()
             S_General.OrdoStruct_Renamed.Lignes = New S_General.T_LigneOrdoStruct(0) {}
@@ -134,10 +188,22 @@ Public Class OrdonnanceTests
                 Assert.Equal("AMOXICILLINE 1 g", S_General.OrdoStruct_Renamed.Lignes(1).Libelle)
                 Assert.Equal(6, S_General.OrdoStruct_Renamed.Lignes(1).duree)
                 Assert.Equal("J", S_General.OrdoStruct_Renamed.Lignes(1).Duree_En)
-                ' The patient's current treatment is offered beside it. (Stopping it asks its reason and date
-                ' through InputBox, which a test cannot answer under Mono.)
+
+                ' The patient's current treatment, offered beside it, is stopped: its reason, then a date
+                ' that must follow its start (the start itself is asked again).
                 Assert.Equal(1, f.gridTEC.Items.Count)
                 Assert.Equal("KARDEGIC 75 mg", f.gridTEC.Items(0).SubItems(1).Text)
+                montrer(f.gridTEC)
+                f.gridTEC.Items(0).Focused = True
+                Using s As New RepondeurSaisie("Allergie", Format(Today.AddDays(-7), "dd/MM/yyyy"), Format(Today, "dd/MM/yyyy"))
+                    cliquer(f.btnstopTEC)
+                    Assert.Equal(3, s.questions.Count)
+                End Using
+                Dim sql As String = "select * from S_LigneOrdo where IdPatient = 7"
+                Assert.True(CBool(lire(sql, "Supprime")))
+                Assert.Equal("Allergie", CStr(lire(sql, "Information")))
+                Assert.Equal(Today, CDate(lire(sql, "DateSuppression")).Date)
+                Assert.Equal(0, f.gridTEC.Items.Count)
             Finally
                 f.Dispose()
                 fermerTout()

@@ -95,8 +95,11 @@ Public Class ParametresTests
             Fm.formparamordo.Show()
             Dim avant As Boolean = Fm.formparamordo.Check12.Checked
             Fm.formparamordo.Check12.Checked = Not avant
+            Fm.formparamordo.Text42.Text = "  -"
             fermerEnEnregistrant(Fm.formparamordo)
             Assert.Equal(If(avant, "no", "yes"), lireIni("ordonnance", "ordopoids"))
+            ' The separator as the start reads it back: its first and last characters are dropped.
+            Assert.Equal(".  -3", lireIni("ordonnance", "sepaposo2"))
             Fm.formparamordo.Show()
             Assert.Equal(Not avant, Fm.formparamordo.Check12.Checked)
         Finally
@@ -104,9 +107,14 @@ Public Class ParametresTests
         End Try
     End Sub
 
-    <Fact(Skip:="open: the new user's droits read back Null after FormParamUsers' save (issue 14)")>
+    <Fact>
     Public Sub Utilisateur_ajoute_avec_ses_droits()
-        ouvrirSession()
+        Dim run As String = ouvrirSession()
+        ' The reference folders a new user is made from, as start.sh makes them.
+        Directory.CreateDirectory(Path.Combine(run, "ref", "modele"))
+        Directory.CreateDirectory(Path.Combine(run, "ref", "bd"))
+        File.WriteAllText(Path.Combine(run, "ref", "modele", "lettre.rtf"), "{\rtf1 }")
+        File.Copy(Path.Combine(run, "ixranixc.mdb"), Path.Combine(run, "ref", "bd", "ixranixc.mdb"))
         Try
             Dim u As FormParamUsers = Fm.FormParamUsers
             u.Show()
@@ -121,13 +129,146 @@ Public Class ParametresTests
             Assert.Equal(Utilisateurs.droits_defaut(), CStr(lire("select * from utilisateurs where nomuti = 'remplacant'", "droits")))
             Assert.Equal("10001234567", CStr(lire("select * from utilisateurs where nomuti = 'remplacant'", "rpps")))
             Dim ini As String = CStr(lire("select * from utilisateurs where nomuti = 'remplacant'", "Ini"))
-            Dim b As String = Space(255)
-            Assert.Equal("ESSAI", Strings.Left(b, GetPrivateProfileString("licence", "nom", "", b, 255, ini)))
+            Assert.Equal("ESSAI", lireIniDe(ini, "licence", "nom"))
             Assert.Contains(u.ListView1.Items.Cast(Of ListViewItem)(), Function(i) i.Text = "remplacant")
+            ' Its folder holds the reference templates and the accounting base its ini names.
+            Dim id As String = Format(CInt(lire("select * from utilisateurs where nomuti = 'remplacant'", "identifiant")), "00")
+            Assert.True(File.Exists(Path.Combine(run, "user", id, "modele", "lettre.rtf")))
+            Dim mdbc As String = lireIniDe(ini, "path", "mdbc")
+            Assert.True(File.Exists(mdbc.Replace("\"c, Path.DirectorySeparatorChar)), mdbc)
         Finally
             fermerTout()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub Consultation_option_enregistree_et_relue()
+        ouvrirSession()
+        Try
+            Fm.formparamConsult.Show()
+            Dim avant As Boolean = Fm.formparamConsult.Check5.Checked
+            cliquer(Fm.formparamConsult.Check5)
+            fermerEnEnregistrant(Fm.formparamConsult)
+            Assert.Equal(If(avant, "no", "yes"), lireIni("consultation", "pj_direct"))
+            Fm.formparamConsult.Show()
+            Assert.Equal(Not avant, Fm.formparamConsult.Check5.Checked)
+        Finally
+            fermerTout()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Option_dossier_enregistree_et_relue()
+        ouvrirSession()
+        Try
+            Fm.formparamDossier.Show()
+            Dim avant As Boolean = Fm.formparamDossier.SSCheck9.Checked
+            cliquer(Fm.formparamDossier.SSCheck9)
+            fermerEnEnregistrant(Fm.formparamDossier)
+            Assert.Equal(If(avant, "no", "yes"), lireIni("dossier", "doublon"))
+            Fm.formparamDossier.Show()
+            Assert.Equal(Not avant, Fm.formparamDossier.SSCheck9.Checked)
+        Finally
+            fermerTout()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Lien_sauvegarde_enregistre_et_relu()
+        ouvrirSession()
+        Try
+            Dim f As Formparamfliens = Fm.Formparamfliens
+            f.g_vtypelien = "save"
+            f.Show()
+            f.text_exesave.Text = "/usr/bin/sauvegarde"
+            Dim titres As List(Of String) = fermerEnEnregistrant(f)
+            Assert.Equal("/usr/bin/sauvegarde", lireIni("path", "fisibackup"))
+            Assert.Contains(titres, Function(t) t.Contains("relancer IXRANIX"))
+            f = Fm.Formparamfliens
+            f.g_vtypelien = "save"
+            f.Show()
+            Assert.Equal("/usr/bin/sauvegarde", f.text_exesave.Text)
+        Finally
+            fermerTout()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Liens_teleservices_enregistres_et_relus()
+        ouvrirSession()
+        Try
+            Fm.formparamLien.Show()
+            Fm.formparamLien.TextBox_SMTP.Text = "smtp.exemple.fr"
+            fermerEnEnregistrant(Fm.formparamLien)
+            Assert.Equal("smtp.exemple.fr", lireIni("MAIL", "SMTP"))
+            Fm.formparamLien.Show()
+            Assert.Equal("smtp.exemple.fr", Fm.formparamLien.TextBox_SMTP.Text)
+        Finally
+            fermerTout()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub Types_DMP_decoches_enregistres_et_relus()
+        ouvrirSession()
+        ' The DMP's document types table, beside the program as it reads it (DMPLibrary.Tools.Tables).
+        Dim table As String = DMPLibrary.Tools.Tables.cheminTable("JDV_J66-TypeCode-DMP.xml")
+        Directory.CreateDirectory(Path.GetDirectoryName(table))
+        File.WriteAllText(table, "<ValueSet><Concept code=""11488-4"" displayName=""Compte rendu de consultation""/><Concept code=""57833-6"" displayName=""Ordonnance""/></ValueSet>")
+        Try
+            Dim f As Form_param_typesDMP = Fm.Form_param_typesDMP
+            f.Show()
+            Dim it As ListViewItem = f.ListView1.Items(1)
+            f.ListView1.FocusedItem = it
+            f.ListView1.GetType().GetMethod("OnMouseClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f.ListView1, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+            it.Checked = False
+            Assert.Equal(CheckState.Indeterminate, f.CheckBox_tous.CheckState)
+            fermerEnEnregistrant(f)
+            Assert.Equal(it.Text, lireIni("DMP", "listDmpType"))
+            f = Fm.Form_param_typesDMP
+            f.Show()
+            Assert.Equal({it.Text}, f.ListView1.Items.Cast(Of ListViewItem)().Where(Function(i) Not i.Checked).Select(Function(i) i.Text).ToArray())
+        Finally
+            fermerTout()
+        End Try
+    End Sub
+
+    ' A posology button named simply, then composed ("debut x fin", a number to give).
+    <Fact>
+    Public Sub Bouton_de_posologie_renomme_et_relu()
+        Dim run As String = ouvrirSession()
+        posoFileName = Path.Combine(run, "poso.ini")
+        posoecran = "ecran1"
+        posoindex = 3
+        Try
+            Fm.renamebouton.Show()
+            Fm.renamebouton.debut.Text = "matin"
+            Fm.renamebouton.OKButton.PerformClick()
+            Assert.Equal("matin", lireIniDe(posoFileName, "ecran1", "nombouton3"))
+            Fm.renamebouton.Show()
+            Assert.True(Fm.renamebouton.Optionlib(0).Checked)
+            Assert.Equal("matin", Fm.renamebouton.debut.Text)
+            Fm.renamebouton.debut.Text = ""
+            Fm.renamebouton.debut2.Text = "pendant"
+            Fm.renamebouton.fin2.Text = "jours"
+            Using r As New Repondeur(DialogResult.OK)
+                Fm.renamebouton.OKButton.PerformClick()
+                Assert.Single(r.textes)
+            End Using
+            Assert.Equal("pendant x jours", lireIniDe(posoFileName, "ecran1", "nombouton3"))
+            Fm.renamebouton.Show()
+            Assert.True(Fm.renamebouton.Optionlib(1).Checked)
+            Assert.Equal("jours", Fm.renamebouton.fin2.Text)
+        Finally
+            fermerTout()
+        End Try
+    End Sub
+
+    Private Shared Function lireIniDe(ByVal fichier As String, ByVal section As String, ByVal cle As String) As String
+        Dim b As String = Space(255)
+        Dim n As Integer = GetPrivateProfileString(section, cle, "", b, 255, fichier)
+        Return Strings.Left(b, n)
+    End Function
 
     <Fact>
     Public Sub Options_fenetre_du_menu_ecrites_et_relues()
@@ -155,13 +296,51 @@ Public Class ParametresTests
         End Try
     End Sub
 
+    ' A configurable object of the patient screen for this workstation, shown there (tjs 1): its program
+    ' writes the text and the screen it is given into objet.txt.
+    Private Shared Sub objetDuPoste()
+        Dim qd As DAO.QueryDef = mydb.CreateQueryDef("", "PARAMETERS pPoste Text ( 255 ); INSERT INTO typeobjet (nomcour, nomcomplet, nomecran, poste, tjs, typeobjet, nomexecreate, parametre2) VALUES ('ecg', 'Electrocardiogramme', 'fichedescriptive', pPoste, 1, 'ecg', '/bin/sh', '-c ""echo %texte %ecran > objet.txt""')")
+        qd.Parameters("pPoste").Value = Trim(varposte)
+        qd.Execute()
+    End Sub
+
+    ' From the main window with the patient screen active: the object is in the Objects menu and checked
+    ' in the show / hide list; a click there hides it (tjs 0) and takes it out of the Objects menu.
+    <Fact>
+    Public Sub Objet_cache_depuis_l_ecran_actif()
+        ouvrirSession()
+        Using New Repondeur()
+            Try
+                Dim m As MDIForm1 = Fm.MDIForm1
+                m.Show()
+                Dim limite As Date = Now.AddSeconds(60)
+                While Not (is_form_load("Form2", False) AndAlso Fm.Form2.Visible) AndAlso Now < limite
+                    Application.DoEvents()
+                End While
+                m.Timer2.Enabled = False
+                Assert.Same(Fm.Form2, m.ActiveMdiChild)
+                ' The object of this workstation (named by the start), the menus made again as the screen's activation makes them.
+                objetDuPoste()
+                initmenuobjet()
+                Dim menu As Func(Of String()) = Function() m._menu_3.DropDownItems.Cast(Of ToolStripItem)().Select(Function(i) i.Text).ToArray()
+                Assert.Equal({"Electrocardiogramme"}, menu())
+                Dim choix As ToolStripMenuItem = CType(m._menuobjetspara_0.DropDownItems(0), ToolStripMenuItem)
+                Assert.True(choix.Checked)
+                choix.PerformClick()
+                Assert.Equal(0, CInt(lire("select tjs from typeobjet where nomcour = 'ecg'", "tjs")))
+                Assert.Empty(menu())
+                Assert.False(CType(m._menuobjetspara_0.DropDownItems(0), ToolStripMenuItem).Checked)
+            Finally
+                fermerTout()
+            End Try
+        End Using
+    End Sub
+
     <Fact>
     Public Sub Objet_du_poste_lance_par_son_nom_et_envoye_vers()
         Dim run As String = ouvrirSession()
         Try
-            Dim qd As DAO.QueryDef = mydb.CreateQueryDef("", "PARAMETERS pPoste Text ( 255 ); INSERT INTO typeobjet (nomcour, nomcomplet, nomecran, poste, tjs, typeobjet, nomexecreate, parametre2) VALUES ('ecg', 'Electrocardiogramme', 'fichedescriptive', pPoste, 1, 'ecg', '/bin/sh', '-c ""echo %texte %ecran > objet.txt""')")
-            qd.Parameters("pPoste").Value = Trim(varposte)
-            qd.Execute()
+            objetDuPoste()
             ' No patient screen active: the objects menus are emptied and greyed.
             initmenuobjet()
             Assert.False(Fm.MDIForm1._menu_3.Enabled)

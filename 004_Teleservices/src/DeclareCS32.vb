@@ -24,7 +24,8 @@ Namespace Global
         End Function
 
         Private Function lireLignes(ByVal lpFileName As String) As List(Of String)
-            If String.IsNullOrEmpty(lpFileName) OrElse Not File.Exists(lpFileName) Then Return New List(Of String)
+            ' Under Mono, File.Exists does not map the backslashes of a Windows path (reading does).
+            If String.IsNullOrEmpty(lpFileName) OrElse Not File.Exists(lpFileName.Replace("\"c, Path.DirectorySeparatorChar)) Then Return New List(Of String)
             Return New List(Of String)(File.ReadAllLines(lpFileName, encodageIni()))
         End Function
 

@@ -1,0 +1,96 @@
+Option Strict Off
+Option Explicit On
+
+''' <summary>
+''' The window's own events, as the other patient screens handle them: the wallpaper dropped while
+''' the user drags a border and remade at the end, the fonts following the size of TLP0, the
+''' screen kept at the top left when it fills the main window (g_form_max), and a hidden screen
+''' moved off by its own width, the mark FormClosed_function reads.
+''' </summary>
+Partial Friend Class Form7cou
+    Inherits System.Windows.Forms.Form
+
+    Private Sub Form7cou_ResizeBegin(ByVal sender As Object, ByVal e As EventArgs) Handles Me.ResizeBegin
+        enresize = True
+        Me.BackgroundImage = Nothing
+    End Sub
+
+    Private Sub Form7cou_ResizeEnd(ByVal sender As Object, ByVal e As EventArgs) Handles Me.ResizeEnd
+        If WindowState = FormWindowState.Minimized Then Exit Sub
+        enresize = False
+        If Me.Visible Then ResizeWallpaper(Me, Me.Name)
+        TLP0_Resize(TLP0, EventArgs.Empty)
+    End Sub
+
+    Private Sub Form7cou_SizeChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Me.SizeChanged
+        If g_form_max Then
+            If WindowState = FormWindowState.Maximized Then WindowState = FormWindowState.Normal
+        ElseIf Not enresize And Me.Visible And WindowState <> FormWindowState.Minimized Then
+            MDIForm1.Timer_ResizeWallpaper.Enabled = True
+        End If
+    End Sub
+
+    Private Sub TLP0_Resize(ByVal sender As Object, ByVal e As EventArgs) Handles TLP0.Resize
+        If MDIForm1.WindowState = FormWindowState.Minimized Or enresize Then Exit Sub
+        If CStr(TLP0.Tag) <> CStr(TLP0.Height) & "," & CStr(TLP0.Width) Then
+            TLP0.Tag = CStr(TLP0.Height) & "," & CStr(TLP0.Width)
+            Gere_Resize_police(Me, False)
+        End If
+    End Sub
+
+    Private Sub Form7cou_VisibleChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Me.VisibleChanged
+        If Not g_form_max Then Exit Sub
+        If Me.Visible Then
+            Me.Left = 0
+            Me.Top = 0
+        Else
+            Me.Left = Me.Width
+        End If
+    End Sub
+
+    ''' <summary>The screen with the focus is the one the main window's menus act on.</summary>
+    Private Sub Form7cou_GotFocus(ByVal sender As Object, ByVal e As EventArgs) Handles Me.GotFocus
+        varformulaire = Me.Name
+    End Sub
+
+    ' The buttons beside the letters of the record: new (the choices of SSCommand5), open to change,
+    ' delete; preview and print of the letter chosen; writing a new one.
+    Private Sub Command1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Command1.Click, SSCommand6.Click
+        SSCommand5_ClickEvent(SSCommand5, EventArgs.Empty)
+    End Sub
+
+    Private Sub Command2_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Command2.Click, SSCommand8.Click
+        BTvisuancien_Click(BTvisuancien, EventArgs.Empty)
+    End Sub
+
+    Private Sub Command3_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Command3.Click
+        BTsupprimer_Click(BTsupprimer, EventArgs.Empty)
+    End Sub
+
+    Private Sub SSCommand9_Click(ByVal sender As Object, ByVal e As EventArgs) Handles SSCommand9.Click
+        Btdirectprint_Click(Btdirectprint, EventArgs.Empty)
+    End Sub
+
+    ''' <summary>Sends a mail to the addressee chosen (the program's mail window, [MAIL] settings).</summary>
+    Private Sub BTenvoyer_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BTenvoyer.Click
+        Dim f As New Teleservices.FrmMail()
+        f.mailOrigine = Trim(TextBox_mail.Text)
+        f.Show()
+    End Sub
+
+    ''' <summary>The title and civility lists are read again when opened (they are edited elsewhere).</summary>
+    Private Sub Combo1_DropDown(ByVal sender As Object, ByVal e As EventArgs) Handles Combo1.DropDown
+        loadcombotitre()
+    End Sub
+
+    Private Sub Combo2_DropDown(ByVal sender As Object, ByVal e As EventArgs) Handles Combo2.DropDown
+        loadcombocivi()
+    End Sub
+
+    ''' <summary>A double click on the patient's name brings his record forward.</summary>
+    Private Sub nom_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles nom.DoubleClick
+        Form2.Show()
+        Form2.BringToFront()
+    End Sub
+
+End Class
