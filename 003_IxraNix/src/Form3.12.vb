@@ -465,7 +465,10 @@ Partial Friend Class Form3
 
     ''' <summary>Drops the consultation being written and its new objects.</summary>
     Public Sub BtAnnuler_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Btannuler.Click
-        If Trim(consultation.Text) <> "" Or Trim(motif.Text) <> "" Or max_ico_new > 0 Then
+        ' After a save (saveconsultation sets BTenregistrer's tag) the screen is emptied without asking.
+        Dim l_apres_save As Boolean = (CStr(BTenregistrer.Tag) = "yes")
+        BTenregistrer.Tag = ""
+        If Not l_apres_save And (Trim(consultation.Text) <> "" Or Trim(motif.Text) <> "" Or max_ico_new > 0) Then
             If MsgBox("Abandonner la consultation en cours ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, Me.Text) <> MsgBoxResult.Yes Then
                 Btannuler.Tag = "true"
                 Exit Sub

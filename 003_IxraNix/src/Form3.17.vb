@@ -62,4 +62,24 @@ Partial Friend Class Form3
         _BtChrono_2.Visible = False
     End Sub
 
+    ''' <summary>The structured history changed: it is saved with the consultation (as on the prescription).</summary>
+    Private Sub AnteStruct1_SauvegarderAntecedentNS(ByVal Sender As Object, ByVal e As EventArgs) Handles AnteStruct1.SauvegarderAntecedentNS
+        BTenregistrer.Enabled = True
+        Btannuler.Enabled = True
+        l_savetextante = True
+    End Sub
+
+    ' The titles of the left-hand panels open them as their buttons do.
+    Private Sub Panel3D1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Panel3D1.Click
+        Bt_consult_Click(Bt_consult, EventArgs.Empty)
+    End Sub
+
+    Private Sub Panel3D3_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Panel3D3.Click
+        Bt_flash_Click(Bt_flash, EventArgs.Empty)
+    End Sub
+
+    Private Sub Panel3D4_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Panel3D4.Click
+        Bt_ante_Click(Bt_ante, EventArgs.Empty)
+    End Sub
+
 End Class

@@ -60,6 +60,8 @@ Public Class ConsultationCourrierTests
                 f.Tag = "1"
                 f.BTenregistrer.PerformClick()
                 Assert.Equal("Toux", lire("select * from consultation where identifiant = " & id, "motif"))
+                ' The screen is emptied for the next one without asking to abandon what was just saved.
+                Assert.DoesNotContain("Abandonner la consultation en cours ?", r.textes)
 
                 ' Found again by its date, then deleted once confirmed.
                 Assert.Equal(1, f.Combodate.Items.Count)
