@@ -490,4 +490,46 @@ Partial Module Divers
         End If
     End Sub
 
+    ''' <summary>The window events the patient screens share (Form3, Form6cor, Form7cou): the wallpaper dropped
+    ''' while the user drags a border and remade at the end, the fonts following the size of TLP0, the screen kept
+    ''' at the top left when it fills the main window (g_form_max), and a hidden screen moved off by its own
+    ''' width, the mark FormClosed_function reads.</summary>
+    Public Sub fenetre_ResizeBegin(ByVal l_form As Form)
+        enresize = True
+        l_form.BackgroundImage = Nothing
+    End Sub
+
+    Public Sub fenetre_ResizeEnd(ByVal l_form As Form, ByVal l_tlp As Control)
+        If l_form.WindowState = FormWindowState.Minimized Then Exit Sub
+        enresize = False
+        If l_form.Visible Then ResizeWallpaper(l_form, l_form.Name)
+        fenetre_TLP0_Resize(l_form, l_tlp)
+    End Sub
+
+    Public Sub fenetre_SizeChanged(ByVal l_form As Form)
+        If g_form_max Then
+            If l_form.WindowState = FormWindowState.Maximized Then l_form.WindowState = FormWindowState.Normal
+        ElseIf Not enresize And l_form.Visible And l_form.WindowState <> FormWindowState.Minimized Then
+            MDIForm1.Timer_ResizeWallpaper.Enabled = True
+        End If
+    End Sub
+
+    Public Sub fenetre_TLP0_Resize(ByVal l_form As Form, ByVal l_tlp As Control)
+        If MDIForm1.WindowState = FormWindowState.Minimized Or enresize Then Exit Sub
+        If CStr(l_tlp.Tag) <> CStr(l_tlp.Height) & "," & CStr(l_tlp.Width) Then
+            l_tlp.Tag = CStr(l_tlp.Height) & "," & CStr(l_tlp.Width)
+            Gere_Resize_police(l_form, False)
+        End If
+    End Sub
+
+    Public Sub fenetre_VisibleChanged(ByVal l_form As Form)
+        If Not g_form_max Then Exit Sub
+        If l_form.Visible Then
+            l_form.Left = 0
+            l_form.Top = 0
+        Else
+            l_form.Left = l_form.Width
+        End If
+    End Sub
+
 End Module

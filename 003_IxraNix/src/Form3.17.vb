@@ -1,51 +1,28 @@
 Option Strict Off
 Option Explicit On
 
-''' <summary>
-''' The window's own events, as the other patient screens handle them: the wallpaper dropped while
-''' the user drags a border and remade at the end, the fonts following the size of TLP0, the
-''' screen kept at the top left when it fills the main window (g_form_max), and a hidden screen
-''' moved off by its own width, the mark FormClosed_function reads.
-''' </summary>
+''' <summary>The window's own events, as the other patient screens handle them (see Divers.Complements' fenetre_*).</summary>
 Partial Friend Class Form3
     Inherits System.Windows.Forms.Form
 
     Private Sub Form3_ResizeBegin(ByVal sender As Object, ByVal e As EventArgs) Handles Me.ResizeBegin
-        enresize = True
-        Me.BackgroundImage = Nothing
+        fenetre_ResizeBegin(Me)
     End Sub
 
     Private Sub Form3_ResizeEnd(ByVal sender As Object, ByVal e As EventArgs) Handles Me.ResizeEnd
-        If WindowState = FormWindowState.Minimized Then Exit Sub
-        enresize = False
-        If Me.Visible Then ResizeWallpaper(Me, Me.Name)
-        TLP0_Resize(TLP0, EventArgs.Empty)
+        fenetre_ResizeEnd(Me, TLP0)
     End Sub
 
     Private Sub Form3_SizeChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Me.SizeChanged
-        If g_form_max Then
-            If WindowState = FormWindowState.Maximized Then WindowState = FormWindowState.Normal
-        ElseIf Not enresize And Me.Visible And WindowState <> FormWindowState.Minimized Then
-            MDIForm1.Timer_ResizeWallpaper.Enabled = True
-        End If
+        fenetre_SizeChanged(Me)
     End Sub
 
     Private Sub TLP0_Resize(ByVal sender As Object, ByVal e As EventArgs) Handles TLP0.Resize
-        If MDIForm1.WindowState = FormWindowState.Minimized Or enresize Then Exit Sub
-        If CStr(TLP0.Tag) <> CStr(TLP0.Height) & "," & CStr(TLP0.Width) Then
-            TLP0.Tag = CStr(TLP0.Height) & "," & CStr(TLP0.Width)
-            Gere_Resize_police(Me, False)
-        End If
+        fenetre_TLP0_Resize(Me, TLP0)
     End Sub
 
     Private Sub Form3_VisibleChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Me.VisibleChanged
-        If Not g_form_max Then Exit Sub
-        If Me.Visible Then
-            Me.Left = 0
-            Me.Top = 0
-        Else
-            Me.Left = Me.Width
-        End If
+        fenetre_VisibleChanged(Me)
     End Sub
 
     ''' <summary>The chronometer buttons, shown while the mouse is on its time, go two seconds after it leaves.</summary>

@@ -127,6 +127,32 @@ Public Class ComptaBioTests
         End Try
     End Sub
 
+    ' The deletion of entries (the statements' "Suppression"): the entries of the period listed from the base
+    ' (through the Jet OLE DB provider), the one chosen deleted with its share.
+    <Fact>
+    Public Sub Ecriture_supprimee_depuis_les_etats()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
+        ouvrirSession()
+        Dim t As Repondeur = repondeur()
+        Try
+            Dim f As formetat = etats("MARTIN", "Luc")
+            paiement("MARTIN Luc", Today, 25, 25, "E")
+            cliquer(f.Command1)
+            Dim limite As Date = Now.AddSeconds(10)
+            While f.Timer5.Enabled AndAlso Now < limite
+                Application.DoEvents()
+            End While
+            Assert.Equal(1, f.DBGrid1.RowCount)
+            f.DBGrid1.Rows(0).Selected = True
+            cliquer(f.Command3)
+            Assert.Null(lire("select * from PAIEMENT", "IDENTPAIEMENT", mydbc))
+            Assert.Null(lire("select * from REPARTITIONREGLEMENTS", "NOMORGANISME", mydbc))
+        Finally
+            t.Dispose()
+            fermerTout(True)
+        End Try
+    End Sub
+
     ' The rules of the receipts statement: only the visits of the period; a payment in francs converted to the
     ' statement's euros (6,55957) and marked "*"; "Impayés" keeps the payments where less was paid than due.
     <Fact>
