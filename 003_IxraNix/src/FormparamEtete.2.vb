@@ -344,6 +344,9 @@ Partial Friend Class FormparamEtete
             ' Drops the last five characters and closes with "}", so a 10-character "ABCDE12345"
             ' becomes "ABCDE}". The string must have at least five characters, because
             ' Strings.Left throws on a negative length.
+            ' Mono's RichTextBox leaves the closing \par out once the end of the text was edited: put back,
+            ' else the cut below took the line's last five characters.
+            If Not tt.EndsWith("\par}") Then tt = Strings.Left(tt, Len(tt) - 1) & "\par}"
             tt = Strings.Left(tt, Len(tt) - 5) & "}"
             S1 = "Ft" & i : S2 = tt
             res = WritePrivateProfileString("Entête", S1, S2, Filenameini)

@@ -269,21 +269,22 @@ ERR_FORMATRTF:
     Private Sub RTB_refresh()
         ' Gives every block the same plain background again. This clears the highlight colour that
         ' BtColor_Click uses to find the block to recolour.
-        RTB0.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
-        RTB1.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
-        RTB2.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
-        RTB3.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
-        RTB4.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
-        RTB5.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
-        RTB6.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
-        RTB7.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
-        RTB8.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
-        RTB9.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
-        RTB10.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
-        RTB11.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
-        RTB12.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
-        RTB13.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
-        RTB14.BackColor = System.Drawing.ColorTranslator.FromOle(&H80000005)
+        ' The window colour (OLE &H80000005): Mono's FromOle reads no system colour and gave black.
+        RTB0.BackColor = System.Drawing.SystemColors.Window
+        RTB1.BackColor = System.Drawing.SystemColors.Window
+        RTB2.BackColor = System.Drawing.SystemColors.Window
+        RTB3.BackColor = System.Drawing.SystemColors.Window
+        RTB4.BackColor = System.Drawing.SystemColors.Window
+        RTB5.BackColor = System.Drawing.SystemColors.Window
+        RTB6.BackColor = System.Drawing.SystemColors.Window
+        RTB7.BackColor = System.Drawing.SystemColors.Window
+        RTB8.BackColor = System.Drawing.SystemColors.Window
+        RTB9.BackColor = System.Drawing.SystemColors.Window
+        RTB10.BackColor = System.Drawing.SystemColors.Window
+        RTB11.BackColor = System.Drawing.SystemColors.Window
+        RTB12.BackColor = System.Drawing.SystemColors.Window
+        RTB13.BackColor = System.Drawing.SystemColors.Window
+        RTB14.BackColor = System.Drawing.SystemColors.Window
     End Sub
 
     Private Sub format_g(ByVal l_RTB As RichTextBox)

@@ -461,6 +461,7 @@ Partial Class FormparamEtete
         Me.SSPanel11.Controls.Add(Me.SSCommand4)
         Me.SSPanel11.Controls.Add(Me.SSCommand3)
         Me.SSPanel11.Controls.Add(Me.Label40)
+        Me.SSPanel11.Controls.Add(Me.BtColor)
         Me.SSPanel11.Location = New System.Drawing.Point(8, 8)
         Me.SSPanel11.Name = "SSPanel11"
         Me.SSPanel11.Size = New System.Drawing.Size(422, 429)
@@ -468,6 +469,22 @@ Partial Class FormparamEtete
         '_sstab1_TabPage0
         '
         Me._sstab1_TabPage0.Controls.Add(Me.SSPanel11)
+        ' The letterhead's lines t0..t14, one under the other beside their tools.
+        Me._sstab1_TabPage0.Controls.Add(Me.RTB0)
+        Me._sstab1_TabPage0.Controls.Add(Me.RTB1)
+        Me._sstab1_TabPage0.Controls.Add(Me.RTB2)
+        Me._sstab1_TabPage0.Controls.Add(Me.RTB3)
+        Me._sstab1_TabPage0.Controls.Add(Me.RTB4)
+        Me._sstab1_TabPage0.Controls.Add(Me.RTB5)
+        Me._sstab1_TabPage0.Controls.Add(Me.RTB6)
+        Me._sstab1_TabPage0.Controls.Add(Me.RTB7)
+        Me._sstab1_TabPage0.Controls.Add(Me.RTB8)
+        Me._sstab1_TabPage0.Controls.Add(Me.RTB9)
+        Me._sstab1_TabPage0.Controls.Add(Me.RTB10)
+        Me._sstab1_TabPage0.Controls.Add(Me.RTB11)
+        Me._sstab1_TabPage0.Controls.Add(Me.RTB12)
+        Me._sstab1_TabPage0.Controls.Add(Me.RTB13)
+        Me._sstab1_TabPage0.Controls.Add(Me.RTB14)
         Me._sstab1_TabPage0.Name = "_sstab1_TabPage0"
         Me._sstab1_TabPage0.Size = New System.Drawing.Size(438, 449)
         Me._sstab1_TabPage0.Text = "sstab1_TabPage0"
@@ -1247,97 +1264,112 @@ Partial Class FormparamEtete
         '
         'RTB7
         '
-        Me.RTB7.Location = New System.Drawing.Point(6, 183)
+        Me.RTB7.Location = New System.Drawing.Point(438, 197)
         Me.RTB7.Name = "RTB7"
-        Me.RTB7.Size = New System.Drawing.Size(260, 90)
+        Me.RTB7.Multiline = False
+        Me.RTB7.Size = New System.Drawing.Size(226, 24)
         '
         'RTB6
         '
-        Me.RTB6.Location = New System.Drawing.Point(6, 277)
+        Me.RTB6.Location = New System.Drawing.Point(438, 170)
         Me.RTB6.Name = "RTB6"
-        Me.RTB6.Size = New System.Drawing.Size(260, 90)
+        Me.RTB6.Multiline = False
+        Me.RTB6.Size = New System.Drawing.Size(226, 24)
         '
         'RTB14
         '
-        Me.RTB14.Location = New System.Drawing.Point(274, 20)
+        Me.RTB14.Location = New System.Drawing.Point(438, 386)
         Me.RTB14.Name = "RTB14"
-        Me.RTB14.Size = New System.Drawing.Size(260, 90)
+        Me.RTB14.Multiline = False
+        Me.RTB14.Size = New System.Drawing.Size(226, 24)
         '
         'RTB13
         '
-        Me.RTB13.Location = New System.Drawing.Point(274, 114)
+        Me.RTB13.Location = New System.Drawing.Point(438, 359)
         Me.RTB13.Name = "RTB13"
-        Me.RTB13.Size = New System.Drawing.Size(260, 90)
+        Me.RTB13.Multiline = False
+        Me.RTB13.Size = New System.Drawing.Size(226, 24)
         '
         'RTB12
         '
-        Me.RTB12.Location = New System.Drawing.Point(274, 208)
+        Me.RTB12.Location = New System.Drawing.Point(438, 332)
         Me.RTB12.Name = "RTB12"
-        Me.RTB12.Size = New System.Drawing.Size(260, 90)
+        Me.RTB12.Multiline = False
+        Me.RTB12.Size = New System.Drawing.Size(226, 24)
         '
         'RTB11
         '
-        Me.RTB11.Location = New System.Drawing.Point(274, 302)
+        Me.RTB11.Location = New System.Drawing.Point(438, 305)
         Me.RTB11.Name = "RTB11"
-        Me.RTB11.Size = New System.Drawing.Size(260, 90)
+        Me.RTB11.Multiline = False
+        Me.RTB11.Size = New System.Drawing.Size(226, 24)
         '
         'RTB10
         '
-        Me.RTB10.Location = New System.Drawing.Point(542, 20)
+        Me.RTB10.Location = New System.Drawing.Point(438, 278)
         Me.RTB10.Name = "RTB10"
-        Me.RTB10.Size = New System.Drawing.Size(260, 90)
+        Me.RTB10.Multiline = False
+        Me.RTB10.Size = New System.Drawing.Size(226, 24)
         '
         'RTB9
         '
-        Me.RTB9.Location = New System.Drawing.Point(542, 114)
+        Me.RTB9.Location = New System.Drawing.Point(438, 251)
         Me.RTB9.Name = "RTB9"
-        Me.RTB9.Size = New System.Drawing.Size(260, 90)
+        Me.RTB9.Multiline = False
+        Me.RTB9.Size = New System.Drawing.Size(226, 24)
         '
         'RTB8
         '
-        Me.RTB8.Location = New System.Drawing.Point(542, 208)
+        Me.RTB8.Location = New System.Drawing.Point(438, 224)
         Me.RTB8.Name = "RTB8"
-        Me.RTB8.Size = New System.Drawing.Size(260, 90)
+        Me.RTB8.Multiline = False
+        Me.RTB8.Size = New System.Drawing.Size(226, 24)
         '
         'RTB5
         '
-        Me.RTB5.Location = New System.Drawing.Point(542, 302)
+        Me.RTB5.Location = New System.Drawing.Point(438, 143)
         Me.RTB5.Name = "RTB5"
-        Me.RTB5.Size = New System.Drawing.Size(260, 90)
+        Me.RTB5.Multiline = False
+        Me.RTB5.Size = New System.Drawing.Size(226, 24)
         '
         'RTB4
         '
-        Me.RTB4.Location = New System.Drawing.Point(810, 20)
+        Me.RTB4.Location = New System.Drawing.Point(438, 116)
         Me.RTB4.Name = "RTB4"
-        Me.RTB4.Size = New System.Drawing.Size(260, 90)
+        Me.RTB4.Multiline = False
+        Me.RTB4.Size = New System.Drawing.Size(226, 24)
         '
         'RTB3
         '
-        Me.RTB3.Location = New System.Drawing.Point(810, 114)
+        Me.RTB3.Location = New System.Drawing.Point(438, 89)
         Me.RTB3.Name = "RTB3"
-        Me.RTB3.Size = New System.Drawing.Size(260, 90)
+        Me.RTB3.Multiline = False
+        Me.RTB3.Size = New System.Drawing.Size(226, 24)
         '
         'RTB2
         '
-        Me.RTB2.Location = New System.Drawing.Point(810, 208)
+        Me.RTB2.Location = New System.Drawing.Point(438, 62)
         Me.RTB2.Name = "RTB2"
-        Me.RTB2.Size = New System.Drawing.Size(260, 90)
+        Me.RTB2.Multiline = False
+        Me.RTB2.Size = New System.Drawing.Size(226, 24)
         '
         'RTB1
         '
-        Me.RTB1.Location = New System.Drawing.Point(810, 302)
+        Me.RTB1.Location = New System.Drawing.Point(438, 35)
         Me.RTB1.Name = "RTB1"
-        Me.RTB1.Size = New System.Drawing.Size(260, 90)
+        Me.RTB1.Multiline = False
+        Me.RTB1.Size = New System.Drawing.Size(226, 24)
         '
         'RTB0
         '
-        Me.RTB0.Location = New System.Drawing.Point(1078, 20)
+        Me.RTB0.Location = New System.Drawing.Point(438, 8)
         Me.RTB0.Name = "RTB0"
-        Me.RTB0.Size = New System.Drawing.Size(260, 90)
+        Me.RTB0.Multiline = False
+        Me.RTB0.Size = New System.Drawing.Size(226, 24)
         '
         'BtColor
         '
-        Me.BtColor.Location = New System.Drawing.Point(1078, 114)
+        Me.BtColor.Location = New System.Drawing.Point(184, 398)
         Me.BtColor.Name = "BtColor"
         Me.BtColor.Size = New System.Drawing.Size(110, 25)
         Me.BtColor.Text = "BtColor"
@@ -1348,22 +1380,6 @@ Partial Class FormparamEtete
         Me.GroupBox2.Controls.Add(Me.OptionScorres)
         Me.GroupBox2.Controls.Add(Me.Label_fond)
         Me.GroupBox2.Controls.Add(Me.RichTextBox2)
-        Me.GroupBox2.Controls.Add(Me.RTB7)
-        Me.GroupBox2.Controls.Add(Me.RTB6)
-        Me.GroupBox2.Controls.Add(Me.RTB14)
-        Me.GroupBox2.Controls.Add(Me.RTB13)
-        Me.GroupBox2.Controls.Add(Me.RTB12)
-        Me.GroupBox2.Controls.Add(Me.RTB11)
-        Me.GroupBox2.Controls.Add(Me.RTB10)
-        Me.GroupBox2.Controls.Add(Me.RTB9)
-        Me.GroupBox2.Controls.Add(Me.RTB8)
-        Me.GroupBox2.Controls.Add(Me.RTB5)
-        Me.GroupBox2.Controls.Add(Me.RTB4)
-        Me.GroupBox2.Controls.Add(Me.RTB3)
-        Me.GroupBox2.Controls.Add(Me.RTB2)
-        Me.GroupBox2.Controls.Add(Me.RTB1)
-        Me.GroupBox2.Controls.Add(Me.RTB0)
-        Me.GroupBox2.Controls.Add(Me.BtColor)
         Me.GroupBox2.Location = New System.Drawing.Point(902, 8)
         Me.GroupBox2.Name = "GroupBox2"
         Me.GroupBox2.Size = New System.Drawing.Size(1346, 402)
