@@ -212,7 +212,8 @@ Partial Class FormMSG
         '
         Me.AcceptButton = Me.Command2
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.None
-        Me.AutoSize = True
+        ' Not auto-sized: under Mono the form shrank below its MinimumSize and cut the options off.
+        Me.AutoSize = False
         Me.AutoSizeMode = System.Windows.Forms.AutoSizeMode.GrowAndShrink
         Me.BackColor = System.Drawing.Color.White
         Me.BackgroundImage = CType(resources.GetObject("$this.BackgroundImage"), System.Drawing.Image)

@@ -17,6 +17,12 @@ Friend Class FormMSG
         MyBase.Dispose()
     End Sub
 
+    ' Callers Show and Hide the box before ShowDialog; Mono's ShowDialog then disables it with the other
+    ' open forms, and the box ignored the clicks: it enables itself again when it appears.
+    Private Sub FormMSG_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
+        If Me.Visible Then Me.Enabled = True
+    End Sub
+
     Private Sub TLP0_Resize(sender As System.Object, e As System.EventArgs) Handles TLP0.Resize
         If MDIForm1.WindowState = System.Windows.Forms.FormWindowState.Minimized Then Exit Sub
         If enresize Then Exit Sub

@@ -87,8 +87,20 @@ Public Class ConsultationCourrierTests
                 Dim f As Form7cou = Fm.Form7cou
                 f.Show()
                 Application.DoEvents()
-                f.Grid2.Items(0).Selected = True
-                appeler(f.Grid2, "OnDoubleClick", EventArgs.Empty)
+                ' New letter as the GUI makes it: the choice box (FormMSG) answered by a click on option 2 (the
+                ' model chosen in Grid2) and OK; closed after 3 s if it takes no click.
+                Dim essais As Integer
+                Dim choix As New Timer With {.Interval = 100, .Enabled = True}
+                AddHandler choix.Tick, Sub()
+                                           For Each b As FormMSG In Application.OpenForms.OfType(Of FormMSG)().Where(Function(m) m.Visible).ToList()
+                                               b.Option2.PerformClick()
+                                               b.Command2.PerformClick()
+                                               essais += 1 : If essais > 30 Then b.Close()
+                                           Next
+                                       End Sub
+                f.Grid2.Items(0).Focused = True
+                f.SSCommand5.PerformClick()
+                choix.Dispose()
                 Dim fichier As String = CStr(lire("select * from courrier where identifiant = " & id, "NomFichier"))
                 Assert.Contains("je vois MARTIN Paul.", File.ReadAllText(fichier))
                 Assert.Equal(1, f.Combocourrier.Items.Count)
