@@ -99,6 +99,12 @@ Public Class FormCMP
         Me.ResumeLayout(False)
     End Sub
 
+    ' Shown, hidden, then shown modal by MODUL_MP, as FormMSG: enabled again when it appears (Mono's ShowDialog
+    ' disables the forms already open).
+    Private Sub FormCMP_VisibleChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Me.VisibleChanged
+        If Me.Visible Then Me.Enabled = True
+    End Sub
+
     Private Sub BtOk_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BtOk.Click
         If Text1.Text <> Text2.Text Then
             MsgBox("Le mot de passe est mal confirmé.", MsgBoxStyle.Exclamation + MsgBoxStyle.OkOnly, Me.Text)

@@ -22,6 +22,12 @@ Friend Class FormMSG_C
         Text1.SelectAll()
     End Sub
 
+    ' Shown, hidden, then shown modal by Bio_options, as FormMSG: enabled again when it appears (Mono's ShowDialog
+    ' disables the forms already open).
+    Private Sub FormMSG_C_VisibleChanged(sender As Object, e As EventArgs) Handles Me.VisibleChanged
+        If Me.Visible Then Me.Enabled = True
+    End Sub
+
     Private Sub BTok_Click(sender As Object, e As EventArgs) Handles BTok.Click
         v_type_MSG_C.MSG_C_name = Text1.Text
         v_type_MSG_C.MSG_C_check = IIf(SSCheck1.Visible And SSCheck1.Checked, 1, 0)
