@@ -165,9 +165,9 @@ error1:
             If itemcount <> 0 Then Me.Width = CInt(itemcount / 15)
             itemcount = GetPrivateProfileInt("correspondance", "height", 9870, Filenameini)
             If itemcount <> 0 Then Me.Height = CInt(itemcount / 15)
-            itemcount = GetPrivateProfileInt("correspondance", "top", 9870, Filenameini)
+            itemcount = GetPrivateProfileInt("correspondance", "top", 60, Filenameini)
             If itemcount <> 0 Then Me.Top = CInt(itemcount / 15)
-            itemcount = GetPrivateProfileInt("correspondance", "left", 9870, Filenameini)
+            itemcount = GetPrivateProfileInt("correspondance", "left", 90, Filenameini)
             If itemcount <> 0 Then Me.Left = CInt(itemcount / 15)
         End If
 
