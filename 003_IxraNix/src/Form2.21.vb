@@ -400,82 +400,30 @@ Partial Friend Class Form2
         change()
     End Sub
 
-    Private Sub Comboallergies_SelectedIndexChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Comboallergies.SelectedIndexChanged
+    ' A choice made in a history list (or its text confirmed with Enter) is added to the history field it stands over.
+    Private Sub ComboHistorique_SelectedIndexChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Comboallergies.SelectedIndexChanged, Comboante5.SelectedIndexChanged, Comboantecedent.SelectedIndexChanged, Comboantechi.SelectedIndexChanged, Comboantefa.SelectedIndexChanged, Comboobste.SelectedIndexChanged, Combotrans.SelectedIndexChanged
         If vdowncombo Then
             vdowncombo = 0
-            ajoute_texte_combo(Comboallergies, allergies)
+            ajoute_texte_combo(eventSender, champ_historique(eventSender))
         End If
     End Sub
 
-    Private Sub Comboallergies_KeyDown(ByVal eventSender As Object, ByVal eventArgs As KeyEventArgs) Handles Comboallergies.KeyDown
-        If eventArgs.KeyCode = Keys.Enter Then ajoute_texte_combo(Comboallergies, allergies)
+    Private Sub ComboHistorique_KeyDown(ByVal eventSender As Object, ByVal eventArgs As KeyEventArgs) Handles Comboallergies.KeyDown, Comboante5.KeyDown, Comboantecedent.KeyDown, Comboantechi.KeyDown, Comboantefa.KeyDown, Comboobste.KeyDown, Combotrans.KeyDown
+        If eventArgs.KeyCode = Keys.Enter Then ajoute_texte_combo(eventSender, champ_historique(eventSender))
     End Sub
 
-    Private Sub Comboante5_SelectedIndexChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Comboante5.SelectedIndexChanged
-        If vdowncombo Then
-            vdowncombo = 0
-            ajoute_texte_combo(Comboante5, ante5)
-        End If
-    End Sub
-
-    Private Sub Comboante5_KeyDown(ByVal eventSender As Object, ByVal eventArgs As KeyEventArgs) Handles Comboante5.KeyDown
-        If eventArgs.KeyCode = Keys.Enter Then ajoute_texte_combo(Comboante5, ante5)
-    End Sub
-
-    Private Sub Comboantecedent_SelectedIndexChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Comboantecedent.SelectedIndexChanged
-        If vdowncombo Then
-            vdowncombo = 0
-            ajoute_texte_combo(Comboantecedent, antecedent)
-        End If
-    End Sub
-
-    Private Sub Comboantecedent_KeyDown(ByVal eventSender As Object, ByVal eventArgs As KeyEventArgs) Handles Comboantecedent.KeyDown
-        If eventArgs.KeyCode = Keys.Enter Then ajoute_texte_combo(Comboantecedent, antecedent)
-    End Sub
-
-    Private Sub Comboantechi_SelectedIndexChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Comboantechi.SelectedIndexChanged
-        If vdowncombo Then
-            vdowncombo = 0
-            ajoute_texte_combo(Comboantechi, antechi)
-        End If
-    End Sub
-
-    Private Sub Comboantechi_KeyDown(ByVal eventSender As Object, ByVal eventArgs As KeyEventArgs) Handles Comboantechi.KeyDown
-        If eventArgs.KeyCode = Keys.Enter Then ajoute_texte_combo(Comboantechi, antechi)
-    End Sub
-
-    Private Sub Comboantefa_SelectedIndexChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Comboantefa.SelectedIndexChanged
-        If vdowncombo Then
-            vdowncombo = 0
-            ajoute_texte_combo(Comboantefa, antefa)
-        End If
-    End Sub
-
-    Private Sub Comboantefa_KeyDown(ByVal eventSender As Object, ByVal eventArgs As KeyEventArgs) Handles Comboantefa.KeyDown
-        If eventArgs.KeyCode = Keys.Enter Then ajoute_texte_combo(Comboantefa, antefa)
-    End Sub
-
-    Private Sub Comboobste_SelectedIndexChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Comboobste.SelectedIndexChanged
-        If vdowncombo Then
-            vdowncombo = 0
-            ajoute_texte_combo(Comboobste, anteobste)
-        End If
-    End Sub
-
-    Private Sub Comboobste_KeyDown(ByVal eventSender As Object, ByVal eventArgs As KeyEventArgs) Handles Comboobste.KeyDown
-        If eventArgs.KeyCode = Keys.Enter Then ajoute_texte_combo(Comboobste, anteobste)
-    End Sub
-
-    Private Sub Combotrans_SelectedIndexChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Combotrans.SelectedIndexChanged
-        If vdowncombo Then
-            vdowncombo = 0
-            ajoute_texte_combo(Combotrans, antetrans)
-        End If
-    End Sub
-
-    Private Sub Combotrans_KeyDown(ByVal eventSender As Object, ByVal eventArgs As KeyEventArgs) Handles Combotrans.KeyDown
-        If eventArgs.KeyCode = Keys.Enter Then ajoute_texte_combo(Combotrans, antetrans)
-    End Sub
+    Private Function champ_historique(ByVal l_combo As Object) As RichTextBox
+        Select Case True
+            Case l_combo Is Comboallergies : Return allergies
+            Case l_combo Is Comboante5 : Return ante5
+            Case l_combo Is Comboantecedent : Return antecedent
+            Case l_combo Is Comboantechi : Return antechi
+            Case l_combo Is Comboantefa : Return antefa
+            Case l_combo Is Comboobste : Return anteobste
+            Case l_combo Is Combotrans : Return antetrans
+        End Select
+        Return Nothing
+    End Function
 
     Public Sub masculin_CheckedChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles masculin.CheckedChanged
         change()
