@@ -10,7 +10,7 @@ Namespace OleDb
         Implements IDisposable
 
         Private ReadOnly chemin As String
-        Friend base As DAO.Database
+        Private base As DAO.Database
 
         Public Sub New(ByVal connectionString As String)
             For Each partie As String In connectionString.Split(";"c)
@@ -22,6 +22,12 @@ Namespace OleDb
         Public Sub Open()
             base = New DAO.DBEngine().OpenDatabase(chemin)
         End Sub
+
+        ' The base, opened when the connection is still closed, as an adapter opens its connection.
+        Friend Function ouverte() As DAO.Database
+            If base Is Nothing Then Open()
+            Return base
+        End Function
 
         Public Sub Close()
             If base IsNot Nothing Then base.Close()
@@ -46,7 +52,7 @@ Namespace OleDb
 
         ' The rows of the query added to the table, with a column for each field; the number of rows added.
         Public Function Fill(ByVal dataTable As DataTable) As Integer
-            Dim rs As DAO.Recordset = connexion.base.OpenRecordset(requete, DAO.RecordsetTypeEnum.dbOpenSnapshot)
+            Dim rs As DAO.Recordset = connexion.ouverte().OpenRecordset(requete, DAO.RecordsetTypeEnum.dbOpenSnapshot)
             Try
                 For Each f As DAO.Field In rs.Fields
                     If Not dataTable.Columns.Contains(f.Name) Then dataTable.Columns.Add(f.Name, GetType(Object))
@@ -72,8 +78,7 @@ Namespace OleDb
         ' changed rows edited, deleted rows deleted, added rows appended; the number of rows written.
         Public Function Update(ByVal dataTable As DataTable) As Integer
             If Not modifiable Then Throw New InvalidOperationException("Update requires a valid UpdateCommand.")
-            If connexion.base Is Nothing Then connexion.Open()
-            Dim rs As DAO.Recordset = connexion.base.OpenRecordset(requete, DAO.RecordsetTypeEnum.dbOpenDynaset)
+            Dim rs As DAO.Recordset = connexion.ouverte().OpenRecordset(requete, DAO.RecordsetTypeEnum.dbOpenDynaset)
             Dim n As Integer = 0
             Try
                 For Each ligne As DataRow In dataTable.Rows
