@@ -40,10 +40,6 @@ Public Class ConsultationCourrierTests
         Return id
     End Function
 
-    Private Shared Sub appeler(ByVal c As Control, ByVal methode As String, ByVal e As EventArgs)
-        c.GetType().GetMethod(methode, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(c, New Object() {e})
-    End Sub
-
     <Fact>
     Public Sub Consultation_enregistree_relue_par_date_et_supprimee()
         Using r As New Repondeur(DialogResult.Yes)

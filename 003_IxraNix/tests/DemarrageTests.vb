@@ -75,7 +75,7 @@ Public Class DemarrageTests
             Dim bouton As ToolStripItem = m.ToolStrip1.Items.Cast(Of ToolStripItem)().First(Function(i) i.Text = "Courrier")
             Dim e As New MouseEventArgs(MouseButtons.Left, 1, bouton.Bounds.X + bouton.Width \ 2, bouton.Bounds.Y + bouton.Height \ 2, 0)
             For Each souris As String In {"OnMouseMove", "OnMouseDown", "OnMouseUp"}
-                GetType(Control).GetMethod(souris, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(m.ToolStrip1, New Object() {e})
+                appeler(m.ToolStrip1, souris, e)
             Next
             Application.DoEvents()
             Assert.True(is_form_load("Form7cou", False), String.Join(" | ", r.textes))

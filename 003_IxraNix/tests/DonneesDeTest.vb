@@ -135,7 +135,7 @@ Friend Module DonneesDeTest
     End Function
 
     ' A key or a click given to a control as the keyboard and the mouse give them to its handlers
-    ' (PerformClick needs the button shown on screen).
+    ' (PerformClick needs the button shown on screen); appeler raises any of its events by its On method.
     Friend Sub touche(ByVal c As Control, ByVal k As Keys)
         appeler(c, "OnKeyDown", New KeyEventArgs(k))
     End Sub
@@ -145,8 +145,8 @@ Friend Module DonneesDeTest
     Friend Sub cliquer(ByVal c As Control)
         appeler(c, "OnClick", EventArgs.Empty)
     End Sub
-    Private Sub appeler(ByVal c As Control, ByVal methode As String, ByVal e As EventArgs)
-        c.GetType().GetMethod(methode, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(c, New Object() {e})
+    Friend Sub appeler(ByVal c As Control, ByVal methode As String, Optional ByVal e As EventArgs = Nothing)
+        c.GetType().GetMethod(methode, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(c, New Object() {If(e, EventArgs.Empty)})
     End Sub
 
 End Module

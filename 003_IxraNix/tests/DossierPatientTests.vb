@@ -43,7 +43,7 @@ Public Class DossierPatientTests
     ' The search box as the keyboard fills it: its KeyUp starts the search through Timer1.
     Private Shared Sub chercher(ByVal texte As String)
         F2.recherche.Text = texte
-        F2.recherche.GetType().GetMethod("OnKeyUp", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(F2.recherche, New Object() {New KeyEventArgs(Keys.R)})
+        appeler(F2.recherche, "OnKeyUp", New KeyEventArgs(Keys.R))
         Dim limite As Date = Now.AddSeconds(10)
         While F2.Timer1.Enabled AndAlso Now < limite
             Application.DoEvents()
@@ -287,10 +287,6 @@ Public Class DossierPatientTests
             Assert.Equal(ColorTranslator.FromOle(&HC0), F2.Aclefsecu.ForeColor)
             F2.BTannuler.PerformClick()
         End Using
-    End Sub
-
-    Private Shared Sub appeler(ByVal c As Control, ByVal methode As String)
-        c.GetType().GetMethod(methode, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(c, New Object() {EventArgs.Empty})
     End Sub
 
 End Class

@@ -85,13 +85,13 @@ Public Class OrdonnanceTests
                 f.Combodateordo.SelectedIndex = 0
                 Assert.Contains("AMOXICILLINE 1 g", f.oldordonnance.Text)
                 r.reponse = DialogResult.No
-                f.command3d20.GetType().GetMethod("OnMouseUp", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f.command3d20, New Object() {New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0)})
+                appeler(f.command3d20, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 1, 1, 0))
                 Assert.Contains("AMOXICILLINE 1 g", f.ordonnance.Text)
 
                 ' Printed on a model of the model list: the copy gets the patient and the prescription, numbered.
                 Directory.CreateDirectory(varpathmod)
                 File.WriteAllText(varpathmod & "modordo.rtf", "{\rtf1\ansi\deff0{\fonttbl{\f0 Arial;}}\f0\fs20 ORDONNANCE %nom\par %texte\par}")
-                f.Combo_listeordo1.GetType().GetMethod("OnDropDown", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f.Combo_listeordo1, New Object() {EventArgs.Empty})
+                appeler(f.Combo_listeordo1, "OnDropDown")
                 f.Combo_listeordo1.SelectedIndex = f.Combo_listeordo1.Items.IndexOf("modordo")
                 Dim imprime As String = File.ReadAllText(varpathmod & "c" & varposte & "ordo.rtf")
                 Assert.Contains("AMOXICILLINE 1 g", imprime)
@@ -132,7 +132,7 @@ Public Class OrdonnanceTests
                     If CInt(f.SSTabRech.TabPages(i).Tag) = 2 Then f.SSTabRech.SelectedIndex = i
                 Next
                 f.tbRech.Text = "asth"
-                f.tbRech.GetType().GetMethod("OnKeyUp", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f.tbRech, New Object() {New KeyEventArgs(Keys.H)})
+                appeler(f.tbRech, "OnKeyUp", New KeyEventArgs(Keys.H))
                 Dim limite As Date = Now.AddSeconds(10)
                 While f.ListeRecherche.Items.Count = 0 AndAlso Now < limite
                     Application.DoEvents()

@@ -220,7 +220,7 @@ Public Class ParametresTests
             f.Show()
             Dim it As ListViewItem = f.ListView1.Items(1)
             f.ListView1.FocusedItem = it
-            f.ListView1.GetType().GetMethod("OnMouseClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(f.ListView1, {New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)})
+            appeler(f.ListView1, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
             it.Checked = False
             Assert.Equal(CheckState.Indeterminate, f.CheckBox_tous.CheckState)
             fermerEnEnregistrant(f)
