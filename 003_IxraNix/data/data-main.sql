@@ -11,3 +11,10 @@ INSERT INTO civilite (civilite) VALUES ('M.');
 INSERT INTO civilite (civilite) VALUES ('Mme');
 INSERT INTO civilite (civilite) VALUES ('Dr');
 INSERT INTO civilite (civilite) VALUES ('Pr');
+-- The kinds of family link FormLiens offers (famille_type), under the names the patient screen gives the insured's relations.
+INSERT INTO famille_type (code, libelle) VALUES ('CONJ', 'Conjoint');
+INSERT INTO famille_type (code, libelle) VALUES ('CONJM', 'Conjoint (vivant maritalement)');
+INSERT INTO famille_type (code, libelle) VALUES ('ENF', 'Enfant');
+INSERT INTO famille_type (code, libelle) VALUES ('PERE', 'Père');
+INSERT INTO famille_type (code, libelle) VALUES ('MERE', 'Mère');
+INSERT INTO famille_type (code, libelle) VALUES ('AUTRE', 'Autre membre de la famille');

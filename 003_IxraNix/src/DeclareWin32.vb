@@ -28,7 +28,11 @@ Module DeclareWin32
     ''' </summary>
     Public Function ShellExecute(ByVal hwnd As Integer, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Integer
         Try
-            Dim psi As New ProcessStartInfo(Trim(lpFile))
+            Dim fichier As String = Trim(lpFile)
+            ' A Windows path (folder\program.exe) names the file with this system's separator, so that a
+            ' program started from it finds the files of its folder.
+            If System.IO.File.Exists(fichier.Replace("\"c, System.IO.Path.DirectorySeparatorChar)) Then fichier = fichier.Replace("\"c, System.IO.Path.DirectorySeparatorChar)
+            Dim psi As New ProcessStartInfo(fichier)
             psi.UseShellExecute = True
             If lpParameters IsNot Nothing AndAlso Trim(lpParameters) <> "" Then psi.Arguments = lpParameters
             If lpOperation IsNot Nothing AndAlso Trim(lpOperation) <> "" AndAlso LCase(Trim(lpOperation)) <> "open" Then psi.Verb = lpOperation

@@ -314,6 +314,8 @@ Partial Friend Class Form2
 
     Private Sub dnaiss_TextChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles dnaiss.TextChanged
         change()
+        ' The age beside the birth date, as the prescription computes it (Form4ord.recup_age).
+        Label20.Text = If(Len(dnaiss.Text) > 7 AndAlso IsDate(dnaiss.Text), ecartdate(dnaiss.Text, "", 1, 0), "")
     End Sub
 
     Private Sub dnaiss_Enter(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles dnaiss.Enter
@@ -426,7 +428,18 @@ Partial Friend Class Form2
     End Function
 
     Public Sub masculin_CheckedChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles masculin.CheckedChanged
-        change()
+        ' As feminin_CheckedChanged: the title follows the sex newly checked.
+        If masculin.Checked = True AndAlso TLP0.ColumnStyles(3).Width = 0 Then
+            Combo4.Text = ""
+            change()
+            IxraNix.Divers.deftitre()
+            Combo4.Text = Declaration.vtitre
+            Label_Lorentz.Text = LORENTZ(_textinf1_1.Text, CBool(masculin.Checked))
+            Call LISTPATIENT.panel_Ameno(Me.Name, False)
+            _textinf1_5_TextChanged("", New System.EventArgs())
+        Else
+            change()
+        End If
     End Sub
 
     Private Sub masculin_Enter(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles masculin.Enter

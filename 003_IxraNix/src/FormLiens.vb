@@ -37,13 +37,16 @@ Partial Friend Class FormLiens
         Loop
         rs.Close()
         If ComboType.Items.Count > 0 Then ComboType.SelectedIndex = 0
-        ListLiens.Columns.Add("Patient lié", 220)
-        ListLiens.Columns.Add("Lien", 150)
-        ListLiens.Columns.Add("", 0)
-        ListPatients.Columns.Add("Nom", 160)
-        ListPatients.Columns.Add("Prénom", 120)
-        ListPatients.Columns.Add("Naissance", 80)
-        ListPatients.Columns.Add("", 0)
+        ' The columns once: the screen, closed, is shown again with its lists.
+        If ListLiens.Columns.Count = 0 Then
+            ListLiens.Columns.Add("Patient lié", 220)
+            ListLiens.Columns.Add("Lien", 150)
+            ListLiens.Columns.Add("", 0)
+            ListPatients.Columns.Add("Nom", 160)
+            ListPatients.Columns.Add("Prénom", 120)
+            ListPatients.Columns.Add("Naissance", 80)
+            ListPatients.Columns.Add("", 0)
+        End If
         loadliens()
     End Sub
 

@@ -100,6 +100,65 @@ Public Class DossierPatientTests
             Application.DoEvents()
             Assert.Equal("Lucien", CStr(lire("select prenom from patient where nom = 'BERNARD'", "prenom")))
             Assert.Equal("Lucien", F2.Prenom.Text)
+            ' The edit keeps the dates as written (the base's date columns take the strings as dates), not deceased,
+            ' and the age shows beside the birth date.
+            Assert.Equal(New Date(1965, 5, 5), CDate(lire("select dnaiss from patient where nom = 'BERNARD'", "dnaiss")))
+            Assert.Equal("05/05/1965", F2.dnaiss.Text)
+            Assert.False(F2.Label_deces.Visible)
+            Assert.StartsWith(CStr(Today.Year - 1965 + If(Today < New Date(Today.Year, 5, 5), -1, 0)) & " ans", F2.Label20.Text)
+        End Using
+    End Sub
+
+    ' A new record is male, as the settings have it, with the male title; the title follows the sex chosen.
+    <Fact>
+    Public Sub Nouveau_dossier_masculin_avec_son_titre()
+        Using r As New Repondeur
+            session()
+            F2.BTnouveau.PerformClick()
+            Assert.True(F2.masculin.Checked)
+            Assert.Equal("M.", F2.Combo4.Text)
+            F2.feminin.Checked = True
+            Assert.Equal("Mme", F2.Combo4.Text)
+            F2.masculin.Checked = True
+            Assert.Equal("M.", F2.Combo4.Text)
+            F2.nom.Text = "BLANC"
+            F2.Prenom.Text = "Hugo"
+            F2.BTenregistrer2.PerformClick()
+            Application.DoEvents()
+            Assert.Equal("M.", CStr(lire("select titre from patient where nom = 'BLANC'", "titre")))
+        End Using
+    End Sub
+
+    ' A family link chosen in the links screen (opened by the record's links panel) is listed there, under the
+    ' record, and once again when the screen is opened a second time.
+    <Fact>
+    Public Sub Lien_familial_ajoute_puis_montre()
+        Using r As New Repondeur
+            session()
+            nouveauDossier("COLIN", "Tom", "01/01/2010")
+            nouveauDossier("MAURY", "Paul", "01/01/1980")
+            choisir("MAURY")
+            Dim vus As New List(Of String)
+            Using t As New Timer With {.Interval = 200}
+                AddHandler t.Tick, Sub()
+                                       For Each f As FormLiens In Application.OpenForms.OfType(Of FormLiens)().ToList()
+                                           If f.ListPatients.Columns.Count > 0 AndAlso f.ListLiens.Items.Count = 0 Then
+                                               f.TextRecherche.Text = "COLIN"
+                                               f.ListPatients.Items(0).Selected = True
+                                               f.ComboType.SelectedItem = f.ComboType.Items.Cast(Of ValueDescriptionPair)().First(Function(i) i.Description = "Enfant")
+                                               f.BTajouter.PerformClick()
+                                           End If
+                                           vus.Add(f.ListLiens.Columns.Count & ":" & String.Join(",", f.ListLiens.Items.Cast(Of ListViewItem)().Select(Function(i) i.Text & "/" & i.SubItems(1).Text)))
+                                           f.Close()
+                                       Next
+                                   End Sub
+                t.Start()
+                F2.Bt_liens.PerformClick()
+                F2.SSCommand10.PerformClick()
+                Assert.Equal("Enfant : COLIN Tom", F2.TreeView1.Nodes(0).Text)
+                F2.SSCommand10.PerformClick()
+            End Using
+            Assert.Equal({"3:COLIN Tom/Enfant", "3:COLIN Tom/Enfant"}, vus)
         End Using
     End Sub
 
@@ -196,8 +255,8 @@ Public Class DossierPatientTests
         End Using
     End Sub
 
-    ' The export hands the request of the list to the export program through the ini (the record's own
-    ' export button shows only where that program is installed); the list goes to the print preview.
+    ' The export hands the request of the list to the export program (FMie.exe) through the ini; the list
+    ' goes to the print preview.
     <Fact>
     Public Sub Dossier_et_liste_exportes_liste_imprimee()
         Using r As New Repondeur
@@ -207,6 +266,14 @@ Public Class DossierPatientTests
             F2.Bt_exporterliste.PerformClick()
             Assert.StartsWith("Select DISTINCTROW patient.identifiant", lireIni("ImportExport", "ExportAuto"))
             Assert.Contains("nom Like ""GIRARD*""", lireIni("ImportExport", "ExportAuto"))
+            ' The export program, beside the program, writes the list's records into the folder the ini names.
+            Dim dossier As String = IO.Path.Combine(CurDir(), "export")
+            Dim limite As Date = Now.AddSeconds(60)
+            While Not (IO.Directory.Exists(dossier) AndAlso IO.Directory.GetFiles(dossier).Length > 0) AndAlso Now < limite
+                Threading.Thread.Sleep(200)
+            End While
+            Threading.Thread.Sleep(500)
+            Assert.Contains(vbTab & "GIRARD" & vbTab, IO.File.ReadAllText(IO.Directory.GetFiles(dossier)(0)))
             ' The list goes to the print preview; where no printer is installed the program says so.
             Dim titre As String = Nothing
             Using t As New Timer With {.Interval = 200}

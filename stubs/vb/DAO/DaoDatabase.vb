@@ -74,7 +74,7 @@ Namespace DAO
         ''' <summary>Runs an action query (INSERT, UPDATE, DELETE...) written in Jet SQL.</summary>
         Public Sub Execute(Query As String, Optional Options As Object = Nothing)
             If _lectureSeule Then Lever(3027)
-            Base.Executer(JetSql.Traduire(Query))
+            Base.Executer(JetSql.Traduire(Query, Nothing, AddressOf Base.Colonnes))
         End Sub
 
         ''' <summary>Jet's database password: an SQLite file here has none, so nothing changes.</summary>
@@ -93,7 +93,7 @@ Namespace DAO
             For Each kv As KeyValuePair(Of String, Object) In parametres
                 valeurs.Add(New KeyValuePair(Of String, Object)("@" & kv.Key.ToLowerInvariant(), kv.Value))
             Next
-            Dim sql As String = JetSql.Traduire(requete, Function(mot) If(parametres.ContainsKey(mot), "@" & mot.ToLowerInvariant(), Nothing))
+            Dim sql As String = JetSql.Traduire(requete, Function(mot) If(parametres.ContainsKey(mot), "@" & mot.ToLowerInvariant(), Nothing), AddressOf Base.Colonnes)
             Base.Executer(sql, valeurs)
         End Sub
 

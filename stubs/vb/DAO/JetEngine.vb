@@ -359,6 +359,21 @@ Namespace DAO
             Return Date.TryParseExact(s.Trim(), FormatsIso, CultureInfo.InvariantCulture, DateTimeStyles.None, d)
         End Function
 
+        ''' <summary>A date as Jet stores it: a time alone (a string such as "00:00:00", read in the
+        ''' program's locale, or a date of day 0001-01-01) falls on Jet's day zero, 1899-12-30.</summary>
+        Friend Function DateJet(d As Date) As Date
+            If d.Date = Date.MinValue Then Return New Date(1899, 12, 30) + d.TimeOfDay
+            Return d
+        End Function
+
+        ''' <summary>A string written into a date column, as Jet converts it (Nothing when it is no date).</summary>
+        Friend Function TexteEnDate(s As String) As Object
+            Dim d As Date
+            If LireIso(s, d) Then Return d
+            If IsDate(s) Then Return DateJet(CDate(s))
+            Return Nothing
+        End Function
+
         ''' <summary>A value as SQLite stores it: dates as ISO text, True as -1, decimals as reals.</summary>
         Friend Function PourSqlite(v As Object) As Object
             If v Is Nothing OrElse TypeOf v Is DBNull Then Return DBNull.Value
@@ -393,14 +408,14 @@ Namespace DAO
                     Case DataTypeEnum.dbDouble : Return CDbl(Nombre(v))
                     Case DataTypeEnum.dbCurrency : Return CDec(Nombre(v))
                     Case DataTypeEnum.dbDate
-                        If TypeOf v Is Date Then Return v
+                        If TypeOf v Is Date Then Return DateJet(CDate(v))
                         If TypeOf v Is String Then
                             Dim d As Date
                             If LireIso(CStr(v), d) Then Return d
-                            Return CDate(v)
+                            Return DateJet(CDate(v))
                         End If
                         If TypeOf v Is Double OrElse TypeOf v Is Long OrElse TypeOf v Is Integer OrElse TypeOf v Is Decimal Then Return Date.FromOADate(CDbl(v))
-                        Return CDate(v)
+                        Return DateJet(CDate(v))
                     Case DataTypeEnum.dbLongBinary
                         If TypeOf v Is String Then Return Encoding.Unicode.GetBytes(CStr(v))
                         Return v
@@ -676,9 +691,12 @@ Namespace DAO
             Return i
         End Function
 
-        ''' <summary>Jet SQL to SQLite SQL. Parameters named in the query become @names.</summary>
-        Friend Function Traduire(sql As String, Optional noms As Func(Of String, String) = Nothing) As String
+        ''' <summary>Jet SQL to SQLite SQL. Parameters named in the query become @names.
+        ''' With the base's columns, a string set into a date column (UPDATE t SET col = "12/03/1970") is
+        ''' stored as the date Jet makes of it, an empty one as Null.</summary>
+        Friend Function Traduire(sql As String, Optional noms As Func(Of String, String) = Nothing, Optional colonnes As Func(Of String, List(Of ColonneInfo)) = Nothing) As String
             Dim l As List(Of Jeton) = Concatenations(Decouper(sql))
+            Dim colonnesMaj As List(Of ColonneInfo) = Nothing
             Dim sb As New StringBuilder
             Dim limite As String = Nothing
             Dim tableMaj As String = Nothing
@@ -706,7 +724,17 @@ Namespace DAO
                 End If
                 Select Case j.S
                     Case Sorte.Chaine
-                        sb.Append(Litteral(j.T))
+                        Dim valeur As String = Litteral(j.T)
+                        Dim s As Integer = Suivant(l, i)
+                        If dansSet AndAlso colonnes IsNot Nothing AndAlso p >= 1 AndAlso l(p).T = "=" AndAlso (s >= l.Count OrElse l(s).T = "," OrElse l(s).T = ";" OrElse EstMot(l, s, "WHERE")) Then
+                            If colonnesMaj Is Nothing Then colonnesMaj = colonnes(tableMaj)
+                            Dim nom As String = l(Precedent(l, p)).T.Trim("["c, "]"c)
+                            If colonnesMaj.Exists(Function(c) c.Type = DataTypeEnum.dbDate AndAlso String.Equals(c.Nom, nom, StringComparison.OrdinalIgnoreCase)) Then
+                                Dim d As Object = TexteEnDate(j.T)
+                                If d IsNot Nothing Then valeur = Litteral(Iso(CDate(d))) Else If Trim(j.T) = "" Then valeur = "NULL"
+                            End If
+                        End If
+                        sb.Append(valeur)
                     Case Sorte.Mot
                         Dim mot As String = j.T
                         Dim s As Integer = Suivant(l, i)
