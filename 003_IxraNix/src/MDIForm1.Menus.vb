@@ -263,12 +263,21 @@ Partial Friend Class MDIForm1
         If sauvegarde Then ShellExecute(0, "open", g_fisibackup, "", "", 1)
     End Sub
 
-    ' Leaving the window with the mouse closes its open menus.
+    ' Leaving the window with the mouse closes its open menus, but not one the pointer is on (a drop-down or one of its sub-menus).
     Private Sub MDIForm1_MouseLeave(ByVal sender As Object, ByVal e As EventArgs) Handles Me.MouseLeave
         For Each it As ToolStripItem In MainMenu1.Items
-            If TypeOf it Is ToolStripMenuItem AndAlso CType(it, ToolStripMenuItem).DropDown.Visible AndAlso Not MainMenu1.Bounds.Contains(PointToClient(MousePosition)) Then CType(it, ToolStripMenuItem).HideDropDown()
+            If TypeOf it Is ToolStripMenuItem AndAlso CType(it, ToolStripMenuItem).DropDown.Visible AndAlso Not MainMenu1.Bounds.Contains(PointToClient(MousePosition)) AndAlso Not sousLaSouris(CType(it, ToolStripMenuItem)) Then CType(it, ToolStripMenuItem).HideDropDown()
         Next
     End Sub
+
+    Private Function sousLaSouris(ByVal menu As ToolStripMenuItem) As Boolean
+        If Not menu.DropDown.Visible Then Return False
+        If menu.DropDown.Bounds.Contains(MousePosition) Then Return True
+        For Each it As ToolStripItem In menu.DropDownItems
+            If TypeOf it Is ToolStripMenuItem AndAlso sousLaSouris(CType(it, ToolStripMenuItem)) Then Return True
+        Next
+        Return False
+    End Function
 
     ' ---- Traces and test functions ----
     ' The INS traces: the file where the INSi calls of this installation are logged.

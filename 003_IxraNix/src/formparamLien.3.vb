@@ -17,6 +17,11 @@ Partial Friend Class formparamLien
     Public WithEvents Button_choix_types As Button
     Public WithEvents cbAutoDetectLecteurs As CheckBox
 
+    ' Fermer closes the screen; its closing asks whether to save what was changed.
+    Private Sub btOK_Click(sender As Object, e As EventArgs) Handles btOK.Click
+        Me.Close()
+    End Sub
+
     Private Sub btAjoutMssante_Click(sender As Object, e As EventArgs) Handles btAjoutMssante.Click
         ' A single entry is built from the typed address and passed with an empty correspondent
         ' name.

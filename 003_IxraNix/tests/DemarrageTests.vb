@@ -79,6 +79,17 @@ Public Class DemarrageTests
             Next
             Application.DoEvents()
             Assert.True(is_form_load("Form7cou", False), String.Join(" | ", r.textes))
+
+            ' A drop-down stays open when the pointer leaves the window onto it, and closes when it goes elsewhere.
+            Dim fichier As ToolStripMenuItem = CType(m.MainMenu1.Items(0), ToolStripMenuItem)
+            fichier.ShowDropDown()
+            Application.DoEvents()
+            Cursor.Position = New Drawing.Point(fichier.DropDown.Bounds.X + 10, fichier.DropDown.Bounds.Y + 10)
+            appeler(m, "OnMouseLeave")
+            Assert.True(fichier.DropDown.Visible)
+            Cursor.Position = New Drawing.Point(fichier.DropDown.Bounds.Right + 50, fichier.DropDown.Bounds.Bottom + 50)
+            appeler(m, "OnMouseLeave")
+            Assert.False(fichier.DropDown.Visible)
         End Using
         fermerTout(True)
     End Sub

@@ -197,12 +197,42 @@ Public Class ParametresTests
     Public Sub Liens_teleservices_enregistres_et_relus()
         ouvrirSession()
         Try
-            Fm.formparamLien.Show()
-            Fm.formparamLien.TextBox_SMTP.Text = "smtp.exemple.fr"
-            fermerEnEnregistrant(Fm.formparamLien)
+            Dim f As formparamLien = Fm.formparamLien
+            f.Show()
+            f.TextBox_SMTP.Text = "smtp.exemple.fr"
+            ' The DMP and the INSi need the card reader: checking it lets the DMP be checked.
+            f.Checklecteur.Checked = True
+            f.text_bdDMP.Text = "dmp.mdb"
+            f.cbEnvoiAutoDMP.Checked = True
+            f.tbDelaiDMP.Text = "3"
+            f.CheckActiverINSI.Checked = True
+            f.rbAPCVRecupere.Checked = True
+            f.RadioButton1.Checked = True
+            f.tbMailMssante.Text = "medecin@medecin.mssante.fr"
+            f.tbAdresseRetourMsSante.Text = "retour@medecin.mssante.fr"
+            f.cbPrescMssante.Checked = True
+            f.cbFreqMajAutoAnnuaire.SelectedIndex = 2
+            fermerEnEnregistrant(f)
             Assert.Equal("smtp.exemple.fr", lireIni("MAIL", "SMTP"))
-            Fm.formparamLien.Show()
-            Assert.Equal("smtp.exemple.fr", Fm.formparamLien.TextBox_SMTP.Text)
+            Assert.Equal("1", lireIni("DMP", "lien"))
+            Assert.Equal("2", lireIni("INSI", "APCV_Statut"))
+            ' Every key was read: the reader type too (its list holds the types).
+            Assert.Equal("0", lireIni("option", "typelecteur"))
+            f = Fm.formparamLien
+            f.Show()
+            Assert.Equal("smtp.exemple.fr", f.TextBox_SMTP.Text)
+            Assert.True(f.CheckActiverDMP.Checked)
+            Assert.Equal("dmp.mdb", f.text_bdDMP.Text)
+            Assert.True(f.cbEnvoiAutoDMP.Checked)
+            Assert.Equal("3", f.tbDelaiDMP.Text)
+            Assert.True(f.CheckActiverINSI.Checked)
+            Assert.True(f.rbAPCVRecupere.Checked)
+            Assert.True(f.RadioButton1.Checked)
+            Assert.Equal("medecin@medecin.mssante.fr", f.tbMailMssante.Text)
+            Assert.Contains(f.ListView1.Items.Cast(Of ListViewItem)(), Function(i) i.SubItems(1).Text = "medecin@medecin.mssante.fr")
+            Assert.Equal("retour@medecin.mssante.fr", f.tbAdresseRetourMsSante.Text)
+            Assert.True(f.cbPrescMssante.Checked)
+            Assert.Equal(2, f.cbFreqMajAutoAnnuaire.SelectedIndex)
         Finally
             fermerTout()
         End Try
