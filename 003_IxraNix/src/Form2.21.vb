@@ -19,7 +19,9 @@ Partial Friend Class Form2
         change()
     End Sub
 
+    ' A new record, when the user has the creation right (as the File menu checks it).
     Private Sub BTnouveau_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles BTnouveau.Click
+        If Not controle_droit("Form2", "Création") Then Exit Sub
         newfiche()
     End Sub
 

@@ -96,6 +96,9 @@ Partial Friend Class FormParamUsers
 			repertoire_rac = jusquainverse(varpathdb, "\")
 			repertoire_rac = VB.Left(repertoire_rac, Len(repertoire_rac) - 1)
 			repertoire_rac = jusquainverse(repertoire_rac, "\")
+			' A base named relative to the run folder (".\ixranix.mdb") leaves no folder: the user's
+			' folder is then written ".\user", as the ini's other relative paths (its toolbar is found so).
+			If repertoire_rac = "" Then repertoire_rac = ".\"
 			repertoire_rac = repertoire_rac & "user"
 			' Folders are made and listed with the platform's separator (under Mono a backslash would
 			' stay in the folder's name); files reach them through the Windows paths built here.

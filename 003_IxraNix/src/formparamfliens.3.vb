@@ -245,9 +245,9 @@ Partial Friend Class Formparamfliens
 
     Private Sub cmdCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdCancel.Click
         ' Clearing Apply drops the pending-change flag that FormClosing checks before offering to
-        ' save.
+        ' save; closing (not disposing inside the dialog) gives the settings hub back.
         cmdApply.Enabled = False
-        Me.Dispose()
+        Me.Close()
     End Sub
 
     Private Sub cmdOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cmdOK.Click

@@ -289,4 +289,33 @@ Public Class DossierPatientTests
         End Using
     End Sub
 
+    ' A user whose rights refuse the creation on the patient screen creates nothing from its own Nouveau.
+    <Fact>
+    Public Sub Nouveau_refuse_sans_le_droit_de_creation()
+        Using r As New Repondeur
+            session()
+            Dim droits As String = Utilisateurs.droits_defaut()
+            Dim cle As String = "01" & vbTab & "Création" & vbTab & "Création" & vbTab
+            Dim i As Integer = droits.IndexOf(cle & "1", droits.IndexOf(vbTab & "Form2" & vbTab))
+            Dim rs As DAO.Recordset = mydb.OpenRecordset("select * from utilisateurs where identifiant = " & Val(G_IdentUser), DAO.RecordsetTypeEnum.dbOpenDynaset)
+            rs.Edit()
+            rs.Fields("droits").Value = droits.Substring(0, i) & cle & "0" & droits.Substring(i + cle.Length + 1)
+            rs.Update()
+            rs.Close()
+            Utilisateurs.relire_droits()
+            Try
+                varnouveau = 0
+                F2.BTnouveau.PerformClick()
+                Assert.Equal(0, varnouveau)
+            Finally
+                rs = mydb.OpenRecordset("select * from utilisateurs where identifiant = " & Val(G_IdentUser), DAO.RecordsetTypeEnum.dbOpenDynaset)
+                rs.Edit()
+                rs.Fields("droits").Value = droits
+                rs.Update()
+                rs.Close()
+                Utilisateurs.relire_droits()
+            End Try
+        End Using
+    End Sub
+
 End Class

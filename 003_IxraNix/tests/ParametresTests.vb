@@ -50,6 +50,29 @@ Public Class ParametresTests
         End Try
     End Sub
 
+    ' Annuler on a link settings screen (which disposes the screen inside its dialog) gives the hub back.
+    <Fact>
+    Public Sub Annuler_d_un_lien_rend_le_hub()
+        ouvrirSession()
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               If is_form_load("Formparamfliens", False) AndAlso Fm.Formparamfliens.Visible Then
+                                   Fm.Formparamfliens.text_exesave.Text = "/usr/bin/autre"
+                                   Fm.Formparamfliens.cmdCancel.PerformClick()
+                               End If
+                           End Sub
+        Try
+            Fm.Formparam.Show()
+            t.Start()
+            Fm.Formparam.btsauvegarde.PerformClick()
+            Assert.True(Fm.Formparam.Enabled)
+            Assert.NotEqual("/usr/bin/autre", lireIni("path", "fisibackup"))
+        Finally
+            t.Dispose()
+            fermerTout()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub Proprietes_enregistrees_a_la_fermeture_et_relues()
         ouvrirSession()
@@ -136,6 +159,13 @@ Public Class ParametresTests
             Assert.True(File.Exists(Path.Combine(run, "user", id, "modele", "lettre.rtf")))
             Dim mdbc As String = lireIniDe(ini, "path", "mdbc")
             Assert.True(File.Exists(mdbc.Replace("\"c, Path.DirectorySeparatorChar)), mdbc)
+            ' Its first login finds the toolbar its ini names.
+            Filenameini = ini
+            Using r As New Repondeur(DialogResult.No)
+                load_toolbar(Fm.MDIForm1.ToolStrip1)
+                Assert.Empty(r.textes)
+            End Using
+            Assert.Contains(Fm.MDIForm1.ToolStrip1.Items.Cast(Of ToolStripItem)(), Function(i) i.Text = "Consultation")
         Finally
             fermerTout()
         End Try
