@@ -30,8 +30,9 @@ Partial Class Formcptabilisation
         editItem = l_item
         editCol = l_col
         Dim r As System.Drawing.Rectangle = l_item.SubItems(l_col).Bounds
-        EditBox.Parent = Grid1
-        EditBox.SetBounds(r.Left, r.Top, Grid1.Columns(l_col).Width, r.Height)
+        ' The box stays on the form, over the cell (under Mono a box inside the list is drawn under its items).
+        Dim p As System.Drawing.Point = PointToClient(Grid1.PointToScreen(r.Location))
+        EditBox.SetBounds(p.X, p.Y, Grid1.Columns(l_col).Width, r.Height)
         EditBox.Text = l_item.SubItems(l_col).Text
         EditBox.Visible = True
         EditBox.BringToFront()

@@ -233,11 +233,11 @@ Partial Friend Class formetat
             Case "Pointages des règlements des tiers payants"
                 If Me.Width < 596 Then Me.Width = 596
                 If Me.Height < 472 Then Me.Height = 472
-            ' Any other title gets a fixed 537 x 465 size, and a maximized window is restored
-            ' first so the size can apply.
+            ' Any other title gets a fixed size, wide enough for the ten columns of the statements
+            ' (grid2, 860 pixels), and a maximized window is restored first so the size can apply.
             Case Else
                 If WindowState = FormWindowState.Maximized Then WindowState = FormWindowState.Normal
-                Me.Width = 537
+                Me.Width = 900
                 Me.Height = 465
         End Select
         f_enresize = False
