@@ -1386,6 +1386,7 @@ Partial Class formparamDossier
         Me._Text12_0.Location = New System.Drawing.Point(8, 45)
         Me._Text12_0.Name = "_Text12_0"
         Me._Text12_0.Size = New System.Drawing.Size(260, 20)
+        Me._Text12_0.Tag = "Antécédents médicaux"
         '
         '_SSCheck2_0
         '
@@ -1399,6 +1400,7 @@ Partial Class formparamDossier
         Me._Text12_1.Location = New System.Drawing.Point(8, 70)
         Me._Text12_1.Name = "_Text12_1"
         Me._Text12_1.Size = New System.Drawing.Size(260, 20)
+        Me._Text12_1.Tag = "Antécédents chirurgicaux"
         '
         '_SSCheck2_1
         '
@@ -1412,6 +1414,7 @@ Partial Class formparamDossier
         Me._Text12_2.Location = New System.Drawing.Point(8, 95)
         Me._Text12_2.Name = "_Text12_2"
         Me._Text12_2.Size = New System.Drawing.Size(260, 20)
+        Me._Text12_2.Tag = "Antécédents obstétricaux"
         '
         '_SSCheck2_2
         '
@@ -1425,6 +1428,7 @@ Partial Class formparamDossier
         Me._Text12_3.Location = New System.Drawing.Point(8, 120)
         Me._Text12_3.Name = "_Text12_3"
         Me._Text12_3.Size = New System.Drawing.Size(260, 20)
+        Me._Text12_3.Tag = "Antécédents familiaux"
         '
         '_SSCheck2_3
         '
@@ -1438,6 +1442,7 @@ Partial Class formparamDossier
         Me._Text12_4.Location = New System.Drawing.Point(8, 145)
         Me._Text12_4.Name = "_Text12_4"
         Me._Text12_4.Size = New System.Drawing.Size(260, 20)
+        Me._Text12_4.Tag = "Transfusions"
         '
         '_SSCheck2_4
         '
@@ -1451,6 +1456,7 @@ Partial Class formparamDossier
         Me._Text12_5.Location = New System.Drawing.Point(8, 170)
         Me._Text12_5.Name = "_Text12_5"
         Me._Text12_5.Size = New System.Drawing.Size(260, 20)
+        Me._Text12_5.Tag = "allergies"
         '
         '_SSCheck2_5
         '
@@ -1464,6 +1470,7 @@ Partial Class formparamDossier
         Me._Text12_6.Location = New System.Drawing.Point(8, 195)
         Me._Text12_6.Name = "_Text12_6"
         Me._Text12_6.Size = New System.Drawing.Size(260, 20)
+        Me._Text12_6.Tag = "Option libre"
         '
         '_SSCheck2_6
         '
@@ -1706,6 +1713,20 @@ Partial Class formparamDossier
         Me.btsupprimer.Name = "btsupprimer"
         Me.btsupprimer.Visible = False
         Me._Label2_17.Name = "_Label2_17"
+        Me._Label2_17.Visible = False
+        Me.Text9.Visible = False
+        Me._SSTab3_TabPage0.UseVisualStyleBackColor = True
+        Me._SSTab3_TabPage1.UseVisualStyleBackColor = True
+        Me._SSTab3_TabPage2.UseVisualStyleBackColor = True
+        Me._SSTab3_TabPage3.UseVisualStyleBackColor = True
+        Me._SSTab3_TabPage4.UseVisualStyleBackColor = True
+        Me._SSTab3_TabPage5.UseVisualStyleBackColor = True
+        Me.TabPage1.UseVisualStyleBackColor = True
+        Me._picOptions_3.Visible = False
+        Me.Text8.Visible = False
+        Me.Command8.Visible = False
+        Me.Command11.Visible = False
+        Me.btsupprimer.Visible = False
         Me._Label2_17.Visible = False
         Me.Text9.Visible = False
         Me.Command1.SetIndex(Me._Command1_0, CType(0, Short))
