@@ -89,7 +89,6 @@ Partial Class FormParamUsers
         Me.Option_comp = New Microsoft.VisualBasic.Compatibility.VB6.RadioButtonArray(Me.components)
         Me.Option_mod = New Microsoft.VisualBasic.Compatibility.VB6.RadioButtonArray(Me.components)
         Me.picOptions = New Microsoft.VisualBasic.Compatibility.VB6.PanelArray(Me.components)
-        Me.ClientSize = New System.Drawing.Size(1230, 510)
         Me.Panel2.SuspendLayout()
         Me.SSPanel2.SuspendLayout()
         Me.Frame_option.SuspendLayout()

@@ -1715,20 +1715,6 @@ Partial Class formparamDossier
         Me._Label2_17.Name = "_Label2_17"
         Me._Label2_17.Visible = False
         Me.Text9.Visible = False
-        Me._SSTab3_TabPage0.UseVisualStyleBackColor = True
-        Me._SSTab3_TabPage1.UseVisualStyleBackColor = True
-        Me._SSTab3_TabPage2.UseVisualStyleBackColor = True
-        Me._SSTab3_TabPage3.UseVisualStyleBackColor = True
-        Me._SSTab3_TabPage4.UseVisualStyleBackColor = True
-        Me._SSTab3_TabPage5.UseVisualStyleBackColor = True
-        Me.TabPage1.UseVisualStyleBackColor = True
-        Me._picOptions_3.Visible = False
-        Me.Text8.Visible = False
-        Me.Command8.Visible = False
-        Me.Command11.Visible = False
-        Me.btsupprimer.Visible = False
-        Me._Label2_17.Visible = False
-        Me.Text9.Visible = False
         Me.Command1.SetIndex(Me._Command1_0, CType(0, Short))
         Me.Command1.SetIndex(Me._Command1_1, CType(1, Short))
         Me.Frame5.SetIndex(Me._Frame5_0, CType(0, Short))
