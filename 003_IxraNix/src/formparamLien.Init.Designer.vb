@@ -855,6 +855,7 @@ Partial Class formparamLien
         Me.TextBox_exemsordo.Location = New System.Drawing.Point(10, 188)
         Me.TextBox_exemsordo.Name = "TextBox_exemsordo"
         Me.TextBox_exemsordo.Size = New System.Drawing.Size(355, 20)
+        Me.TextBox_exemsordo.Enabled = False
         '
         'Button_exemsordo
         '
@@ -862,6 +863,7 @@ Partial Class formparamLien
         Me.Button_exemsordo.Name = "Button_exemsordo"
         Me.Button_exemsordo.Size = New System.Drawing.Size(40, 24)
         Me.Button_exemsordo.Text = "..."
+        Me.Button_exemsordo.Enabled = False
         '
         'GroupBoxMsSante
         '
@@ -994,7 +996,7 @@ Partial Class formparamLien
         Me.Label29.Location = New System.Drawing.Point(10, 334)
         Me.Label29.Name = "Label29"
         Me.Label29.Size = New System.Drawing.Size(125, 17)
-        Me.Label29.Text = "Émetteurs de confiance :"
+        Me.Label29.Text = "Émetteurs sûrs :"
         '
         'tbEmetteurs
         '
