@@ -50,6 +50,29 @@ Public Class ParametresTests
         End Try
     End Sub
 
+    ' Annuler on a link settings screen (which disposes the screen inside its dialog) gives the hub back.
+    <Fact>
+    Public Sub Annuler_d_un_lien_rend_le_hub()
+        ouvrirSession()
+        Dim t As New Timer With {.Interval = 200}
+        AddHandler t.Tick, Sub()
+                               If is_form_load("Formparamfliens", False) AndAlso Fm.Formparamfliens.Visible Then
+                                   Fm.Formparamfliens.text_exesave.Text = "/usr/bin/autre"
+                                   Fm.Formparamfliens.cmdCancel.PerformClick()
+                               End If
+                           End Sub
+        Try
+            Fm.Formparam.Show()
+            t.Start()
+            Fm.Formparam.btsauvegarde.PerformClick()
+            Assert.True(Fm.Formparam.Enabled)
+            Assert.NotEqual("/usr/bin/autre", lireIni("path", "fisibackup"))
+        Finally
+            t.Dispose()
+            fermerTout()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub Proprietes_enregistrees_a_la_fermeture_et_relues()
         ouvrirSession()
@@ -136,6 +159,13 @@ Public Class ParametresTests
             Assert.True(File.Exists(Path.Combine(run, "user", id, "modele", "lettre.rtf")))
             Dim mdbc As String = lireIniDe(ini, "path", "mdbc")
             Assert.True(File.Exists(mdbc.Replace("\"c, Path.DirectorySeparatorChar)), mdbc)
+            ' Its first login finds the toolbar its ini names.
+            Filenameini = ini
+            Using r As New Repondeur(DialogResult.No)
+                load_toolbar(Fm.MDIForm1.ToolStrip1)
+                Assert.Empty(r.textes)
+            End Using
+            Assert.Contains(Fm.MDIForm1.ToolStrip1.Items.Cast(Of ToolStripItem)(), Function(i) i.Text = "Consultation")
         Finally
             fermerTout()
         End Try
@@ -197,12 +227,42 @@ Public Class ParametresTests
     Public Sub Liens_teleservices_enregistres_et_relus()
         ouvrirSession()
         Try
-            Fm.formparamLien.Show()
-            Fm.formparamLien.TextBox_SMTP.Text = "smtp.exemple.fr"
-            fermerEnEnregistrant(Fm.formparamLien)
+            Dim f As formparamLien = Fm.formparamLien
+            f.Show()
+            f.TextBox_SMTP.Text = "smtp.exemple.fr"
+            ' The DMP and the INSi need the card reader: checking it lets the DMP be checked.
+            f.Checklecteur.Checked = True
+            f.text_bdDMP.Text = "dmp.mdb"
+            f.cbEnvoiAutoDMP.Checked = True
+            f.tbDelaiDMP.Text = "3"
+            f.CheckActiverINSI.Checked = True
+            f.rbAPCVRecupere.Checked = True
+            f.RadioButton1.Checked = True
+            f.tbMailMssante.Text = "medecin@medecin.mssante.fr"
+            f.tbAdresseRetourMsSante.Text = "retour@medecin.mssante.fr"
+            f.cbPrescMssante.Checked = True
+            f.cbFreqMajAutoAnnuaire.SelectedIndex = 2
+            fermerEnEnregistrant(f)
             Assert.Equal("smtp.exemple.fr", lireIni("MAIL", "SMTP"))
-            Fm.formparamLien.Show()
-            Assert.Equal("smtp.exemple.fr", Fm.formparamLien.TextBox_SMTP.Text)
+            Assert.Equal("1", lireIni("DMP", "lien"))
+            Assert.Equal("2", lireIni("INSI", "APCV_Statut"))
+            ' Every key was read: the reader type too (its list holds the types).
+            Assert.Equal("0", lireIni("option", "typelecteur"))
+            f = Fm.formparamLien
+            f.Show()
+            Assert.Equal("smtp.exemple.fr", f.TextBox_SMTP.Text)
+            Assert.True(f.CheckActiverDMP.Checked)
+            Assert.Equal("dmp.mdb", f.text_bdDMP.Text)
+            Assert.True(f.cbEnvoiAutoDMP.Checked)
+            Assert.Equal("3", f.tbDelaiDMP.Text)
+            Assert.True(f.CheckActiverINSI.Checked)
+            Assert.True(f.rbAPCVRecupere.Checked)
+            Assert.True(f.RadioButton1.Checked)
+            Assert.Equal("medecin@medecin.mssante.fr", f.tbMailMssante.Text)
+            Assert.Contains(f.ListView1.Items.Cast(Of ListViewItem)(), Function(i) i.SubItems(1).Text = "medecin@medecin.mssante.fr")
+            Assert.Equal("retour@medecin.mssante.fr", f.tbAdresseRetourMsSante.Text)
+            Assert.True(f.cbPrescMssante.Checked)
+            Assert.Equal(2, f.cbFreqMajAutoAnnuaire.SelectedIndex)
         Finally
             fermerTout()
         End Try
