@@ -92,7 +92,8 @@ Public Module dmp
         service.prenom_Beneficiaire = fonctionsCommunes.videsinothing(prenom)
         If ins_individu_courant IsNot Nothing Then
             If Not String.IsNullOrEmpty(ins_individu_courant.sexe) Then service.sexePatient = ins_individu_courant.sexe
-            service.date_Naissance = ins_individu_courant.DateNaissance
+            ' The DMP messages take the birth date as yyyyMMdd.
+            If IsDate(ins_individu_courant.DateNaissance) Then service.date_Naissance = CDate(ins_individu_courant.DateNaissance).ToString("yyyyMMdd")
         End If
         service.titreDocument = getDMPParameter("titreDocument")
         service.commentaireDocument = getDMPParameter("commentaireDocument")
@@ -460,6 +461,135 @@ Public Module dmp
             resultat.CodeErreur = "DMPSystemError"
             resultat.LibelleErreur = ex.Message
         End Try
+        If resultat.CodeErreur = "DMPOk" Then resultat = lancerEnvoiFileDMP()
+        Return resultat
+    End Function
+
+    Private WithEvents minuteurEnvoi As Timer = Nothing
+
+    ''' <summary>
+    ''' After a document is queued: with [DMP] envoiAutoDMP = 1 the queue is sent in the background [DMP]
+    ''' delaiEnvoiDMP minutes later (the document can still be replaced meanwhile); otherwise it is sent at once
+    ''' and the outcome returned.
+    ''' </summary>
+    Private Function lancerEnvoiFileDMP() As tErreursDMP
+        If getDMPParameter("envoiAutoDMP") <> "1" Then Return envoyerFileDMP()
+        If minuteurEnvoi Is Nothing Then minuteurEnvoi = New Timer
+        minuteurEnvoi.Interval = Math.Max(1, CInt(Val(getDMPParameter("delaiEnvoiDMP")) * 60000))
+        minuteurEnvoi.Start()
+        Dim resultat As New tErreursDMP
+        resultat.CodeErreur = "DMPOk"
+        Return resultat
+    End Function
+
+    Private Sub minuteurEnvoi_Tick(sender As Object, e As EventArgs) Handles minuteurEnvoi.Tick
+        minuteurEnvoi.Stop()
+        Dim resultat As tErreursDMP = envoyerFileDMP()
+        If resultat.CodeErreur <> "DMPOk" And afficherMessagesDMP Then MessageBox.Show("Erreur d'envoi vers le DMP : " & resultat.LibelleErreur)
+    End Sub
+
+    ''' <summary>
+    ''' Sends the queued documents (Historique_DMP rows in the state AEnvoyer) to the DMP, each CDA of the queue
+    ''' folder as one submission. A row goes to Accessible when the DMP takes it, to Erreur otherwise; each send
+    ''' is logged in LogDMP, with the DMP's message when it refuses. Returns the first refusal, or DMPOk.
+    ''' </summary>
+    Public Function envoyerFileDMP() As tErreursDMP
+        Dim resultat As New tErreursDMP
+        resultat.CodeErreur = "DMPOk"
+        If dbaseDMP Is Nothing Then Return resultat
+        Dim file As New List(Of Object())
+        Dim rs As DAO.Recordset = dbaseDMP.OpenRecordset("select * from Historique_DMP", DAO.RecordsetTypeEnum.dbOpenSnapshot)
+        Do While Not rs.EOF
+            If rs.Fields("etat").Value = etat_dmp.AEnvoyer Then
+                file.Add(New Object() {CInt(rs.Fields("idPatient").Value), CStr(rs.Fields("id_table").Value), CStr(rs.Fields("index_dans_table").Value),
+                         fonctionsCommunes.videsinull(rs.Fields("titre")), fonctionsCommunes.videsinull(rs.Fields("typeDocument")), fonctionsCommunes.videsinull(rs.Fields("fichier"))})
+            End If
+            rs.MoveNext()
+        Loop
+        rs.Close()
+        ' The sender takes the current patient and document for its sends: they are given back after.
+        Dim patientCourant As Integer = patient, insCourant As Structures_publiques_services.INDIVIDU_INS = ins_individu_courant
+        Dim nirCourant As String = nirPatient, oidCourant As String = oidNirPatient, nomCourant As String = nom, prenomCourant As String = prenom
+        Dim parametresCourants As New Dictionary(Of String, String)(parametres, StringComparer.OrdinalIgnoreCase)
+        Dim ancienneCourante As String = ancienneInstanceDocument, messagesCourants As Boolean = afficherMessagesDMP
+        Try
+            afficherMessagesDMP = False
+            For Each doc As Object() In file
+                Dim r As tErreursDMP = envoyerDocumentFile(doc(0), doc(1), doc(2), doc(3), doc(4), doc(5))
+                rs = documentBdd(doc(1), doc(2))
+                If rs IsNot Nothing Then
+                    rs.Edit()
+                    rs.Fields("etat").Value = IIf(r.CodeErreur = "DMPOk", etat_dmp.Accessible, etat_dmp.Erreur)
+                    rs.Update()
+                    rs.Close()
+                End If
+                If r.CodeErreur <> "DMPOk" And resultat.CodeErreur = "DMPOk" Then resultat = r
+            Next
+        Finally
+            patient = patientCourant
+            ins_individu_courant = insCourant
+            nirPatient = nirCourant
+            oidNirPatient = oidCourant
+            nom = nomCourant
+            prenom = prenomCourant
+            parametres = parametresCourants
+            ancienneInstanceDocument = ancienneCourante
+            afficherMessagesDMP = messagesCourants
+        End Try
+        Return resultat
+    End Function
+
+    ''' <summary>
+    ''' Sends one queued CDA for its patient. Its instance, the instance it replaces (relatedDocument RPLC) and the
+    ''' type of the file it holds are read from the CDA; the entry it replaces is found in the patient's record.
+    ''' </summary>
+    Private Function envoyerDocumentFile(ByVal idPatient As Integer, ByVal idTable As String, ByVal idDocument As String, ByVal titre As String, ByVal typeDocument As String, ByVal fichier As String) As tErreursDMP
+        Dim resultat As New tErreursDMP
+        resultat.CodeErreur = "DMPSystemError"
+        Dim alim As Alimentation = Nothing
+        Try
+            Dim cda As New XmlDocument
+            cda.Load(fichier)
+            Dim ns As New XmlNamespaceManager(cda.NameTable)
+            ns.AddNamespace("h", "urn:hl7-org:v3")
+            ' The CDA's id extension is its instance followed by ".1".
+            Dim instance As String = cda.SelectSingleNode("/h:ClinicalDocument/h:id/@extension", ns).Value
+            instance = Left(instance, instance.Length - 2)
+            Dim ancienne As XmlNode = cda.SelectSingleNode("/h:ClinicalDocument/h:relatedDocument[@typeCode='RPLC']/h:parentDocument/h:id/@extension", ns)
+            Dim typeMedia As XmlNode = cda.SelectSingleNode("//h:nonXMLBody/h:text/@mediaType", ns)
+            patient = idPatient
+            ins_individu_courant = Nothing
+            setDMPParameter("document", fichier)
+            setDMPParameter("idTableDocument", idTable)
+            setDMPParameter("idDocumentDansTable", idDocument)
+            setDMPParameter("titreDocument", titre)
+            setDMPParameter("commentaireDocument", "")
+            ancienneInstanceDocument = If(ancienne Is Nothing, "", ancienne.Value)
+            alim = initialiserEnvoiDocument(instance, typeDocument, Nothing, getDMPParameter("connectionSecreteParDefaut") = "1", True, True, False, VIHF.tPurposeOfUse.NON_DEFINI, "", False)
+            If alim Is Nothing Then
+                resultat.LibelleErreur = "Le patient n'a pas d'INS qualifiée"
+            Else
+                ' The format of the file the CDA holds; a CDA without one is the structured summary (VSM).
+                alim.xdsTypeDocumentForce = If(typeMedia Is Nothing, "urn:asip:ci-sis:vsm:2012", XDSDocumentBaseService.getXDSTypeFromExtension(XDSDocumentBaseService.getExtensionFromType(typeMedia.Value)))
+                resultat = alim.initialiserService(getInfosDocumentLocal())
+                If resultat.CodeErreur = "DMPOk" And alim.ancienneInstanceDocumentId.Length > 0 Then
+                    Dim ancienId As String = BaseService.lps_oid & "." & alim.documentOid & "." & alim.ancienneInstanceDocumentId & ".1"
+                    alim.ancienneInstanceDocumentId = ""
+                    For Each d As XDSDocumentBaseService.tDocumentInfos In alim.getListeDocuments(XDSDocumentBaseService.eTypeRequeteRechercheAttribut.SansFiltre, "", New List(Of String) From {XDSDocumentBaseService.statutApprouve}, Nothing, "", "", "", DocumentRegistry_Service2.ResponseOptionTypeReturnType.LeafClass)
+                        If d.externalId = ancienId Then
+                            alim.infosDocument.uuid = d.uuid
+                            alim.ancienneInstanceDocumentId = ancienneInstanceDocument
+                        End If
+                    Next
+                End If
+                If resultat.CodeErreur = "DMPOk" Then resultat = alim.envoyerDocument(IO.File.ReadAllBytes(fichier))
+            End If
+        Catch ex As Exception
+            resultat.CodeErreur = "DMPSystemError"
+            resultat.LibelleErreur = ex.Message & If(ex.InnerException Is Nothing, "", " : " & ex.InnerException.Message)
+        End Try
+        logModificationDMP(CStr(idPatient), If(alim Is Nothing, "", alim.documentCDA_OID), titre & If(resultat.CodeErreur = "DMPOk", "", " : " & resultat.LibelleErreur),
+                           If(alim Is Nothing, "", alim.type_Id_National & alim.id_National), modificationDMP.Envoi)
         Return resultat
     End Function
 

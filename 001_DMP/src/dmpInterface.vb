@@ -43,13 +43,15 @@ Public Module dmpInterface
     End Sub
 
     ''' <summary>
-    ''' Opens the local DMP database and adds the tables it lacks. An empty path takes [DMP] base,
-    ''' else capsdicom.mdb beside the program.
+    ''' Opens the local DMP database and adds the tables it lacks. An empty path takes [DMP] mdb (the
+    ''' key the settings screen writes), by default dmp.mdb in the folder of the program's database.
     ''' </summary>
     Public Sub ouvrirBaseDMP(ByVal chemin As String)
         If chemin.Length = 0 And Not String.IsNullOrEmpty(structures_publiques_generales.Filenameini) Then
+            Dim defaut As String = ""
+            If mydb1 IsNot Nothing Then defaut = IO.Path.Combine(IO.Path.GetDirectoryName(mydb1.Name.Replace("\", "/")), "dmp.mdb")
             Dim retour As String = Space(255)
-            Dim n As Integer = DeclareCS32.GetPrivateProfileString(appnameiniDMP, "base", "", retour, 250, structures_publiques_generales.Filenameini)
+            Dim n As Integer = DeclareCS32.GetPrivateProfileString(appnameiniDMP, "mdb", defaut, retour, 250, structures_publiques_generales.Filenameini)
             chemin = Left(retour, n)
         End If
         If chemin.Length = 0 Then chemin = IO.Path.Combine(My.Application.Info.DirectoryPath, "capsdicom.mdb")

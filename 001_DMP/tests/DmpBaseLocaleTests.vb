@@ -57,6 +57,9 @@ Public Class DmpBaseLocaleTests
             dmpInterface.ouvrirBaseDMP(IO.Path.Combine(dossier, "capsdicom.mdb"))
             Assert.NotNull(dbaseDMP)
             dmp.cheminFileDMP = IO.Path.Combine(dossier, "FileDMP")
+            ' Sent in the background an hour later ([DMP] envoiAutoDMP, delaiEnvoiDMP): the document stays queued.
+            dmp.setDMPParameter("envoiAutoDMP", "1")
+            dmp.setDMPParameter("delaiEnvoiDMP", "60")
             Mobjet.patient = 42
             Assert.True(dmp.estNouveauPatientDansDMP())
             Assert.Equal(etat_dmp.NonPresent, dmpInterface.getEtatDocumentDmp("20", "345"))
@@ -80,6 +83,7 @@ Public Class DmpBaseLocaleTests
             dmp.verifierDocumentBdd("20", "345")
             Assert.Equal("010124120000", dmp.ancienneInstanceDocument)
         Finally
+            dmp.setDMPParameter("envoiAutoDMP", "0")
             dmp.afficherMessagesDMP = True
             If dbaseDMP IsNot Nothing Then dbaseDMP.Close()
             dbaseDMP = Nothing

@@ -84,6 +84,9 @@ Public Class Interface_teleservices_entree
         If infos.nomUtilise = "" Then infos.nomUtilise = infos.nomNaissance
         infos.prenomUtilise = Trim(champ(rs, "prenomUtilise"))
         If infos.prenomUtilise = "" Then infos.prenomUtilise = Trim(fonctionsCommunes.videsinull(rs.Fields("prenom")))
+        infos.nom = infos.nomUtilise
+        infos.prenom = infos.prenomUtilise
+        If IsDate(champ(rs, "dnaiss")) Then infos.datenais = Format(CDate(champ(rs, "dnaiss")), "dd/MM/yyyy")
         infos.sexe = Trim(champ(rs, "sexe"))
         infos.cp = Trim(champ(rs, "cp"))
         infos.ville = Trim(champ(rs, "ville"))

@@ -402,9 +402,9 @@ namespace DMPLibrary.ServicesDMP
             // The newer value sets are .xml files (Sharing Value Sets layout).
             if (table.EndsWith(".xml"))
                 return Tools.Tables.getRole(table, code);
-            // Tables are read from the "tables" folder next to the executable. A missing file
-            // throws.
-            FileStream fs = File.Open(Application.StartupPath + "/tables/" + table, FileMode.Open, FileAccess.Read);
+            // Tables are read from the "tables" folder next to the program (as Tools.Tables reads
+            // the .xml ones). A missing file throws.
+            FileStream fs = File.Open(Tools.Tables.cheminTable(table), FileMode.Open, FileAccess.Read);
 
             byte[] bs = BaseService.getBytesFromStream(fs);
             fs.Close();
