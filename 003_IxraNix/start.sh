@@ -57,10 +57,10 @@ fi
 export LANG=fr_FR.UTF-8
 
 # DMP: the local DMP base ([DMP] mdb, an empty SQLite file to which the program adds its tables), the CPS card's
-# test certificates (stubs/cps) and the stand-in DMP server (stubs/ServeurDMP) on 127.0.0.1:8092, which the
+# test certificates (stubs/cartes) and the stand-in DMP server (stubs/ServeurDMP) on 127.0.0.1:8092, which the
 # program's app.config names; its store is <run>/dmp-serveur, its log <run>/dmp-serveur.log; stopped with the program.
 [ -f "$run/dmp.mdb" ] || : > "$run/dmp.mdb"
-sh "$ici/../stubs/cps/certificats-cps.sh"
+sh "$ici/../stubs/cartes/certificats-cps.sh"
 serveurdmp="$ici/../stubs/ServeurDMP/bin/Debug/net48/ServeurDMP.exe"
 mono "$serveurdmp" 8092 "$run/dmp-serveur" > "$run/dmp-serveur.log" 2>&1 &
 pid_serveurdmp=$!

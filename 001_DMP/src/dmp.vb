@@ -573,14 +573,8 @@ Public Module dmp
                 alim.xdsTypeDocumentForce = If(typeMedia Is Nothing, "urn:asip:ci-sis:vsm:2012", XDSDocumentBaseService.getXDSTypeFromExtension(XDSDocumentBaseService.getExtensionFromType(typeMedia.Value)))
                 resultat = alim.initialiserService(getInfosDocumentLocal())
                 If resultat.CodeErreur = "DMPOk" And alim.ancienneInstanceDocumentId.Length > 0 Then
-                    Dim ancienId As String = BaseService.lps_oid & "." & alim.documentOid & "." & alim.ancienneInstanceDocumentId & ".1"
-                    alim.ancienneInstanceDocumentId = ""
-                    For Each d As XDSDocumentBaseService.tDocumentInfos In alim.getListeDocuments(XDSDocumentBaseService.eTypeRequeteRechercheAttribut.SansFiltre, "", New List(Of String) From {XDSDocumentBaseService.statutApprouve}, Nothing, "", "", "", DocumentRegistry_Service2.ResponseOptionTypeReturnType.LeafClass)
-                        If d.externalId = ancienId Then
-                            alim.infosDocument.uuid = d.uuid
-                            alim.ancienneInstanceDocumentId = ancienneInstanceDocument
-                        End If
-                    Next
+                    ' The entry replaced (RPLC) when it is on the DMP; else the document goes as a new one.
+                    If Not trouverDocumentDMP(alim.ancienneInstanceDocumentId, alim.infosDocument) Then alim.ancienneInstanceDocumentId = ""
                 End If
                 If resultat.CodeErreur = "DMPOk" Then resultat = alim.envoyerDocument(IO.File.ReadAllBytes(fichier))
             End If
@@ -596,6 +590,22 @@ Public Module dmp
     '*********************************************
     '* consultation du DMP.
     '*********************************************
+    ''' <summary>
+    ''' The current patient's DMP entry (approved or archived) of the local document sent with this instance,
+    ''' found by its unique id; False when the DMP has no such entry.
+    ''' </summary>
+    Public Function trouverDocumentDMP(ByVal instance As String, ByRef document As XDSDocumentBaseService.tDocumentInfos) As Boolean
+        Dim uniqueId As String = BaseService.lps_oid & "." & New XDSDocumentBaseService().documentOid & "." & instance & ".1"
+        For Each d As XDSDocumentBaseService.tDocumentInfos In getListeDocumentsDmpPatient(XDSDocumentBaseService.eTypeRequeteRechercheAttribut.SansFiltre, "",
+                New List(Of String) From {XDSDocumentBaseService.statutApprouve, XDSDocumentBaseService.statutArchive}, Nothing, "", "", "", DocumentRegistry_Service2.ResponseOptionTypeReturnType.LeafClass)
+            If d.externalId = uniqueId Then
+                document = d
+                Return True
+            End If
+        Next
+        Return False
+    End Function
+
     ''' <summary>
     ''' Documents of the current patient found in the DMP; an empty list when the search fails.
     ''' </summary>

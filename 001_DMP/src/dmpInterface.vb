@@ -144,7 +144,16 @@ Public Module dmpInterface
             Dim service As New CreationPatient
             fillStandardFields(service)
             statutDMP = service.getInfosPatient(service.useCPS)
-            If statutDMP.erreur.CodeErreur <> "DMPOk" Then Log("statut DMP : " & statutDMP.erreur.LibelleErreur)
+            If statutDMP.erreur.CodeErreur <> "DMPOk" Then
+                Log("statut DMP : " & statutDMP.erreur.LibelleErreur)
+            Else
+                ' The trace of the records read (Autorisations DMP, Liste des dossiers accédés).
+                Dim dossier As String = IO.Path.Combine(If(structures_publiques_generalesVB.teleservices_dossier_patient Is Nothing, My.Application.Info.DirectoryPath,
+                                                          structures_publiques_generalesVB.teleservices_dossier_patient.getBasePatientSoftwareDirectory()), "TLSI")
+                IO.Directory.CreateDirectory(dossier)
+                IO.File.AppendAllText(IO.Path.Combine(dossier, "FisiDMP_Autorisation.log"), Date.Now.ToString("dd/MM/yyyy HH:mm:ss") & " ; " & nirPatient & " ; " & nom & " " & prenom & " ; " &
+                                      CreationPatient.getTextFromStatut(statutDMP.statutDMP) & " ; " & CreationPatient.getAutorisationText(statutDMP.statutAutorisation) & vbCrLf)
+            End If
         Catch ex As Exception
             Log("statut DMP : " & ex.Message)
         End Try
@@ -173,6 +182,31 @@ Public Module dmpInterface
     Public Sub envoyerDocumentDMP(ByVal titreDocument As String, ByVal documentPath As String, ByVal idTableDocument As String, ByVal idDocumentDansTable As String, ByVal typeDocument As String)
         envoyerDocumentDMP_Interne(titreDocument, documentPath, idTableDocument, idDocumentDansTable, mode_bris_de_glace, "", typeDocument)
     End Sub
+
+    ''' <summary>
+    ''' Changes the DMP status of a local document sent to the DMP (frmMajStatutDocument).
+    ''' </summary>
+    Public Sub modifierStatutDocumentDMP(ByVal documentPath As String, ByVal idTableDocument As String, ByVal idDocumentDansTable As String)
+        majStatutDocumentDmp_Interne(documentPath, idTableDocument, idDocumentDansTable, mode_bris_de_glace, raisonBrisDeGlace)
+    End Sub
+
+    ''' <summary>
+    ''' The metadata of the DMP entry of a local document sent to the DMP, as lines of text; "" when the document
+    ''' is not on the DMP.
+    ''' </summary>
+    Public Function getMetadonneesDocumentDmp(ByVal idTableDocument As String, ByVal idDocumentDansTable As String) As String
+        If getEtatDocumentDmp(idTableDocument, idDocumentDansTable) = etat_dmp.NonPresent Then Return ""
+        Dim instancePrecedente As String = ancienneInstanceDocument
+        verifierDocumentBdd(idTableDocument, idDocumentDansTable)
+        Dim instance As String = ancienneInstanceDocument
+        ancienneInstanceDocument = instancePrecedente
+        Dim document As New XDSDocumentBaseService.tDocumentInfos
+        If Not trouverDocumentDMP(instance, document) Then Return ""
+        Return "Titre : " & document.nomDocument & vbCrLf & "Type : " & document.codeTypeDeDocument & vbCrLf & "Classe : " & document.classeDeDocument & vbCrLf &
+            "Statut : " & XDSDocumentBaseService.getLibelleStatut(document.status) & vbCrLf & "Date : " & document.dateCreation.ToLocalTime & vbCrLf &
+            "Auteur : " & fonctionsCommunes.videsinothing(document.auteur).Split("^"c)(0) & vbCrLf & "Visibilité : " & fonctionsCommunes.videsinothing(document.visibilite) & vbCrLf &
+            "Identifiant : " & document.externalId & vbCrLf & "Entrée : " & document.uuid & vbCrLf & "Empreinte : " & document.hash & " (" & document.size & " octets)"
+    End Function
 
     Public Function getCDAFile(ByVal ressource As Byte()) As Tools.CDAReader.CDAFile
         If ressource Is Nothing Then Return Nothing

@@ -37,6 +37,19 @@ Public Class frmMajStatutDocument
         cbStatut.Items.AddRange(New Object() {"Archiver", "Désarchiver", "Masquer aux professionnels de santé", "Rendre visible aux professionnels de santé", "Rendre visible au patient", "Supprimer"})
         cbStatut.SelectedIndex = 0
         lstDocuments.Items.Clear()
+        ' A local document (Mmain.majStatutDocumentDmp_Interne) is named by "oid^instance.1": its entry on the DMP
+        ' (uuid, status) is the one sent with that instance.
+        For i As Integer = 0 To listeDocs.Count - 1
+            Dim doc As XDSDocumentBaseService.tDocumentInfos = listeDocs(i)
+            If String.IsNullOrEmpty(doc.uuid) AndAlso fonctionsCommunes.videsinothing(doc.oid).Contains("^") Then
+                Dim nom As String = doc.nomDocument
+                Dim instance As String = doc.oid.Split("^"c)(1)
+                If instance.EndsWith(".1") AndAlso trouverDocumentDMP(instance.Substring(0, instance.Length - 2), doc) Then
+                    doc.nomDocument = nom
+                    listeDocs(i) = doc
+                End If
+            End If
+        Next
         For Each doc As XDSDocumentBaseService.tDocumentInfos In listeDocs
             lstDocuments.Items.Add(doc.nomDocument & " (" & XDSDocumentBaseService.getLibelleStatut(doc.status) & ")")
         Next

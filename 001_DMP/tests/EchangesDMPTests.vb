@@ -5,7 +5,7 @@ Imports Xunit
 
 ''' <summary>
 ''' The exchanges with the DMP, against the stand-in DMP server (stubs/ServeurDMP) on the address the program's
-''' app.config names, with the CPS test certificates (stubs/cps): a queued document sent, or refused and left in
+''' app.config names, with the CPS test certificates (stubs/cartes): a queued document sent, or refused and left in
 ''' error with the DMP's message; a document's status changed and seen on the next search.
 ''' </summary>
 Public Class EchangesDMPTests
@@ -42,7 +42,7 @@ Public Class EchangesDMPTests
             For Each cle As Xml.Linq.XElement In Xml.Linq.XDocument.Load(Path.Combine(racine.FullName, "003_IxraNix", "src", "app.config")).Descendants("add")
                 reglages(cle.Attribute("key").Value) = cle.Attribute("value").Value
             Next
-            Process.Start("sh", """" & Path.Combine(racine.FullName, "stubs", "cps", "certificats-cps.sh") & """").WaitForExit()
+            Process.Start("sh", """" & Path.Combine(racine.FullName, "stubs", "cartes", "certificats-cps.sh") & """").WaitForExit()
             serveur = ServeurDMP.Serveur.Demarrer(8092, Path.Combine(Path.GetTempPath(), "dmp_serveur_" & Guid.NewGuid().ToString("N")),
                                                   Path.Combine(racine.FullName, "stubs", "ServeurDMP", "patients.txt"))
         End If

@@ -298,6 +298,24 @@ Partial Friend Class Form2
         End If
     End Sub
 
+    ''' <summary>Statut du DMP du patient et autorisation du praticien, tels que lus sur le DMP.</summary>
+    Private Sub PictureBox_DMP_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PictureBox_DMP.Click
+        If Not g_DMP Then Exit Sub
+        Dim f As New DMP.frmStatutDMP
+        f.infosdmp = DMP.dmpInterface.statutDMP
+        f.ShowDialog()
+    End Sub
+
+    ''' <summary>VSM entrant : les documents du DMP du patient, à intégrer à son dossier.</summary>
+    Private Sub PictureBox_VSMIn_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PictureBox_VSMIn.Click
+        integrerVSM(True, 0)
+    End Sub
+
+    ''' <summary>VSM sortant : la synthèse médicale du patient envoyée à son DMP.</summary>
+    Private Sub PictureBox_VSMOut_Click(ByVal sender As Object, ByVal e As EventArgs) Handles PictureBox_VSMOut.Click
+        PictureBox2_Click(sender, e)
+    End Sub
+
     ''' <summary>Intégrer le VSM : recherche les derniers documents du DMP du patient.</summary>
     Private Sub PictureBox1_Click(ByVal sender As Object, ByVal e As EventArgs)
         rechercherDerniersDocumentsDMP()

@@ -22,6 +22,8 @@ Partial Friend Class Form2
         ' the handler more than once per thread exit.
         RemoveHandler DMP.RechercheDocumentsDMP.rechercherDMPThread_exit, AddressOf dmp_thread_documents_trouves
         AddHandler DMP.RechercheDocumentsDMP.rechercherDMPThread_exit, AddressOf dmp_thread_documents_trouves
+        RemoveHandler DMP.RechercheDocumentsDMP.rechercherDMPThread_exit, AddressOf dmp_thread_nbrs_documents_trouves
+        AddHandler DMP.RechercheDocumentsDMP.rechercherDMPThread_exit, AddressOf dmp_thread_nbrs_documents_trouves
         If DMP.dmpInterface.statutDMP.statutDMP = ServicesDMP.tStatutDMP.Active And DMP.dmpInterface.statutDMP.statutAutorisation = ServicesDMP.tStatutAutorisation.actif Then
             ' The automatic search runs only while no documents are loaded, so refreshing an open
             ' record does not query again.

@@ -150,6 +150,11 @@ Partial Friend Class Form3
 
     Private Sub Bt_DMP_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Bt_DMP.Click
         Choix_Column_TLP2_2(6)
+        afficherDocumentsDMP(ListView_DMP)
+    End Sub
+
+    Private Sub ListView_DMP_DoubleClick(ByVal sender As Object, ByVal e As EventArgs) Handles ListView_DMP.DoubleClick
+        ouvrirDocumentDMP(ListView_DMP)
     End Sub
 
     Private Sub ListTab_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ListTab.Click

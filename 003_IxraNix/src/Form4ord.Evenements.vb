@@ -235,9 +235,15 @@ Partial Friend Class Form4ord
         l_savetextante = True
     End Sub
 
-    ''' <summary>Shows the DMP column of the left panel, as the other panel buttons do.</summary>
+    ''' <summary>Shows the DMP column of the left panel, as the other panel buttons do, with the documents last
+    ''' found in the patient's DMP.</summary>
     Private Sub Bt_DMP_Click(sender As Object, e As EventArgs) Handles Bt_DMP.Click
         Choix_Column_TLP2_2(6)
+        afficherDocumentsDMP(ListView_DMP)
+    End Sub
+
+    Private Sub ListView_DMP_DoubleClick(sender As Object, e As EventArgs) Handles ListView_DMP.DoubleClick
+        ouvrirDocumentDMP(ListView_DMP)
     End Sub
 
     ''' <summary>The prescription models (the .rtf files of [path] modele), offered when a model list opens.</summary>

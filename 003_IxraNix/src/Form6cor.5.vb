@@ -208,6 +208,30 @@ Partial Friend Class Form6cor
             End If
         Next
         e.Cancel = (ListView1.SelectedItems.Count = 0)
+        ' The DMP metadata are offered for a document sent to the DMP.
+        If g_DMP And Not e.Cancel Then VoirMetadonnees.Visible = DMP.dmpInterface.getEtatDocumentDmp(CStr(CInt(Teleservices.typeDocumentDMP.correspondance)), CStr(Val(ListView1.SelectedItems(0).SubItems(2).Text))) <> Teleservices.structures_publiques_dmp.etat_dmp.NonPresent
+    End Sub
+
+    ''' <summary>
+    ''' The DMP items of the document menu: the chosen document sent to the patient's DMP (the DMP send screen, where
+    ''' its type is chosen), the status of the one sent changed, or the metadata of its DMP entry shown.
+    ''' </summary>
+    Private Sub ContextMenuStrip2_ItemClicked(ByVal sender As Object, ByVal e As ToolStripItemClickedEventArgs) Handles ContextMenuStrip2.ItemClicked
+        If ListView1.SelectedItems.Count = 0 Then Exit Sub
+        If Not (e.ClickedItem Is EnvoyerDocumentDmp Or e.ClickedItem Is ModifierStatutDocumentDmp Or e.ClickedItem Is VoirMetadonnees) Then Exit Sub
+        ContextMenuStrip2.Close()
+        Dim l_doc As ListViewItem = ListView1.SelectedItems(0)
+        Dim l_id As String = CStr(Val(l_doc.SubItems(2).Text))
+        Dim l_table As String = CStr(CInt(Teleservices.typeDocumentDMP.correspondance))
+        If Not DMP.dmpInterface.selectionnerPatientDMP(identgene, False) Then Exit Sub
+        If e.ClickedItem Is EnvoyerDocumentDmp Then
+            DMP.dmpInterface.envoyerDocumentDMP(l_doc.Text, l_doc.SubItems(1).Text, l_table, l_id, "")
+        ElseIf e.ClickedItem Is ModifierStatutDocumentDmp Then
+            DMP.dmpInterface.modifierStatutDocumentDMP(l_doc.Text, l_table, l_id)
+        Else
+            Dim l_meta As String = DMP.dmpInterface.getMetadonneesDocumentDmp(l_table, l_id)
+            MsgBox(IIf(l_meta = "", "Ce document n'est pas sur le DMP du patient.", l_meta), MsgBoxStyle.Information, "Métadonnées du document dans le DMP")
+        End If
     End Sub
 
     Private Sub TSMI2_Classer_DropDownItemClicked(ByVal sender As Object, ByVal e As ToolStripItemClickedEventArgs) Handles TSMI2_Classer.DropDownItemClicked

@@ -1477,6 +1477,7 @@ Partial Friend Class MDIForm1
     End If
 
     DMP.RechercheDocumentsDMP.dateDerniereModif = AddressOf mRessources.getDateDerniereModif
+    DMP.RechercheDocumentsDMP.dejaCharge = AddressOf mCommunication.documentDMPDejaCharge
 
     ' Double quotes inside the workstation name are doubled so the Jet string literal stays
     ' closed: A"B is sent as "A""B".

@@ -197,6 +197,11 @@ Partial Friend Class MDIForm1
         f.Show()
     End Sub
 
+    Private Sub RecupererSurLeDMP_Click(ByVal sender As Object, ByVal e As EventArgs) Handles RécupérerSurLeDMPToolStripMenuItem.Click
+        If Val(identgene) <= 0 Then Exit Sub
+        ouvrirRechercheDocumentsDMP()
+    End Sub
+
     Private Sub VersDMPPatient_Click(ByVal sender As Object, ByVal e As EventArgs) Handles VersDMPPatientToolStripMenuItem.Click
         If Val(identgene) <= 0 Then Exit Sub
         CType(structures_publiques_generalesVB.teleservices_dossier_patient, Interface_teleservices_dossier_patient_entree).EnvoyerVSM_DMP_Patient(identgene)

@@ -172,8 +172,7 @@ Partial Module SaveDel
     Public Function integrerVSM(ByVal l_avecInterface As Boolean, ByVal l_index As Integer) As Boolean
         Try
             If Not l_avecInterface Then Return False
-            Dim f As New DMP.RechercheDocumentsDMP
-            f.ShowDialog()
+            ouvrirRechercheDocumentsDMP()
             Return True
         Catch ex As Exception
             Divers.Log("integrerVSM : " & ex.Message)

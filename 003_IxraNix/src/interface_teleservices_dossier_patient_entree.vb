@@ -199,6 +199,8 @@ Public Class Interface_teleservices_dossier_patient_entree
     ''' outcome in message boxes.
     ''' </summary>
     Public Sub EnvoyerVSM_DMP_Patient(idPatient As String)
+        ' The DMP patient is the one whose VSM is sent (as Envoyer_FichierCDA_DMP selects it).
+        If Not DMP.dmpInterface.selectionnerPatientDMP(idPatient, False) Then Exit Sub
         DMP.dmp.ancienneInstanceDocument = "" 'a partir de ce moment on ecrase
 
         Dim dateDocument2 = Date.Now

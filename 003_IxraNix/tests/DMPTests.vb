@@ -1,0 +1,180 @@
+Imports System.IO
+Imports Xunit
+Imports IxraNix
+
+''' <summary>
+''' The DMP from the program's screens, against the stand-in DMP server (stubs/ServeurDMP) on the address of the
+''' program's app.config, with the CPS test certificates (stubs/cartes): a received document sent to the patient's DMP,
+''' found there by the search and filed back; the patient's DMP status read and traced.
+''' </summary>
+Public Class DMPTests
+
+    ' A patient of the stand-in's data (stubs/ServeurDMP/patients.txt): his DMP is open, the practitioner authorised.
+    Private Const insAvecDMP As String = "279035121518989"
+
+    Private Shared ReadOnly Property Fm As IxraNix.My.MyProject.MyForms
+        Get
+            Return IxraNix.My.MyProject.Forms
+        End Get
+    End Property
+
+    ''' <summary>Runs an action on a screen of the type named once it is shown (modal screens), on the screens' thread.</summary>
+    Private Class Pilote
+        Implements IDisposable
+        Private WithEvents minuteur As New Timer With {.Interval = 200}
+        Private ReadOnly nomType As String
+        Private ReadOnly action As Action(Of Form)
+        Friend fait As Boolean
+        Friend Sub New(ByVal nomType As String, ByVal action As Action(Of Form))
+            Me.nomType = nomType
+            Me.action = action
+            minuteur.Start()
+        End Sub
+        Private Sub minuteur_Tick(sender As Object, e As EventArgs) Handles minuteur.Tick
+            For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                If Not fait AndAlso f.GetType().Name = nomType AndAlso f.Visible Then
+                    fait = True
+                    minuteur.Stop()
+                    action(f)
+                End If
+            Next
+        End Sub
+        Public Sub Dispose() Implements IDisposable.Dispose
+            minuteur.Dispose()
+        End Sub
+    End Class
+
+    Private Shared Function controle(Of T As Control)(ByVal f As Form, ByVal nom As String) As T
+        Return CType(f.Controls.Find(nom, True)(0), T)
+    End Function
+
+    ' One session for the class, the stand-in DMP server and the program's DMP settings, and the DMP link as the
+    ' start opens it when the card reader is there (InitDMP: the local DMP base of [DMP] mdb).
+    Private Shared ouverte As Boolean
+    Private Shared Function session() As Integer
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
+        If Not ouverte Then
+            Dim racine As New DirectoryInfo(AppDomain.CurrentDomain.BaseDirectory)
+            While Not Directory.Exists(Path.Combine(racine.FullName, "stubs", "ServeurDMP"))
+                racine = racine.Parent
+            End While
+            ' Mono's SOAP client (System.Web) takes over the test host's configuration at its first use: the
+            ' program's DMP settings (its app.config) are then put into the settings it keeps.
+            Dim forcer = System.Web.Services.Configuration.WebServicesSection.Current
+            Dim reglages As Specialized.NameValueCollection = Configuration.ConfigurationManager.AppSettings
+            GetType(Specialized.NameObjectCollectionBase).GetProperty("IsReadOnly", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(reglages, False)
+            For Each cle As Xml.Linq.XElement In Xml.Linq.XDocument.Load(Path.Combine(racine.FullName, "003_IxraNix", "src", "app.config")).Descendants("add")
+                reglages(cle.Attribute("key").Value) = cle.Attribute("value").Value
+            Next
+            Process.Start("sh", """" & Path.Combine(racine.FullName, "stubs", "cartes", "certificats-cps.sh") & """").WaitForExit()
+            ServeurDMP.Serveur.Demarrer(8092, Path.Combine(Path.GetTempPath(), "dmp_serveur_" & Guid.NewGuid().ToString("N")), Path.Combine(racine.FullName, "stubs", "ServeurDMP", "patients.txt"))
+
+            ouvrirSession()
+            Fm.MDIForm1.Show()
+            Dim limite As Date = Now.AddSeconds(60)
+            While Not (is_form_load("Form2", False) AndAlso Fm.Form2.Visible) AndAlso Now < limite
+                Application.DoEvents()
+            End While
+            Fm.MDIForm1.Timer2.Enabled = False
+            For Each d As String In {"courrier", "cro", "certif", "modele", "corres"}
+                Directory.CreateDirectory(d)
+            Next
+            File.WriteAllBytes("dmp.mdb", New Byte() {})
+            DMP.dmpInterface.InitialiserDMP(Filenameini, False, mydb, "")
+            g_DMP = True
+            ouverte = True
+        End If
+        ' A patient with his birth date, and his qualified INS in the local DMP base.
+        Dim id As Integer = patientCourant("MARTIN", "Claire")
+        mydb.Execute("update patient set dnaiss = #03/12/1979# where identifiant = " & id)
+        Dim rs As DAO.Recordset = Teleservices.structures_publiques_dmp.dbaseDMP.OpenRecordset("select * from StatutIns", DAO.RecordsetTypeEnum.dbOpenDynaset)
+        rs.AddNew()
+        rs.Fields("idPatient").Value = id
+        rs.Fields("NirIndividu").Value = insAvecDMP
+        rs.Fields("OID").Value = "1.2.250.1.213.1.4.8"
+        rs.Fields("Nom").Value = "MARTIN"
+        rs.Fields("Prenoms").Value = "CLAIRE"
+        rs.Fields("Sexe").Value = "F"
+        rs.Fields("DateVerif").Value = Date.Now
+        rs.Fields("StatutIns").Value = Teleservices.Structures_publiques_services.statutIdentite.qualifiee
+        rs.Update()
+        rs.Close()
+        Return id
+    End Function
+
+    ' A document of the received documents sent to the DMP from its menu ("Envoyer vers le Dmp", then the DMP send
+    ' screen, where its type is chosen): it reaches the DMP and its row is marked sent. Then "Récupérer sur le DMP"
+    ' lists it, and "Intégrer" files it with the received documents, where it is then known.
+    <Fact>
+    Public Sub Document_recu_envoye_au_DMP_puis_recupere_et_integre()
+        Using r As New Repondeur(DialogResult.OK)
+            Try
+                Dim id As Integer = session()
+                Dim source As String = Path.Combine(Environment.CurrentDirectory, "echographie.pdf")
+                File.WriteAllText(source, "%PDF-1.4 echographie")
+                Dim f As Form6cor = Fm.Form6cor
+                f.Show()
+                Application.DoEvents()
+                appeler(f.ListView1, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {source}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+                f.ListView1.Items(0).Selected = True
+                Dim idDocument As String = CStr(Val(f.ListView1.Items(0).SubItems(2).Text))
+
+                Dim envoi As ToolStripItem = CType(GetType(Form6cor).GetField("EnvoyerDocumentDmp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), ToolStripItem)
+                Using p As New Pilote("frmNouveauDocumentDmp", Sub(ecran)
+                                                                   Dim types As ComboBox = controle(Of ComboBox)(ecran, "cbTypeDoc")
+                                                                   types.SelectedIndex = types.Items.Cast(Of Object).ToList().FindIndex(Function(t) t.ToString().Contains("11488-4"))
+                                                                   controle(Of Button)(ecran, "btEnvoyer").PerformClick()
+                                                               End Sub)
+                    appeler(f.ContextMenuStrip2, "OnItemClicked", New ToolStripItemClickedEventArgs(envoi))
+                    Assert.True(p.fait)
+                End Using
+                Assert.True(DMP.dmpInterface.getEtatDocumentDmp("30", idDocument) = Teleservices.structures_publiques_dmp.etat_dmp.Accessible, String.Join(" | ", r.textes))
+                Assert.Contains(DMP.dmp.getListeDocumentsDmpPatient(DMPLibrary.ServicesDMP.XDSDocumentBaseService.eTypeRequeteRechercheAttribut.SansFiltre, "", New List(Of String) From {DMPLibrary.ServicesDMP.XDSDocumentBaseService.statutApprouve},
+                                Nothing, "", "", "", DMPLibrary.DocumentRegistry_Service2.ResponseOptionTypeReturnType.LeafClass), Function(d) d.nomDocument = "echographie" And d.codeTypeDeDocument = "11488-4")
+                fermerTout(True)
+
+                ' Found by the search and filed back.
+                Using p As New Pilote("RechercheDocumentsDMP", Sub(ecran)
+                                                                   controle(Of Button)(ecran, "btRecherche").PerformClick()
+                                                                   For Each item As ListViewItem In controle(Of ListView)(ecran, "ListView1").Items
+                                                                       item.Checked = item.SubItems(2).Text = "echographie"
+                                                                   Next
+                                                                   controle(Of Button)(ecran, "btIntégrer").PerformClick()
+                                                               End Sub)
+                    ' The menu as the status read leaves it for a DMP the practitioner is authorised on.
+                    Fm.MDIForm1.RécupérerSurLeDMPToolStripMenuItem.Enabled = True
+                    Fm.MDIForm1.RécupérerSurLeDMPToolStripMenuItem.PerformClick()
+                    Assert.True(p.fait)
+                End Using
+                Dim nom As String = "echographie (" & CDate(DMP.RechercheDocumentsDMP.listeDocs.First(Function(d) d.nomDocument = "echographie").dateCreation).ToShortDateString & ")"
+                Dim fichier As String = CStr(lire("select * from correspondance where identifiant = " & id & " and nom = '" & nom & "'", "NomFichier"))
+                Assert.Equal("%PDF-1.4 echographie", File.ReadAllText(fichier))
+                Assert.True(DMP.RechercheDocumentsDMP.dejaCharge("echographie", "11488-4", DMP.RechercheDocumentsDMP.listeDocs.First(Function(d) d.nomDocument = "echographie").dateCreation))
+            Finally
+                fermerTout(True)
+            End Try
+        End Using
+    End Sub
+
+    ' The patient's DMP status read from the DMP when his record is shown (through the status thread) and traced
+    ' in TLSI/FisiDMP_Autorisation.log, which "Liste des dossiers accédés" lists.
+    <Fact>
+    Public Sub Statut_DMP_lu_et_trace()
+        Using r As New Repondeur(DialogResult.OK)
+            Try
+                Dim id As Integer = session()
+                Assert.True(DMP.dmpInterface.selectionnerPatientDMP(CStr(id), True))
+                DMP.dmpInterface.rechercheStatutThread.Join(30000)
+                Assert.Equal(DMPLibrary.ServicesDMP.tStatutDMP.Active, DMP.dmpInterface.statutDMP.statutDMP)
+                Assert.Equal(DMPLibrary.ServicesDMP.tStatutAutorisation.en_vigueur, DMP.dmpInterface.statutDMP.statutAutorisation)
+                Fm.Form2.secu.Text = insAvecDMP
+                Dim trace As New frmTraceDMPautorisation
+                trace.Show()
+                Assert.Contains(trace.ListBox1.Items.Cast(Of String), Function(l) l.Contains(insAvecDMP))
+                trace.Close()
+            Finally
+                fermerTout(True)
+            End Try
+        End Using
+    End Sub
+End Class
