@@ -167,6 +167,7 @@ Public Class DMPTests
                 DMP.dmpInterface.rechercheStatutThread.Join(30000)
                 Assert.Equal(DMPLibrary.ServicesDMP.tStatutDMP.Active, DMP.dmpInterface.statutDMP.statutDMP)
                 Assert.Equal(DMPLibrary.ServicesDMP.tStatutAutorisation.en_vigueur, DMP.dmpInterface.statutDMP.statutAutorisation)
+                Assert.True(DMP.dmpInterface.statutDMP.autorisationMedecinTraitant)
                 Fm.Form2.secu.Text = insAvecDMP
                 Dim trace As New frmTraceDMPautorisation
                 trace.Show()
@@ -174,6 +175,9 @@ Public Class DMPTests
                 trace.Close()
             Finally
                 fermerTout(True)
+                ' The trace is beside the program, here the test host: the test's lines go.
+                Dim dossierTrace As String = Path.Combine(Application.StartupPath, "TLSI")
+                If Directory.Exists(dossierTrace) Then Directory.Delete(dossierTrace, True)
             End Try
         End Using
     End Sub

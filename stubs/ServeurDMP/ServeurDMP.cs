@@ -256,7 +256,7 @@ namespace ServeurDMP
                     r.controlActProcess.reasonOf = new[] { new PRPA_IN201308UV02MFMI_MT700711UV01Reason { detectedIssueEvent = new MCAI_MT900001UV01DetectedIssueEvent { code = new CD { code = p.GetAttribute("raison") } } } };
                 r.attentionLine = new[] {
                     new MCCI_MT000100UV01AttentionLine { keyWordText = new SC { code = "AUTORISATION" }, value = new CV { code = p.GetAttribute("autorisation") } },
-                    new MCCI_MT000100UV01AttentionLine { keyWordText = new SC { code = "STATUT_MT" }, value = new BL { value = p.GetAttribute("mt") == "true" } } };
+                    new MCCI_MT000100UV01AttentionLine { keyWordText = new SC { code = "STATUT_MT" }, value = new BL { value = p.GetAttribute("mt") == "true", valueSpecified = true } } };
             }
             return ecrire(r, "PRPA_IN201308UV02", "urn:hl7-org:v3");
         }
