@@ -43,6 +43,7 @@ Partial Friend Class Form3
         Text1.Text = Now.ToString("dd/MM/yyyy")
         loadphysio(False)
         l_savephysio = False
+        varcomboconsultdate = -1
         comboprecedente()
         load_liste_icone_new()
         me_hided = False

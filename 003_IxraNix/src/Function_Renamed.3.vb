@@ -436,7 +436,7 @@ Partial Module Function_Renamed
                     If InStr(ltext, "{\rtf1", CompareMethod.Binary) = 0 Then
                         l_control.SelectedText = ltext
                     Else
-                        l_control.SelectedRtf = rtf_unicode(ltext)
+                        inserer_rtf(l_control, ltext)
                     End If
                     ' In an empty control the caret is moved to the end, so later additions
                     ' append.
@@ -445,7 +445,7 @@ Partial Module Function_Renamed
                     If InStr(ltext, "{\rtf1", CompareMethod.Binary) = 0 Then
                         l_control.SelectedText = ltext
                     Else
-                        l_control.SelectedRtf = rtf_unicode(ltext)
+                        inserer_rtf(l_control, ltext)
                     End If
                 End If
                 If l_control.Visible = True Then
@@ -471,11 +471,11 @@ Partial Module Function_Renamed
                 End If
             Else
                 If l_formattext_def = True Then
-                    l_control.SelectedRtf = rtf_unicode(ltext)
+                    inserer_rtf(l_control, ltext)
                 Else
                     ' The raw text is wrapped as RTF, so backslashes and braces in it are read as
                     ' RTF control codes.
-                    l_control.SelectedRtf = rtf_unicode("{\rtf1\ansi\ansicpg1252\deff0\deflang1036\uc1 " & ltext & "\par}")
+                    inserer_rtf(l_control, "{\rtf1\ansi\ansicpg1252\deff0\deflang1036\uc1 " & ltext & "\par}")
                 End If
             End If
 
@@ -487,6 +487,17 @@ L_RETOUR_AR:
             Resume Next
         End If
 
+    End Sub
+
+    ' Inserts an RTF at the caret. Mono's RichTextBox fails on an RTF that holds no text (NullReferenceException,
+    ' and the box stays broken), where Windows inserts nothing: such an RTF is left out.
+    Private Sub inserer_rtf(ByVal l_control As RichTextBox, ByVal l_rtf As String)
+        l_rtf = rtf_unicode(l_rtf)
+        Using l_essai As New RichTextBox
+            l_essai.Rtf = l_rtf
+            If l_essai.TextLength = 0 Then Exit Sub
+        End Using
+        l_control.SelectedRtf = l_rtf
     End Sub
 
     ' Characters beyond ASCII written as RTF \uN? escapes: Mono's RTF reader turns a raw accented letter

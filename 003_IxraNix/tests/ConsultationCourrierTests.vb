@@ -72,6 +72,62 @@ Public Class ConsultationCourrierTests
         End Using
     End Sub
 
+    ' A consultation whose text was typed and erased is saved (its RTF holds no text, on which Mono's box
+    ' fails where Windows shows nothing) and shown again when the screen reopens.
+    <Fact>
+    Public Sub Consultation_vierge_enregistree_et_rouverte()
+        Using r As New Repondeur(DialogResult.Yes)
+            Try
+                Dim id As Integer = session()
+                Dim f As Form3 = Fm.Form3
+                f.Show()
+                Application.DoEvents()
+                f.consultation.SelectedText = "a"
+                f.consultation.SelectAll()
+                f.consultation.SelectedText = ""
+                f.BTenregistrer.PerformClick()
+                Assert.NotNull(lire("select * from consultation where identifiant = " & id, "Rtf"))
+                fermerTout(True)
+                f = Fm.Form3
+                f.Show()
+                Application.DoEvents()
+                Assert.Equal("1/1", f.SSLabel_nbrC.Text)
+                Assert.Equal("Dernière consultation il y a 0 jour", f.text2.Text)
+            Finally
+                fermerTout(True)
+            End Try
+        End Using
+    End Sub
+
+    ' The screen opens on the newest consultation, with the time since it in days; the older one in years.
+    <Fact>
+    Public Sub Consultation_ouverte_sur_la_derniere()
+        Using r As New Repondeur(DialogResult.Yes)
+            Try
+                Dim id As Integer = session()
+                Dim rs As DAO.Recordset = mydb.OpenRecordset("select * from consultation", DAO.RecordsetTypeEnum.dbOpenDynaset)
+                For Each c In {New With {.jour = Today.AddYears(-2), .texte = "Angine"}, New With {.jour = Today.AddDays(-3), .texte = "Otite"}}
+                    rs.AddNew()
+                    rs.Fields("identifiant").Value = id
+                    rs.Fields("Date").Value = c.jour
+                    rs.Fields("Texte").Value = c.texte
+                    rs.Update()
+                Next
+                rs.Close()
+                Dim f As Form3 = Fm.Form3
+                f.Show()
+                Application.DoEvents()
+                Assert.Equal("1/2", f.SSLabel_nbrC.Text)
+                Assert.Contains("Otite", f.Text3.Text)
+                Assert.Equal("Dernière consultation il y a 3 jours", f.text2.Text)
+                f.Combodate.SelectedIndex = 1
+                Assert.Equal("Dernière consultation il y a 2 ans", f.text2.Text)
+            Finally
+                fermerTout(True)
+            End Try
+        End Using
+    End Sub
+
     ' A letter from a model of [path] modele, chosen by a double click: filed in the record with the
     ' patient's fields merged in, listed, then deleted.
     <Fact>
