@@ -5,8 +5,8 @@ Imports System.IO
 ''' <summary>
 ''' Ecran des certificats (code écran 5) : la liste des modèles de certificats (table
 ''' vtb_combocertif : identcombocertif, nom, NomFichier), la rédaction d'un certificat pour le
-''' patient courant à partir d'un modèle (copie rangée dans les courriers du patient par
-''' DragDrop_ajout_ds_table "certifcourrier", puis ouverte par son programme), l'ajout, l'ouverture
+''' patient courant à partir d'un modèle (rempli des champs du patient comme un courrier, rangé dans les courriers du patient par
+''' DragDrop_ajout_ds_table "certifcourrier", puis ouvert par son programme), l'ajout, l'ouverture
 ''' et la suppression des modèles.
 ''' </summary>
 Partial Friend Class Form5cer
@@ -114,7 +114,7 @@ Partial Friend Class Form5cer
     End Function
 
     ''' <summary>
-    ''' Rédige un certificat pour le patient : le modèle est copié dans les courriers du patient
+    ''' Rédige un certificat pour le patient : le modèle, rempli des champs du patient, est rangé dans les courriers du patient
     ''' (et noté dans le dossier si SSCheck1 est coché), puis ouvert par son programme.
     ''' </summary>
     Private Sub BTrediger_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BTrediger.Click, ListView1.DoubleClick
@@ -131,7 +131,7 @@ Partial Friend Class Form5cer
         End If
         l_dest = DragDrop_ajout_ds_table(itm.SubItems(1).Text, "certifcourrier", itm.Text, SSCheck1.Checked, True)
         If l_dest = "" Then Exit Sub
-        File.Copy(itm.SubItems(1).Text, l_dest, True)
+        rereplace_rtf(itm.SubItems(1).Text, l_dest, 0, 0, 0, Val(identgene), Me.Name)
         executefichier("", l_dest, Me.Handle.ToInt32)
     End Sub
 

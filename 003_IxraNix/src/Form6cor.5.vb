@@ -47,7 +47,7 @@ Partial Friend Class Form6cor
 
     Public Sub Form6cor_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Activated
         varformulaire = Me.Name
-        If enresize Or Not chargee Then Exit Sub
+        If enresize Then Exit Sub
         If me_hided Or Trim(text2.Text) <> Trim(" " & Form2.nom.Text) Then load_function_patient()
     End Sub
 
@@ -59,6 +59,8 @@ Partial Friend Class Form6cor
         RAZ_function()
         me_hided = True
         Me.Hide()
+        ' No longer loaded for gereform1, which shows it again.
+        chargee = False
         enresize = False
         FormClosed_function()
     End Sub

@@ -74,7 +74,7 @@ Partial Friend Class Form7cou
 
     Public Sub Form7cou_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Activated
         varformulaire = Me.Name
-        If enresize Or Not chargee Then Exit Sub
+        If enresize Then Exit Sub
         If me_hided Or Trim(nom.Text) <> Trim(Form2.nom.Text) Then load_function_patient()
     End Sub
 
@@ -84,6 +84,8 @@ Partial Friend Class Form7cou
         e.Cancel = True
         me_hided = True
         Me.Hide()
+        ' No longer loaded for gereform1, which shows it again.
+        chargee = False
         FormClosed_function()
     End Sub
 

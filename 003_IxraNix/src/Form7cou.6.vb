@@ -17,8 +17,10 @@ Partial Friend Class Form7cou
 
     ''' <summary>Shows or hides the list of models.</summary>
     Private Sub Button1_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Button1.Click
-        If Grid2.Items.Count = 0 Then loadmodeles()
-        Grid2.Visible = Not Grid2.Visible
+        Dim l_voir As Boolean = Not Grid2.Visible
+        ' Read again when shown: models may have been added since the screen opened.
+        If l_voir Then loadmodeles()
+        Grid2.Visible = l_voir
     End Sub
 
     ''' <summary>Prints the letter chosen with its program, without opening it.</summary>

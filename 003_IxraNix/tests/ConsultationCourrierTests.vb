@@ -128,6 +128,53 @@ Public Class ConsultationCourrierTests
         End Using
     End Sub
 
+    ' A certificate from a model dropped on the models list: filed in the record, filled in as a letter.
+    <Fact>
+    Public Sub Certificat_fait_d_un_modele_avec_le_nom_du_patient()
+        Using r As New Repondeur(DialogResult.Yes)
+            Try
+                Dim id As Integer = session()
+                Dim modele As String = Path.Combine(Environment.CurrentDirectory, "aptitude.rtf")
+                File.WriteAllText(modele, "{\rtf1\ansi Je certifie avoir examine %nom %prenom.\par}" & vbCrLf)
+                Dim f As Form5cer = Fm.Form5cer
+                f.Show()
+                Application.DoEvents()
+                appeler(f.ListView1, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {modele}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+                f.BTrediger.PerformClick()
+                Dim fichier As String = CStr(lire("select * from courrier where identifiant = " & id, "NomFichier"))
+                Assert.Contains("examine MARTIN Paul.", File.ReadAllText(fichier))
+            Finally
+                fermerTout(True)
+            End Try
+        End Using
+    End Sub
+
+    ' The letters screen, closed by Fermer, opens again from the program's screen switch; a model added
+    ' since is listed at the first click of Modèles.
+    <Fact>
+    Public Sub Courrier_rouvert_apres_fermeture()
+        Using r As New Repondeur(DialogResult.Yes)
+            Try
+                session()
+                gereform1("Form7cou", 1)
+                Dim f As Form7cou = Fm.Form7cou
+                Assert.True(f.Visible)
+                f.BTfermer.PerformClick()
+                Assert.False(f.Visible)
+                gereform1("Form7cou", 1)
+                Assert.True(f.Visible)
+
+                If f.Grid2.Visible Then f.Button1.PerformClick()
+                File.WriteAllText(Path.Combine(varpathmod, "arret.rtf"), "{\rtf1\ansi Arret.\par}")
+                f.Button1.PerformClick()
+                Assert.True(f.Grid2.Visible)
+                Assert.NotNull(f.Grid2.FindItemWithText("arret"))
+            Finally
+                fermerTout(True)
+            End Try
+        End Using
+    End Sub
+
     ' A letter from a model of [path] modele, chosen by a double click: filed in the record with the
     ' patient's fields merged in, listed, then deleted.
     <Fact>
