@@ -32,6 +32,9 @@ Partial Module Divers
         End If
 
         Dim already As Boolean = False
+        ' A screen that its Fermer hid: Mono keeps it the active child and raises no Activated when it is
+        ' shown again, so its activation logic (reloading the patient) is run here.
+        Dim l_cache As Boolean
         If Not already Then
             If l_name = "LAST" Then
                 If lastForm.Count = 0 Then
@@ -81,7 +84,9 @@ Partial Module Divers
                         If Not g_form_max Then Form3.Form3_Activated(Form3, New System.EventArgs)
 
                     Else
+                        l_cache = Form3.IsHandleCreated
                         Form3.Show()
+                        If l_cache Then Form3.Form3_Activated(Form3, New System.EventArgs)
 
                     End If
                     Form3.Focus()
@@ -116,7 +121,9 @@ Partial Module Divers
                         If Not g_form_max Then Form6cor.Form6cor_Activated(Form6cor, New System.EventArgs)
 
                     Else
+                        l_cache = Form6cor.IsHandleCreated
                         Form6cor.Show()
+                        If l_cache Then Form6cor.Form6cor_Activated(Form6cor, New System.EventArgs)
 
                     End If
                     Form6cor.Focus()
@@ -127,7 +134,9 @@ Partial Module Divers
                         If Not g_form_max Then Form7cou.Form7cou_Activated(Form7cou, New System.EventArgs)
 
                     Else
+                        l_cache = Form7cou.IsHandleCreated
                         Form7cou.Show()
+                        If l_cache Then Form7cou.Form7cou_Activated(Form7cou, New System.EventArgs)
 
                     End If
                     Form7cou.Focus()
@@ -147,7 +156,9 @@ Partial Module Divers
                         If Not g_form_max Then Form8cro.Form7cou_Activated(Form8cro, New System.EventArgs)
 
                     Else
+                        l_cache = Form8cro.IsHandleCreated
                         Form8cro.Show()
+                        If l_cache Then Form8cro.Form7cou_Activated(Form8cro, New System.EventArgs)
 
                     End If
                     Form8cro.Focus()

@@ -73,28 +73,31 @@ Public Class ConsultationCourrierTests
     End Sub
 
     ' A consultation whose text was typed and erased is saved (its RTF holds no text, on which Mono's box
-    ' fails where Windows shows nothing) and shown again when the screen reopens.
+    ' fails where Windows shows nothing) and shown again when the screen, closed by Fermer, is reopened.
     <Fact>
     Public Sub Consultation_vierge_enregistree_et_rouverte()
         Using r As New Repondeur(DialogResult.Yes)
             Try
                 Dim id As Integer = session()
+                gereform1("Form3", 2)
                 Dim f As Form3 = Fm.Form3
-                f.Show()
-                Application.DoEvents()
                 f.consultation.SelectedText = "a"
                 f.consultation.SelectAll()
                 f.consultation.SelectedText = ""
                 f.BTenregistrer.PerformClick()
                 Assert.NotNull(lire("select * from consultation where identifiant = " & id, "Rtf"))
-                fermerTout(True)
-                f = Fm.Form3
-                f.Show()
-                Application.DoEvents()
+                f.BTfermer.PerformClick()
+                Assert.False(f.Visible)
+                gereform1("Form3", 2)
+                Assert.Equal(" MARTIN", f.Label2.Text)
                 Assert.Equal("1/1", f.SSLabel_nbrC.Text)
                 Assert.Equal("Dernière consultation il y a 0 jour", f.text2.Text)
             Finally
+                ' Form2, minimized by gereform1, is made active again as the screens go: its list is not laid out
+                ' again meanwhile (Mono fails on a column width that the transient sizes make -1 or -2).
+                enresize = True
                 fermerTout(True)
+                enresize = False
             End Try
         End Using
     End Sub
@@ -170,7 +173,11 @@ Public Class ConsultationCourrierTests
                 Assert.True(f.Grid2.Visible)
                 Assert.NotNull(f.Grid2.FindItemWithText("arret"))
             Finally
+                ' Form2, minimized by gereform1, is made active again as the screens go: its list is not laid out
+                ' again meanwhile (Mono fails on a column width that the transient sizes make -1 or -2).
+                enresize = True
                 fermerTout(True)
+                enresize = False
             End Try
         End Using
     End Sub
