@@ -72,6 +72,116 @@ Public Class ConsultationCourrierTests
         End Using
     End Sub
 
+    ' A consultation whose text was typed and erased is saved (its RTF holds no text, on which Mono's box
+    ' fails where Windows shows nothing) and shown again when the screen, closed by Fermer, is reopened.
+    <Fact>
+    Public Sub Consultation_vierge_enregistree_et_rouverte()
+        Using r As New Repondeur(DialogResult.Yes)
+            Try
+                Dim id As Integer = session()
+                gereform1("Form3", 2)
+                Dim f As Form3 = Fm.Form3
+                f.consultation.SelectedText = "a"
+                f.consultation.SelectAll()
+                f.consultation.SelectedText = ""
+                f.BTenregistrer.PerformClick()
+                Assert.NotNull(lire("select * from consultation where identifiant = " & id, "Rtf"))
+                f.BTfermer.PerformClick()
+                Assert.False(f.Visible)
+                gereform1("Form3", 2)
+                Assert.Equal(" MARTIN", f.Label2.Text)
+                Assert.Equal("1/1", f.SSLabel_nbrC.Text)
+                Assert.Equal("Dernière consultation il y a 0 jour", f.text2.Text)
+            Finally
+                ' Form2, minimized by gereform1, is made active again as the screens go: its list is not laid out
+                ' again meanwhile (Mono fails on a column width that the transient sizes make -1 or -2).
+                enresize = True
+                fermerTout(True)
+                enresize = False
+            End Try
+        End Using
+    End Sub
+
+    ' The screen opens on the newest consultation, with the time since it in days; the older one in years.
+    <Fact>
+    Public Sub Consultation_ouverte_sur_la_derniere()
+        Using r As New Repondeur(DialogResult.Yes)
+            Try
+                Dim id As Integer = session()
+                Dim rs As DAO.Recordset = mydb.OpenRecordset("select * from consultation", DAO.RecordsetTypeEnum.dbOpenDynaset)
+                For Each c In {New With {.jour = Today.AddYears(-2), .texte = "Angine"}, New With {.jour = Today.AddDays(-3), .texte = "Otite"}}
+                    rs.AddNew()
+                    rs.Fields("identifiant").Value = id
+                    rs.Fields("Date").Value = c.jour
+                    rs.Fields("Texte").Value = c.texte
+                    rs.Update()
+                Next
+                rs.Close()
+                Dim f As Form3 = Fm.Form3
+                f.Show()
+                Application.DoEvents()
+                Assert.Equal("1/2", f.SSLabel_nbrC.Text)
+                Assert.Contains("Otite", f.Text3.Text)
+                Assert.Equal("Dernière consultation il y a 3 jours", f.text2.Text)
+                f.Combodate.SelectedIndex = 1
+                Assert.Equal("Dernière consultation il y a 2 ans", f.text2.Text)
+            Finally
+                fermerTout(True)
+            End Try
+        End Using
+    End Sub
+
+    ' A certificate from a model dropped on the models list: filed in the record, filled in as a letter.
+    <Fact>
+    Public Sub Certificat_fait_d_un_modele_avec_le_nom_du_patient()
+        Using r As New Repondeur(DialogResult.Yes)
+            Try
+                Dim id As Integer = session()
+                Dim modele As String = Path.Combine(Environment.CurrentDirectory, "aptitude.rtf")
+                File.WriteAllText(modele, "{\rtf1\ansi Je certifie avoir examine %nom %prenom.\par}" & vbCrLf)
+                Dim f As Form5cer = Fm.Form5cer
+                f.Show()
+                Application.DoEvents()
+                appeler(f.ListView1, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {modele}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+                f.BTrediger.PerformClick()
+                Dim fichier As String = CStr(lire("select * from courrier where identifiant = " & id, "NomFichier"))
+                Assert.Contains("examine MARTIN Paul.", File.ReadAllText(fichier))
+            Finally
+                fermerTout(True)
+            End Try
+        End Using
+    End Sub
+
+    ' The letters screen, closed by Fermer, opens again from the program's screen switch; a model added
+    ' since is listed at the first click of Modèles.
+    <Fact>
+    Public Sub Courrier_rouvert_apres_fermeture()
+        Using r As New Repondeur(DialogResult.Yes)
+            Try
+                session()
+                gereform1("Form7cou", 1)
+                Dim f As Form7cou = Fm.Form7cou
+                Assert.True(f.Visible)
+                f.BTfermer.PerformClick()
+                Assert.False(f.Visible)
+                gereform1("Form7cou", 1)
+                Assert.True(f.Visible)
+
+                If f.Grid2.Visible Then f.Button1.PerformClick()
+                File.WriteAllText(Path.Combine(varpathmod, "arret.rtf"), "{\rtf1\ansi Arret.\par}")
+                f.Button1.PerformClick()
+                Assert.True(f.Grid2.Visible)
+                Assert.NotNull(f.Grid2.FindItemWithText("arret"))
+            Finally
+                ' Form2, minimized by gereform1, is made active again as the screens go: its list is not laid out
+                ' again meanwhile (Mono fails on a column width that the transient sizes make -1 or -2).
+                enresize = True
+                fermerTout(True)
+                enresize = False
+            End Try
+        End Using
+    End Sub
+
     ' A letter from a model of [path] modele, chosen by a double click: filed in the record with the
     ' patient's fields merged in, listed, then deleted.
     <Fact>
