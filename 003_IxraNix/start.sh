@@ -49,6 +49,21 @@ for f in ixranix.ini fisimuse.ini fhprim.ini toolbar/toolbar.ini; do
 done
 mkdir -p "$run/courrier" "$run/cro" "$run/certif" "$run/modele" "$run/corres"
 
+# The card reader stand-in (stubs/fisisv32): the cards in its readers are the files of <run>/cartes, copied from
+# stubs/cartes where missing (delete one to take that card out); the fisisv32.ini the DMP start looks for; the
+# test CPS card's certificates in Mono's store.
+if [ ! -d "$run/cartes" ]; then
+  mkdir -p "$run/cartes"
+  cp "$ici/../stubs/cartes/"*.txt "$run/cartes/"
+fi
+export FISISV32_CARTES="$run/cartes"
+vs="${XDG_DATA_HOME:-$HOME/.local/share}/Virtualstore/windows"
+if [ ! -f "$vs/fisisv32.ini" ]; then
+  mkdir -p "$vs"
+  echo "; ini of the card reader library (stand-in: stubs/fisisv32), whose presence the DMP start checks" > "$vs/fisisv32.ini"
+fi
+sh "$ici/../stubs/cartes/certificats-cps.sh"
+
 # The program reads and writes dates and numbers in French (dd/MM/yyyy): the French locale, made where missing.
 if ! locale -a 2>/dev/null | grep -qi '^fr_FR\.utf-\?8$'; then
   command -v localedef >/dev/null 2>&1 && [ -d /usr/share/i18n/locales ] || apt-get install -y locales >/dev/null

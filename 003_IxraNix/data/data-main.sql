@@ -11,3 +11,6 @@ INSERT INTO civilite (civilite) VALUES ('M.');
 INSERT INTO civilite (civilite) VALUES ('Mme');
 INSERT INTO civilite (civilite) VALUES ('Dr');
 INSERT INTO civilite (civilite) VALUES ('Pr');
+-- The shipped user is the holder of the test CPS card (stubs/cartes/CPS.txt): the CPS read at the start
+-- (frmUser.gestion_CPS) finds him by the card's national id.
+UPDATE utilisateurs SET noidentnat = '99900012345' WHERE Identifiant = 1;

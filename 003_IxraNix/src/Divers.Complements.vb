@@ -187,13 +187,15 @@ Partial Module Divers
     End Function
 
     ''' <summary>
-    ''' With a CPS card to read ([option] lectureCPS), the card reader library is started; without,
-    ''' nothing is to start.
+    ''' With a CPS card to read ([option] lectureCPS), the card reader library is started (ccmLance,
+    ''' which the DMP start waits for) with its card services; without, nothing is to start.
     ''' </summary>
     Public Sub initialiserCCM(ByVal l_lectureCPS As Boolean)
         If Not l_lectureCPS Then Exit Sub
         Try
-            Teleservices.Fisisv32.FISISV_InitLIB()
+            ccmLance = (Teleservices.Fisisv32.FISISV_InitLIB() = 0)
+            If ccmLance Then Teleservices.Vitale_function.initialiserLectureCartes()
+            Log("initialiserCCM : lecteur de cartes " & If(ccmLance, "démarré", "non démarré"))
         Catch ex As Exception
             g_lectureCPS = False
             Log("initialiserCCM : " & ex.Message)

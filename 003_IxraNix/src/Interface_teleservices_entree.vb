@@ -62,7 +62,7 @@ Public Class Interface_teleservices_entree
 
     ''' <summary>The patient with this social security number and birth date (the rank is not kept in the file).</summary>
     Public Function getInfosPatientBaseSelection(ByVal nir As String, ByVal dateNaissance As String, ByVal rang As String) As structures_publiques_cartevitale.donnpatass Implements Teleservices_interface.getInfosPatientBaseSelection
-        Dim sql As String = "select * from patient where numsecu = """ & Replace(Trim(nir), """", """""") & """"
+        Dim sql As String = "select * from patient where secu = """ & Replace(Trim(nir), """", """""") & """"
         Dim rs As Recordset = mydb.OpenRecordset(sql, RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
         Dim infos As structures_publiques_cartevitale.donnpatass = Nothing
         Do While Not rs.EOF

@@ -25,7 +25,7 @@ Partial Friend Class MDIForm1
             Case "_menufichier_7"
                 ' The patient's Vitale card.
                 If is_form_load("Form2", False) Then Form2.Activate()
-                Teleservices.Vitale_function.getCards("", "")
+                S_Vitale.lireCarteVitale()
             Case "_menufichier_9"
                 frmUser.gestion_CPS()
             Case "_menufichier_11"

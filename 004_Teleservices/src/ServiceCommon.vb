@@ -353,10 +353,11 @@ Public Module ServiceCommon
     End Function
 
     ''' <summary>
-    ''' Shows the text of a card reader error code.
+    ''' Shows the text of a card reader error code: a negative one other than -4 (no more group, which
+    ''' ends every read of a card's groups); zero and the positive codes are the groups' types.
     ''' </summary>
     Public Sub TrapError(ByVal codeErreur As Integer)
-        If codeErreur = 0 Then Exit Sub
+        If codeErreur >= 0 OrElse codeErreur = -4 Then Exit Sub
         OutilsCommunication.Log("Erreur lecteur " & codeErreur)
         If structures_publiques_generalesVB.teleservices_librairie IsNot Nothing Then
             structures_publiques_generalesVB.teleservices_librairie.afficherPopUp("Erreur du lecteur de cartes : " & codeErreur, PopupErreurType.Erreur, "")

@@ -115,6 +115,8 @@ namespace DMPLibrary.ServicesDMP
             // Practitioner identity, profession and roles always come from the signature
             // certificate, whichever source was used.
             chargerInformationsMedecinDeCertificat(signatureCertificate);
+            // The MSSanté sending (SMTPUtil) presents the card's authentication certificate from here.
+            AuthentificationUtil.AuthentificationUtil_instance.authCertificate = authCertificate;
         }
 
         /// <summary>
