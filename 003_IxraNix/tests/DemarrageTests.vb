@@ -39,6 +39,8 @@ Public Class DemarrageTests
                                        mpas.Text1.Text = "faux"
                                        mpas.BtOk.PerformClick()
                                    End Sub
+            ' (The password is asked when no CPS card is to be read.)
+            WritePrivateProfileString("option", "lectureCPS", "no", Filenameini)
             Dim m As MDIForm1 = principal()
             m.Show()
             Dim limite As Date = Now.AddSeconds(60)

@@ -72,12 +72,14 @@ Friend Module DonneesDeTest
         Return run
     End Function
 
-    ''' <summary>Answers the program's message boxes with the given answer, and the password the main window's
-    ''' start asks, while a test waits; keeps the messages' texts and their titles.</summary>
+    ''' <summary>Answers the program's message boxes with the given answer, the password or the CPS card's code the
+    ''' main window's start asks and the library's input box, while a test waits; keeps the messages' texts and their titles.</summary>
     Friend Class Repondeur
         Implements IDisposable
         Private WithEvents minuteur As New Timer With {.Interval = 100}
         Friend reponse As DialogResult
+        ' What is typed in the library's input box (Teleservices.myInputBox).
+        Friend saisie As String = ""
         Friend ReadOnly textes As New List(Of String)
         Friend ReadOnly titres As New List(Of String)
         Friend Sub New(Optional ByVal r As DialogResult = DialogResult.Yes)
@@ -95,6 +97,15 @@ Friend Module DonneesDeTest
                 ElseIf TypeOf f Is FormMpas AndAlso f.Visible Then
                     CType(f, FormMpas).Text1.Text = "medecin"
                     CType(f, FormMpas).BtOk.PerformClick()
+                ElseIf TypeOf f Is Teleservices.fcodepin AndAlso f.Visible AndAlso CType(f, Teleservices.fcodepin).Text1.Text = "" Then
+                    ' The CPS card's code the start asks with the reader on (the test card's, stubs/cartes/CPS.txt).
+                    ' (Clicked after this tick: the messages its click shows are answered by the next ticks.)
+                    Dim pin As Teleservices.fcodepin = CType(f, Teleservices.fcodepin)
+                    pin.Text1.Text = "1234"
+                    pin.BeginInvoke(New MethodInvoker(AddressOf pin.Command1.PerformClick))
+                ElseIf TypeOf f Is Teleservices.myInputBox AndAlso f.Visible Then
+                    f.Controls.Find("TextBox1", True)(0).Text = saisie
+                    f.Close()
                 End If
             Next
         End Sub
