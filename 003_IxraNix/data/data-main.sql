@@ -18,3 +18,6 @@ INSERT INTO famille_type (code, libelle) VALUES ('ENF', 'Enfant');
 INSERT INTO famille_type (code, libelle) VALUES ('PERE', 'Père');
 INSERT INTO famille_type (code, libelle) VALUES ('MERE', 'Mère');
 INSERT INTO famille_type (code, libelle) VALUES ('AUTRE', 'Autre membre de la famille');
+-- The shipped user is the holder of the test CPS card (stubs/cartes/CPS.txt): the CPS read at the start
+-- (frmUser.gestion_CPS) finds him by the card's national id.
+UPDATE utilisateurs SET noidentnat = '99900012345' WHERE Identifiant = 1;
