@@ -48,6 +48,9 @@ for f in ixranix.ini fisimuse.ini fhprim.ini toolbar/toolbar.ini; do
   fi
 done
 mkdir -p "$run/courrier" "$run/cro" "$run/certif" "$run/modele" "$run/corres"
+# The communication program's base (fhprim.ini [database] chemin) and folders: general.rep, and the drop folder.
+base kermed.mdb schema-kermed.sql data-kermed.sql
+mkdir -p "$run/hprim/recus" "$run/hprim/depot"
 
 # The program reads and writes dates and numbers in French (dd/MM/yyyy): the French locale, made where missing.
 if ! locale -a 2>/dev/null | grep -qi '^fr_FR\.utf-\?8$'; then
@@ -58,8 +61,12 @@ export LANG=fr_FR.UTF-8
 
 cd "$run"
 export MONO_IOMAP=all
+# The communication program's stand-in (stubs/communication) files what is dropped into hprim/depot; stopped after.
+mono "$ici/../stubs/communication/bin/Debug/net48/ModuleCommunication.exe" "$run/fhprim.ini" "$run/hprim/depot" &
+communication=$!
+trap 'kill $communication 2>/dev/null' EXIT
 if [ -z "$DISPLAY" ]; then
-  exec xvfb-run -a mono "$exe" "$run/ixranix.ini"
+  xvfb-run -a mono "$exe" "$run/ixranix.ini"
 else
-  exec mono "$exe" "$run/ixranix.ini"
+  mono "$exe" "$run/ixranix.ini"
 fi

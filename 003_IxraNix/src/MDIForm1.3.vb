@@ -164,6 +164,7 @@ Partial Friend Class MDIForm1
       nomApplication = "IXRANIX"
       mAssistantMaj.onMajPsBase = AddressOf S_General.onMajPsBase
       structures_publiques_generalesVB.teleservices_dossier_patient = tlsdpLib
+      Teleservices.traiterMessage.Communication_librairie = New Interface_communication_entree
       Teleservices.interface_entree_TLSI.initialiser_librairie(infoLibrairie)
     End If
 

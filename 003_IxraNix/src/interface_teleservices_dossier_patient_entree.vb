@@ -521,6 +521,8 @@ Public Class Interface_teleservices_dossier_patient_entree
                 ' Any open error is swallowed, and the function returns Nothing.
                 db_hprim = DAODBEngine_definst.OpenDatabase(cheminDb, False, False)
             End If
+            ' The integration of the messages (OutilsCommunication) works on the same base.
+            OutilsCommunication.KermedDb = db_hprim
 
         Catch ex As Exception
 
@@ -600,7 +602,7 @@ Public Class Interface_teleservices_dossier_patient_entree
         Return False
     End Function
 
-    Public Sub integrerMessage(numMess As String)
+    Public Sub integrerMessage(numMess As String) Implements Teleservices_interface_dossier_patient.integrerMessage
         integrerMessageDeNumHistoriqueFMCom(numMess)
     End Sub
 
@@ -614,9 +616,32 @@ Public Class Interface_teleservices_dossier_patient_entree
     End Function
 
     Public Sub supprimerMessage(numMess As Integer) Implements Teleservices_interface_dossier_patient.supprimerMessage
+        Dim db As Database = getHprimDatabase()
+        If db Is Nothing Then Exit Sub
+        ' The message's own folder under general.rep goes with its row (a file already filed elsewhere stays).
+        Dim rs As Recordset = db.OpenRecordset("select rep from [general]")
+        Dim rep As String = If(rs.EOF, "", IO.Path.GetFullPath(videsinull(rs.Fields("rep")).Replace("", "/")))
+        rs.Close()
+        Dim qd As QueryDef = db.CreateQueryDef("", "PARAMETERS pnum Long; SELECT fichier FROM historique WHERE numero = pnum")
+        qd.Parameters("pnum").Value = numMess
+        rs = qd.OpenRecordset()
+        Dim fichier As String = If(rs.EOF, "", videsinull(rs.Fields("fichier")).Replace("", "/"))
+        rs.Close()
+        If rep.Length > 0 AndAlso fichier.Length > 0 AndAlso IO.Path.GetFullPath(fichier).StartsWith(rep & "/") Then
+            Dim dossier As String = rep & "/" & IO.Path.GetFullPath(fichier).Substring(rep.Length + 1).Split("/"c)(0)
+            If IO.Directory.Exists(dossier) Then IO.Directory.Delete(dossier, True)
+        End If
+        qd = db.CreateQueryDef("", "PARAMETERS pnum Long; DELETE FROM historique WHERE numero = pnum")
+        qd.Parameters("pnum").Value = numMess
+        qd.Execute()
     End Sub
 
     Public Sub marquerCommeLu(numMess As Integer) Implements Teleservices_interface_dossier_patient.marquerCommeLu
+        Dim db As Database = getHprimDatabase()
+        If db Is Nothing Then Exit Sub
+        Dim qd As QueryDef = db.CreateQueryDef("", "PARAMETERS pnum Long; UPDATE historique SET lu = True WHERE numero = pnum")
+        qd.Parameters("pnum").Value = numMess
+        qd.Execute()
     End Sub
 
     Public Function chargerListeMessages(nonLus As Boolean, lus As Boolean, nonIntegres As Boolean, dateDebut As String, dateFin As String, indexTypeDoc As Integer, patient As String) As List(Of infosMessage) Implements Teleservices_interface_dossier_patient.chargerListeMessages
@@ -638,7 +663,7 @@ Public Class Interface_teleservices_dossier_patient_entree
         Dim requete = "SELECT identifiant FROM patient WHERE (nom like '" & Replace(Trim(nomUtilise), "'", "''") & "' or nomjf like '" & Replace(Trim(nomNaissance), "'", "''") & "' or (nomjf IS Null AND nom like '" & Replace(Trim(nomNaissance), "'", "''") & "')) And prenom like '" & Replace(prenom, "'", "''") & "'"
         If dateNaissance <> Nothing Then
             If dateNaissance <> "01/01/0001" Then
-                requete = requete & " AND dnaiss = #" & BaseUtil.SqlCtrlDate("mm/dd/yyyy") & "#"
+                requete = requete & " AND dnaiss = #" & BaseUtil.SqlCtrlDate(dateNaissance) & "#"
             End If
         End If
         If insOuNir.Length > 0 Then

@@ -83,6 +83,7 @@ Public Interface Teleservices_interface_dossier_patient
     Function visualiserMessage(numMess As Integer) As Boolean
     Sub supprimerMessage(numMess As Integer)
     Sub marquerCommeLu(numMess As Integer)
+    Sub integrerMessage(numMess As String)
     Function chargerListeMessages(nonLus As Boolean, lus As Boolean, nonIntegres As Boolean, dateDebut As String, dateFin As String, indexTypeDoc As Integer, patient As String) As List(Of infosMessage)
     Sub integrerMessageFromPath(path As String)
     Function getNumPatient(nomNaissance As String, nomUtilise As String, prenom As String, dateNaissance As String, insOuNir As String) As Integer

@@ -30,12 +30,19 @@ Public Module biologie
             rsExam.AddNew()
             rsExam.Fields("id_patient").Value = identPatient
             rsExam.Fields("date_presc").Value = dateExamen
+            rsExam.Fields("date_result").Value = dateExamen
+            rsExam.Fields("libelle_ex").Value = "Résultats reçus"
             rsExam.Fields("Commentaire").Value = "Résultats reçus (correspondance " & nocorres & ")" & If(String.IsNullOrEmpty(medecinPrescripteur), "", " - " & medecinPrescripteur)
             rsExam.Update()
             rsExam.Close()
             Dim rsId As DAO.Recordset = dbProgramme.OpenRecordset("select max(id_ex) as id from BioExamen where id_patient = " & identPatient)
             Dim idExam As Integer = CInt(rsId.Fields("id").Value)
             rsId.Close()
+            ' The message's row now opens this exam (visualiserMessage reads "40.<exam>").
+            Dim qd As DAO.QueryDef = dbMessages.CreateQueryDef("", "PARAMETERS pid Text, pnum Long; UPDATE historique SET id = pid WHERE numero = pnum")
+            qd.Parameters("pid").Value = "40." & idExam
+            qd.Parameters("pnum").Value = numeroHisto
+            qd.Execute()
 
             Dim cda As New DMPLibrary.Tools.CDAReader.CDAFile
             cda.dateCDA = dateExamen

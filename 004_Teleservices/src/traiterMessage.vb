@@ -13,7 +13,7 @@ Imports DMPLibrary
 Imports Teleservices.ServiceCommon
 Imports MailKit
 
-Module traiterMessage
+Public Module traiterMessage
     Public metaDataEnCours As DMPLibrary.Tools.CDAReader.CDAMetadonnees
     Public CDAEnCours As DMPLibrary.Tools.CDAReader.CDAFile
 

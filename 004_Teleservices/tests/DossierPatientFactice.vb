@@ -62,6 +62,8 @@ Friend Class DossierPatientFactice
     End Sub
     Public Sub marquerCommeLu(numMess As Integer) Implements Teleservices_interface_dossier_patient.marquerCommeLu
     End Sub
+    Public Sub integrerMessage(numMess As String) Implements Teleservices_interface_dossier_patient.integrerMessage
+    End Sub
     Public Function chargerListeMessages(nonLus As Boolean, lus As Boolean, nonIntegres As Boolean, dateDebut As String, dateFin As String, indexTypeDoc As Integer, patient As String) As List(Of infosMessage) Implements Teleservices_interface_dossier_patient.chargerListeMessages
         Return New List(Of infosMessage)
     End Function
