@@ -87,6 +87,11 @@ Public Class Interface_teleservices_entree
         infos.sexe = Trim(champ(rs, "sexe"))
         infos.cp = Trim(champ(rs, "cp"))
         infos.ville = Trim(champ(rs, "ville"))
+        ' The fields the card's structure names them by, which the message list reads.
+        infos.nom = infos.nomNaissance
+        infos.prenom = Trim(fonctionsCommunes.videsinull(rs.Fields("prenom")))
+        infos.datenais = fonctionsCommunes.videsinull(rs.Fields("dnaiss"))
+        infos.numeroimm = Trim(champ(rs, "numsecu"))
         Return infos
     End Function
 

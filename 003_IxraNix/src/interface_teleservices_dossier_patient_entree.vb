@@ -620,12 +620,12 @@ Public Class Interface_teleservices_dossier_patient_entree
         If db Is Nothing Then Exit Sub
         ' The message's own folder under general.rep goes with its row (a file already filed elsewhere stays).
         Dim rs As Recordset = db.OpenRecordset("select rep from [general]")
-        Dim rep As String = If(rs.EOF, "", IO.Path.GetFullPath(videsinull(rs.Fields("rep")).Replace("", "/")))
+        Dim rep As String = If(rs.EOF, "", IO.Path.GetFullPath(videsinull(rs.Fields("rep")).Replace("\", "/")))
         rs.Close()
         Dim qd As QueryDef = db.CreateQueryDef("", "PARAMETERS pnum Long; SELECT fichier FROM historique WHERE numero = pnum")
         qd.Parameters("pnum").Value = numMess
         rs = qd.OpenRecordset()
-        Dim fichier As String = If(rs.EOF, "", videsinull(rs.Fields("fichier")).Replace("", "/"))
+        Dim fichier As String = If(rs.EOF, "", videsinull(rs.Fields("fichier")).Replace("\", "/"))
         rs.Close()
         If rep.Length > 0 AndAlso fichier.Length > 0 AndAlso IO.Path.GetFullPath(fichier).StartsWith(rep & "/") Then
             Dim dossier As String = rep & "/" & IO.Path.GetFullPath(fichier).Substring(rep.Length + 1).Split("/"c)(0)
