@@ -40,6 +40,8 @@ Partial Friend Class Form6cor
     End Sub
 
     Private Sub Form6cor_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
+        AddHandler EnvoyerDocumentMAIL.Click, AddressOf EnvoyerDocumentMail_Click
+        AddHandler EnvoyerDocumentMSSANTE.Click, AddressOf EnvoyerDocumentMail_Click
         load_function_form()
         load_function_patient()
         chargee = True
@@ -196,6 +198,16 @@ Partial Friend Class Form6cor
         qdf.Parameters("pIdent").Value = Val(l_doc.SubItems(2).Text)
         qdf.Execute()
         loadlistview1()
+    End Sub
+
+    ''' <summary>"Envoyer par Mail" / "Envoyer par MS Santé": the document chosen sent with its file to the address
+    ''' given in the MSSanté recipient's window.</summary>
+    Private Sub EnvoyerDocumentMail_Click(ByVal sender As Object, ByVal e As EventArgs)
+        If ListView1.SelectedItems.Count = 0 Then Exit Sub
+        Dim l_doc As ListViewItem = ListView1.SelectedItems(0)
+        Dim dest = destinataireMsSante.recupererDestinataireMsSante("", False, "")
+        If dest Is Nothing Then Exit Sub
+        envoyerDocument(l_doc.SubItems(1).Text, l_doc.Text, dest.destinataire, 30, CInt(Val(l_doc.SubItems(2).Text)))
     End Sub
 
     ''' <summary>The "classify in" menu lists the folders.</summary>

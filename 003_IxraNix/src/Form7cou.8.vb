@@ -48,11 +48,20 @@ Partial Friend Class Form7cou
         Btdirectprint_Click(Btdirectprint, EventArgs.Empty)
     End Sub
 
-    ''' <summary>Sends a mail to the addressee chosen (the program's mail window, [MAIL] settings).</summary>
+    ''' <summary>Sends the letter chosen, attached, to the addressee's mail address; with no letter chosen, the mail
+    ''' window to the addressee.</summary>
     Private Sub BTenvoyer_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BTenvoyer.Click
-        Dim f As New Teleservices.FrmMail()
-        f.mailOrigine = Trim(TextBox_mail.Text)
-        f.Show()
+        If Combocourrier.SelectedItems.Count = 0 Then
+            ouvrirMail(Trim(TextBox_mail.Text))
+            Exit Sub
+        End If
+        Dim l_item As ListViewItem = Combocourrier.SelectedItems(0)
+        Dim qd As DAO.QueryDef = mydb.CreateQueryDef("", "PARAMETERS pFichier Text; select identcourrier from courrier where nomfichier = pFichier")
+        qd.Parameters("pFichier").Value = l_item.SubItems(1).Text
+        Dim rs As DAO.Recordset = qd.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenSnapshot)
+        Dim l_id As Integer = If(rs.EOF, 0, CInt(rs.Fields("identcourrier").Value))
+        rs.Close()
+        envoyerDocument(l_item.SubItems(1).Text, l_item.Text, Trim(TextBox_mail.Text), 10, l_id)
     End Sub
 
     ''' <summary>The title and civility lists are read again when opened (they are edited elsewhere).</summary>

@@ -217,9 +217,38 @@ Partial Friend Class MDIForm1
         ls.Show()
     End Sub
 
-    Private Sub NouveauMail_Click(ByVal sender As Object, ByVal e As EventArgs) Handles NouveauMailToolStripMenuItem.Click, NouveauMailListeToolStripMenuItem.Click, VersAdresseMSSantéToolStripMenuItem.Click
-        Dim f As New Teleservices.FrmMail()
-        f.Show()
+    ' A mail to the current patient, or to the patients of the record screen's list.
+    Private Sub NouveauMail_Click(ByVal sender As Object, ByVal e As EventArgs) Handles NouveauMailToolStripMenuItem.Click, NouveauMailListeToolStripMenuItem.Click
+        If sender Is NouveauMailListeToolStripMenuItem Then
+            ouvrirMail(String.Join(";", adressesPatients(g_SQL_string)))
+        ElseIf Val(identgene) > 0 Then
+            ouvrirMail(String.Join(";", adressesPatients("select identifiant from patient where identifiant = " & CLng(Val(identgene)))))
+        Else
+            ouvrirMail("")
+        End If
+    End Sub
+
+    ' The patient's synthesis (VSM) sent to an MSSanté address, as OrdoStruct.btMsSante sends a prescription.
+    Private Sub VersAdresseMSSante_Click(ByVal sender As Object, ByVal e As EventArgs) Handles VersAdresseMSSantéToolStripMenuItem.Click
+        If Val(identgene) <= 0 Then Exit Sub
+        Dim dest = destinataireMsSante.recupererDestinataireMsSante("SYNTH", True, "")
+        If dest Is Nothing Then Exit Sub
+        Dim dateAlim = DateTime.UtcNow
+        DMP.dmp.setDMPParameter("idTableDocument", "60")
+        DMP.dmp.setDMPParameter("idDocumentDansTable", CStr(identgene))
+        Dim alim As DMPLibrary.ServicesDMP.Alimentation = creerAlim(dateAlim, "SYNTH", False)
+        If alim Is Nothing Then Exit Sub
+        Dim cda = mVSM.creerStructureDonneesVSM_IxraNix(identgene, mydb, dbOptions)
+        If cda.pathologies Is Nothing Then Exit Sub
+        Dim pj = accesMSSante.creerPjDeCDA(alim.creerDocumentSynthese(cda.pathologies, dateAlim, Nothing), alim, dateAlim)
+        If pj Is Nothing Then Exit Sub
+        Dim sujet As String = "XDM/1.0/DDM+VSM " & structures_publiques_dmp.nom.ToUpper & " " & structures_publiques_dmp.prenom
+        If accesMSSante.envoyerPJVersMsSante(CInt(G_IdentUser), "SYNTH", dest.destinataire, sujet, New List(Of accesMSSante.pieceJointe) From {pj}, dest.accuseReception, "", "", False) Then
+            teleservices_lib_dmp.ajouterDocumentMsSante(dateAlim, "60", CStr(identgene), dest.destinataire, sujet)
+            MsgBox("Message Envoyé")
+        Else
+            MsgBox("Impossible d'envoyer le message" & ControlChars.NewLine & "Voir les logs pour plus d'informations")
+        End If
     End Sub
 
     Private Sub ConsultationRechercheEprescription_Click(ByVal sender As Object, ByVal e As EventArgs) Handles ConsultationRechercheEprescription.Click

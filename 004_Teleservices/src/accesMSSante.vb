@@ -59,22 +59,26 @@ Public Module accesMSSante
     End Sub
 
     ''' <summary>
-    ''' Sends the attachments to destinataire from the card holder's MSSanté box ([MsSante]
-    ''' adresse&lt;numMedecin&gt;, else [MsSante] adresse). True when the mail has left.
+    ''' Sends the attachments to destinataire from the practitioner's MSSanté box, as the settings
+    ''' (formparamLien) write it: the first active address of [MsSante] emails
+    ''' ("address:1:practitioner,...") that is numMedecin's, else the first active one, else [general]
+    ''' adresseRetourMsSante&lt;numMedecin&gt;; signed in with [MsSante] emailsUser / emailsPass; through
+    ''' the server of [MsSante] smtp and port. True when the mail has left.
     ''' </summary>
     Public Function envoyerPJVersMsSante(ByVal numMedecin As Integer, ByVal typeDocument As String, ByVal destinataire As String, ByVal objet As String,
                                          ByVal pjs As List(Of pieceJointe), ByVal accuseDeReception As Boolean, ByVal messageRTF As String,
                                          ByVal messageIdOrigine As String, ByVal prioritaire As Boolean) As Boolean
         Try
             Dim ini As String = iniMsSante()
-            Dim expediteur As String = lireIni("MsSante", "adresse" & numMedecin, "", ini)
-            If expediteur.Length = 0 Then expediteur = lireIni("MsSante", "adresse", "", ini)
+            Dim actives = lireIni("MsSante", "emails", "", ini).Split(","c).Select(Function(m) m.Trim().Split(":"c)).Where(Function(m) m(0).Length > 0 AndAlso (m.Length < 2 OrElse m(1) = "1")).ToList()
+            Dim boite = If(actives.FirstOrDefault(Function(m) m.Length > 2 AndAlso m(2) = CStr(numMedecin)), actives.FirstOrDefault())
+            Dim expediteur As String = If(boite Is Nothing, lireIni("general", "adresseRetourMsSante" & numMedecin, "", ini), boite(0))
             Dim serveur As String = lireIni("MsSante", "smtp", "", ini)
             Dim port As Integer = DeclareCS32.GetPrivateProfileInt("MsSante", "port", 587, ini)
-            Dim identifiant As String = lireIni("MsSante", "identifiant", expediteur, ini)
-            Dim motDePasse As String = lireIni("MsSante", "motDePasse", "", ini)
-            If serveur.Length = 0 OrElse destinataire.Length = 0 Then
-                OutilsCommunication.Log("MSSanté : serveur ou destinataire manquant")
+            Dim identifiant As String = lireIni("MsSante", "emailsUser", expediteur, ini)
+            Dim motDePasse As String = lireIni("MsSante", "emailsPass", "", ini)
+            If serveur.Length = 0 Then
+                OutilsCommunication.Log("MSSanté : serveur manquant ([MsSante] smtp)")
                 Return False
             End If
             SMTPUtil.initialiserClientSMTP(serveur, port, expediteur, New NetworkCredential(identifiant, motDePasse), True)
