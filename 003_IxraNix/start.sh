@@ -66,7 +66,7 @@ mono "$ici/../stubs/communication/bin/Debug/net48/ModuleCommunication.exe" "$run
 communication=$!
 trap 'kill $communication 2>/dev/null' EXIT
 # The mail servers' stand-in (stubs/smtp, run by dotnet) on 127.0.0.1:2525 keeps each message in mails/; stopped after.
-dotnet "$ici/../stubs/smtp/bin/Debug/net10.0/ServeurSmtp.dll" 2525 "$run/mails" &
+OPENSSL_CONF="$ici/../stubs/smtp/openssl.cnf" dotnet "$ici/../stubs/smtp/bin/Debug/net10.0/ServeurSmtp.dll" 2525 "$run/mails" &
 smtp=$!
 trap 'kill $communication $smtp 2>/dev/null' EXIT
 if [ -z "$DISPLAY" ]; then

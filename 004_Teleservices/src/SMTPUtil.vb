@@ -312,7 +312,8 @@ Public Module SMTPUtil
             Log("RemoteCertificateNameMismatch " + certificate.Subject)
             Return True
         End If
-        If sender.host.contains("mssante.fr") Then
+        ' The host of the client in use (under Mono the sender is its SslStream, which has no host).
+        If client.Host.Contains("mssante.fr") Then
             Return True
         End If
         If sslPolicyErrors = SslPolicyErrors.RemoteCertificateChainErrors Then

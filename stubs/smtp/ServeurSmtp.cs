@@ -2,7 +2,7 @@
 // practice's mail server, [MAIL] SMTP/Port): an SMTP server on 127.0.0.1 that speaks as SMTPUtil's SmtpClient asks
 // (STARTTLS with a certificate made at its first start, AUTH with the accounts of comptes.txt beside it), accepts
 // each message and keeps it, as sent, in a file of the folder it is given. The SMTP work is the NuGet package
-// SmtpServer's.
+// SmtpServer's. TLS 1.0 is offered beside 1.2 (with openssl.cnf as OPENSSL_CONF): Mono's SmtpClient asks no other.
 //   dotnet ServeurSmtp.dll <port> <folder of the messages>
 using System;
 using System.Buffers;
@@ -30,6 +30,7 @@ static class ServeurSmtp
             .ServerName("127.0.0.1")
             .Endpoint(b => b.Endpoint(new IPEndPoint(IPAddress.Loopback, port))
                 .Certificate(certificat(Path.Combine(dossier, "serveur.pfx")))
+                .SupportedSslProtocols(System.Security.Authentication.SslProtocols.Tls | System.Security.Authentication.SslProtocols.Tls11 | System.Security.Authentication.SslProtocols.Tls12)
                 .AllowUnsecureAuthentication(false)
                 .AuthenticationRequired())
             .Build();
