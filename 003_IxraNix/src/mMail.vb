@@ -76,7 +76,7 @@ Module mMail
             envoye = SMTPUtil.envoyerSMTP(New SMTPUtil.appelSmtpStructure With {.adresseDestinataire = destinataire, .sujetMessage = sujet, .bodyMessage = sujet, .piecesJointes = pjs}, False)
         End If
         If envoye Then
-            teleservices_lib_dmp.ajouterDocumentMsSante(Now, CStr(idTable), CStr(idDocument), destinataire, sujet)
+            If structures_publiques_dmp.dbaseDMP IsNot Nothing Then teleservices_lib_dmp.ajouterDocumentMsSante(Now, CStr(idTable), CStr(idDocument), destinataire, sujet)
             MsgBox("Message Envoyé")
         Else
             MsgBox("Impossible d'envoyer le message" & ControlChars.NewLine & "Voir les logs pour plus d'informations")
