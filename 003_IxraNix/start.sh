@@ -48,6 +48,9 @@ for f in ixranix.ini fisimuse.ini fhprim.ini toolbar/toolbar.ini; do
   fi
 done
 mkdir -p "$run/courrier" "$run/cro" "$run/certif" "$run/modele" "$run/corres"
+# The communication program's base (fhprim.ini [database] chemin) and folders: general.rep, and the drop folder.
+base kermed.mdb schema-kermed.sql data-kermed.sql
+mkdir -p "$run/hprim/recus" "$run/hprim/depot"
 
 # The card reader stand-in (stubs/fisisv32): the cards in its readers are the files of <run>/cartes, copied from
 # stubs/cartes where missing (delete one to take that card out); the fisisv32.ini the DMP start looks for; the
@@ -81,6 +84,14 @@ trap 'kill $pid_serveurdmp 2>/dev/null' EXIT
 
 cd "$run"
 export MONO_IOMAP=all
+# The communication program's stand-in (stubs/communication) files what is dropped into hprim/depot; stopped after.
+mono "$ici/../stubs/communication/bin/Debug/net48/ModuleCommunication.exe" "$run/fhprim.ini" "$run/hprim/depot" &
+communication=$!
+trap 'kill $communication 2>/dev/null' EXIT
+# The mail servers' stand-in (stubs/smtp, run by dotnet) on 127.0.0.1:2525 keeps each message in mails/; stopped after.
+OPENSSL_CONF="$ici/../stubs/smtp/openssl.cnf" dotnet "$ici/../stubs/smtp/bin/Debug/net10.0/ServeurSmtp.dll" 2525 "$run/mails" &
+smtp=$!
+trap 'kill $pid_serveurdmp $communication $smtp 2>/dev/null' EXIT
 if [ -z "$DISPLAY" ]; then
   xvfb-run -a mono "$exe" "$run/ixranix.ini"
 else
