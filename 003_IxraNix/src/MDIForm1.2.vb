@@ -193,6 +193,8 @@ fin:
         Try
             ' The path lookup runs even when card reading is turned off.
             recupererCheminFisisv32Ini()
+            Teleservices.Fisisv32.recupererCheminTcSoinIni()
+            structures_publiques_generalesVB.teleservices_dossier_patient.chargerInformationsMedecinDeIni()
 
             If g_lectureCPS Then
                 FISISV_InitInstance()

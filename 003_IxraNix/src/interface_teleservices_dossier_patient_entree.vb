@@ -727,7 +727,7 @@ Public Class Interface_teleservices_dossier_patient_entree
     End Function
 
     ''' <summary>
-    ''' Loads the licence section of the ini file into AuthentificationUtil.
+    ''' Loads the licence section of the ini file into AuthentificationUtil and the teleservices' card holder.
     ''' </summary>
     Public Sub chargerInformationsMedecinDeIni() Implements Teleservices_interface_dossier_patient.chargerInformationsMedecinDeIni
 
@@ -768,6 +768,7 @@ Public Class Interface_teleservices_dossier_patient_entree
         buffer = Space(255)
         retour = GetPrivateProfileString("licence", "RPPS", "", buffer, 250, Filenameini)
         Dim idnational As String = Left(buffer, retour)
+        ServiceCommon.id_National = idnational
 
         buffer = Space(255)
         retour = GetPrivateProfileString("licence", "AM", "", buffer, 250, Filenameini)

@@ -5,6 +5,7 @@ Imports System.ServiceModel.Description
 Imports System.Text
 Imports System.Xml
 Imports System.Xml.Serialization
+Imports System.Xml.Schema
 Imports System.Security.Cryptography.X509Certificates
 
 ''' <summary>
@@ -53,6 +54,113 @@ Public Module ServiceCommon
 
 #Region "Blocs d'en-tête SOAP"
 
+    ''' <summary>
+    ''' A message part that writes and reads its own XML as its XmlSerializer attributes describe it
+    ''' (Mono's WCF ignores XmlSerializerFormat and would write and read the parts as data contracts):
+    ''' attributes, text, elements in the order of the fields, any other element into the XmlAnyElement field.
+    ''' </summary>
+    Public MustInherit Class MessageXml
+        Implements IXmlSerializable
+
+        Private Function espaceDeNoms() As String
+            Dim t As XmlRootAttribute = Attribute.GetCustomAttribute(Me.GetType(), GetType(XmlRootAttribute))
+            Return If(t Is Nothing OrElse t.Namespace Is Nothing, "", t.Namespace)
+        End Function
+
+        Private Shared Function nomElement(ByVal f As Reflection.FieldInfo) As String
+            Dim e As XmlElementAttribute = Attribute.GetCustomAttribute(f, GetType(XmlElementAttribute))
+            Return If(e Is Nothing OrElse String.IsNullOrEmpty(e.ElementName), f.Name, e.ElementName)
+        End Function
+
+        Private Shared Function texte(ByVal v As Object) As String
+            If TypeOf v Is Date Then Return XmlConvert.ToString(CDate(v), XmlDateTimeSerializationMode.RoundtripKind)
+            Return Convert.ToString(v, Globalization.CultureInfo.InvariantCulture)
+        End Function
+
+        Public Function GetSchema() As XmlSchema Implements IXmlSerializable.GetSchema
+            Return Nothing
+        End Function
+
+        Public Sub WriteXml(ByVal w As XmlWriter) Implements IXmlSerializable.WriteXml
+            Dim ns As String = espaceDeNoms()
+            Dim champs As Reflection.FieldInfo() = Me.GetType().GetFields()
+            For Each f As Reflection.FieldInfo In champs
+                Dim a As XmlAttributeAttribute = Attribute.GetCustomAttribute(f, GetType(XmlAttributeAttribute))
+                If a IsNot Nothing AndAlso f.GetValue(Me) IsNot Nothing Then w.WriteAttributeString(If(String.IsNullOrEmpty(a.AttributeName), f.Name, a.AttributeName), texte(f.GetValue(Me)))
+            Next
+            For Each f As Reflection.FieldInfo In champs
+                Dim v As Object = f.GetValue(Me)
+                If v Is Nothing OrElse f.IsDefined(GetType(XmlAttributeAttribute), False) Then Continue For
+                If f.IsDefined(GetType(XmlTextAttribute), False) Then
+                    w.WriteString(texte(v))
+                ElseIf f.IsDefined(GetType(XmlAnyElementAttribute), False) Then
+                    For Each e As XmlElement In CType(v, XmlElement())
+                        e.WriteTo(w)
+                    Next
+                ElseIf f.FieldType.IsArray Then
+                    For Each e As Object In CType(v, Array)
+                        ecrire(w, nomElement(f), ns, e)
+                    Next
+                Else
+                    ecrire(w, nomElement(f), ns, v)
+                End If
+            Next
+        End Sub
+
+        Private Shared Sub ecrire(ByVal w As XmlWriter, ByVal nom As String, ByVal ns As String, ByVal v As Object)
+            If v Is Nothing Then Exit Sub
+            If TypeOf v Is String OrElse v.GetType().IsPrimitive OrElse TypeOf v Is Date Then
+                w.WriteElementString(nom, ns, texte(v))
+            Else
+                Dim ser As New XmlSerializer(v.GetType(), New XmlRootAttribute(nom) With {.Namespace = ns})
+                ser.Serialize(w, v)
+            End If
+        End Sub
+
+        Public Sub ReadXml(ByVal r As XmlReader) Implements IXmlSerializable.ReadXml
+            Dim champs As Reflection.FieldInfo() = Me.GetType().GetFields()
+            Dim any As Reflection.FieldInfo = Array.Find(champs, Function(c) c.IsDefined(GetType(XmlAnyElementAttribute), False))
+            Dim autres As New List(Of XmlElement)
+            Dim doc As New XmlDocument
+            If r.IsEmptyElement Then
+                r.Read()
+                Exit Sub
+            End If
+            r.ReadStartElement()
+            r.MoveToContent()
+            While r.NodeType <> XmlNodeType.EndElement AndAlso Not r.EOF
+                If r.NodeType <> XmlNodeType.Element Then
+                    r.Read()
+                Else
+                    Dim nom As String = r.LocalName
+                    Dim f As Reflection.FieldInfo = Array.Find(champs, Function(c) c IsNot any AndAlso nomElement(c) = nom)
+                    If f Is Nothing Then
+                        autres.Add(CType(doc.ReadNode(r), XmlElement))
+                    Else
+                        Dim t As Type = If(f.FieldType.IsArray, f.FieldType.GetElementType(), f.FieldType)
+                        Dim v As Object
+                        If t Is GetType(String) Then
+                            v = r.ReadElementContentAsString()
+                        Else
+                            v = New XmlSerializer(t, New XmlRootAttribute(nom) With {.Namespace = r.NamespaceURI}).Deserialize(r)
+                        End If
+                        If f.FieldType.IsArray Then
+                            Dim ancien As Array = f.GetValue(Me)
+                            Dim nouveau As Array = Array.CreateInstance(t, If(ancien Is Nothing, 0, ancien.Length) + 1)
+                            If ancien IsNot Nothing Then ancien.CopyTo(nouveau, 0)
+                            nouveau.SetValue(v, nouveau.Length - 1)
+                            v = nouveau
+                        End If
+                        f.SetValue(Me, v)
+                    End If
+                End If
+                r.MoveToContent()
+            End While
+            If any IsNot Nothing Then any.SetValue(Me, autres.ToArray())
+            r.ReadEndElement()
+        End Sub
+    End Class
+
     <XmlType([Namespace]:=NS_LPS)>
     Public Class LPSType
         <XmlAttribute()> Public ID As String
@@ -74,8 +182,9 @@ Public Module ServiceCommon
     ''' <summary>
     ''' LPS context header: which software, which instance, for which card holder.
     ''' </summary>
-    <XmlType([Namespace]:=NS_LPS), XmlRoot("ContexteLPS", [Namespace]:=NS_LPS)>
+    <XmlRoot("ContexteLPS", [Namespace]:=NS_LPS)>
     Public Class ContexteLPS
+        Inherits MessageXml
         <XmlAttribute()> Public Nature As String = "CTXLPS"
         <XmlAttribute()> Public Version As String = "01_00"
         Public Id As String
@@ -114,8 +223,9 @@ Public Module ServiceCommon
     ''' <summary>
     ''' BAM context header: the patient's coverage as read from the Vitale card.
     ''' </summary>
-    <XmlType([Namespace]:=NS_BAM), XmlRoot("ContexteBAM", [Namespace]:=NS_BAM)>
+    <XmlRoot("ContexteBAM", [Namespace]:=NS_BAM)>
     Public Class ContexteBAM
+        Inherits MessageXml
         <XmlAttribute()> Public Version As String = "01_02"
         Public Id As String
         Public Temps As Date
@@ -132,8 +242,9 @@ Public Module ServiceCommon
         <XmlAnyElement()> Public Any As XmlElement()
     End Class
 
-    <XmlType([Namespace]:=NS_WSA), XmlRoot("MessageID", [Namespace]:=NS_WSA)>
+    <XmlRoot("MessageID", [Namespace]:=NS_WSA)>
     Public Class AttributedURIType
+        Inherits MessageXml
         <XmlText()> Public Value As String
     End Class
 
@@ -310,7 +421,10 @@ Public Module ServiceCommon
         Try
             Dim dossier As String = Path.GetDirectoryName(chemin)
             If Not String.IsNullOrEmpty(dossier) AndAlso Not Directory.Exists(dossier) Then Directory.CreateDirectory(dossier)
-            File.WriteAllText(chemin, SerializeContenuToString(obj, espaceDeNoms), Encoding.UTF8)
+            Using fichier As FileStream = File.Create(chemin)
+                Dim ser As New XmlSerializer(obj.GetType(), espaceDeNoms)
+                ser.Serialize(fichier, obj)
+            End Using
         Catch ex As Exception
             OutilsCommunication.Log("SerializeToFile " & chemin & " : " & ex.Message)
         End Try
@@ -387,13 +501,11 @@ Public Module ServiceCommon
     End Function
 
     ''' <summary>
-    ''' A date typed "dd/MM/yyyy" (or held "yyyyMMdd") as "yyyyMMdd", or as "yyyy-MM-dd" with
-    ''' separateurs.
+    ''' A date typed "dd/MM/yyyy" (or held "yyyyMMdd") as "yyyyMMdd", the form every caller reads
+    ''' (the INSi search inserts the dashes itself).
     ''' </summary>
     Public Function getXMLDateFromText(ByVal texte As String, ByVal separateurs As Boolean) As String
-        Dim d As String = GetDateText_YYYY_MM_DD_FromXMLDate(texte)
-        If separateurs Then Return d
-        Return d.Replace("-", "")
+        Return GetDateText_YYYY_MM_DD_FromXMLDate(texte).Replace("-", "")
     End Function
 
     Public Sub release_tlsi_mutex()

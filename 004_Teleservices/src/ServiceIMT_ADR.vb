@@ -33,14 +33,16 @@ Public Class Beneficiaire_SI_REQMT
     Public COUVERTURE As Couverture_SI_REQMT
 End Class
 
-<XmlType([Namespace]:="urn:siram:imt"), XmlRoot("REQMT", [Namespace]:="urn:siram:imt")>
+<XmlRoot("REQMT", [Namespace]:="urn:siram:imt")>
 Public Class SI_REQMT_SI_REQMT
+    Inherits MessageXml
     Public Temps As Date
     <XmlIgnore()> Public TempsSpecified As Boolean
     Public BENEFICIAIRE As Beneficiaire_SI_REQMT
 End Class
 
 Public Class ReponseXml
+    Inherits MessageXml
     <XmlAnyElement()> Public Any As System.Xml.XmlElement()
 End Class
 
@@ -110,8 +112,9 @@ Public Class BeneficiaireDeSoins_SE_REQ_ADR
     Public Assure As Assure_SE_REQ_ADR
 End Class
 
-<XmlType([Namespace]:="http://www.InterRegimes.fr/HR5"), XmlRoot("SE_REQ_ADR", [Namespace]:="http://www.InterRegimes.fr/HR5")>
+<XmlRoot("SE_REQ_ADR", [Namespace]:="http://www.InterRegimes.fr/HR5")>
 Public Class Requete_SE_REQ_ADR
+    Inherits MessageXml
     Public DatedeReference As String
     Public BeneficiaireDeSoins As BeneficiaireDeSoins_SE_REQ_ADR
 End Class

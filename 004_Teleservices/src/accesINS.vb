@@ -97,6 +97,7 @@ Public Module accesINS
             ' Given names are split on single spaces: "Jean Marie" gives two entries. Consecutive
             ' spaces produce empty entries.
             INSservice.insBENEC.Prenom = Split(prenom, " ")
+            INSservice.prenoms = INSservice.insBENEC.Prenom
             INSservice.insBENEC.DateNaissance = dateNaissance
             INSservice.insBENEC.NomNaissance = nomNaissance
             INSservice.insBENEC.Sexe = sexe

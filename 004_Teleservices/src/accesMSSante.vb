@@ -7,7 +7,7 @@ Imports DMPLibrary.Tools
 ''' <summary>
 ''' Sending documents through the MSSanté secure mail and looking up addresses in the health
 ''' directory. The mail goes through SMTPUtil with the settings of the MSSanté ini; the directory
-''' is asked over HTTPS at the address of [MsSante] annuaireUrl.
+''' is asked at the address of [MsSante] annuaireUrl.
 ''' </summary>
 Public Module accesMSSante
 
@@ -138,7 +138,7 @@ Public Module accesMSSante
     ''' Answer of the directory for a query, or "" when it can't be reached.
     ''' </summary>
     Private Function interrogerAnnuaire(ByVal requete As String) As String
-        Dim url As String = lireIni("MsSante", "annuaireUrl", "https://annuaire.sante.fr/api", iniMsSante())
+        Dim url As String = lireIni("MsSante", "annuaireUrl", "", iniMsSante())
         Try
             Using client As New WebClient()
                 client.Encoding = Encoding.UTF8

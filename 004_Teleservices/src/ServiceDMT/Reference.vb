@@ -115,8 +115,9 @@ Namespace ServiceDMT
         Public porteur As type_porteur
     End Class
 
-    <XmlType([Namespace]:="urn:siram:dmt"), XmlRoot("teledeclarerMT", [Namespace]:="urn:siram:dmt")>
+    <XmlRoot("teledeclarerMT", [Namespace]:="urn:siram:dmt")>
     Public Class type_teledeclarerMT
+        Inherits MessageXml
         Public donneesVitale As type_donnees_vitale
         Public donneesCPS As type_donnees_CPS
     End Class
@@ -124,8 +125,9 @@ Namespace ServiceDMT
     ''' <summary>
     ''' The answer is kept as XML: DMTiService saves it and reads its REPMTRAIT element.
     ''' </summary>
-    <XmlType([Namespace]:="urn:siram:dmt"), XmlRoot("teledeclarerMTResponse", [Namespace]:="urn:siram:dmt")>
+    <XmlRoot("teledeclarerMTResponse", [Namespace]:="urn:siram:dmt")>
     Public Class type_teledeclarerMTResponse
+        Inherits MessageXml
         <XmlAnyElement()> Public Any As System.Xml.XmlElement()
     End Class
 

@@ -20,8 +20,9 @@ Namespace ServiceICIR
         Public Cle As String
     End Class
 
-    <XmlType([Namespace]:="urn:siram:insi")>
+    <XmlRoot([Namespace]:="urn:siram:insi")>
     Public Class Beneficiaire
+        Inherits MessageXml
         Public MatriculeIndividu As Matricule
         Public MatriculeOD As Matricule
         Public NomNaissance As String
@@ -29,8 +30,9 @@ Namespace ServiceICIR
         Public RangNaissance As String
     End Class
 
-    <XmlType([Namespace]:="urn:siram:insi")>
+    <XmlRoot([Namespace]:="urn:siram:insi")>
     Public Class TraitsDIdentite1
+        Inherits MessageXml
         Public NomNaissance As String
         <XmlElement("Prenom")> Public Prenom As String()
         Public Sexe As String
@@ -42,6 +44,7 @@ Namespace ServiceICIR
     ''' An answer is kept as the XML it came as; INSservice saves it and reads it back.
     ''' </summary>
     Public Class ReponseINS
+        Inherits MessageXml
         <XmlAnyElement()> Public Any As System.Xml.XmlElement()
     End Class
 

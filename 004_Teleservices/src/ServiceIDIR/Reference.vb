@@ -41,12 +41,14 @@ Namespace ServiceIDIR
         Public TraitsIdentiteIndividu As TraitsDIdentite
     End Class
 
-    <XmlType([Namespace]:="urn:siram:insi")>
+    <XmlRoot([Namespace]:="urn:siram:insi")>
     Public Class Requete
+        Inherits MessageXml
         Public IndividuVerifie As Individu
     End Class
 
     Public Class ReponseINS
+        Inherits MessageXml
         <XmlAnyElement()> Public Any As System.Xml.XmlElement()
     End Class
 

@@ -35,15 +35,17 @@ Namespace ePrescriptionService
     End Class
 
     ''' <summary>A prescription to record (built by the prescription screen).</summary>
-    <XmlType([Namespace]:="urn:siram:eprescription"), XmlRoot("SE_CREEREPRESCR", [Namespace]:="urn:siram:eprescription")>
+    <XmlRoot("SE_CREEREPRESCR", [Namespace]:="urn:siram:eprescription")>
     Public Class SE_CREEREPRESCR_SE_CREEREPRESCR
+        Inherits MessageXml
         Public PATIENT As PATIENT_EPRESCR
         Public PRESCRIPTION As PRESCRIPTION_EPRESCR
         <XmlAnyElement()> Public Contenu As System.Xml.XmlElement()
     End Class
 
-    <XmlType([Namespace]:="urn:siram:eprescription")>
+    <XmlRoot([Namespace]:="urn:siram:eprescription")>
     Public Class SE_RECHEPRESCR
+        Inherits MessageXml
         Public TypePrescription As String
         Public TypeDate As String
         Public DateDebut As String
@@ -52,13 +54,15 @@ Namespace ePrescriptionService
         Public PATIENT As PATIENT_EPRESCR
     End Class
 
-    <XmlType([Namespace]:="urn:siram:eprescription")>
+    <XmlRoot([Namespace]:="urn:siram:eprescription")>
     Public Class SE_REPRECHEPRESCR
+        Inherits MessageXml
         <XmlElement("ARRECHEPRESCR")> Public Prescriptions As ARRECHEPRESCR()
     End Class
 
-    <XmlType([Namespace]:="urn:siram:eprescription")>
+    <XmlRoot([Namespace]:="urn:siram:eprescription")>
     Public Class SE_REPCREEREPRESCR
+        Inherits MessageXml
         Public Numero As String
         Public Code As String
         Public Libelle As String
