@@ -56,10 +56,17 @@ if ! locale -a 2>/dev/null | grep -qi '^fr_FR\.utf-\?8$'; then
 fi
 export LANG=fr_FR.UTF-8
 
+# The stand-in teleservices server (stubs/teleservices: INSi, ePrescription, health directory) on 127.0.0.1:8091,
+# the port the user ini names; its ePrescriptions are kept in the run folder. Stopped when the program ends.
+serveur="$ici/../stubs/teleservices/bin/Debug/net48/ServeurTeleservices.exe"
+mono "$serveur" 8091 "$(dirname "$serveur")/donnees.txt" "$run/eprescriptions.xml" >"$run/serveur-teleservices.log" 2>&1 &
+serveurs="$serveurs $!"
+trap 'kill $serveurs 2>/dev/null' EXIT
+
 cd "$run"
 export MONO_IOMAP=all
 if [ -z "$DISPLAY" ]; then
-  exec xvfb-run -a mono "$exe" "$run/ixranix.ini"
+  xvfb-run -a mono "$exe" "$run/ixranix.ini"
 else
-  exec mono "$exe" "$run/ixranix.ini"
+  mono "$exe" "$run/ixranix.ini"
 fi
