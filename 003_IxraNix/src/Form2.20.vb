@@ -337,6 +337,11 @@ Partial Friend Class Form2
         ToolTip1.SetToolTip(PictureBox_INS, IIf(insUtilise, "INS : " & TextBox_INS.Text, "Pas d'INS"))
     End Sub
 
+    ''' <summary>The INS picture shows the INS summary of the record (or that it has none).</summary>
+    Private Sub PictureBox_INS_MouseDown(sender As Object, e As MouseEventArgs) Handles PictureBox_INS.MouseDown
+        Teleservices.accesINS.afficheRecapINS(identgene, dnaiss.Text)
+    End Sub
+
     ''' <summary>A field of the record was edited: the record is marked as modified (Tag 1, which
     ''' savefichedescriptive and the closing read) and can be saved (savedel greys these again after a
     ''' save). While the form is made or the list is shown (column 3 of TLP0 open) the fields are being

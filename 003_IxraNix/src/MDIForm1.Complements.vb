@@ -108,10 +108,28 @@ Partial Friend Class MDIForm1
     Public Sub INS_Interroger_Click(ByVal sender As Object, ByVal e As EventArgs) Handles INS_Interroger.Click
         Try
             If Not is_form_load("Form2", False) OrElse Val(identgene) <= 0 Then Exit Sub
-            Teleservices.INSservice.interrogerINS(Nothing, Me)
+            ' The record's NIR (the key is taken from it or computed) and traits, as the preparation asks them.
+            ServiceCommon.NIR_Assure = Replace(Form2.secu.Text, " ", "")
+            ServiceCommon.Cle_NIR_Assure = ""
+            ServiceCommon.NIR_Beneficiaire = ""
+            Teleservices.accesINS.appelINS_preparation(identgene, traitINS(Form2.nomjf.Text, Form2.nom.Text), traitINS(Form2.TextBox_prenoms.Text, Form2.Prenom.Text), Form2.dnaiss.Text,
+                                                       IIf(Form2.masculin.Checked, "M", "F"), Trim(Form2.TextBox_INSEE.Text), AddressOf afficherINSTrouve, Me)
         Catch ex As Exception
             Divers.Log("INS_Interroger : " & ex.Message)
         End Try
+    End Sub
+
+    ' A birth trait of the record, or the usual one when it is empty (birth name, first names).
+    Private Function traitINS(ByVal naissance As String, ByVal usuel As String) As String
+        Return Trim(IIf(Trim(naissance) = "", usuel, naissance))
+    End Function
+
+    ' The INS found is shown on the record, which is saved with it.
+    Private Sub afficherINSTrouve()
+        Dim ins As Structures_publiques_services.INS = Teleservices.INSservice.ins_assure.ins_histo(0)
+        Form2.TextBox_INS.Text = ins.num_identifiant & ins.cle
+        Form2.TextBox_OID.Text = ins.OID
+        Form2.loadINS()
     End Sub
 
     ' The Vidal drug base is connected in the background at start ([vidal] lien=yes).

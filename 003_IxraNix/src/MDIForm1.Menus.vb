@@ -203,8 +203,12 @@ Partial Friend Class MDIForm1
     End Sub
 
     Private Sub INS_Verifier_Click(ByVal sender As Object, ByVal e As EventArgs) Handles INS_Verifier.Click
-        If Val(identgene) <= 0 Then Exit Sub
-        Teleservices.INSservice.verifierINS(Nothing, Me)
+        If Not is_form_load("Form2", False) OrElse Val(identgene) <= 0 Then Exit Sub
+        ' The INS stored on the record is checked (else its NIR), with the record's traits.
+        ServiceCommon.NIR_Assure = Replace(traitINS(Form2.TextBox_INS.Text, Form2.secu.Text), " ", "")
+        ServiceCommon.Cle_NIR_Assure = ""
+        Teleservices.accesINS.verifINS_preparation(identgene, traitINS(Form2.nomjf.Text, Form2.nom.Text), traitINS(Form2.TextBox_prenoms.Text, Form2.Prenom.Text), Form2.dnaiss.Text,
+                                                   IIf(Form2.masculin.Checked, "M", "F"), Nothing, Me)
     End Sub
 
     Private Sub IntegrerFluxDIdentite_Click(ByVal sender As Object, ByVal e As EventArgs) Handles IntégrerFluxDIdentitéToolStripMenuItem.Click
