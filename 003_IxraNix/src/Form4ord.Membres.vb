@@ -43,7 +43,7 @@ Partial Friend Class Form4ord
 
     ''' <summary>
     ''' The e-prescription request of the structured prescription: the patient of Form2 (NIR,
-    ''' birth date, names) and the prescription (date, type). Nothing when the patient has no NIR.
+    ''' birth date, names), the prescription (date, kind) and its lines. Nothing when the patient has no NIR.
     ''' </summary>
     Private Function creer_EPrescription(ByVal ordo As S_General.T_OrdoStruct) As Teleservices.ePrescriptionService.SE_CREEREPRESCR_SE_CREEREPRESCR
         Dim nir As String = Trim(Replace(Form2.secu.Text, " ", ""))
@@ -60,7 +60,24 @@ Partial Friend Class Form4ord
         demande.PRESCRIPTION = New Teleservices.ePrescriptionService.PRESCRIPTION_EPRESCR()
         demande.PRESCRIPTION.Numero = ""
         demande.PRESCRIPTION.DatePrescription = ordo.DateOrdo.ToString("yyyy-MM-dd")
-        demande.PRESCRIPTION.Type = ordo.TypeOrdo
+        demande.PRESCRIPTION.Type = "PRODUITS_SANTE"
+        ' What was prescribed: each line of the structured prescription (index 0 is never a line).
+        Dim doc As New Xml.XmlDocument()
+        Dim contenu As New List(Of Xml.XmlElement)
+        If ordo.Lignes IsNot Nothing Then
+            For i As Integer = 1 To UBound(ordo.Lignes)
+                If ordo.Lignes(i).Supprime OrElse Trim(ordo.Lignes(i).Libelle) = "" Then Continue For
+                Dim ligne As Xml.XmlElement = doc.CreateElement("LIGNE", "urn:siram:eprescription")
+                Dim noms() As String = {"Numero", "TypeCode", "Code", "Libelle", "Posologie", "Duree", "NbRenouvellement", "Commentaire"}
+                Dim valeurs() As String = {CStr(contenu.Count + 1), ordo.Lignes(i).TypeCode, ordo.Lignes(i).Code, ordo.Lignes(i).Libelle, ordo.Lignes(i).Posologie,
+                                           S_General.S_DeterminerLibelleDuree(ordo.Lignes(i).duree, ordo.Lignes(i).Duree_En), ordo.Lignes(i).NbRenouv, ordo.Lignes(i).Commentaire}
+                For k As Integer = 0 To UBound(noms)
+                    ligne.AppendChild(doc.CreateElement(noms(k), "urn:siram:eprescription")).InnerText = Teleservices.fonctionsCommunes.videsinothing(valeurs(k))
+                Next
+                contenu.Add(ligne)
+            Next
+        End If
+        demande.Contenu = contenu.ToArray()
         Return demande
     End Function
 
@@ -222,6 +239,8 @@ Partial Friend Class Form4ord
             rs.Fields("rtf2").Value = ordo2.Rtf
         End If
         rs.Fields("Datemaj").Value = Now
+        ' An ePrescription keeps its number, by which the ePrescription search finds the prescription again.
+        If g_Eordonnance Then rs.Fields("identepresc").Value = Teleservices.ePrescription.identifiantUniqueEPrescription
         rs.Update()
         rs.Close()
         OrdonnanceEnCours.NumOrdo = newId
@@ -244,6 +263,9 @@ Partial Friend Class Form4ord
     ''' </summary>
     Private Sub imprimer_ordo()
         ChargerOrdonnanceEnCours()
+        ' An ePrescription carries the number the service gave it, as the prescriptions' links read it.
+        Dim numero As String = Teleservices.ePrescription.identifiantUniqueEPrescription
+        If g_Eordonnance AndAlso numero <> "" AndAlso Not ordonnance.Text.Contains(numero) Then ordonnance.AppendText(vbCrLf & "<Numéro Eprescription:" & numero & ">")
         If g_PDFprint Then
             Dim dlg As New SaveFileDialog()
             dlg.Filter = "Document RTF (*.rtf)|*.rtf|Texte (*.txt)|*.txt"

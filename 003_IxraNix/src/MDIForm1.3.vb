@@ -1383,6 +1383,7 @@ Partial Friend Class MDIForm1
 
     temp_lirebalisegen = Space(255)
     g_MsOrdo = GetPrivateProfileInt("MsOrdo", "lien", 0, Filenameini)
+    modeEprescription = GetPrivateProfileInt("option", "Eprescription", 0, Filenameini) <> 0
 
     System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 

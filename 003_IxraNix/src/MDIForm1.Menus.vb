@@ -357,10 +357,9 @@ Partial Friend Class MDIForm1
         End Using
     End Sub
 
-    ' The health directory (Annuaire Santé): a practitioner looked up there by hand.
+    ' The health directory (Annuaire Santé): the colleagues and the users updated from it.
     Private Sub MiseAJourManuelleAnnuaireSante_Click(ByVal sender As Object, ByVal e As EventArgs) Handles MiseÀJourManuelleAnnuaireSantéToolStripMenuItem.Click
-        Dim f As New Teleservices.rechercheAnnuaire
-        f.ShowDialog()
+        S_General.onMajPsBase()
     End Sub
 
     ' The vaccination object of this workstation (typeobjet "vaccin", the one that shows this item) started for the patient.

@@ -23,24 +23,30 @@ Public Class InsiTests
         Return IxraNix.My.MyProject.Forms.Form2
     End Function
 
-    ' The stand-in on a free port, the run ini's [urlServices] pointed at it; the session as the start leaves it.
-    Public Sub New()
+    ' The stand-in (stubs/teleservices) started on a free port, with its state file; returned once it listens.
+    Friend Shared Function serveurTeleservices(ByRef port As Integer, ByVal etat As String) As Process
         Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
         l.Start()
-        Dim port As Integer = CType(l.LocalEndpoint, Net.IPEndPoint).Port
+        port = CType(l.LocalEndpoint, Net.IPEndPoint).Port
         l.Stop()
         Dim exe As String = Path.Combine(dossierData(), "..", "..", "stubs", "teleservices", "bin", "Debug", "net48", "ServeurTeleservices.exe")
-        serveur = Process.Start(New ProcessStartInfo("mono", """" & exe & """ " & port & " """ & Path.Combine(Path.GetDirectoryName(exe), "donnees.txt") & """ """ & Path.GetTempFileName() & """") With {.UseShellExecute = False})
+        Dim p As Process = Process.Start(New ProcessStartInfo("mono", """" & exe & """ " & port & " """ & Path.Combine(Path.GetDirectoryName(exe), "donnees.txt") & """ """ & etat & """") With {.UseShellExecute = False})
         Dim limite As Date = Now.AddSeconds(20)
         Do
             Try
                 Using c As New Net.Sockets.TcpClient("127.0.0.1", port)
                 End Using
-                Exit Do
+                Return p
             Catch When Now < limite
                 Threading.Thread.Sleep(200)
             End Try
         Loop
+    End Function
+
+    ' The stand-in, the run ini's [urlServices] pointed at it; the session as the start leaves it.
+    Public Sub New()
+        Dim port As Integer
+        serveur = serveurTeleservices(port, Path.GetTempFileName())
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
         Using r As New Repondeur(DialogResult.OK)
             If mydb Is Nothing Then

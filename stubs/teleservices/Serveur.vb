@@ -78,11 +78,11 @@ Module Serveur
     Private Sub repondre(ByVal ctx As HttpListenerContext)
         Dim req As HttpListenerRequest = ctx.Request
         If req.HttpMethod = "GET" Then
-            ' Directory: professionals by identifier, or whose "name first-name" starts with the text.
+            ' Directory: professionals by identifier (the RPPS, or 8 and the RPPS), or whose "name first-name" starts with the text.
             Dim id As String = req.QueryString("id"), nom As String = req.QueryString("nom")
             Dim lignes As New StringBuilder()
             For Each p As String() In professionnels
-                If (id IsNot Nothing AndAlso p(1) = id.Trim()) OrElse (nom IsNot Nothing AndAlso nom.Trim().Length > 0 AndAlso (p(2) & " " & p(3)).StartsWith(nom.Trim(), StringComparison.OrdinalIgnoreCase)) Then
+                If (id IsNot Nothing AndAlso (p(1) = id.Trim() OrElse "8" & p(1) = id.Trim())) OrElse (nom IsNot Nothing AndAlso nom.Trim().Length > 0 AndAlso (p(2) & " " & p(3)).StartsWith(nom.Trim(), StringComparison.OrdinalIgnoreCase)) Then
                     lignes.Append(String.Join(";", p, 1, 4)).Append(vbLf)
                 End If
             Next
@@ -173,11 +173,11 @@ Module Serveur
         Return New XElement(NS_EPRESC + e.Name.LocalName, e.Elements().Select(Function(x) dansEPresc(x)))
     End Function
 
-    ' ePrescription create: kept with its number, the day's date (yyyyMMdd) and a sequence.
+    ' ePrescription create: kept with its number of 18 digits, the day's date (yyyyMMdd) and a sequence.
     Private Function creer(ByVal corps As XElement) As XElement
         Dim tout As XElement = etat()
         Dim jour As String = Date.Today.ToString("yyyyMMdd")
-        Dim numero As String = jour & (tout.Elements().Count(Function(x) valeur(x, "Numero").StartsWith(jour)) + 1).ToString("0000")
+        Dim numero As String = jour & (tout.Elements().Count(Function(x) valeur(x, "Numero").StartsWith(jour)) + 1).ToString("0000000000")
         Dim p As XElement = dansEPresc(corps)
         Dim presc As XElement = premier(p, "PRESCRIPTION")
         If presc Is Nothing Then
