@@ -74,24 +74,27 @@ if ! locale -a 2>/dev/null | grep -qi '^fr_FR\.utf-\?8$'; then
 fi
 export LANG=fr_FR.UTF-8
 
+# The stand-in teleservices server (stubs/teleservices: INSi, ePrescription, health directory) on 127.0.0.1:8091,
+# the port the user ini names; its ePrescriptions are kept in the run folder. Stopped when the program ends.
+serveur="$ici/../stubs/teleservices/bin/Debug/net48/ServeurTeleservices.exe"
+mono "$serveur" 8091 "$(dirname "$serveur")/donnees.txt" "$run/eprescriptions.xml" >"$run/serveur-teleservices.log" 2>&1 &
+serveurs="$serveurs $!"
 # DMP: the local DMP base ([DMP] mdb, an empty SQLite file to which the program adds its tables) and the stand-in DMP server (stubs/ServeurDMP) on 127.0.0.1:8092, which the
 # program's app.config names; its store is <run>/dmp-serveur, its log <run>/dmp-serveur.log; stopped with the program.
 [ -f "$run/dmp.mdb" ] || : > "$run/dmp.mdb"
 serveurdmp="$ici/../stubs/ServeurDMP/bin/Debug/net48/ServeurDMP.exe"
 mono "$serveurdmp" 8092 "$run/dmp-serveur" > "$run/dmp-serveur.log" 2>&1 &
-pid_serveurdmp=$!
-trap 'kill $pid_serveurdmp 2>/dev/null' EXIT
+serveurs="$serveurs $!"
+trap 'kill $serveurs 2>/dev/null' EXIT
 
 cd "$run"
 export MONO_IOMAP=all
 # The communication program's stand-in (stubs/communication) files what is dropped into hprim/depot; stopped after.
 mono "$ici/../stubs/communication/bin/Debug/net48/ModuleCommunication.exe" "$run/fhprim.ini" "$run/hprim/depot" &
-communication=$!
-trap 'kill $communication 2>/dev/null' EXIT
+serveurs="$serveurs $!"
 # The mail servers' stand-in (stubs/smtp, run by dotnet) on 127.0.0.1:2525 keeps each message in mails/; stopped after.
 OPENSSL_CONF="$ici/../stubs/smtp/openssl.cnf" dotnet "$ici/../stubs/smtp/bin/Debug/net10.0/ServeurSmtp.dll" 2525 "$run/mails" &
-smtp=$!
-trap 'kill $pid_serveurdmp $communication $smtp 2>/dev/null' EXIT
+serveurs="$serveurs $!"
 if [ -z "$DISPLAY" ]; then
   xvfb-run -a mono "$exe" "$run/ixranix.ini"
 else
