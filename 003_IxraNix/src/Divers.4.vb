@@ -98,7 +98,9 @@ Partial Module Divers
                         If Not g_form_max Then Form4ord.Form4ord_Activated(Form4ord, New System.EventArgs)
 
                     Else
+                        l_cache = Form4ord.IsHandleCreated
                         Form4ord.Show()
+                        If l_cache Then Form4ord.Form4ord_Activated(Form4ord, New System.EventArgs)
 
                     End If
                     Form4ord.Focus()

@@ -34,8 +34,16 @@ Partial Friend Class Form4ord
         load_function()
     End Sub
 
-    ''' <summary>What belongs to the patient: his prescriptions, history and physiological data.</summary>
+    ''' <summary>What belongs to the patient: his name, prescriptions, history and physiological data;
+    ''' the screen hidden by its Fermer is shown again.</summary>
     Public Sub load_function_patient()
+        Label7.Text = " " & Form2.nom.Text
+        Label6.Text = " " & Form2.Prenom.Text
+        If g_droitINS = False Then
+            Label7.Text = replace_all(Label7.Text, "*")
+            Label6.Text = replace_all(Label6.Text, "*")
+        End If
+        me_hided = False
         comboordoprecedente()
         loadante_patient()
         loadphysio()

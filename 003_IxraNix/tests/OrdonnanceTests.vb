@@ -103,6 +103,17 @@ Public Class OrdonnanceTests
                 r.reponse = DialogResult.Yes
                 f.Commandsup.PerformClick()
                 Assert.Null(lire(sql, "Texte"))
+
+                ' Closed by its Fermer, then opened again as the menu opens it: with the current patient, and
+                ' Fermer closes it again.
+                f.BTfermer.PerformClick()
+                Assert.False(f.Visible)
+                IxraNix.My.MyProject.Forms.Form2.nom.Text = "MARTIN"
+                gereform1("Form4ord", 2)
+                Assert.True(f.Visible)
+                Assert.Equal(" MARTIN", f.Label7.Text)
+                f.BTfermer.PerformClick()
+                Assert.False(f.Visible)
             Finally
                 f.Dispose()
                 fermerTout()
