@@ -134,6 +134,8 @@ Partial Class Form2
         If enresize And Me.Visible = False Then Exit Sub
         If TLP0.ColumnStyles(3).Width = 0 Then Exit Sub
         Dim fixecol As Integer
+        ' The shares are kept at 0 or more when the window is very narrow (as it comes back from minimized):
+        ' Mono sizes a column of negative width to its items, which a virtual list can't enumerate.
 
         If g_SEGUR Then
             ListViewVirtualMode.Columns(4).Width = 0
@@ -148,10 +150,10 @@ Partial Class Form2
             fixecol = ListViewVirtualMode.ClientSize.Width - fixecol
             fixecol = fixecol / 5
 
-            ListViewVirtualMode.Columns(0).Width = ListViewVirtualMode.Columns(0).Width + fixecol
-            ListViewVirtualMode.Columns(1).Width = ListViewVirtualMode.Columns(1).Width + fixecol
-            ListViewVirtualMode.Columns(2).Width = ListViewVirtualMode.Columns(2).Width + fixecol
-            ListViewVirtualMode.Columns(3).Width = ListViewVirtualMode.Columns(3).Width + fixecol
+            ListViewVirtualMode.Columns(0).Width = Math.Max(0, ListViewVirtualMode.Columns(0).Width + fixecol)
+            ListViewVirtualMode.Columns(1).Width = Math.Max(0, ListViewVirtualMode.Columns(1).Width + fixecol)
+            ListViewVirtualMode.Columns(2).Width = Math.Max(0, ListViewVirtualMode.Columns(2).Width + fixecol)
+            ListViewVirtualMode.Columns(3).Width = Math.Max(0, ListViewVirtualMode.Columns(3).Width + fixecol)
 
             fixecol = ListViewVirtualMode.Columns(0).Width + ListViewVirtualMode.Columns(1).Width + _
                       ListViewVirtualMode.Columns(2).Width + ListViewVirtualMode.Columns(3).Width + _
@@ -159,7 +161,7 @@ Partial Class Form2
             ' Column 1 takes up whatever difference remains, so the columns fill the client width
             ' exactly. In the example above it gains another 75 to reach 800.
             If ListViewVirtualMode.ClientSize.Width <> fixecol Then
-                ListViewVirtualMode.Columns(1).Width = ListViewVirtualMode.Columns(1).Width - (fixecol - ListViewVirtualMode.ClientSize.Width)
+                ListViewVirtualMode.Columns(1).Width = Math.Max(0, ListViewVirtualMode.Columns(1).Width - (fixecol - ListViewVirtualMode.ClientSize.Width))
             End If
 
         Else
@@ -174,16 +176,16 @@ Partial Class Form2
             ' column, which is 3 more than the 302 pixels available.
             fixecol = fixecol / 3
 
-            ListViewVirtualMode.Columns(0).Width = ListViewVirtualMode.Columns(0).Width + fixecol
-            ListViewVirtualMode.Columns(1).Width = ListViewVirtualMode.Columns(1).Width + fixecol
-            ListViewVirtualMode.Columns(3).Width = ListViewVirtualMode.Columns(3).Width + fixecol
+            ListViewVirtualMode.Columns(0).Width = Math.Max(0, ListViewVirtualMode.Columns(0).Width + fixecol)
+            ListViewVirtualMode.Columns(1).Width = Math.Max(0, ListViewVirtualMode.Columns(1).Width + fixecol)
+            ListViewVirtualMode.Columns(3).Width = Math.Max(0, ListViewVirtualMode.Columns(3).Width + fixecol)
 
             fixecol = ListViewVirtualMode.Columns(0).Width + ListViewVirtualMode.Columns(1).Width + _
                       ListViewVirtualMode.Columns(3).Width
             ' Only an overflow from rounding is trimmed, and it comes off column 0. A shortfall,
             ' such as 301 / 3 giving 100 each, is left as a gap of 1 pixel.
             If ListViewVirtualMode.ClientSize.Width < fixecol Then
-                ListViewVirtualMode.Columns(0).Width = ListViewVirtualMode.Columns(0).Width - (fixecol - ListViewVirtualMode.ClientSize.Width)
+                ListViewVirtualMode.Columns(0).Width = Math.Max(0, ListViewVirtualMode.Columns(0).Width - (fixecol - ListViewVirtualMode.ClientSize.Width))
             End If
         End If
         ListViewVirtualMode.Font = New Font(nom.Name, nom.Font.Size)

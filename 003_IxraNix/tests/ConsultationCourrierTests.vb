@@ -93,11 +93,7 @@ Public Class ConsultationCourrierTests
                 Assert.Equal("1/1", f.SSLabel_nbrC.Text)
                 Assert.Equal("Dernière consultation il y a 0 jour", f.text2.Text)
             Finally
-                ' Form2, minimized by gereform1, is made active again as the screens go: its list is not laid out
-                ' again meanwhile (Mono fails on a column width that the transient sizes make -1 or -2).
-                enresize = True
                 fermerTout(True)
-                enresize = False
             End Try
         End Using
     End Sub
@@ -173,11 +169,7 @@ Public Class ConsultationCourrierTests
                 Assert.True(f.Grid2.Visible)
                 Assert.NotNull(f.Grid2.FindItemWithText("arret"))
             Finally
-                ' Form2, minimized by gereform1, is made active again as the screens go: its list is not laid out
-                ' again meanwhile (Mono fails on a column width that the transient sizes make -1 or -2).
-                enresize = True
                 fermerTout(True)
-                enresize = False
             End Try
         End Using
     End Sub
