@@ -11,3 +11,11 @@ INSERT INTO civilite (civilite) VALUES ('M.');
 INSERT INTO civilite (civilite) VALUES ('Mme');
 INSERT INTO civilite (civilite) VALUES ('Dr');
 INSERT INTO civilite (civilite) VALUES ('Pr');
+-- A few entries of the pathology dictionary (S_Dictionnaire, CIM-10 codes without their dots, as the program
+-- stores them) that the structured prescription and the record's settings search: no screen of the code types in a new one.
+INSERT INTO S_Dictionnaire (libelle, classification, code, type, BdM) VALUES ('Asthme', 'CIM10', 'J45', 'PATHOLOGIE', '');
+INSERT INTO S_Dictionnaire (libelle, classification, code, type, BdM) VALUES ('Diabète sucré de type 2', 'CIM10', 'E11', 'PATHOLOGIE', '');
+INSERT INTO S_Dictionnaire (libelle, classification, code, type, BdM) VALUES ('Hypertension essentielle', 'CIM10', 'I10', 'PATHOLOGIE', '');
+INSERT INTO S_Dictionnaire (libelle, classification, code, type, BdM) VALUES ('Hypothyroïdie', 'CIM10', 'E039', 'PATHOLOGIE', '');
+INSERT INTO S_Dictionnaire (libelle, classification, code, type, BdM) VALUES ('Bronchopneumopathie chronique obstructive', 'CIM10', 'J449', 'PATHOLOGIE', '');
+INSERT INTO S_Dictionnaire (libelle, classification, code, type, BdM) VALUES ('Angine', 'CIM10', 'J039', 'PATHOLOGIE', '');

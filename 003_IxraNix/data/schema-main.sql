@@ -614,12 +614,12 @@ CREATE TABLE S_LigneOrdo (
 
 CREATE TABLE S_Ordo (
   id INTEGER PRIMARY KEY AUTOINCREMENT,
-  allaitement INTEGER,
+  allaitement TEXT(10) COLLATE NOCASE,
   Consentement BOOLEAN DEFAULT 0,
   consultant TEXT(255) COLLATE NOCASE,
-  controleBdM INTEGER,
-  controleOK BOOLEAN DEFAULT 0,
-  creatinine DOUBLE,
+  controleBdM TEXT(255) COLLATE NOCASE,
+  controleOK TEXT(255) COLLATE NOCASE,
+  creatinine TEXT(10) COLLATE NOCASE,
   dateameno DATETIME,
   datecontrole DATETIME,
   dateordo DATETIME,
@@ -632,12 +632,12 @@ CREATE TABLE S_Ordo (
   insuffisancehepatique TEXT(50) COLLATE NOCASE,
   libelle TEXT(255) COLLATE NOCASE,
   pharmacie TEXT(255) COLLATE NOCASE,
-  poids DOUBLE,
+  poids TEXT(10) COLLATE NOCASE,
   prescripteur TEXT(255) COLLATE NOCASE,
   sexe TEXT(255) COLLATE NOCASE,
   supprime BOOLEAN DEFAULT 0,
   supprimepar TEXT(255) COLLATE NOCASE,
-  taille DOUBLE,
+  taille TEXT(10) COLLATE NOCASE,
   typeordo TEXT(255) COLLATE NOCASE,
   Urgence BOOLEAN DEFAULT 0
 );

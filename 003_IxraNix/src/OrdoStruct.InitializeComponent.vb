@@ -6,6 +6,7 @@ Partial Class OrdoStruct
 
     <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponent()
         Me.components = New System.ComponentModel.Container()
+        Me.ToolTip1 = New System.Windows.Forms.ToolTip(Me.components)
         Me.dtpDateOrdo = New System.Windows.Forms.DateTimePicker()
         Me._Imagetab_9 = New System.Windows.Forms.Button()
         Me.Ctxms1 = New System.Windows.Forms.ContextMenuStrip(Me.components)
@@ -302,6 +303,11 @@ Partial Class OrdoStruct
         Me.TLP0.Location = New System.Drawing.Point(6, 6)
         Me.TLP0.Size = New System.Drawing.Size(10, 10)
         Me.TLP0.Name = "TLP0"
+        ' The five rows that the prescription screen sets (load_Ordo_struct: the button row TLP2 at the top, row 4 collapsed).
+        Me.TLP0.RowCount = 5
+        For i As Integer = 0 To 4
+            Me.TLP0.RowStyles.Add(New System.Windows.Forms.RowStyle())
+        Next
         Me.Panel1.Name = "Panel1"
         Me.TLP1.Location = New System.Drawing.Point(388, 6)
         Me.TLP1.Size = New System.Drawing.Size(10, 10)

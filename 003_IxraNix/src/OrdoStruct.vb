@@ -403,7 +403,7 @@ Partial Friend Class OrdoStruct
 
     ''' <summary>
     ''' This handler does not check btnPathoOrdo.Enabled or the selected line. Only the dialog's
-    ''' EstModifie flag is read here.
+    ''' EstModifie flag tells whether its conditions are taken back.
     ''' </summary>
     Private Sub btnPathoOrdo_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnPathoOrdo.Click
         Dim frm As New S_RechercheDictionnaire
@@ -417,9 +417,15 @@ Partial Friend Class OrdoStruct
         frm.S_forecolor = m_forecolor
         frm.S_backcolorZS = m_backcolorZS
         frm.S_forecolorZS = m_forecolorZS
+        ' Mode 2 edits the conditions of the whole prescription through S_General.DonneesOrdo, as Mode 3 those of a
+        ' line through S_General.DonneesLigneOrdo: they are handed in, and taken back when the dialog reports a change.
+        S_General.DonneesOrdo = S_General.OrdoStruct_Renamed.Pathologies
         frm.Mode = 2
         frm.ShowDialog()
-        If frm.EstModifie Then OrdonnanceEstModifiee()
+        If frm.EstModifie Then
+            S_General.OrdoStruct_Renamed.Pathologies = S_General.DonneesOrdo
+            OrdonnanceEstModifiee()
+        End If
     End Sub
 
     Private Sub btnVidal_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnVidal.Click

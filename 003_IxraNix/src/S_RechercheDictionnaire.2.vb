@@ -130,7 +130,7 @@ Partial Friend Class S_RechercheDictionnaire
 
         newColumn = ListeRecherche.Columns.Add("")
         newColumn.text = "Libelle"
-        newColumn.width = ListeRecherche.Width - 1470 - 90
+        newColumn.width = ListeRecherche.Width - 140 - 90
         newColumn_category = ListeRecherche.Columns.Add("")
         newColumn_category.text = "Base"
         newColumn_category.width = 70

@@ -547,6 +547,7 @@ Partial Class formparamordo
         '_SSTab3_TabPage0
         '
         Me._SSTab3_TabPage0.Controls.Add(Me.fraSample4)
+        Me._SSTab3_TabPage0.Controls.Add(Me.CheckBox_ActiverListeOrdo)
         Me._SSTab3_TabPage0.Controls.Add(Me._picOptions_3)
         Me._SSTab3_TabPage0.Controls.Add(Me.fraSample3)
         Me._SSTab3_TabPage0.Controls.Add(Me._picOptions_2)
@@ -1246,9 +1247,9 @@ Partial Class formparamordo
         '
         'CheckBox_ActiverListeOrdo
         '
-        Me.CheckBox_ActiverListeOrdo.Location = New System.Drawing.Point(6, 4)
+        Me.CheckBox_ActiverListeOrdo.Location = New System.Drawing.Point(8, 400)
         Me.CheckBox_ActiverListeOrdo.Name = "CheckBox_ActiverListeOrdo"
-        Me.CheckBox_ActiverListeOrdo.Size = New System.Drawing.Size(230, 20)
+        Me.CheckBox_ActiverListeOrdo.Size = New System.Drawing.Size(200, 20)
         Me.CheckBox_ActiverListeOrdo.Text = "CheckBox_ActiverListeOrdo"
         '
         'Label10
@@ -1371,7 +1372,6 @@ Partial Class formparamordo
         '
         'Shape1
         '
-        Me.Shape1.Controls.Add(Me.CheckBox_ActiverListeOrdo)
         Me.Shape1.Controls.Add(Me.Label10)
         Me.Shape1.Controls.Add(Me.Label2)
         Me.Shape1.Controls.Add(Me.ButtonOrdoSuppr)

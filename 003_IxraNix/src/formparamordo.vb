@@ -77,7 +77,7 @@ bb:
         retour = WritePrivateProfileString("ordo_struct", "ordostructshow", tempval, Filenameini)
 
         tempval = CStr(cbImpDirecte.CheckState)
-        retour = WritePrivateProfileString("ordo_struct", "ImpressionDirecte", tempval, Filenameini)
+        retour = WritePrivateProfileString("ordonnance", "ImpressionDirecte", tempval, Filenameini)
 
         tempval = CStr(Check_ordostructfull.CheckState)
         retour = WritePrivateProfileString("ordo_struct", "ordostructfull", tempval, Filenameini)

@@ -103,6 +103,35 @@ Friend Module DonneesDeTest
         End Sub
     End Class
 
+    ' Runs an action once on the first screen of type T shown (a dialog the program opens modally) while a test
+    ' waits; a failure of the action closes the screen and is raised again at the end.
+    Friend Class Pilote(Of T As Form)
+        Implements IDisposable
+        Private WithEvents minuteur As New Timer With {.Interval = 100}
+        Private ReadOnly action As Action(Of T)
+        Private fait As Boolean
+        Private erreur As Exception
+        Friend Sub New(ByVal a As Action(Of T))
+            action = a
+            minuteur.Start()
+        End Sub
+        Private Sub minuteur_Tick(sender As Object, e As EventArgs) Handles minuteur.Tick
+            Dim f As T = Application.OpenForms.OfType(Of T)().FirstOrDefault(Function(x) x.Visible)
+            If f Is Nothing OrElse fait Then Exit Sub
+            fait = True
+            Try
+                action(f)
+            Catch ex As Exception
+                erreur = ex
+                f.Close()
+            End Try
+        End Sub
+        Public Sub Dispose() Implements IDisposable.Dispose
+            minuteur.Dispose()
+            If erreur IsNot Nothing Then Throw New Exception("dans " & GetType(T).Name, erreur)
+        End Sub
+    End Class
+
     ' Closes the screens a test opened; with garderPrincipal the main window and the patient screen stay.
     Friend Sub fermerTout(Optional ByVal garderPrincipal As Boolean = False)
         For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()

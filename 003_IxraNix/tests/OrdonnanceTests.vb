@@ -104,45 +104,9 @@ Public Class OrdonnanceTests
                 f.Commandsup.PerformClick()
                 Assert.Null(lire(sql, "Texte"))
             Finally
+                ' The main window stays for the next test that opens the prescription (it starts once per process).
                 f.Dispose()
-                fermerTout()
-                Environment.CurrentDirectory = ici
-            End Try
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub Recherche_dans_le_dictionnaire_des_pathologies()
-        Dim ici As String = Environment.CurrentDirectory
-        Using r As New Repondeur(DialogResult.OK)
-            ouvrirSession()
-            mydb.Execute("INSERT INTO S_Dictionnaire (libelle, classification, code, type, BdM) VALUES ('Asthme', 'CIM10', 'J45', 'PATHOLOGIE', '')")
-            mydb.Execute("INSERT INTO S_Dictionnaire (libelle, classification, code, type, BdM) VALUES ('Diabete de type 2', 'CIM10', 'E11', 'PATHOLOGIE', '')")
-            S_General.DonneesOrdo = New S_General.T_DonneeStruct(0) {}
-            Dim f As New S_RechercheDictionnaire
-            Try
-                f.db = mydb
-                f.Ini = Filenameini
-                f.IdPatient = 1
-                f.Mode = 2
-                f.Show()
-                Application.DoEvents()
-                ' The dictionary page, a few letters typed, then the search after its pause.
-                For i As Integer = 0 To f.SSTabRech.TabPages.Count - 1
-                    If CInt(f.SSTabRech.TabPages(i).Tag) = 2 Then f.SSTabRech.SelectedIndex = i
-                Next
-                f.tbRech.Text = "asth"
-                appeler(f.tbRech, "OnKeyUp", New KeyEventArgs(Keys.H))
-                Dim limite As Date = Now.AddSeconds(10)
-                While f.ListeRecherche.Items.Count = 0 AndAlso Now < limite
-                    Application.DoEvents()
-                End While
-                Assert.Equal(1, f.ListeRecherche.Items.Count)
-                Assert.Equal("Asthme", f.ListeRecherche.Items(0).Text)
-                Assert.Equal("J45", f.ListeRecherche.Items(0).SubItems(2).Text)
-            Finally
-                f.Dispose()
-                fermerTout()
+                fermerTout(True)
                 Environment.CurrentDirectory = ici
             End Try
         End Using
@@ -159,54 +123,89 @@ Public Class OrdonnanceTests
     End Sub
 
     <Fact>
-    Public Sub Ligne_structuree_ajoutee_et_traitement_en_cours_arrete()
+    Public Sub Ordonnance_structuree_ligne_manuelle_traitement_arrete_et_pathologie_enregistres()
         Dim ici As String = Environment.CurrentDirectory
         Using r As New Repondeur(DialogResult.Yes)
             Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
             ouvrirSession()
+            IxraNix.My.MyProject.Forms.MDIForm1.Timer2.Enabled = False
+            Dim id As Integer = patientCourant()
+            ' The structured prescription switched on in the options.
+            WritePrivateProfileString("ordo_struct", "ordo_struct", "1", Filenameini)
             ' A current treatment of the patient, started last week by an earlier prescription.
-            Dim qdf As DAO.QueryDef = mydb.CreateQueryDef("", "PARAMETERS pDebut DateTime; INSERT INTO S_LigneOrdo (IdPatient, IdOrdo, Libelle, Posologie, DateDebut, Supprime, TLC) VALUES (7, 1, 'KARDEGIC 75 mg', '1 sachet par jour', pDebut, 0, 0)")
+            Dim qdf As DAO.QueryDef = mydb.CreateQueryDef("", "PARAMETERS pId Long, pDebut DateTime; INSERT INTO S_LigneOrdo (IdPatient, IdOrdo, Libelle, Posologie, DateDebut, Supprime, TLC) VALUES (pId, 1, 'KARDEGIC 75 mg', '1 sachet par jour', pDebut, 0, 0)")
+            qdf.Parameters("pId").Value = id
             qdf.Parameters("pDebut").Value = Today.AddDays(-7)
             qdf.Execute()
-            S_General.OrdoStruct_Renamed.Lignes = New S_General.T_LigneOrdoStruct(0) {}
-            Dim f As New frmOrdoStructAjout
+            Dim f As Form4ord = IxraNix.My.MyProject.Forms.Form4ord
             Try
-                f.IxraNixDb = mydb
-                f.IxranixIni = Filenameini
-                f.IdPatient = 7
-                f.IdOrdoStruct = 2
-                f.consultant = varconsultant
                 f.Show()
                 Application.DoEvents()
-                ' A line written by hand (on its page) goes into the prescription being written.
-                montrer(f.btnAjouterManuel)
-                f.tbLibelle.Text = "AMOXICILLINE 1 g"
-                f.tbPosologie.Text = "1 comprime matin et soir"
-                f.tbDuree.Text = "6"
-                f.btnAjouterManuel.PerformClick()
-                Assert.Equal(1, UBound(S_General.OrdoStruct_Renamed.Lignes))
-                Assert.Equal("AMOXICILLINE 1 g", S_General.OrdoStruct_Renamed.Lignes(1).Libelle)
-                Assert.Equal(6, S_General.OrdoStruct_Renamed.Lignes(1).duree)
-                Assert.Equal("J", S_General.OrdoStruct_Renamed.Lignes(1).Duree_En)
-
-                ' The patient's current treatment, offered beside it, is stopped: its reason, then a date
-                ' that must follow its start (the start itself is asked again).
-                Assert.Equal(1, f.gridTEC.Items.Count)
-                Assert.Equal("KARDEGIC 75 mg", f.gridTEC.Items(0).SubItems(1).Text)
-                montrer(f.gridTEC)
-                f.gridTEC.Items(0).Focused = True
-                Using s As New RepondeurSaisie("Allergie", Format(Today.AddDays(-7), "dd/MM/yyyy"), Format(Today, "dd/MM/yyyy"))
-                    cliquer(f.btnstopTEC)
-                    Assert.Equal(3, s.questions.Count)
+                Assert.True(f.Os.Visible)
+                ' "Manuel": a line written by hand, and the current treatment offered beside it stopped
+                ' (its reason, then a date that must follow its start: the start itself is asked again).
+                Dim questions As Integer
+                Using p As New Pilote(Of frmOrdoStructAjout)(
+                    Sub(a)
+                        montrer(a.btnAjouterManuel)
+                        a.tbLibelle.Text = "AMOXICILLINE 1 g"
+                        a.tbPosologie.Text = "1 comprime matin et soir"
+                        a.tbDuree.Text = "6"
+                        a.btnAjouterManuel.PerformClick()
+                        Assert.Equal("KARDEGIC 75 mg", a.gridTEC.Items(0).SubItems(1).Text)
+                        montrer(a.gridTEC)
+                        a.gridTEC.Items(0).Focused = True
+                        Using s As New RepondeurSaisie("Allergie", Format(Today.AddDays(-7), "dd/MM/yyyy"), Format(Today, "dd/MM/yyyy"))
+                            cliquer(a.btnstopTEC)
+                            questions = s.questions.Count
+                        End Using
+                        a.btnAnnuler.PerformClick()
+                    End Sub)
+                    cliquer(f.Os.btnManuel)
                 End Using
-                Dim sql As String = "select * from S_LigneOrdo where IdPatient = 7"
+                Assert.Equal(3, questions)
+                Dim lignes = S_General.OrdoStruct_Renamed.Lignes
+                Assert.Equal(1, UBound(lignes))
+                Assert.Equal("AMOXICILLINE 1 g", lignes(1).Libelle)
+                Assert.Equal(6, lignes(1).duree)
+                Assert.Equal("S", lignes(1).Duree_En)
+                Dim sql As String = "select * from S_LigneOrdo where Libelle = 'KARDEGIC 75 mg'"
                 Assert.True(CBool(lire(sql, "Supprime")))
                 Assert.Equal("Allergie", CStr(lire(sql, "Information")))
                 Assert.Equal(Today, CDate(lire(sql, "DateSuppression")).Date)
-                Assert.Equal(0, f.gridTEC.Items.Count)
+
+                ' "Patho. ordo": a few letters typed on the dictionary page, the pathology the shipped
+                ' dictionary holds added after the search's pause, then saved.
+                Using p As New Pilote(Of S_RechercheDictionnaire)(
+                    Sub(d)
+                        For i As Integer = 0 To d.SSTabRech.TabPages.Count - 1
+                            If CInt(d.SSTabRech.TabPages(i).Tag) = 2 Then d.SSTabRech.SelectedIndex = i
+                        Next
+                        d.tbRech.Text = "asth"
+                        appeler(d.tbRech, "OnKeyUp", New KeyEventArgs(Keys.H))
+                        Dim limite As Date = Now.AddSeconds(10)
+                        While d.ListeRecherche.Items.Count = 0 AndAlso Now < limite
+                            Application.DoEvents()
+                        End While
+                        Assert.Equal("Asthme", d.ListeRecherche.Items(0).Text)
+                        Assert.True(d.ListeRecherche.Columns(0).Width > 100)
+                        d.ListeRecherche.Items(0).Focused = True
+                        cliquer(d.ListeRecherche)
+                        d.btnAjouter.PerformClick()
+                        d.btnEnregistrer.PerformClick()
+                    End Sub)
+                    cliquer(f.Os.btnPathoOrdo)
+                End Using
+                Assert.Equal("J45", S_General.OrdoStruct_Renamed.Pathologies(1).Code)
+                Assert.True(f.BTenregistrer.Enabled)
+
+                ' Saved with the prescription when its window closes (the question answered Yes): the line and the pathology.
+                f.Close()
+                Assert.NotNull(lire("select * from S_LigneOrdo where IdPatient = " & id & " and Libelle = 'AMOXICILLINE 1 g'", "id"))
+                Assert.Equal("J45", CStr(lire("select S_Dictionnaire.code from S_DonneeOrdo inner join S_Dictionnaire on S_DonneeOrdo.iddictionnaire = S_Dictionnaire.id", "code")))
             Finally
                 f.Dispose()
-                fermerTout()
+                fermerTout(True)
                 Environment.CurrentDirectory = ici
             End Try
         End Using

@@ -96,12 +96,19 @@ Public Class ParametresTests
             Dim avant As Boolean = Fm.formparamordo.Check12.Checked
             Fm.formparamordo.Check12.Checked = Not avant
             Fm.formparamordo.Text42.Text = "  -"
+            ' The models-list printing and the direct printing ticked (the first box lies inside the window).
+            Dim liste As CheckBox = Fm.formparamordo.CheckBox_ActiverListeOrdo
+            Assert.True(Fm.formparamordo.ClientRectangle.Contains(Fm.formparamordo.RectangleToClient(liste.RectangleToScreen(liste.ClientRectangle))))
+            liste.Checked = True
+            Fm.formparamordo.cbImpDirecte.Checked = True
             fermerEnEnregistrant(Fm.formparamordo)
             Assert.Equal(If(avant, "no", "yes"), lireIni("ordonnance", "ordopoids"))
             ' The separator as the start reads it back: its first and last characters are dropped.
             Assert.Equal(".  -3", lireIni("ordonnance", "sepaposo2"))
             Fm.formparamordo.Show()
             Assert.Equal(Not avant, Fm.formparamordo.Check12.Checked)
+            Assert.True(Fm.formparamordo.CheckBox_ActiverListeOrdo.Checked)
+            Assert.True(Fm.formparamordo.cbImpDirecte.Checked)
         Finally
             fermerTout()
         End Try
