@@ -133,7 +133,12 @@ CREATE TABLE BioLigneExamenType (
   libelle_lign_ex_type TEXT(255) COLLATE NOCASE,
   max_lign_ex_type TEXT(255) COLLATE NOCASE,
   min_lign_ex_type TEXT(255) COLLATE NOCASE,
-  unite_lign_ex_type TEXT(255) COLLATE NOCASE
+  unite_lign_ex_type TEXT(255) COLLATE NOCASE,
+  comment_lign_ex LONGTEXT COLLATE NOCASE,
+  max_lign_ex TEXT(255) COLLATE NOCASE,
+  min_lign_ex TEXT(255) COLLATE NOCASE,
+  unite_lign_ex TEXT(255) COLLATE NOCASE,
+  valeur_lign_ex TEXT(255) COLLATE NOCASE
 );
 
 CREATE TABLE BioPreferencesVariables (
@@ -335,7 +340,12 @@ CREATE TABLE flashtype (
 );
 
 CREATE TABLE Ligne_examen_type (
-  libelle_lign_ex_type TEXT(255) COLLATE NOCASE
+  libelle_lign_ex_type TEXT(255) COLLATE NOCASE,
+  comment_lign_ex LONGTEXT COLLATE NOCASE,
+  max_lign_ex TEXT(255) COLLATE NOCASE,
+  min_lign_ex TEXT(255) COLLATE NOCASE,
+  unite_lign_ex TEXT(255) COLLATE NOCASE,
+  valeur_lign_ex TEXT(255) COLLATE NOCASE
 );
 
 CREATE TABLE medtraitant (

@@ -68,13 +68,17 @@ Partial Friend Class Bio_Form
                     ' The dot is swapped for a comma because, under Option Strict Off, the string
                     ' is turned into a Double with the current culture, which must read the comma
                     ' as the decimal separator.
-                    Dim newvalue As Double = convertitUnite(UnHist, ucodeLoinc, ValHist.Replace(".", ","), codeLoincHist, codeLoinc)
-                    ' coeff is the ratio of the stored value to the converted one, so dividing the
-                    ' stored min and max by it puts the bounds in the same unit as the value. For
-                    ' example, a stored 10 converted to 5 gives coeff 2, and a stored min of 4
-                    ' becomes 2.
-                    Dim coeff As Double = ValHist.Replace(".", ",") / newvalue
-                    ValHist = newvalue
+                    ' A line without result (empty value) is listed as it is, with its bounds unconverted.
+                    Dim coeff As Double = 1
+                    If ValHist <> "" Then
+                        Dim newvalue As Double = convertitUnite(UnHist, ucodeLoinc, ValHist.Replace(".", ","), codeLoincHist, codeLoinc)
+                        ' coeff is the ratio of the stored value to the converted one, so dividing the
+                        ' stored min and max by it puts the bounds in the same unit as the value. For
+                        ' example, a stored 10 converted to 5 gives coeff 2, and a stored min of 4
+                        ' becomes 2.
+                        coeff = ValHist.Replace(".", ",") / newvalue
+                        ValHist = newvalue
+                    End If
 
                     ' The stored unit is kept when neither a preferred nor a reference unit was
                     ' found for the code.
@@ -82,8 +86,10 @@ Partial Friend Class Bio_Form
                         UnHist = ucodeLoinc
                     End If
 
-                    minHist = Math.Round(Trim$(Outils.videsinull(BioHisto("min_lign_ex"))).Replace(".", ",") / coeff, 2)
-                    maxhist = Math.Round(Trim$(Outils.videsinull(BioHisto("max_lign_ex"))).Replace(".", ",") / coeff, 2)
+                    minHist = Trim$(Outils.videsinull(BioHisto("min_lign_ex")))
+                    If minHist <> "" Then minHist = Math.Round(minHist.Replace(".", ",") / coeff, 2)
+                    maxhist = Trim$(Outils.videsinull(BioHisto("max_lign_ex")))
+                    If maxhist <> "" Then maxhist = Math.Round(maxhist.Replace(".", ",") / coeff, 2)
                     dateHist = Trim$(Outils.videsinull(BioHisto("result_lign_ex")))
                     commentaire = Trim$(Outils.videsinull(BioHisto("comment_lign_ex")))
                     Histotab(N_Histo).Libhisto = LibHist

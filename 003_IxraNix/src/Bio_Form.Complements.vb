@@ -7,8 +7,8 @@ Partial Friend Class Bio_Form
         Dim Libhisto As String
         Dim Unit As String
         Dim Value As String
-        Dim min As Double
-        Dim max As Double
+        Dim min As String
+        Dim max As String
         Dim Date_Renamed As String
         Dim commentaire As String
     End Structure

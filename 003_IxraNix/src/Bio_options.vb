@@ -756,12 +756,12 @@ Partial Friend Class Bio_options
 
         sub_DoubleBuffered()
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
-        ' Height minus client height is the frame size, so this gives a client area 278 pixels
-        ' tall. Example: a 394-pixel window with a 355-pixel client area becomes 394 - 355 + 278 =
-        ' 317.
-        Me.Height = Me.Height - Me.ClientRectangle.Height + 278
-        ' Same for width, giving a client area 684 pixels wide.
-        Me.Width = Me.Width - Me.ClientRectangle.Width + 684
+        ' Height minus client height is the frame size, so this gives a client area 355 pixels
+        ' tall, the height its designer gives it.
+        Me.Height = Me.Height - Me.ClientRectangle.Height + 355
+        ' Same for width, giving a client area 896 pixels wide: the width its layout needs for the buttons of its
+        ' last row (its columns keep their controls' widths).
+        Me.Width = Me.Width - Me.ClientRectangle.Width + 896
         ' Keeps TLP1_Resize and TLP2_Resize from rescaling fonts while the form is being set up.
         enresize = True
         ColorZoneSaisie(Me, "biologie", "")
@@ -786,9 +786,9 @@ Partial Friend Class Bio_options
         first1 = False
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         ' loadsizeform may have restored a saved size; the window only grows here when the
-        ' restored client area is below 684 x 278.
-        If Me.Height < Me.Height - Me.ClientRectangle.Height + 278 Then Me.Height = Me.Height - Me.ClientRectangle.Height + 278
-        If Me.Width < Me.Width - Me.ClientRectangle.Width + 684 Then Me.Width = Me.Width - Me.ClientRectangle.Width + 684
+        ' restored client area is below 896 x 355.
+        If Me.Height < Me.Height - Me.ClientRectangle.Height + 355 Then Me.Height = Me.Height - Me.ClientRectangle.Height + 355
+        If Me.Width < Me.Width - Me.ClientRectangle.Width + 896 Then Me.Width = Me.Width - Me.ClientRectangle.Width + 896
     End Sub
 
     Private Sub lstExam_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles LstExam.SelectedIndexChanged
@@ -903,7 +903,7 @@ Partial Friend Class Bio_options
     End Sub
 
     Private Sub BtQuit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtQuit.Click
-        Me.Width = 691
+        Me.Width = Me.Width - Me.ClientRectangle.Width + 896
         TLP2.Visible = False
         TLP2.Dock = DockStyle.None
         savesize(Me.Width, Me.Height, Me.Top, Me.Left, Me.WindowState, System.Drawing.ColorTranslator.ToOle(Me.BackColor), "Bio_optionsconf")

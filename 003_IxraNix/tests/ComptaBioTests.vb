@@ -284,4 +284,66 @@ Public Class ComptaBioTests
         End Try
     End Sub
 
+    ' A family with two lines set up in the exam settings (Bio_options, its buttons inside its window, closed by its
+    ' own button), its lines offered on choosing it, a result entered and saved, saved again from the results, and
+    ' read back in the history (the line without result too) with its colour.
+    <Fact>
+    Public Sub Famille_et_lignes_configurees_resultat_enregistre_et_relu_dans_l_historique()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
+        ouvrirSession()
+        Dim t As Repondeur = repondeur()
+        Try
+            mydb.Execute("INSERT INTO BioFamille (libelle_fam) VALUES ('Hématologie')")
+            Dim b As Bio_Form = biologie("DURAND", "Luc")
+            Using p As New Pilote(Of Bio_options)(
+                Sub(o)
+                    For Each bouton As Control In {o.CmdNouveau, o.CmdEnregistrer, o.CmdQuit}
+                        Assert.True(o.ClientRectangle.Contains(o.RectangleToClient(bouton.RectangleToScreen(bouton.ClientRectangle))), bouton.Name)
+                    Next
+                    For Each l As String() In {New String() {"Hémoglobine", "g/dl", "13", "17"}, New String() {"Plaquettes", "G/l", "150", "400"}}
+                        o.CmdNouveau.PerformClick()
+                        o.TxtLibelle.Text = l(0)
+                        o.TxtUnite.Text = l(1)
+                        o.TxtMin.Text = l(2)
+                        o.TxtMax.Text = l(3)
+                        o.CmbFamille.SelectedIndex = 1
+                        o.CmdEnregistrer.PerformClick()
+                    Next
+                    o.CmdQuit.PerformClick()
+                End Sub)
+                cliquer(b.SSCmdConfigEx)
+            End Using
+            Assert.False(IxraNix.My.MyProject.Forms.Bio_options.Visible)
+            ' The family chosen as from its list: its two lines offered, copied into the prescription.
+            vdowncombo = True
+            vkeycombo = True
+            b.CmbFamille.SelectedIndex = b.CmbFamille.Items.Cast(Of ValueDescriptionPair).ToList().FindIndex(Function(v) v.Description = "Hématologie")
+            Assert.Equal({"Hémoglobine", "Plaquettes"}, b.FisiPresent.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
+            b.CmdDown.PerformClick()
+            Dim hb As ListViewItem = b.FisiPresc.Items(0)
+            hb.SubItems(1).Text = "12,1"
+            hb.SubItems(2).Text = "g/dl"
+            hb.SubItems(3).Text = "13"
+            hb.SubItems(4).Text = "17"
+            b.TxtLibEx.Text = "NFS"
+            cliquer(b.BTenregistrer)
+            Assert.Equal(2, CInt(lire("select count(*) as n from bioligneexamen", "n")))
+            ' The history of each line: below its bounds in blue; the line without result listed as it is.
+            For Each ligne As String In {"Plaquettes", "Hémoglobine"}
+                b.FisiOldPresc.FocusedItem = b.FisiOldPresc.Items.Cast(Of ListViewItem).First(Function(i) i.Text = ligne)
+                b.PP1_Historique.PerformClick()
+            Next
+            Dim h As ListViewItem = IxraNix.My.MyProject.Forms.Bio_Histo.FisiHisto.Items(0)
+            Assert.Equal("12,1", h.SubItems(1).Text)
+            Assert.Equal(Color.LightBlue.ToArgb(), b.FisiOldPresc.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "Hémoglobine").BackColor.ToArgb())
+            ' Saved again from the results: its lines rewritten (a line without result is not kept).
+            cliquer(b.SSCmdSResult)
+            Assert.Equal(1, CInt(lire("select count(*) as n from bioligneexamen", "n")))
+            Assert.Equal("12,1", lire("select * from bioligneexamen where libelle_lign_ex = 'Hémoglobine'", "valeur_lign_ex"))
+        Finally
+            t.Dispose()
+            fermerTout(True)
+        End Try
+    End Sub
+
 End Class

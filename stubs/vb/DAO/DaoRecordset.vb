@@ -412,7 +412,8 @@ Namespace DAO
         Public Sub MoveNext()
             Verifier()
             Annuler()
-            If EOF Then Lever(3021)
+            ' As in DAO, a recordset whose rows were all deleted still moves on from the deleted current row (to EOF).
+            If _pos >= _lignes.Count OrElse (Vide AndAlso _pos < 0) Then Lever(3021)
             _pos += 1
             While _pos < _lignes.Count AndAlso _lignes(_pos).Supprimee
                 _pos += 1
