@@ -49,6 +49,16 @@ for f in ixranix.ini fisimuse.ini fhprim.ini toolbar/toolbar.ini; do
 done
 mkdir -p "$run/courrier" "$run/cro" "$run/certif" "$run/modele" "$run/corres"
 
+# Printing: CUPS with its PDF printer (cups-pdf), installed where missing, started, and made the default
+# printer; each page printed lands as a PDF file in ~/PDF of the user who prints (cups-pdf's "Out").
+if ! command -v cupsd >/dev/null 2>&1 || [ ! -e /usr/lib/cups/backend/cups-pdf ] || ! command -v pdftotext >/dev/null 2>&1; then
+  DEBIAN_FRONTEND=noninteractive apt-get install -y cups cups-pdf poppler-utils >/dev/null
+fi
+LC_ALL=C lpstat -r 2>/dev/null | grep -q "is running" || cupsd
+for i in 1 2 3 4 5 6 7 8 9 10; do LC_ALL=C lpstat -r 2>/dev/null | grep -q "is running" && break; sleep 1; done
+lpstat -p PDF >/dev/null 2>&1 || lpadmin -p PDF -E -v cups-pdf:/ -P /usr/share/ppd/cups-pdf/CUPS-PDF_opt.ppd 2>/dev/null
+lpadmin -d PDF
+
 # The program reads and writes dates and numbers in French (dd/MM/yyyy): the French locale, made where missing.
 if ! locale -a 2>/dev/null | grep -qi '^fr_FR\.utf-\?8$'; then
   command -v localedef >/dev/null 2>&1 && [ -d /usr/share/i18n/locales ] || apt-get install -y locales >/dev/null

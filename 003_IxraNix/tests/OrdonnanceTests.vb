@@ -79,6 +79,32 @@ Public Class OrdonnanceTests
                 Assert.Contains("2 gélules si douleur", CStr(lire(sql, "texte2")))
                 Assert.NotNull(lire(sql, "date"))
 
+                ' Printed on the default printer (the PDF printer that start.sh and .ci/run set up), its print
+                ' dialog (Mono's DialogForm) answered OK: the page lands as a PDF file in ~/PDF holding the prescription's text.
+                Dim pdf As New DirectoryInfo(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF"))
+                Dim avant As Date = Now.AddSeconds(-1)
+                Using t As New Timer With {.Interval = 200}
+                    AddHandler t.Tick, Sub()
+                                           For Each d As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.GetType().Name = "DialogForm").ToList()
+                                               d.Controls.OfType(Of Button)().First(Function(x) x.Text = "OK").PerformClick()
+                                           Next
+                                       End Sub
+                    t.Start()
+                    f.BTimprimer.PerformClick()
+                End Using
+                Dim imprimee As FileInfo = Nothing
+                Dim limite As Date = Now.AddSeconds(30)
+                While imprimee Is Nothing AndAlso Now < limite
+                    Threading.Thread.Sleep(500)
+                    If pdf.Exists Then imprimee = pdf.GetFiles("*.pdf").Where(Function(x) x.LastWriteTime >= avant AndAlso x.Length > 0).FirstOrDefault()
+                    pdf.Refresh()
+                End While
+                Assert.NotNull(imprimee)
+                Dim texte As New Process With {.StartInfo = New ProcessStartInfo("pdftotext", """" & imprimee.FullName & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}}
+                texte.Start()
+                Assert.Contains("AMOXICILLINE 1 g", texte.StandardOutput.ReadToEnd())
+                texte.WaitForExit()
+
                 ' Found again by its date, then renewed into a new prescription.
                 f.ordonnance.Clear()
                 Assert.Equal(1, f.Combodateordo.Items.Count)
