@@ -108,17 +108,31 @@ Public Class CPrintReportString
                     .Bottom += options.BottomMarginExtender
                 End With
                 If options.PrintOrPreview = PrintPreview.Preview Then
-                    Using apercu As New PrintPreviewDialog
-                        apercu.Document = doc
-                        apercu.WindowState = FormWindowState.Maximized
-                        apercu.ShowDialog()
-                    End Using
+                    Apercu(doc, True)
                 Else
                     doc.Print()
                 End If
             Catch ex As Exception
                 MsgBox("Impression impossible : " & ex.Message, MsgBoxStyle.Exclamation, options.Title)
             End Try
+        End Sub
+
+        ''' <summary>Shows a document in the print preview. Mono's preview only writes "do print here" for its print
+        ''' button (the first of its tool bar): a click there prints the document from here.</summary>
+        Friend Shared Sub Apercu(ByVal doc As PrintDocument, Optional ByVal agrandi As Boolean = False)
+            Using fenetre As New PrintPreviewDialog
+                fenetre.Document = doc
+                If agrandi Then fenetre.WindowState = FormWindowState.Maximized
+                For Each barre As ToolBar In fenetre.Controls.OfType(Of ToolBar)()
+                    AddHandler barre.ButtonClick, Sub(s, e)
+                                                      If barre.Buttons.IndexOf(e.Button) <> 0 Then Exit Sub
+                                                      ' The preview left its own controller on the document: the printer's again.
+                                                      doc.PrintController = New StandardPrintController()
+                                                      doc.Print()
+                                                  End Sub
+                Next
+                fenetre.ShowDialog()
+            End Using
         End Sub
 
         Private Sub imprimerPage(ByVal sender As Object, ByVal e As PrintPageEventArgs)

@@ -243,6 +243,8 @@ Partial Friend Class Form4ord
     ''' file chosen by the user.
     ''' </summary>
     Private Sub imprimer_ordo()
+        ' The structured prescription is copied into the text first, as the window's closing does before saving.
+        If Os.Visible Then RecupererOrdostruct()
         ChargerOrdonnanceEnCours()
         If g_PDFprint Then
             Dim dlg As New SaveFileDialog()

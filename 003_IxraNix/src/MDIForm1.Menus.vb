@@ -346,10 +346,7 @@ Partial Friend Class MDIForm1
                                           ev.HasMorePages = n < lignes.Length
                                       End Sub
             AddHandler doc.BeginPrint, Sub(s, ev) n = 0
-            Using apercu As New PrintPreviewDialog
-                apercu.Document = doc
-                apercu.ShowDialog()
-            End Using
+            CPrintReportString.CPrintGrid.Apercu(doc)
         End Using
     End Sub
 

@@ -95,7 +95,16 @@ Public Class ComptaBioTests
 
     ' The statement shown (grid2), one line per row, its cells joined by "|".
     Private Shared Function lignes(ByVal f As formetat) As String
-        cliquer(f.BTvisu)
+        ' It goes to the print preview, closed here (where no printer is installed the program says so).
+        Using t As New Timer With {.Interval = 200}
+            AddHandler t.Tick, Sub()
+                                   For Each a As PrintPreviewDialog In Application.OpenForms.OfType(Of PrintPreviewDialog)().ToList()
+                                       a.Close()
+                                   Next
+                               End Sub
+            t.Start()
+            cliquer(f.BTvisu)
+        End Using
         Return String.Join(vbLf, f.grid2.Items.Cast(Of ListViewItem).Select(Function(it) String.Join("|", it.SubItems.Cast(Of ListViewItem.ListViewSubItem).Select(Function(c) c.Text))))
     End Function
 
