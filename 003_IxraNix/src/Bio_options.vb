@@ -759,9 +759,10 @@ Partial Friend Class Bio_options
         ' Height minus client height is the frame size, so this gives a client area 355 pixels
         ' tall, the height its designer gives it.
         Me.Height = Me.Height - Me.ClientRectangle.Height + 355
-        ' Same for width, giving a client area 896 pixels wide: the width its layout needs for the buttons of its
-        ' last row (its columns keep their controls' widths).
-        Me.Width = Me.Width - Me.ClientRectangle.Width + 896
+        ' Same for width, giving a client area 1050 pixels wide: the width its layout needs for the buttons of its
+        ' last row (its sized columns keep their controls' widths, the lists and fields across several columns widening
+        ' the last of them, and the two shared columns get the rest).
+        Me.Width = Me.Width - Me.ClientRectangle.Width + 1050
         ' Keeps TLP1_Resize and TLP2_Resize from rescaling fonts while the form is being set up.
         enresize = True
         ColorZoneSaisie(Me, "biologie", "")
@@ -786,9 +787,9 @@ Partial Friend Class Bio_options
         first1 = False
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         ' loadsizeform may have restored a saved size; the window only grows here when the
-        ' restored client area is below 896 x 355.
+        ' restored client area is below 1050 x 355.
         If Me.Height < Me.Height - Me.ClientRectangle.Height + 355 Then Me.Height = Me.Height - Me.ClientRectangle.Height + 355
-        If Me.Width < Me.Width - Me.ClientRectangle.Width + 896 Then Me.Width = Me.Width - Me.ClientRectangle.Width + 896
+        If Me.Width < Me.Width - Me.ClientRectangle.Width + 1050 Then Me.Width = Me.Width - Me.ClientRectangle.Width + 1050
     End Sub
 
     Private Sub lstExam_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles LstExam.SelectedIndexChanged
@@ -903,7 +904,7 @@ Partial Friend Class Bio_options
     End Sub
 
     Private Sub BtQuit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BtQuit.Click
-        Me.Width = Me.Width - Me.ClientRectangle.Width + 896
+        Me.Width = Me.Width - Me.ClientRectangle.Width + 1050
         TLP2.Visible = False
         TLP2.Dock = DockStyle.None
         savesize(Me.Width, Me.Height, Me.Top, Me.Left, Me.WindowState, System.Drawing.ColorTranslator.ToOle(Me.BackColor), "Bio_optionsconf")

@@ -306,8 +306,8 @@ Public Class ComptaBioTests
             Dim b As Bio_Form = biologie("DURAND", "Luc")
             Using p As New Pilote(Of Bio_options)(
                 Sub(o)
-                    For Each bouton As Control In {o.CmdNouveau, o.CmdEnregistrer, o.CmdQuit}
-                        Assert.True(o.ClientRectangle.Contains(o.RectangleToClient(bouton.RectangleToScreen(bouton.ClientRectangle))), bouton.Name)
+                    For Each bouton As Control In {o.CmdNouveau, o.CmdSupprimer, o.CmdEnregistrer, o.CmdQuit}
+                        Assert.True(bouton.Width > 0 AndAlso o.ClientRectangle.Contains(o.RectangleToClient(bouton.RectangleToScreen(bouton.ClientRectangle))), bouton.Name)
                     Next
                     For Each l As String() In {New String() {"Hémoglobine", "g/dl", "13", "17"}, New String() {"Plaquettes", "G/l", "150", "400"}}
                         o.CmdNouveau.PerformClick()
