@@ -21,3 +21,11 @@ INSERT INTO famille_type (code, libelle) VALUES ('AUTRE', 'Autre membre de la fa
 -- The shipped user is the holder of the test CPS card (stubs/cartes/CPS.txt): the CPS read at the start
 -- (frmUser.gestion_CPS) finds him by the card's national id.
 UPDATE utilisateurs SET noidentnat = '99900012345' WHERE Identifiant = 1;
+-- A few entries of the pathology dictionary (S_Dictionnaire, CIM-10 codes without their dots, as the program
+-- stores them) that the structured prescription and the record's settings search: no screen of the code types in a new one.
+INSERT INTO S_Dictionnaire (libelle, classification, code, type, BdM) VALUES ('Asthme', 'CIM10', 'J45', 'PATHOLOGIE', '');
+INSERT INTO S_Dictionnaire (libelle, classification, code, type, BdM) VALUES ('Diabète sucré de type 2', 'CIM10', 'E11', 'PATHOLOGIE', '');
+INSERT INTO S_Dictionnaire (libelle, classification, code, type, BdM) VALUES ('Hypertension essentielle', 'CIM10', 'I10', 'PATHOLOGIE', '');
+INSERT INTO S_Dictionnaire (libelle, classification, code, type, BdM) VALUES ('Hypothyroïdie', 'CIM10', 'E039', 'PATHOLOGIE', '');
+INSERT INTO S_Dictionnaire (libelle, classification, code, type, BdM) VALUES ('Bronchopneumopathie chronique obstructive', 'CIM10', 'J449', 'PATHOLOGIE', '');
+INSERT INTO S_Dictionnaire (libelle, classification, code, type, BdM) VALUES ('Angine', 'CIM10', 'J039', 'PATHOLOGIE', '');

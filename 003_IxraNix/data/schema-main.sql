@@ -133,7 +133,12 @@ CREATE TABLE BioLigneExamenType (
   libelle_lign_ex_type TEXT(255) COLLATE NOCASE,
   max_lign_ex_type TEXT(255) COLLATE NOCASE,
   min_lign_ex_type TEXT(255) COLLATE NOCASE,
-  unite_lign_ex_type TEXT(255) COLLATE NOCASE
+  unite_lign_ex_type TEXT(255) COLLATE NOCASE,
+  comment_lign_ex LONGTEXT COLLATE NOCASE,
+  max_lign_ex TEXT(255) COLLATE NOCASE,
+  min_lign_ex TEXT(255) COLLATE NOCASE,
+  unite_lign_ex TEXT(255) COLLATE NOCASE,
+  valeur_lign_ex TEXT(255) COLLATE NOCASE
 );
 
 CREATE TABLE BioPreferencesVariables (
@@ -335,7 +340,12 @@ CREATE TABLE flashtype (
 );
 
 CREATE TABLE Ligne_examen_type (
-  libelle_lign_ex_type TEXT(255) COLLATE NOCASE
+  libelle_lign_ex_type TEXT(255) COLLATE NOCASE,
+  comment_lign_ex LONGTEXT COLLATE NOCASE,
+  max_lign_ex TEXT(255) COLLATE NOCASE,
+  min_lign_ex TEXT(255) COLLATE NOCASE,
+  unite_lign_ex TEXT(255) COLLATE NOCASE,
+  valeur_lign_ex TEXT(255) COLLATE NOCASE
 );
 
 CREATE TABLE medtraitant (
@@ -614,12 +624,12 @@ CREATE TABLE S_LigneOrdo (
 
 CREATE TABLE S_Ordo (
   id INTEGER PRIMARY KEY AUTOINCREMENT,
-  allaitement INTEGER,
+  allaitement TEXT(10) COLLATE NOCASE,
   Consentement BOOLEAN DEFAULT 0,
   consultant TEXT(255) COLLATE NOCASE,
-  controleBdM INTEGER,
-  controleOK BOOLEAN DEFAULT 0,
-  creatinine DOUBLE,
+  controleBdM TEXT(255) COLLATE NOCASE,
+  controleOK TEXT(255) COLLATE NOCASE,
+  creatinine TEXT(10) COLLATE NOCASE,
   dateameno DATETIME,
   datecontrole DATETIME,
   dateordo DATETIME,
@@ -632,12 +642,12 @@ CREATE TABLE S_Ordo (
   insuffisancehepatique TEXT(50) COLLATE NOCASE,
   libelle TEXT(255) COLLATE NOCASE,
   pharmacie TEXT(255) COLLATE NOCASE,
-  poids DOUBLE,
+  poids TEXT(10) COLLATE NOCASE,
   prescripteur TEXT(255) COLLATE NOCASE,
   sexe TEXT(255) COLLATE NOCASE,
   supprime BOOLEAN DEFAULT 0,
   supprimepar TEXT(255) COLLATE NOCASE,
-  taille DOUBLE,
+  taille TEXT(10) COLLATE NOCASE,
   typeordo TEXT(255) COLLATE NOCASE,
   Urgence BOOLEAN DEFAULT 0
 );

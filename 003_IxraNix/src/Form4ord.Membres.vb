@@ -270,6 +270,8 @@ Partial Friend Class Form4ord
     ''' file chosen by the user.
     ''' </summary>
     Private Sub imprimer_ordo()
+        ' The structured prescription is copied into the text first, as the window's closing does before saving.
+        If Os.Visible Then RecupererOrdostruct()
         ChargerOrdonnanceEnCours()
         ' An ePrescription carries the number the service gave it, as the prescriptions' links read it.
         Dim numero As String = Teleservices.ePrescription.identifiantUniqueEPrescription
