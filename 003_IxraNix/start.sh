@@ -70,6 +70,7 @@ sh "$ici/../stubs/cartes/certificats-cps.sh"
 # Printing: CUPS with its PDF printer (cups-pdf), installed where missing, started, and made the default
 # printer; each page printed lands as a PDF file in ~/PDF of the user who prints (cups-pdf's "Out").
 if ! command -v cupsd >/dev/null 2>&1 || [ ! -e /usr/lib/cups/backend/cups-pdf ] || ! command -v pdftotext >/dev/null 2>&1; then
+  apt-get update -qq
   DEBIAN_FRONTEND=noninteractive apt-get install -y cups cups-pdf poppler-utils >/dev/null
 fi
 LC_ALL=C lpstat -r 2>/dev/null | grep -q "is running" || cupsd
