@@ -60,18 +60,14 @@ Public Class InsiTests
             For Each s In {"ICIR", "IDIR"}
                 WritePrivateProfileString("urlServices", s, "http://127.0.0.1:" & port & "/lps", Filenameini)
             Next
-            ' The local DMP base, a file the DMP start opens and gives its tables.
-            Dim baseDMP As String = Path.Combine(Environment.CurrentDirectory, "capsdicom.mdb")
-            If Not File.Exists(baseDMP) Then Mono.Data.Sqlite.SqliteConnection.CreateFile(baseDMP)
-            WritePrivateProfileString("DMP", "base", baseDMP, Filenameini)
+            ' The local DMP base ([DMP] mdb of the shipped ini), made empty as start.sh makes it; the DMP start
+            ' opens it and gives its tables.
+            If Not File.Exists("dmp.mdb") Then File.WriteAllBytes("dmp.mdb", New Byte() {})
             DMP.dmpInterface.InitialiserDMP(Filenameini, False, mydb, "")
         End Using
-        ' The answers of the day are kept beside Teleservices.dll, and read there; written beside the program.
-        Dim tlsi As String = Path.Combine(Application.StartupPath, "TLSI")
-        Dim lien As String = Path.Combine(Path.GetDirectoryName(GetType(Teleservices.INSservice).Assembly.Location), "TLSI")
-        If Directory.Exists(Path.Combine(tlsi, "Reponses_INS")) Then Directory.Delete(Path.Combine(tlsi, "Reponses_INS"), True)
-        Directory.CreateDirectory(tlsi)
-        If tlsi <> lien AndAlso Not Directory.Exists(lien) Then Process.Start("ln", "-s """ & tlsi & """ """ & lien & """").WaitForExit()
+        ' The answers of the day are kept beside Teleservices.dll (with no entry assembly in the test host): none kept.
+        Dim jour As String = Path.Combine(Path.GetDirectoryName(GetType(Teleservices.INSservice).Assembly.Location), "TLSI", "Reponses_INS")
+        If Directory.Exists(jour) Then Directory.Delete(jour, True)
         minuteur.Start()
     End Sub
 

@@ -226,6 +226,8 @@ Public Class ParametresTests
     <Fact>
     Public Sub Liens_teleservices_enregistres_et_relus()
         ouvrirSession()
+        ' No MSSanté box listed yet (the shipped ini lists the stand-in's): the box typed is saved as the first one.
+        WritePrivateProfileString("MsSante", "emails", "", Filenameini)
         Try
             Dim f As formparamLien = Fm.formparamLien
             f.Show()

@@ -915,7 +915,7 @@ Public Module INSservice
         If path_reponse <> Nothing Then
             docXml.Load(path_reponse)
         Else
-            docXml.Load(My.Application.Info.DirectoryPath & "\TLSI\INSResponse.xml")
+            docXml.Load(Application.StartupPath & "/TLSI/INSResponse.xml")
         End If
         ' The element is first looked up without a namespace, then in the INSi result namespace.
         ' If neither matches, results is Nothing and the loop below throws NullReferenceException.
@@ -1077,7 +1077,7 @@ Public Module INSservice
         If path_reponse <> Nothing Then
             docXml.Load(path_reponse)
         Else
-            docXml.Load(My.Application.Info.DirectoryPath & "\TLSI\INSResponse.xml")
+            docXml.Load(Application.StartupPath & "/TLSI/INSResponse.xml")
         End If
         ' A response without CrUnitaire is read as a search answer and saved through the search
         ' path, whatever the verification flags are.
