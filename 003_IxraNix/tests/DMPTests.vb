@@ -19,7 +19,7 @@ Public Class DMPTests
     End Property
 
     ''' <summary>Runs an action on a screen of the type named once it is shown (modal screens), on the screens' thread.</summary>
-    Private Class Pilote
+    Friend Class Pilote
         Implements IDisposable
         Private WithEvents minuteur As New Timer With {.Interval = 200}
         Private ReadOnly nomType As String

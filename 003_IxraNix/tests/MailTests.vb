@@ -136,4 +136,41 @@ Public Class MailTests
         End Using
     End Sub
 
+    ' Outils > Envoyer le VSM > Vers une adresse MSSanté, for a patient with a pathology, whose INS is qualified
+    ' and who allows his documents to go to his practitioners: his synthesis (CDA) reaches the stand-in with its Historique_MsSante row.
+    <Fact>
+    Public Sub VSM_envoye_vers_une_adresse_MSSante()
+        Dim serveur As Process = Nothing
+        Using r As New Repondeur(DialogResult.OK)
+            Try
+                Dim run As String = demarrer(serveur)
+                Process.Start("sh", """" & Path.Combine(dossierData(), "..", "..", "stubs", "cartes", "certificats-cps.sh") & """").WaitForExit()
+                WritePrivateProfileString("licence", "telephone", "01 02 03 04 05", Filenameini)
+                Dim id As Integer = patientCourant("MARTIN", "Claire")
+                mydb.Execute("update patient set dnaiss = #03/12/1979#, auto_trans_MSS_med = True where identifiant = " & id)
+                mydb.Execute("insert into S_Dictionnaire (code, libelle, type) values ('E11', 'Diabète de type 2', 'pathologie')")
+                mydb.Execute("insert into S_DonneePatient (iddictionnaire, IdPatient, Supprime) values (" & CInt(lire("select max(id) as n from S_Dictionnaire", "n")) & ", " & id & ", False)")
+                Teleservices.structures_publiques_dmp.dbaseDMP.Execute("insert into StatutIns (idPatient, NirIndividu, OID, Nom, Prenoms, Sexe, DateVerif, StatutIns) values (" & id & ", '279035121518989', '1.2.250.1.213.1.4.8', 'MARTIN', 'CLAIRE', 'F', Now(), " & CInt(Teleservices.Structures_publiques_services.statutIdentite.qualifiee) & ")")
+                DMP.dmpInterface.selectionnerPatientDMP(CStr(id), False)
+                Using p As New DMPTests.Pilote("destinataireMsSante", Sub(ecran)
+                                                                          ecran.Controls.Find("tbDestinataire", True)(0).Text = "confrere@hopital.localhost"
+                                                                          CType(ecran.Controls.Find("btOK", True)(0), Button).PerformClick()
+                                                                      End Sub)
+                    Fm.MDIForm1.VersAdresseMSSantéToolStripMenuItem.PerformClick()
+                    Assert.True(p.fait)
+                End Using
+                Assert.True(messages(run).Length = 1, String.Join(" | ", r.titres))
+                Dim m As String = messages(run).Single()
+                Assert.Contains("To: confrere@hopital.localhost", m)
+                Assert.Contains("VSM MARTIN Claire", m)
+                Assert.Contains("CDA_", m)
+                Assert.Contains("Message Envoyé", r.textes)
+                Assert.Equal(60, CInt(lire("select * from Historique_MsSante", "id_table", Teleservices.structures_publiques_dmp.dbaseDMP)))
+            Finally
+                If serveur IsNot Nothing Then serveur.Kill()
+                fermerTout(True)
+            End Try
+        End Using
+    End Sub
+
 End Class
