@@ -15,9 +15,11 @@ Partial Module Function_Renamed
         End Try
     End Sub
 
-    ''' <summary>Prints a rich text (RTF) on the default printer; False when it could not be printed.</summary>
+    ''' <summary>Prints a rich text (RTF) on the default printer, or with g_PDFprint into the PDF file
+    ''' cheminImpressionPdfTemporaire (the PDF printer's file that its callers then read); False when it could not be printed.</summary>
     Public Function printRTFSimple(ByVal l_rtf As String) As Boolean
         Try
+            If g_PDFprint Then Return ImprimanteUtil.imprimerRTF_PDF_Simple(l_rtf, cheminImpressionPdfTemporaire)
             Dim pages As Image() = ImprimanteUtil.RenderToBitmap(l_rtf)
             If pages Is Nothing OrElse pages.Length = 0 Then Return False
             Dim n As Integer = 0

@@ -412,8 +412,8 @@ Public Module SMTPUtil
             Dim attachementRtf As Attachment = New System.Net.Mail.Attachment(stream, attachment.nomPiece)
             message.Attachments.Add(attachementRtf)
         Else
-            ' The media type with its name parameter given as a ContentType (Mono's string form takes no parameter).
-            Dim fichierEdiCrypte As AlternateView = New AlternateView(stream, New System.Net.Mime.ContentType("Application/EDI-consent; name=" & attachment.nomPiece))
+            ' The media type with its name set as a ContentType's Name, which quotes a name with spaces or accents (Mono's string form takes no parameter).
+            Dim fichierEdiCrypte As AlternateView = New AlternateView(stream, New System.Net.Mime.ContentType("Application/EDI-consent") With {.Name = attachment.nomPiece})
             message.AlternateViews.Add(fichierEdiCrypte)
         End If
         Return True
