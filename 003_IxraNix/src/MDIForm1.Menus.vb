@@ -238,6 +238,8 @@ Partial Friend Class MDIForm1
         If Val(identgene) <= 0 Then Exit Sub
         Dim dest = destinataireMsSante.recupererDestinataireMsSante("SYNTH", True, "")
         If dest Is Nothing Then Exit Sub
+        ' The DMP patient is the one whose VSM is sent (as EnvoyerVSM_DMP_Patient selects it).
+        If Not DMP.dmpInterface.selectionnerPatientDMP(identgene, False) Then Exit Sub
         Dim dateAlim = DateTime.UtcNow
         DMP.dmp.setDMPParameter("idTableDocument", "60")
         DMP.dmp.setDMPParameter("idDocumentDansTable", CStr(identgene))

@@ -167,6 +167,8 @@ Partial Class OrdoStruct
         ' The same document type code is passed to creerAlim below. Keep both in sync.
         Dim dest = destinataireMsSante.recupererDestinataireMsSante("57833-6", True, "")
         If dest Is Nothing Then Return
+        ' The DMP patient (identity, INS) is the prescription's: the record screen selects it only with INSi on.
+        If Not DMP.dmpInterface.selectionnerPatientDMP(identgene, False) Then Return
         ' Table 20 and NumOrdo identify the prescription. getInfosDocumentMssante and
         ' ajouterDocumentMsSante below use the same pair, so all three must stay in step.
         DMP.dmp.setDMPParameter("idTableDocument", CStr(20))

@@ -151,7 +151,6 @@ Public Class MailTests
                 mydb.Execute("insert into S_Dictionnaire (code, libelle, type) values ('E11', 'Diabète de type 2', 'pathologie')")
                 mydb.Execute("insert into S_DonneePatient (iddictionnaire, IdPatient, Supprime) values (" & CInt(lire("select max(id) as n from S_Dictionnaire", "n")) & ", " & id & ", False)")
                 Teleservices.structures_publiques_dmp.dbaseDMP.Execute("insert into StatutIns (idPatient, NirIndividu, OID, Nom, Prenoms, Sexe, DateVerif, StatutIns) values (" & id & ", '279035121518989', '1.2.250.1.213.1.4.8', 'MARTIN', 'CLAIRE', 'F', Now(), " & CInt(Teleservices.Structures_publiques_services.statutIdentite.qualifiee) & ")")
-                DMP.dmpInterface.selectionnerPatientDMP(CStr(id), False)
                 Using p As New DMPTests.Pilote("destinataireMsSante", Sub(ecran)
                                                                           ecran.Controls.Find("tbDestinataire", True)(0).Text = "confrere@hopital.localhost"
                                                                           CType(ecran.Controls.Find("btOK", True)(0), Button).PerformClick()
