@@ -32,7 +32,7 @@ Partial Friend Class frmOrdoStructAjout
         If cbSelEtat.Items.Count > 0 Then cbSelEtat.SelectedIndex = 0
         _obTEC_0.Checked = True
         ' An edited line (Index > 0) is shown in the manual entry.
-        If Index > 0 And Index <= UBound(S_General.OrdoStruct_Renamed.Lignes) Then
+        If Index > 0 AndAlso Index <= UBound(S_General.OrdoStruct_Renamed.Lignes) Then
             With S_General.OrdoStruct_Renamed.Lignes(Index)
                 tbLibelle.Text = .Libelle
                 tbPosologie.Text = .Posologie
@@ -178,7 +178,7 @@ Partial Friend Class frmOrdoStructAjout
         End If
         PM_ControlerChampsDuree()
         PM_CalculerChampsDuree(False)
-        If Index > 0 And Index <= UBound(S_General.OrdoStruct_Renamed.Lignes) Then ligne = S_General.OrdoStruct_Renamed.Lignes(Index)
+        If Index > 0 AndAlso Index <= UBound(S_General.OrdoStruct_Renamed.Lignes) Then ligne = S_General.OrdoStruct_Renamed.Lignes(Index)
         With ligne
             .IdPatient = IdPatient
             .IdOrdo = IdOrdoStruct
@@ -205,7 +205,7 @@ Partial Friend Class frmOrdoStructAjout
                 ReDim .Pathologies(0)
             End If
         End With
-        If Index > 0 And Index <= UBound(S_General.OrdoStruct_Renamed.Lignes) Then
+        If Index > 0 AndAlso Index <= UBound(S_General.OrdoStruct_Renamed.Lignes) Then
             S_General.OrdoStruct_Renamed.Lignes(Index) = ligne
         Else
             S_InsererLigneTableau(S_General.OrdoStruct_Renamed.Lignes, ligne, InsererApres)
