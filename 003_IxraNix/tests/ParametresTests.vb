@@ -226,6 +226,8 @@ Public Class ParametresTests
     <Fact>
     Public Sub Liens_teleservices_enregistres_et_relus()
         ouvrirSession()
+        ' No MSSanté box yet (the shipped ini has one): the box typed is the one the list keeps.
+        WritePrivateProfileString("MsSante", "emails", "", Filenameini)
         Try
             Dim f As formparamLien = Fm.formparamLien
             f.Show()
