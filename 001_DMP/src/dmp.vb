@@ -88,6 +88,8 @@ Public Module dmp
         If getDMPParameter("lps_nom").Length > 0 Then service.lps_nom = getDMPParameter("lps_nom")
         If getDMPParameter("savoirFaireRPPS").Length > 0 Then service.savoirFaireRPPS = getDMPParameter("savoirFaireRPPS")
         service.patientIns = fonctionsCommunes.videsinothing(nirPatient)
+        BaseService.NIR_Assure = service.patientIns
+        BaseService._oidNIRPatient = fonctionsCommunes.videsinothing(oidNirPatient)
         service.nom_Usuel = fonctionsCommunes.videsinothing(nom)
         service.prenom_Beneficiaire = fonctionsCommunes.videsinothing(prenom)
         If ins_individu_courant IsNot Nothing Then

@@ -123,6 +123,8 @@ Public Class EchangesDMPTests
         patientAvecIns(22, insAvecDMP)
         Assert.Equal("DMPOk", envoyer("502", "Compte rendu du 2").CodeErreur)
         Assert.Equal(etat_dmp.Accessible, dmpInterface.getEtatDocumentDmp("30", "502"))
+        ' The CDA sent names the patient by his INS.
+        Assert.Contains("extension=""" & insAvecDMP & """", File.ReadAllText(Directory.GetFiles(dmp.cheminFileDMP, "22_30_502_*.xml")(0)))
         Dim trouves = rechercher(XDSDocumentBaseService.statutApprouve).Where(Function(d) d.nomDocument = "Compte rendu du 2").ToList()
         Assert.Single(trouves)
 
