@@ -78,7 +78,6 @@ Partial Friend Class Form2
     Private vtmpobjet As Short
     Private varsize As Integer
     Private vitale_presente As Object
-    Private vtitre As String
     Private utilisateurs As Object
     Private l_cip As Long
     Private l_ident As Object

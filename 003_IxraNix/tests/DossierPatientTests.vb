@@ -109,7 +109,8 @@ Public Class DossierPatientTests
         End Using
     End Sub
 
-    ' A new record is male, as the settings have it, with the male title; the title follows the sex chosen.
+    ' A new record is male, as the settings have it, with the male title; the title follows the sex chosen and
+    ' stays when the birth date (and with it the age) is given.
     <Fact>
     Public Sub Nouveau_dossier_masculin_avec_son_titre()
         Using r As New Repondeur
@@ -123,6 +124,7 @@ Public Class DossierPatientTests
             Assert.Equal("M.", F2.Combo4.Text)
             F2.nom.Text = "BLANC"
             F2.Prenom.Text = "Hugo"
+            F2.dnaiss.Text = "12/03/1985"
             F2.BTenregistrer2.PerformClick()
             Application.DoEvents()
             Assert.Equal("M.", CStr(lire("select titre from patient where nom = 'BLANC'", "titre")))
