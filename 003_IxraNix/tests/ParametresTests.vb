@@ -119,7 +119,9 @@ Public Class ParametresTests
             Dim avant As Boolean = Fm.formparamordo.Check12.Checked
             Fm.formparamordo.Check12.Checked = Not avant
             Fm.formparamordo.Text42.Text = "  -"
-            ' The models-list printing and the direct printing ticked (the first box lies inside the window).
+            ' The models-list printing and the direct printing ticked (the first box lies inside the window, on its tab).
+            Fm.formparamordo.SSTab3.SelectedIndex = 2
+            Application.DoEvents()
             Dim liste As CheckBox = Fm.formparamordo.CheckBox_ActiverListeOrdo
             Assert.True(Fm.formparamordo.ClientRectangle.Contains(Fm.formparamordo.RectangleToClient(liste.RectangleToScreen(liste.ClientRectangle))))
             liste.Checked = True
