@@ -22,12 +22,7 @@ Public Class ConsultationCourrierTests
         If Not ouverte Then
             ouvrirSession()
             ' The program's order: the main window starts (its Load opens the patient screen), then a screen.
-            Fm.MDIForm1.Show()
-            Dim limite As Date = Now.AddSeconds(60)
-            While Not (is_form_load("Form2", False) AndAlso Fm.Form2.Visible) AndAlso Now < limite
-                Application.DoEvents()
-            End While
-            Fm.MDIForm1.Timer2.Enabled = False
+            montrerPrincipal()
             For Each d As String In {"courrier", "cro", "certif", "modele", "corres"}
                 Directory.CreateDirectory(d)
             Next

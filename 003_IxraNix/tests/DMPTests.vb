@@ -18,32 +18,6 @@ Public Class DMPTests
         End Get
     End Property
 
-    ''' <summary>Runs an action on a screen of the type named once it is shown (modal screens), on the screens' thread.</summary>
-    Friend Class Pilote
-        Implements IDisposable
-        Private WithEvents minuteur As New Timer With {.Interval = 200}
-        Private ReadOnly nomType As String
-        Private ReadOnly action As Action(Of Form)
-        Friend fait As Boolean
-        Friend Sub New(ByVal nomType As String, ByVal action As Action(Of Form))
-            Me.nomType = nomType
-            Me.action = action
-            minuteur.Start()
-        End Sub
-        Private Sub minuteur_Tick(sender As Object, e As EventArgs) Handles minuteur.Tick
-            For Each f As Form In Application.OpenForms.Cast(Of Form)().ToList()
-                If Not fait AndAlso f.GetType().Name = nomType AndAlso f.Visible Then
-                    fait = True
-                    minuteur.Stop()
-                    action(f)
-                End If
-            Next
-        End Sub
-        Public Sub Dispose() Implements IDisposable.Dispose
-            minuteur.Dispose()
-        End Sub
-    End Class
-
     Private Shared Function controle(Of T As Control)(ByVal f As Form, ByVal nom As String) As T
         Return CType(f.Controls.Find(nom, True)(0), T)
     End Function
@@ -70,12 +44,7 @@ Public Class DMPTests
             ServeurDMP.Serveur.Demarrer(8092, Path.Combine(Path.GetTempPath(), "dmp_serveur_" & Guid.NewGuid().ToString("N")), Path.Combine(racine.FullName, "stubs", "ServeurDMP", "patients.txt"))
 
             ouvrirSession()
-            Fm.MDIForm1.Show()
-            Dim limite As Date = Now.AddSeconds(60)
-            While Not (is_form_load("Form2", False) AndAlso Fm.Form2.Visible) AndAlso Now < limite
-                Application.DoEvents()
-            End While
-            Fm.MDIForm1.Timer2.Enabled = False
+            montrerPrincipal()
             For Each d As String In {"courrier", "cro", "certif", "modele", "corres"}
                 Directory.CreateDirectory(d)
             Next
@@ -120,7 +89,7 @@ Public Class DMPTests
                 Dim idDocument As String = CStr(Val(f.ListView1.Items(0).SubItems(2).Text))
 
                 Dim envoi As ToolStripItem = CType(GetType(Form6cor).GetField("EnvoyerDocumentDmp", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(f), ToolStripItem)
-                Using p As New Pilote("frmNouveauDocumentDmp", Sub(ecran)
+                Using p As New Pilote(Of DMP.frmNouveauDocumentDmp)(Sub(ecran)
                                                                    Dim types As ComboBox = controle(Of ComboBox)(ecran, "cbTypeDoc")
                                                                    types.SelectedIndex = types.Items.Cast(Of Object).ToList().FindIndex(Function(t) t.ToString().Contains("11488-4"))
                                                                    controle(Of Button)(ecran, "btEnvoyer").PerformClick()
@@ -134,7 +103,7 @@ Public Class DMPTests
                 fermerTout(True)
 
                 ' Found by the search and filed back.
-                Using p As New Pilote("RechercheDocumentsDMP", Sub(ecran)
+                Using p As New Pilote(Of DMP.RechercheDocumentsDMP)(Sub(ecran)
                                                                    controle(Of Button)(ecran, "btRecherche").PerformClick()
                                                                    For Each item As ListViewItem In controle(Of ListView)(ecran, "ListView1").Items
                                                                        item.Checked = item.SubItems(2).Text = "echographie"

@@ -72,6 +72,16 @@ Friend Module DonneesDeTest
         Return run
     End Function
 
+    ''' <summary>The main window shown as the start shows it (its Load opens the patient screen), its clock stopped.</summary>
+    Friend Sub montrerPrincipal()
+        IxraNix.My.MyProject.Forms.MDIForm1.Show()
+        Dim limite As Date = Now.AddSeconds(60)
+        While Not (is_form_load("Form2", False) AndAlso IxraNix.My.MyProject.Forms.Form2.Visible) AndAlso Now < limite
+            Application.DoEvents()
+        End While
+        IxraNix.My.MyProject.Forms.MDIForm1.Timer2.Enabled = False
+    End Sub
+
     ''' <summary>Answers the program's message boxes with the given answer, the password or the CPS card's code the
     ''' main window's start asks and the library's input box, while a test waits; keeps the messages' texts and their titles.</summary>
     Friend Class Repondeur
@@ -120,7 +130,7 @@ Friend Module DonneesDeTest
         Implements IDisposable
         Private WithEvents minuteur As New Timer With {.Interval = 100}
         Private ReadOnly action As Action(Of T)
-        Private fait As Boolean
+        Friend fait As Boolean
         Private erreur As Exception
         Friend Sub New(ByVal a As Action(Of T))
             action = a

@@ -20,12 +20,7 @@ Public Class MailTests
     Private Shared Function demarrer(ByRef serveur As Process) As String
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
         Dim run As String = ouvrirSession()
-        Fm.MDIForm1.Show()
-        Dim limite As Date = Now.AddSeconds(60)
-        While Not (is_form_load("Form2", False) AndAlso Fm.Form2.Visible) AndAlso Now < limite
-            Application.DoEvents()
-        End While
-        Fm.MDIForm1.Timer2.Enabled = False
+        montrerPrincipal()
         Directory.CreateDirectory("courrier")
         creerBase(Path.Combine(run, "dmp.mdb"))
         DMP.dmpInterface.ouvrirBaseDMP(Path.Combine(run, "dmp.mdb"))
@@ -33,7 +28,7 @@ Public Class MailTests
         Dim psi As New ProcessStartInfo("dotnet", """" & dll & """ 2525 """ & Path.Combine(run, "mails") & """") With {.UseShellExecute = False}
         psi.EnvironmentVariables("OPENSSL_CONF") = Path.Combine(Path.GetDirectoryName(dll), "..", "..", "..", "openssl.cnf")
         serveur = Process.Start(psi)
-        limite = Now.AddSeconds(30)
+        Dim limite As Date = Now.AddSeconds(30)
         Do
             Try
                 Using c As New Net.Sockets.TcpClient("127.0.0.1", 2525)
@@ -151,7 +146,7 @@ Public Class MailTests
                 mydb.Execute("insert into S_Dictionnaire (code, libelle, type) values ('E11', 'Diabète de type 2', 'pathologie')")
                 mydb.Execute("insert into S_DonneePatient (iddictionnaire, IdPatient, Supprime) values (" & CInt(lire("select max(id) as n from S_Dictionnaire", "n")) & ", " & id & ", False)")
                 Teleservices.structures_publiques_dmp.dbaseDMP.Execute("insert into StatutIns (idPatient, NirIndividu, OID, Nom, Prenoms, Sexe, DateVerif, StatutIns) values (" & id & ", '279035121518989', '1.2.250.1.213.1.4.8', 'MARTIN', 'CLAIRE', 'F', Now(), " & CInt(Teleservices.Structures_publiques_services.statutIdentite.qualifiee) & ")")
-                Using p As New DMPTests.Pilote("destinataireMsSante", Sub(ecran)
+                Using p As New Pilote(Of Teleservices.destinataireMsSante)(Sub(ecran)
                                                                           ecran.Controls.Find("tbDestinataire", True)(0).Text = "confrere@hopital.localhost"
                                                                           CType(ecran.Controls.Find("btOK", True)(0), Button).PerformClick()
                                                                       End Sub)

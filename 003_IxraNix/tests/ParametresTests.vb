@@ -382,13 +382,8 @@ Public Class ParametresTests
         ouvrirSession()
         Using New Repondeur()
             Try
+                montrerPrincipal()
                 Dim m As MDIForm1 = Fm.MDIForm1
-                m.Show()
-                Dim limite As Date = Now.AddSeconds(60)
-                While Not (is_form_load("Form2", False) AndAlso Fm.Form2.Visible) AndAlso Now < limite
-                    Application.DoEvents()
-                End While
-                m.Timer2.Enabled = False
                 Assert.Same(Fm.Form2, m.ActiveMdiChild)
                 ' The object of this workstation (named by the start), the menus made again as the screen's activation makes them.
                 objetDuPoste()
