@@ -133,12 +133,7 @@ CREATE TABLE BioLigneExamenType (
   libelle_lign_ex_type TEXT(255) COLLATE NOCASE,
   max_lign_ex_type TEXT(255) COLLATE NOCASE,
   min_lign_ex_type TEXT(255) COLLATE NOCASE,
-  unite_lign_ex_type TEXT(255) COLLATE NOCASE,
-  comment_lign_ex LONGTEXT COLLATE NOCASE,
-  max_lign_ex TEXT(255) COLLATE NOCASE,
-  min_lign_ex TEXT(255) COLLATE NOCASE,
-  unite_lign_ex TEXT(255) COLLATE NOCASE,
-  valeur_lign_ex TEXT(255) COLLATE NOCASE
+  unite_lign_ex_type TEXT(255) COLLATE NOCASE
 );
 
 CREATE TABLE BioPreferencesVariables (

@@ -158,6 +158,7 @@ Partial Friend Class Bio_Form
         loadFamExam()
         load_combos_labo()
         TxtLibEx.Text = "Examen de biologie du " & Today
+        DTPBio.Value = Today
         enresize = False
     End Sub
 
@@ -263,6 +264,7 @@ Partial Friend Class Bio_Form
             rs.Fields("min_lign_ex").Value = item.SubItems(3).Text
             rs.Fields("max_lign_ex").Value = item.SubItems(4).Text
             rs.Fields("comment_lign_ex").Value = item.SubItems(5).Text
+            rs.Fields("result_lign_ex").Value = DTPBio.Value.Date
             rs.Update()
         Next
         rs.Close()

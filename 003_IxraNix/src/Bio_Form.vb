@@ -85,7 +85,7 @@ Partial Friend Class Bio_Form
             BioMs.Move(Index) '' position sur le record selectionne 
 
             ' charger les lignes associes a cet metier type  
-            BioPs = BioBd.OpenRecordset("select * from bioligneexamentype where id_ex =" & CLng(BioMs.Fields("id_ex_type").Value) & " order by BIOligneexamentype.libelle_lign_ex_type", DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions, System.Reflection.Missing.Value)
+            BioPs = BioBd.OpenRecordset("select *, unite_lign_ex_type as unite_lign_ex, min_lign_ex_type as min_lign_ex, max_lign_ex_type as max_lign_ex, comment_lign_ex_type as comment_lign_ex, Null as valeur_lign_ex from bioligneexamentype where id_ex =" & CLng(BioMs.Fields("id_ex_type").Value) & " order by BIOligneexamentype.libelle_lign_ex_type", DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions, System.Reflection.Missing.Value)
 
             'remplir FisiPresent a partir de biops
             If Not BioPs.EOF And Not BioPs.BOF Then

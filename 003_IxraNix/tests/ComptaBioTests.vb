@@ -261,12 +261,14 @@ Public Class ComptaBioTests
             Dim b As Bio_Form = biologie("LEROY", "Marc")
             enregistrer(b, "Bilan glycémique", New String() {"Glycémie", "1,05", "g/l", "0,70", "1,10"})
             Assert.Equal("1,05", lire("select * from bioligneexamen", "valeur_lign_ex"))
+            ' A new exam is of today unless changed, and its results are dated in the history.
+            Assert.Equal(Today, CDate(lire("select * from bioexamen", "date_presc")))
             Assert.Equal("Bilan glycémique", b.CmbLibelEx.Text)
             ' The history of the line: the exams of the patient where it stands.
             b.FisiOldPresc.FocusedItem = b.FisiOldPresc.Items(0)
             b.PP1_Historique.PerformClick()
             Dim h As ListViewItem = IxraNix.My.MyProject.Forms.Bio_Histo.FisiHisto.Items(0)
-            Assert.Equal({"Glycémie", "1,05", "g/l", "0,7", "1,1"}, h.SubItems.Cast(Of ListViewItem.ListViewSubItem).Take(5).Select(Function(c) c.Text).ToArray())
+            Assert.Equal({"Glycémie", "1,05", "g/l", "0,7", "1,1", Format(Today, "dd/MM/yyyy")}, h.SubItems.Cast(Of ListViewItem.ListViewSubItem).Take(6).Select(Function(c) c.Text).ToArray())
         Finally
             t.Dispose()
             fermerTout(True)
@@ -294,8 +296,8 @@ Public Class ComptaBioTests
     End Sub
 
     ' A family with two lines set up in the exam settings (Bio_options, its buttons inside its window, closed by its
-    ' own button), its lines offered on choosing it, a result entered and saved, saved again from the results, and
-    ' read back in the history (the line without result too) with its colour.
+    ' own button), its lines offered on choosing it with their units and bounds, a result entered and saved, saved again
+    ' from the results, and read back in the history (the line without result too) with its colour.
     <Fact>
     Public Sub Famille_et_lignes_configurees_resultat_enregistre_et_relu_dans_l_historique()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
@@ -328,12 +330,10 @@ Public Class ComptaBioTests
             vkeycombo = True
             b.CmbFamille.SelectedIndex = b.CmbFamille.Items.Cast(Of ValueDescriptionPair).ToList().FindIndex(Function(v) v.Description = "Hématologie")
             Assert.Equal({"Hémoglobine", "Plaquettes"}, b.FisiPresent.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
+            ' Each line with its unit and bounds set up in Bio_options; only the result is entered.
+            Assert.Equal({"", "g/dl", "13", "17"}, b.FisiPresent.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Skip(1).Take(4).Select(Function(c) c.Text).ToArray())
             b.CmdDown.PerformClick()
-            Dim hb As ListViewItem = b.FisiPresc.Items(0)
-            hb.SubItems(1).Text = "12,1"
-            hb.SubItems(2).Text = "g/dl"
-            hb.SubItems(3).Text = "13"
-            hb.SubItems(4).Text = "17"
+            b.FisiPresc.Items(0).SubItems(1).Text = "12,1"
             b.TxtLibEx.Text = "NFS"
             cliquer(b.BTenregistrer)
             Assert.Equal(2, CInt(lire("select count(*) as n from bioligneexamen", "n")))
