@@ -283,7 +283,12 @@ Partial Friend Class Bio_Form
             If t.Etat <> "S" And t.Etat <> "AS" Then restants.Add(t)
         Next
         Teleservices.CommunBiologie.sauvegardeBiologie(BioBd, restants, restants.Count, idExam)
-        Dim qd As DAO.QueryDef = BioBd.CreateQueryDef("", "PARAMETERS pExam Long; select * from bioexamen where id_ex = pExam")
+        ' The lines rewritten carry the result's date, as the history reads it (text, as a date written into it).
+        Dim qd As DAO.QueryDef = BioBd.CreateQueryDef("", "PARAMETERS pDate Text, pExam Long; update bioligneexamen set result_lign_ex = pDate where id_exam = pExam")
+        qd.Parameters("pDate").Value = CStr(DTPResult.Value.Date)
+        qd.Parameters("pExam").Value = idExam
+        qd.Execute()
+        qd = BioBd.CreateQueryDef("", "PARAMETERS pExam Long; select * from bioexamen where id_ex = pExam")
         qd.Parameters("pExam").Value = idExam
         Dim rs As DAO.Recordset = qd.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
         If Not rs.EOF Then

@@ -345,10 +345,11 @@ Public Class ComptaBioTests
             Dim h As ListViewItem = IxraNix.My.MyProject.Forms.Bio_Histo.FisiHisto.Items(0)
             Assert.Equal("12,1", h.SubItems(1).Text)
             Assert.Equal(Color.LightBlue.ToArgb(), b.FisiOldPresc.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "Hémoglobine").BackColor.ToArgb())
-            ' Saved again from the results: its lines rewritten (a line without result is not kept).
+            ' Saved again from the results: its lines rewritten with their date (a line without result is not kept).
             cliquer(b.SSCmdSResult)
             Assert.Equal(1, CInt(lire("select count(*) as n from bioligneexamen", "n")))
             Assert.Equal("12,1", lire("select * from bioligneexamen where libelle_lign_ex = 'Hémoglobine'", "valeur_lign_ex"))
+            Assert.Equal(Format(Today, "dd/MM/yyyy"), lire("select * from bioligneexamen", "result_lign_ex"))
         Finally
             t.Dispose()
             fermerTout(True)
