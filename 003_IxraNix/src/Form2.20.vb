@@ -77,7 +77,6 @@ Partial Friend Class Form2
     Private maxidf As Integer
     Private vtmpobjet As Short
     Private varsize As Integer
-    Private vitale_presente As Object
     Private utilisateurs As Object
     Private l_cip As Long
     Private l_ident As Object

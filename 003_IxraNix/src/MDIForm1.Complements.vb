@@ -112,8 +112,11 @@ Partial Friend Class MDIForm1
             ServiceCommon.NIR_Assure = Replace(Form2.secu.Text, " ", "")
             ServiceCommon.Cle_NIR_Assure = ""
             ServiceCommon.NIR_Beneficiaire = ""
+            ' The identity document the patient showed: with a passport or identity card the INS found is qualified.
+            Dim choix As New Teleservices.Form_INS_CHOIX
+            If Not Teleservices.INSservice.verificationSeulementSansInterface Then choix.ShowDialog()
             Teleservices.accesINS.appelINS_preparation(identgene, traitINS(Form2.nomjf.Text, Form2.nom.Text), traitINS(Form2.TextBox_prenoms.Text, Form2.Prenom.Text), Form2.dnaiss.Text,
-                                                       IIf(Form2.masculin.Checked, "M", "F"), Trim(Form2.TextBox_INSEE.Text), AddressOf afficherINSTrouve, Me)
+                                                       IIf(Form2.masculin.Checked, "M", "F"), Trim(Form2.TextBox_INSEE.Text), AddressOf afficherINSTrouve, Me, typeDoc:=choix.typeDocument)
         Catch ex As Exception
             Divers.Log("INS_Interroger : " & ex.Message)
         End Try

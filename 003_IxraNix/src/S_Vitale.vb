@@ -26,11 +26,15 @@ Module S_Vitale
             If ben = 0 Then Exit Sub
             indpat = 0
             Vitale_function.charger_donnees_vitale(ben)
-            vitale_presente = True
+            ' The beneficiary read; the record shown now keeps the card (Form2's load sets vitale_presente from the flag).
+            benec = ben
+            lecturemanuellevitale = True
             afficherPatient(patientDeLaCarte(ben))
         Catch ex As Exception
             Divers.Log("lireCarteVitale : " & ex.Message)
             MsgBox("Lecture de la carte Vitale impossible : " & ex.Message, MsgBoxStyle.Exclamation)
+        Finally
+            lecturemanuellevitale = False
         End Try
     End Sub
 
@@ -65,8 +69,12 @@ Module S_Vitale
             If Left(nir, 1) = "1" Then sexe = "H"
             If Left(nir, 1) = "2" Then sexe = "F"
         End If
-        Dim qd As DAO.QueryDef = mydb.CreateQueryDef("", "PARAMETERS pAdresse Text ( 255 ), pSexe Text ( 255 ), pSecu Text ( 255 ), pCle Text ( 255 ), pId Long; update patient set adresse = pAdresse, sexe = pSexe, secuassu = pSecu, clesecuassu = pCle where identifiant = pId")
+        ' The card's last address line holds the postcode and the town ("75012 PARIS").
+        Dim cpVille As String = Trim(VITALE.benef(ben).Fields(VITALE_ADRESSE5))
+        Dim qd As DAO.QueryDef = mydb.CreateQueryDef("", "PARAMETERS pAdresse Text ( 255 ), pCp Text ( 255 ), pVille Text ( 255 ), pSexe Text ( 255 ), pSecu Text ( 255 ), pCle Text ( 255 ), pId Long; update patient set adresse = pAdresse, CP = pCp, ville = pVille, sexe = pSexe, secuassu = pSecu, clesecuassu = pCle where identifiant = pId")
         qd.Parameters("pAdresse").Value = Trim(p.adresse)
+        qd.Parameters("pCp").Value = Left(cpVille, 5)
+        qd.Parameters("pVille").Value = Trim(Mid(cpVille, 6))
         qd.Parameters("pSexe").Value = sexe
         qd.Parameters("pSecu").Value = Trim(p.numeroimm)
         qd.Parameters("pCle").Value = Trim(VITALE.assure.Fields(VITALE_CLE_MATRICULE))

@@ -69,6 +69,8 @@ Public Class CartesTests
             Assert.Equal(New Date(2012, 5, 20), CDate(lire(sql, "dnaiss")).Date)
             Assert.Equal("F", CStr(lire(sql, "sexe")))
             Assert.Equal("12 RUE DES LILAS", CStr(lire(sql, "adresse")))
+            Assert.Equal("75012", CStr(lire(sql, "CP")))
+            Assert.Equal("PARIS", CStr(lire(sql, "ville")))
             Assert.Equal("1750575112345", CStr(lire(sql, "secuassu")))
             ' Shown in the patient screen.
             Assert.Equal(CStr(id), identgene)

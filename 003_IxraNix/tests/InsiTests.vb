@@ -14,6 +14,8 @@ Public Class InsiTests
     Private WithEvents minuteur As New Timer With {.Interval = 100}
     Private formsINS As Integer
     Private resultatsINS As Integer
+    ' The identity document chosen when the search asks it (its index in Form_INS_CHOIX's list; none by default).
+    Private document As Integer = -1
 
     Private Shared Function M() As MDIForm1
         Return IxraNix.My.MyProject.Forms.MDIForm1
@@ -83,6 +85,9 @@ Public Class InsiTests
             If TypeOf f Is Teleservices.Form_INS AndAlso f.Visible Then
                 If f.Text.StartsWith("Recherche") Then formsINS += 1
                 f.DialogResult = If(formsINS <= 1, DialogResult.OK, DialogResult.Cancel)
+            ElseIf TypeOf f Is Teleservices.Form_INS_CHOIX AndAlso f.Visible Then
+                If document >= 0 Then CType(f.Controls(0), ComboBox).SelectedIndex = document
+                CType(f.Controls(1), Button).PerformClick()
             ElseIf TypeOf f Is Teleservices.ResultINS AndAlso f.Visible Then
                 resultatsINS += 1
                 f.DialogResult = DialogResult.OK
@@ -136,6 +141,34 @@ Public Class InsiTests
             Assert.Contains(r.textes, Function(t) t.Contains("(code: 02)"))
             Assert.Equal("", F2.TextBox_INS.Text)
             Assert.Equal(2, formsINS)
+        End Using
+    End Sub
+
+    ' After the Vitale card read, its beneficiary's search goes by the card; another record shown then goes by its traits.
+    <Fact>
+    Public Sub Recherche_par_traits_apres_lecture_de_la_carte_Vitale()
+        Using r As New Repondeur(DialogResult.OK)
+            Environment.SetEnvironmentVariable("FISISV32_CARTES", Path.Combine(dossierData(), "..", "..", "stubs", "cartes"))
+            r.saisie = "2"
+            M._menufichier_7.PerformClick()
+            M.INS_Interroger.PerformClick()
+            Assert.Equal("212057511234663", F2.TextBox_INS.Text)
+            ' Another record shown from the list.
+            F2.LVVM_Affiche_Fiche("0")
+            patient("MARTIN", "MARIE ANNE", False, "12/03/1985", "2 85 03 75 115 123 79", "75115")
+            M.INS_Interroger.PerformClick()
+            Assert.Equal("285037511512379", F2.TextBox_INS.Text)
+        End Using
+    End Sub
+
+    ' The INS found with the patient's identity card shown is stored qualified.
+    <Fact>
+    Public Sub INS_trouve_avec_une_carte_d_identite_qualifie()
+        Using r As New Repondeur(DialogResult.OK)
+            document = 1
+            Dim id As Integer = patient("PETIT", "LUCIE", False, "20/07/1992", "2 92 07 69 123 045 91", "69123")
+            M.INS_Interroger.PerformClick()
+            Assert.Equal(Teleservices.Structures_publiques_services.statutIdentite.qualifiee, CType(statut(id, "InsC = '292076912304591'", "StatutIns"), Teleservices.Structures_publiques_services.statutIdentite))
         End Using
     End Sub
 

@@ -515,8 +515,8 @@ Public Module INSservice
             If progress Then bar.Value = 60
             Try
                 'fichier non present ou non valide
-                typeDocumentIdentite = ""
-                If Not teleservices_lib_dmp Is Nothing Then
+                ' The document shown (appelINS_preparation's typeDoc), else the one stored with the patient's INS.
+                If typeDocumentIdentite = "" AndAlso Not teleservices_lib_dmp Is Nothing Then
                     typeDocumentIdentite = teleservices_lib_dmp.getStatutIdentite(numPatientBase).Item2
                 End If
                 Dim ctxBAM As ContexteBAM = Create_Bam(type_Id_National & id_National, False)
