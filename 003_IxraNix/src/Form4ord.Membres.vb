@@ -321,6 +321,8 @@ Partial Friend Class Form4ord
     End Function
 
     Private Sub BTenregistrer_Click(sender As Object, e As EventArgs) Handles BTenregistrer.Click
+        ' The structured prescription is copied into the text first, as printing and the window's closing do.
+        If Os.Visible Then RecupererOrdostruct()
         If Not enregistrerOrdonnance(False) Then MsgBox("L'ordonnance est enregistrée.", MsgBoxStyle.Information, Me.Text)
     End Sub
 

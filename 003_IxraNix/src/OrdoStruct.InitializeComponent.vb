@@ -193,9 +193,9 @@ Partial Class OrdoStruct
         Me.Column2.Name = "Column2"
         Me.Column2.HeaderText = "Libellé"
         Me.Column3.Name = "Column3"
-        Me.Column3.HeaderText = "Durée"
+        Me.Column3.HeaderText = "ALD / État"
         Me.Column4.Name = "Column4"
-        Me.Column4.HeaderText = "Prix"
+        Me.Column4.HeaderText = "TLC / Date"
         Me.dtpDateOrdo.Location = New System.Drawing.Point(6, 6)
         Me.dtpDateOrdo.Size = New System.Drawing.Size(130, 22)
         Me.dtpDateOrdo.Name = "dtpDateOrdo"

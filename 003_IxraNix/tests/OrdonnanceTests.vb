@@ -236,8 +236,9 @@ Public Class OrdonnanceTests
                 Assert.Equal("J45", S_General.OrdoStruct_Renamed.Pathologies(1).Code)
                 Assert.True(f.BTenregistrer.Enabled)
 
-                ' Saved with the prescription when its window closes (the question answered Yes): the line and the pathology.
-                f.Close()
+                ' Saved by Enregistrer: the prescription's text, the line and the pathology.
+                f.BTenregistrer.PerformClick()
+                Assert.Contains("AMOXICILLINE 1 g", CStr(lire("select * from ordonnance where identifiant = " & id, "Texte")))
                 Assert.NotNull(lire("select * from S_LigneOrdo where IdPatient = " & id & " and Libelle = 'AMOXICILLINE 1 g'", "id"))
                 Assert.Equal("J45", CStr(lire("select S_Dictionnaire.code from S_DonneeOrdo inner join S_Dictionnaire on S_DonneeOrdo.iddictionnaire = S_Dictionnaire.id", "code")))
             Finally
