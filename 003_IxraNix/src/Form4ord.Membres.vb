@@ -34,8 +34,8 @@ Partial Friend Class Form4ord
         load_function()
     End Sub
 
-    ''' <summary>What belongs to the patient: his name, prescriptions, history and physiological data;
-    ''' the screen hidden by its Fermer is shown again.</summary>
+    ''' <summary>What belongs to the patient: his name, prescriptions, structured prescription, history and
+    ''' physiological data; the screen hidden by its Fermer is shown again.</summary>
     Public Sub load_function_patient()
         Label7.Text = " " & Form2.nom.Text
         Label6.Text = " " & Form2.Prenom.Text
@@ -44,6 +44,8 @@ Partial Friend Class Form4ord
             Label6.Text = replace_all(Label6.Text, "*")
         End If
         me_hided = False
+        ' The structured prescription, of this patient, shown again (the screen's Fermer hid it).
+        loadIni_OrdoStruct()
         comboordoprecedente()
         loadante_patient()
         loadphysio()

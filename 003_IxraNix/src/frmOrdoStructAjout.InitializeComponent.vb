@@ -156,220 +156,220 @@ Partial Class frmOrdoStructAjout
         Me.mnutec_imprimer.Text = "Imprimer"
         Me.MainMenu1.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.mnuTEC_stop, Me.mnutec_infos, Me.mnutec_imprimer})
         Me.MainMenu1.Name = "MainMenu1"
-        Me.Label22.Location = New System.Drawing.Point(6, 6)
-        Me.Label22.Size = New System.Drawing.Size(110, 20)
+        Me.Label22.Location = New System.Drawing.Point(8, 165)
+        Me.Label22.Size = New System.Drawing.Size(100, 20)
         Me.Label22.Name = "Label22"
-        Me.Label22.Text = "Début"
-        Me.LabelTypepresc.Location = New System.Drawing.Point(122, 6)
-        Me.LabelTypepresc.Size = New System.Drawing.Size(110, 20)
+        Me.Label22.Text = "Durée"
+        Me.LabelTypepresc.Location = New System.Drawing.Point(8, 23)
+        Me.LabelTypepresc.Size = New System.Drawing.Size(120, 20)
         Me.LabelTypepresc.Name = "LabelTypepresc"
-        Me.LabelTypepresc.Text = "LabelTypepresc"
-        Me.ComboTypepresc.Location = New System.Drawing.Point(238, 6)
+        Me.LabelTypepresc.Text = "Type de prescription"
+        Me.ComboTypepresc.Location = New System.Drawing.Point(130, 20)
         Me.ComboTypepresc.Size = New System.Drawing.Size(160, 22)
         Me.ComboTypepresc.Name = "ComboTypepresc"
-        Me.LabelType.Location = New System.Drawing.Point(404, 6)
-        Me.LabelType.Size = New System.Drawing.Size(110, 20)
+        Me.LabelType.Location = New System.Drawing.Point(310, 23)
+        Me.LabelType.Size = New System.Drawing.Size(100, 20)
         Me.LabelType.Name = "LabelType"
-        Me.LabelType.Text = "LabelType"
-        Me.ComboType.Location = New System.Drawing.Point(520, 6)
+        Me.LabelType.Text = "Type d'examen"
+        Me.ComboType.Location = New System.Drawing.Point(410, 20)
         Me.ComboType.Size = New System.Drawing.Size(160, 22)
         Me.ComboType.Name = "ComboType"
-        Me.Label_renouv.Location = New System.Drawing.Point(6, 34)
-        Me.Label_renouv.Size = New System.Drawing.Size(110, 20)
+        Me.Label_renouv.Location = New System.Drawing.Point(8, 193)
+        Me.Label_renouv.Size = New System.Drawing.Size(100, 20)
         Me.Label_renouv.Name = "Label_renouv"
         Me.Label_renouv.Text = "Renouveler"
-        Me.Label_fois.Location = New System.Drawing.Point(122, 34)
-        Me.Label_fois.Size = New System.Drawing.Size(110, 20)
+        Me.Label_fois.Location = New System.Drawing.Point(165, 193)
+        Me.Label_fois.Size = New System.Drawing.Size(40, 20)
         Me.Label_fois.Name = "Label_fois"
         Me.Label_fois.Text = "fois"
-        Me.tbFois.Location = New System.Drawing.Point(238, 34)
-        Me.tbFois.Size = New System.Drawing.Size(120, 22)
+        Me.tbFois.Location = New System.Drawing.Point(110, 190)
+        Me.tbFois.Size = New System.Drawing.Size(50, 22)
         Me.tbFois.Name = "tbFois"
-        Me.cbLocation.Location = New System.Drawing.Point(364, 34)
-        Me.cbLocation.Size = New System.Drawing.Size(130, 22)
+        Me.cbLocation.Location = New System.Drawing.Point(8, 218)
+        Me.cbLocation.Size = New System.Drawing.Size(140, 22)
         Me.cbLocation.Name = "cbLocation"
         Me.cbLocation.Text = "Location"
-        Me.cbNonRemb.Location = New System.Drawing.Point(500, 34)
-        Me.cbNonRemb.Size = New System.Drawing.Size(130, 22)
+        Me.cbNonRemb.Location = New System.Drawing.Point(150, 218)
+        Me.cbNonRemb.Size = New System.Drawing.Size(150, 22)
         Me.cbNonRemb.Name = "cbNonRemb"
         Me.cbNonRemb.Text = "Non remboursable"
-        Me.cbHN.Location = New System.Drawing.Point(636, 34)
-        Me.cbHN.Size = New System.Drawing.Size(130, 22)
+        Me.cbHN.Location = New System.Drawing.Point(305, 218)
+        Me.cbHN.Size = New System.Drawing.Size(150, 22)
         Me.cbHN.Name = "cbHN"
         Me.cbHN.Text = "Hors nomenclature"
-        Me.tbDuree.Location = New System.Drawing.Point(6, 62)
-        Me.tbDuree.Size = New System.Drawing.Size(120, 22)
+        Me.tbDuree.Location = New System.Drawing.Point(110, 162)
+        Me.tbDuree.Size = New System.Drawing.Size(50, 22)
         Me.tbDuree.Name = "tbDuree"
-        Me.cbDuree_En.Location = New System.Drawing.Point(132, 62)
-        Me.cbDuree_En.Size = New System.Drawing.Size(160, 22)
+        Me.cbDuree_En.Location = New System.Drawing.Point(165, 162)
+        Me.cbDuree_En.Size = New System.Drawing.Size(100, 22)
         Me.cbDuree_En.Name = "cbDuree_En"
-        Me.cbTLC.Location = New System.Drawing.Point(298, 62)
+        Me.cbTLC.Location = New System.Drawing.Point(490, 162)
         Me.cbTLC.Size = New System.Drawing.Size(130, 22)
         Me.cbTLC.Name = "cbTLC"
         Me.cbTLC.Text = "Long cours"
-        Me.dtpDateFin.Location = New System.Drawing.Point(434, 62)
-        Me.dtpDateFin.Size = New System.Drawing.Size(130, 22)
+        Me.dtpDateFin.Location = New System.Drawing.Point(275, 162)
+        Me.dtpDateFin.Size = New System.Drawing.Size(200, 22)
         Me.dtpDateFin.Name = "dtpDateFin"
-        Me.Label5.Location = New System.Drawing.Point(570, 62)
+        Me.Label5.Location = New System.Drawing.Point(420, 137)
         Me.Label5.Size = New System.Drawing.Size(110, 20)
         Me.Label5.Name = "Label5"
-        Me.Label5.Text = "Nombre UP"
-        Me.Label3.Location = New System.Drawing.Point(6, 90)
-        Me.Label3.Size = New System.Drawing.Size(110, 20)
+        Me.Label5.Text = "Nombre UP / Prix"
+        Me.Label3.Location = New System.Drawing.Point(8, 109)
+        Me.Label3.Size = New System.Drawing.Size(100, 20)
         Me.Label3.Name = "Label3"
         Me.Label3.Text = "Commentaire"
-        Me.Label4.Location = New System.Drawing.Point(122, 90)
-        Me.Label4.Size = New System.Drawing.Size(110, 20)
+        Me.Label4.Location = New System.Drawing.Point(8, 137)
+        Me.Label4.Size = New System.Drawing.Size(100, 20)
         Me.Label4.Name = "Label4"
         Me.Label4.Text = "Présentation"
-        Me.Label2.Location = New System.Drawing.Point(238, 90)
-        Me.Label2.Size = New System.Drawing.Size(110, 20)
+        Me.Label2.Location = New System.Drawing.Point(8, 81)
+        Me.Label2.Size = New System.Drawing.Size(100, 20)
         Me.Label2.Name = "Label2"
         Me.Label2.Text = "Posologie"
-        Me.Label1.Location = New System.Drawing.Point(354, 90)
-        Me.Label1.Size = New System.Drawing.Size(110, 20)
+        Me.Label1.Location = New System.Drawing.Point(8, 53)
+        Me.Label1.Size = New System.Drawing.Size(100, 20)
         Me.Label1.Name = "Label1"
         Me.Label1.Text = "Libellé"
-        Me.tbPrix.Location = New System.Drawing.Point(470, 90)
-        Me.tbPrix.Size = New System.Drawing.Size(120, 22)
+        Me.tbPrix.Location = New System.Drawing.Point(620, 134)
+        Me.tbPrix.Size = New System.Drawing.Size(80, 22)
         Me.tbPrix.Name = "tbPrix"
-        Me.tbNombreUP.Location = New System.Drawing.Point(596, 90)
-        Me.tbNombreUP.Size = New System.Drawing.Size(120, 22)
+        Me.tbNombreUP.Location = New System.Drawing.Point(535, 134)
+        Me.tbNombreUP.Size = New System.Drawing.Size(80, 22)
         Me.tbNombreUP.Name = "tbNombreUP"
-        Me.tbLibelle.Location = New System.Drawing.Point(6, 118)
-        Me.tbLibelle.Size = New System.Drawing.Size(600, 22)
+        Me.tbLibelle.Location = New System.Drawing.Point(110, 50)
+        Me.tbLibelle.Size = New System.Drawing.Size(650, 22)
         Me.tbLibelle.Name = "tbLibelle"
-        Me.tbPosologie.Location = New System.Drawing.Point(6, 146)
-        Me.tbPosologie.Size = New System.Drawing.Size(600, 22)
+        Me.tbPosologie.Location = New System.Drawing.Point(110, 78)
+        Me.tbPosologie.Size = New System.Drawing.Size(650, 22)
         Me.tbPosologie.Name = "tbPosologie"
-        Me.tbCommentaire.Location = New System.Drawing.Point(6, 174)
-        Me.tbCommentaire.Size = New System.Drawing.Size(600, 22)
+        Me.tbCommentaire.Location = New System.Drawing.Point(110, 106)
+        Me.tbCommentaire.Size = New System.Drawing.Size(650, 22)
         Me.tbCommentaire.Name = "tbCommentaire"
-        Me.tbPresentation.Location = New System.Drawing.Point(6, 202)
+        Me.tbPresentation.Location = New System.Drawing.Point(110, 134)
         Me.tbPresentation.Size = New System.Drawing.Size(300, 22)
         Me.tbPresentation.Name = "tbPresentation"
-        Me.Button1.Location = New System.Drawing.Point(312, 202)
+        Me.Button1.Location = New System.Drawing.Point(228, 342)
         Me.Button1.Size = New System.Drawing.Size(90, 26)
         Me.Button1.Name = "Button1"
-        Me.Button1.Text = "Button1"
-        Me.DatedeDebut.Location = New System.Drawing.Point(6, 6)
-        Me.DatedeDebut.Size = New System.Drawing.Size(130, 22)
+        Me.Button1.Text = "Fermer"
+        Me.DatedeDebut.Location = New System.Drawing.Point(70, 36)
+        Me.DatedeDebut.Size = New System.Drawing.Size(180, 22)
         Me.DatedeDebut.Name = "DatedeDebut"
-        Me.btReprendrePrescription.Location = New System.Drawing.Point(142, 6)
+        Me.btReprendrePrescription.Location = New System.Drawing.Point(620, 430)
         Me.btReprendrePrescription.Size = New System.Drawing.Size(90, 26)
         Me.btReprendrePrescription.Name = "btReprendrePrescription"
         Me.btReprendrePrescription.Text = "Reprendre"
-        Me.tb_prenom.Location = New System.Drawing.Point(238, 6)
-        Me.tb_prenom.Size = New System.Drawing.Size(120, 22)
+        Me.tb_prenom.Location = New System.Drawing.Point(225, 64)
+        Me.tb_prenom.Size = New System.Drawing.Size(130, 22)
         Me.tb_prenom.Name = "tb_prenom"
-        Me.Tb_nom.Location = New System.Drawing.Point(364, 6)
-        Me.Tb_nom.Size = New System.Drawing.Size(120, 22)
+        Me.Tb_nom.Location = New System.Drawing.Point(70, 64)
+        Me.Tb_nom.Size = New System.Drawing.Size(150, 22)
         Me.Tb_nom.Name = "Tb_nom"
-        Me.tb_dnaiss.Location = New System.Drawing.Point(490, 6)
-        Me.tb_dnaiss.Size = New System.Drawing.Size(120, 22)
+        Me.tb_dnaiss.Location = New System.Drawing.Point(430, 64)
+        Me.tb_dnaiss.Size = New System.Drawing.Size(90, 22)
         Me.tb_dnaiss.Name = "tb_dnaiss"
-        Me.ListePrescriptions.Location = New System.Drawing.Point(6, 38)
+        Me.ListePrescriptions.Location = New System.Drawing.Point(6, 124)
         Me.ListePrescriptions.Name = "ListePrescriptions"
-        Me.Label25.Location = New System.Drawing.Point(6, 344)
-        Me.Label25.Size = New System.Drawing.Size(110, 20)
+        Me.Label25.Location = New System.Drawing.Point(6, 67)
+        Me.Label25.Size = New System.Drawing.Size(60, 20)
         Me.Label25.Name = "Label25"
-        Me.Label25.Text = "Label25"
-        Me.Label26.Location = New System.Drawing.Point(122, 344)
-        Me.Label26.Size = New System.Drawing.Size(110, 20)
+        Me.Label25.Text = "Patient"
+        Me.Label26.Location = New System.Drawing.Point(365, 67)
+        Me.Label26.Size = New System.Drawing.Size(60, 20)
         Me.Label26.Name = "Label26"
-        Me.Label26.Text = "Label26"
+        Me.Label26.Text = "Né(e) le"
         Me.Button4.Location = New System.Drawing.Point(238, 344)
         Me.Button4.Size = New System.Drawing.Size(90, 26)
         Me.Button4.Name = "Button4"
         Me.Button4.Text = "Button4"
-        Me.Label12.Location = New System.Drawing.Point(334, 344)
-        Me.Label12.Size = New System.Drawing.Size(110, 20)
+        Me.Label12.Location = New System.Drawing.Point(258, 39)
+        Me.Label12.Size = New System.Drawing.Size(30, 20)
         Me.Label12.Name = "Label12"
-        Me.Label12.Text = "Label12"
-        Me.DateFin.Location = New System.Drawing.Point(450, 344)
-        Me.DateFin.Size = New System.Drawing.Size(130, 22)
+        Me.Label12.Text = "au"
+        Me.DateFin.Location = New System.Drawing.Point(290, 36)
+        Me.DateFin.Size = New System.Drawing.Size(180, 22)
         Me.DateFin.Name = "DateFin"
         Me.Button3.Location = New System.Drawing.Point(586, 344)
         Me.Button3.Size = New System.Drawing.Size(90, 26)
         Me.Button3.Name = "Button3"
         Me.Button3.Text = "Button3"
-        Me.tbDateNaissance.Location = New System.Drawing.Point(6, 376)
-        Me.tbDateNaissance.Size = New System.Drawing.Size(120, 22)
+        Me.tbDateNaissance.Location = New System.Drawing.Point(662, 92)
+        Me.tbDateNaissance.Size = New System.Drawing.Size(90, 22)
         Me.tbDateNaissance.Name = "tbDateNaissance"
-        Me.tbRang.Location = New System.Drawing.Point(132, 376)
-        Me.tbRang.Size = New System.Drawing.Size(120, 22)
+        Me.tbRang.Location = New System.Drawing.Point(512, 92)
+        Me.tbRang.Size = New System.Drawing.Size(30, 22)
         Me.tbRang.Name = "tbRang"
-        Me.tbOuvrantDroit.Location = New System.Drawing.Point(258, 376)
+        Me.tbOuvrantDroit.Location = New System.Drawing.Point(113, 92)
         Me.tbOuvrantDroit.Size = New System.Drawing.Size(120, 22)
         Me.tbOuvrantDroit.Name = "tbOuvrantDroit"
-        Me.tbBeneficiaire.Location = New System.Drawing.Point(384, 376)
+        Me.tbBeneficiaire.Location = New System.Drawing.Point(342, 92)
         Me.tbBeneficiaire.Size = New System.Drawing.Size(120, 22)
         Me.tbBeneficiaire.Name = "tbBeneficiaire"
-        Me.Label14.Location = New System.Drawing.Point(510, 376)
+        Me.Label14.Location = New System.Drawing.Point(550, 95)
         Me.Label14.Size = New System.Drawing.Size(110, 20)
         Me.Label14.Name = "Label14"
-        Me.Label14.Text = "Label14"
-        Me.Label15.Location = New System.Drawing.Point(626, 376)
-        Me.Label15.Size = New System.Drawing.Size(110, 20)
+        Me.Label14.Text = "Date de naissance"
+        Me.Label15.Location = New System.Drawing.Point(470, 95)
+        Me.Label15.Size = New System.Drawing.Size(40, 20)
         Me.Label15.Name = "Label15"
-        Me.Label15.Text = "Label15"
-        Me.Label16.Location = New System.Drawing.Point(6, 404)
-        Me.Label16.Size = New System.Drawing.Size(110, 20)
+        Me.Label15.Text = "Rang"
+        Me.Label16.Location = New System.Drawing.Point(6, 95)
+        Me.Label16.Size = New System.Drawing.Size(105, 20)
         Me.Label16.Name = "Label16"
-        Me.Label16.Text = "Label16"
-        Me.Label17.Location = New System.Drawing.Point(122, 404)
-        Me.Label17.Size = New System.Drawing.Size(110, 20)
+        Me.Label16.Text = "NIR ouvrant droit"
+        Me.Label17.Location = New System.Drawing.Point(260, 11)
+        Me.Label17.Size = New System.Drawing.Size(70, 20)
         Me.Label17.Name = "Label17"
-        Me.Label17.Text = "Label17"
-        Me.cbSousTypePrescription.Location = New System.Drawing.Point(238, 404)
-        Me.cbSousTypePrescription.Size = New System.Drawing.Size(160, 22)
+        Me.Label17.Text = "Sous-type"
+        Me.cbSousTypePrescription.Location = New System.Drawing.Point(335, 8)
+        Me.cbSousTypePrescription.Size = New System.Drawing.Size(140, 22)
         Me.cbSousTypePrescription.Name = "cbSousTypePrescription"
-        Me.Label18.Location = New System.Drawing.Point(404, 404)
-        Me.Label18.Size = New System.Drawing.Size(110, 20)
+        Me.Label18.Location = New System.Drawing.Point(6, 11)
+        Me.Label18.Size = New System.Drawing.Size(60, 20)
         Me.Label18.Name = "Label18"
-        Me.Label18.Text = "Label18"
-        Me.cbTypePresc.Location = New System.Drawing.Point(520, 404)
-        Me.cbTypePresc.Size = New System.Drawing.Size(160, 22)
+        Me.Label18.Text = "Type"
+        Me.cbTypePresc.Location = New System.Drawing.Point(70, 8)
+        Me.cbTypePresc.Size = New System.Drawing.Size(180, 22)
         Me.cbTypePresc.Name = "cbTypePresc"
-        Me.Label19.Location = New System.Drawing.Point(6, 432)
-        Me.Label19.Size = New System.Drawing.Size(110, 20)
+        Me.Label19.Location = New System.Drawing.Point(485, 11)
+        Me.Label19.Size = New System.Drawing.Size(60, 20)
         Me.Label19.Name = "Label19"
-        Me.Label19.Text = "Label19"
-        Me.btRechercherPrescription.Location = New System.Drawing.Point(122, 432)
-        Me.btRechercherPrescription.Size = New System.Drawing.Size(90, 26)
+        Me.Label19.Text = "Date de"
+        Me.btRechercherPrescription.Location = New System.Drawing.Point(485, 35)
+        Me.btRechercherPrescription.Size = New System.Drawing.Size(100, 26)
         Me.btRechercherPrescription.Name = "btRechercherPrescription"
         Me.btRechercherPrescription.Text = "Rechercher"
-        Me.cbTypeDate.Location = New System.Drawing.Point(218, 432)
-        Me.cbTypeDate.Size = New System.Drawing.Size(160, 22)
+        Me.cbTypeDate.Location = New System.Drawing.Point(550, 8)
+        Me.cbTypeDate.Size = New System.Drawing.Size(150, 22)
         Me.cbTypeDate.Name = "cbTypeDate"
-        Me.Label13.Location = New System.Drawing.Point(384, 432)
-        Me.Label13.Size = New System.Drawing.Size(110, 20)
+        Me.Label13.Location = New System.Drawing.Point(6, 39)
+        Me.Label13.Size = New System.Drawing.Size(60, 20)
         Me.Label13.Name = "Label13"
-        Me.Label13.Text = "Label13"
-        Me.lblDate.Location = New System.Drawing.Point(500, 432)
-        Me.lblDate.Size = New System.Drawing.Size(110, 20)
+        Me.Label13.Text = "Du"
+        Me.lblDate.Location = New System.Drawing.Point(330, 435)
+        Me.lblDate.Size = New System.Drawing.Size(90, 20)
         Me.lblDate.Name = "lblDate"
-        Me.lblDate.Text = "lblDate"
-        Me.Label11.Location = New System.Drawing.Point(616, 432)
-        Me.Label11.Size = New System.Drawing.Size(110, 20)
+        Me.lblDate.Text = ""
+        Me.Label11.Location = New System.Drawing.Point(298, 435)
+        Me.Label11.Size = New System.Drawing.Size(30, 20)
         Me.Label11.Name = "Label11"
-        Me.Label11.Text = "Label11"
-        Me.btConsulterPrescription.Location = New System.Drawing.Point(6, 464)
+        Me.Label11.Text = "du"
+        Me.btConsulterPrescription.Location = New System.Drawing.Point(525, 430)
         Me.btConsulterPrescription.Size = New System.Drawing.Size(90, 26)
         Me.btConsulterPrescription.Name = "btConsulterPrescription"
         Me.btConsulterPrescription.Text = "Consulter"
-        Me.Label20.Location = New System.Drawing.Point(102, 464)
+        Me.Label20.Location = New System.Drawing.Point(6, 435)
         Me.Label20.Size = New System.Drawing.Size(110, 20)
         Me.Label20.Name = "Label20"
-        Me.Label20.Text = "Label20"
-        Me.tbEpresc.Location = New System.Drawing.Point(218, 464)
-        Me.tbEpresc.Size = New System.Drawing.Size(120, 22)
+        Me.Label20.Text = "N° e-Prescription"
+        Me.tbEpresc.Location = New System.Drawing.Point(120, 432)
+        Me.tbEpresc.Size = New System.Drawing.Size(170, 22)
         Me.tbEpresc.Name = "tbEpresc"
-        Me.Label21.Location = New System.Drawing.Point(344, 464)
-        Me.Label21.Size = New System.Drawing.Size(110, 20)
+        Me.Label21.Location = New System.Drawing.Point(240, 95)
+        Me.Label21.Size = New System.Drawing.Size(100, 20)
         Me.Label21.Name = "Label21"
-        Me.Label21.Text = "Label21"
-        Me.btQrCode.Location = New System.Drawing.Point(460, 464)
+        Me.Label21.Text = "NIR bénéficiaire"
+        Me.btQrCode.Location = New System.Drawing.Point(430, 430)
         Me.btQrCode.Size = New System.Drawing.Size(90, 26)
         Me.btQrCode.Name = "btQrCode"
         Me.btQrCode.Text = "QR code"
@@ -416,10 +416,10 @@ Partial Class frmOrdoStructAjout
         Me.TableLayoutPanel3.Location = New System.Drawing.Point(22, 604)
         Me.TableLayoutPanel3.Size = New System.Drawing.Size(10, 10)
         Me.TableLayoutPanel3.Name = "TableLayoutPanel3"
-        Me.Button2.Location = New System.Drawing.Point(38, 604)
+        Me.Button2.Location = New System.Drawing.Point(620, 580)
         Me.Button2.Size = New System.Drawing.Size(90, 26)
         Me.Button2.Name = "Button2"
-        Me.Button2.Text = "Button2"
+        Me.Button2.Text = "Annuler"
         Me.TableLayoutPanel4.Location = New System.Drawing.Point(134, 604)
         Me.TableLayoutPanel4.Size = New System.Drawing.Size(10, 10)
         Me.TableLayoutPanel4.Name = "TableLayoutPanel4"
@@ -438,7 +438,7 @@ Partial Class frmOrdoStructAjout
         Me.btnAjouterManuel.Name = "btnAjouterManuel"
         Me.btnAjouterManuel.Text = "Ajouter"
         Me.btnAjouterManuelFermer.Location = New System.Drawing.Point(102, 342)
-        Me.btnAjouterManuelFermer.Size = New System.Drawing.Size(90, 26)
+        Me.btnAjouterManuelFermer.Size = New System.Drawing.Size(120, 26)
         Me.btnAjouterManuelFermer.Name = "btnAjouterManuelFermer"
         Me.btnAjouterManuelFermer.Text = "Ajouter et fermer"
         Me.TableLayoutPanel1.Location = New System.Drawing.Point(6, 374)
@@ -652,72 +652,77 @@ Partial Class frmOrdoStructAjout
         Me.tbPrix.Visible = True
         Me.cbDuree_En.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cbDuree_En.Items.AddRange(New Object() {"Minute(s)", "Heure(s)", "Jour(s)", "Semaine(s)", "Mois", "Année(s)"})
+        ' The search's types, as btRechercherPrescription_Click reads and sends them, and the date its range applies to.
+        Me.cbTypePresc.Items.AddRange(New Object() {"TOUTES PRESCRIPTIONS", "PRODUITS_SANTE", "BIO", "KINE", "INFIRMIER", "PEDICURE", "ORTHOPHONISTE", "ORTHOPTISTE"})
+        Me.cbTypeDate.Items.AddRange(New Object() {"PRESCRIPTION"})
+        ' No code gives these two buttons a job.
+        Me.Button3.Visible = False
+        Me.Button4.Visible = False
         Me.cbSelEtat.Items.AddRange(New Object() {"Tous", "En cours", "Arrêtés", "Terminés"})
         Me.cbSelDate.Items.AddRange(New Object() {"Date de début", "Date de fin"})
         Me.TimerHIS.Interval = 500
         Me.obTEC.SetIndex(Me._obTEC_0, CType(0, Short))
         Me.obTEC.SetIndex(Me._obTEC_1, CType(1, Short))
-        Me.Frame2.Controls.Add(Me.Button1)
-        Me.Frame2.Controls.Add(Me.tbPresentation)
-        Me.Frame2.Controls.Add(Me.tbCommentaire)
-        Me.Frame2.Controls.Add(Me.tbPosologie)
+        Me.Frame2.Controls.Add(Me.LabelTypepresc)
+        Me.Frame2.Controls.Add(Me.ComboTypepresc)
+        Me.Frame2.Controls.Add(Me.LabelType)
+        Me.Frame2.Controls.Add(Me.ComboType)
+        Me.Frame2.Controls.Add(Me.Label1)
         Me.Frame2.Controls.Add(Me.tbLibelle)
+        Me.Frame2.Controls.Add(Me.Label2)
+        Me.Frame2.Controls.Add(Me.tbPosologie)
+        Me.Frame2.Controls.Add(Me.Label3)
+        Me.Frame2.Controls.Add(Me.tbCommentaire)
+        Me.Frame2.Controls.Add(Me.Label4)
+        Me.Frame2.Controls.Add(Me.tbPresentation)
+        Me.Frame2.Controls.Add(Me.Label5)
         Me.Frame2.Controls.Add(Me.tbNombreUP)
         Me.Frame2.Controls.Add(Me.tbPrix)
-        Me.Frame2.Controls.Add(Me.Label1)
-        Me.Frame2.Controls.Add(Me.Label2)
-        Me.Frame2.Controls.Add(Me.Label4)
-        Me.Frame2.Controls.Add(Me.Label3)
-        Me.Frame2.Controls.Add(Me.Label5)
+        Me.Frame2.Controls.Add(Me.Label22)
+        Me.Frame2.Controls.Add(Me.tbDuree)
+        Me.Frame2.Controls.Add(Me.cbDuree_En)
         Me.Frame2.Controls.Add(Me.dtpDateFin)
         Me.Frame2.Controls.Add(Me.cbTLC)
-        Me.Frame2.Controls.Add(Me.cbDuree_En)
-        Me.Frame2.Controls.Add(Me.tbDuree)
-        Me.Frame2.Controls.Add(Me.cbHN)
-        Me.Frame2.Controls.Add(Me.cbNonRemb)
-        Me.Frame2.Controls.Add(Me.cbLocation)
+        Me.Frame2.Controls.Add(Me.Label_renouv)
         Me.Frame2.Controls.Add(Me.tbFois)
         Me.Frame2.Controls.Add(Me.Label_fois)
-        Me.Frame2.Controls.Add(Me.Label_renouv)
-        Me.Frame2.Controls.Add(Me.ComboType)
-        Me.Frame2.Controls.Add(Me.LabelType)
-        Me.Frame2.Controls.Add(Me.ComboTypepresc)
-        Me.Frame2.Controls.Add(Me.LabelTypepresc)
-        Me.Frame2.Controls.Add(Me.Label22)
-        Me.SSTab1_Eprescription.Controls.Add(Me.btQrCode)
-        Me.SSTab1_Eprescription.Controls.Add(Me.Label21)
-        Me.SSTab1_Eprescription.Controls.Add(Me.tbEpresc)
-        Me.SSTab1_Eprescription.Controls.Add(Me.Label20)
-        Me.SSTab1_Eprescription.Controls.Add(Me.btConsulterPrescription)
-        Me.SSTab1_Eprescription.Controls.Add(Me.Label11)
-        Me.SSTab1_Eprescription.Controls.Add(Me.lblDate)
-        Me.SSTab1_Eprescription.Controls.Add(Me.Label13)
-        Me.SSTab1_Eprescription.Controls.Add(Me.cbTypeDate)
-        Me.SSTab1_Eprescription.Controls.Add(Me.btRechercherPrescription)
-        Me.SSTab1_Eprescription.Controls.Add(Me.Label19)
-        Me.SSTab1_Eprescription.Controls.Add(Me.cbTypePresc)
+        Me.Frame2.Controls.Add(Me.cbLocation)
+        Me.Frame2.Controls.Add(Me.cbNonRemb)
+        Me.Frame2.Controls.Add(Me.cbHN)
         Me.SSTab1_Eprescription.Controls.Add(Me.Label18)
-        Me.SSTab1_Eprescription.Controls.Add(Me.cbSousTypePrescription)
+        Me.SSTab1_Eprescription.Controls.Add(Me.cbTypePresc)
         Me.SSTab1_Eprescription.Controls.Add(Me.Label17)
-        Me.SSTab1_Eprescription.Controls.Add(Me.Label16)
-        Me.SSTab1_Eprescription.Controls.Add(Me.Label15)
-        Me.SSTab1_Eprescription.Controls.Add(Me.Label14)
-        Me.SSTab1_Eprescription.Controls.Add(Me.tbBeneficiaire)
-        Me.SSTab1_Eprescription.Controls.Add(Me.tbOuvrantDroit)
-        Me.SSTab1_Eprescription.Controls.Add(Me.tbRang)
-        Me.SSTab1_Eprescription.Controls.Add(Me.tbDateNaissance)
-        Me.SSTab1_Eprescription.Controls.Add(Me.Button3)
-        Me.SSTab1_Eprescription.Controls.Add(Me.DateFin)
+        Me.SSTab1_Eprescription.Controls.Add(Me.cbSousTypePrescription)
+        Me.SSTab1_Eprescription.Controls.Add(Me.Label19)
+        Me.SSTab1_Eprescription.Controls.Add(Me.cbTypeDate)
+        Me.SSTab1_Eprescription.Controls.Add(Me.Label13)
+        Me.SSTab1_Eprescription.Controls.Add(Me.DatedeDebut)
         Me.SSTab1_Eprescription.Controls.Add(Me.Label12)
-        Me.SSTab1_Eprescription.Controls.Add(Me.Button4)
-        Me.SSTab1_Eprescription.Controls.Add(Me.Label26)
+        Me.SSTab1_Eprescription.Controls.Add(Me.DateFin)
+        Me.SSTab1_Eprescription.Controls.Add(Me.btRechercherPrescription)
         Me.SSTab1_Eprescription.Controls.Add(Me.Label25)
-        Me.SSTab1_Eprescription.Controls.Add(Me.ListePrescriptions)
-        Me.SSTab1_Eprescription.Controls.Add(Me.tb_dnaiss)
         Me.SSTab1_Eprescription.Controls.Add(Me.Tb_nom)
         Me.SSTab1_Eprescription.Controls.Add(Me.tb_prenom)
+        Me.SSTab1_Eprescription.Controls.Add(Me.Label26)
+        Me.SSTab1_Eprescription.Controls.Add(Me.tb_dnaiss)
+        Me.SSTab1_Eprescription.Controls.Add(Me.Label16)
+        Me.SSTab1_Eprescription.Controls.Add(Me.tbOuvrantDroit)
+        Me.SSTab1_Eprescription.Controls.Add(Me.Label21)
+        Me.SSTab1_Eprescription.Controls.Add(Me.tbBeneficiaire)
+        Me.SSTab1_Eprescription.Controls.Add(Me.Label15)
+        Me.SSTab1_Eprescription.Controls.Add(Me.tbRang)
+        Me.SSTab1_Eprescription.Controls.Add(Me.Label14)
+        Me.SSTab1_Eprescription.Controls.Add(Me.tbDateNaissance)
+        Me.SSTab1_Eprescription.Controls.Add(Me.ListePrescriptions)
+        Me.SSTab1_Eprescription.Controls.Add(Me.Label20)
+        Me.SSTab1_Eprescription.Controls.Add(Me.tbEpresc)
+        Me.SSTab1_Eprescription.Controls.Add(Me.Label11)
+        Me.SSTab1_Eprescription.Controls.Add(Me.lblDate)
+        Me.SSTab1_Eprescription.Controls.Add(Me.btQrCode)
+        Me.SSTab1_Eprescription.Controls.Add(Me.btConsulterPrescription)
         Me.SSTab1_Eprescription.Controls.Add(Me.btReprendrePrescription)
-        Me.SSTab1_Eprescription.Controls.Add(Me.DatedeDebut)
+        Me.SSTab1_Eprescription.Controls.Add(Me.Button3)
+        Me.SSTab1_Eprescription.Controls.Add(Me.Button4)
         Me.Controls.Add(Me.TableLayoutPanel6)
         Me.Controls.Add(Me.TableLayoutPanel5)
         Me.Controls.Add(Me.TableLayoutPanel4)
@@ -737,13 +742,14 @@ Partial Class frmOrdoStructAjout
         Me.Controls.Add(Me.Panel11)
         Me.Controls.Add(Me.Panel4)
         Me._SSTab1_TabPage0.Controls.Add(Me.TableLayoutPanel1)
+        Me._SSTab1_TabPage0.Controls.Add(Me.Button1)
         Me._SSTab1_TabPage0.Controls.Add(Me.btnAjouterManuelFermer)
         Me._SSTab1_TabPage0.Controls.Add(Me.btnAjouterManuel)
         Me._SSTab1_TabPage0.Controls.Add(Me.Frame2)
-        Me.SSTab1.Controls.Add(Me.SSTab1_Eprescription)
-        Me.SSTab1.Controls.Add(Me._SSTab1_TabPage2)
-        Me.SSTab1.Controls.Add(Me._SSTab1_TabPage1)
         Me.SSTab1.Controls.Add(Me._SSTab1_TabPage0)
+        Me.SSTab1.Controls.Add(Me._SSTab1_TabPage1)
+        Me.SSTab1.Controls.Add(Me._SSTab1_TabPage2)
+        Me.SSTab1.Controls.Add(Me.SSTab1_Eprescription)
         Me._SSTab1_TabPage1.Controls.Add(Me.BtnImprimerTEC)
         Me._SSTab1_TabPage1.Controls.Add(Me.Frame3)
         Me._SSTab1_TabPage1.Controls.Add(Me.btnInfosTEC)

@@ -31,6 +31,10 @@ Partial Friend Class frmOrdoStructAjout
         cbDuree_En.SelectedIndex = Math.Max(0, CODES_DUREE.IndexOf(UCase(VB.Left(DefautDureeEn & "J", 1))))
         If cbSelEtat.Items.Count > 0 Then cbSelEtat.SelectedIndex = 0
         _obTEC_0.Checked = True
+        ' The e-Prescription search keeps the rows of the current patient (its birth date, as the patient screen shows it).
+        Tb_nom.Text = Form2.nom.Text
+        tb_prenom.Text = Form2.Prenom.Text
+        tb_dnaiss.Text = Form2.dnaiss.Text
         ' An edited line (Index > 0) is shown in the manual entry.
         If Index > 0 AndAlso Index <= UBound(S_General.OrdoStruct_Renamed.Lignes) Then
             With S_General.OrdoStruct_Renamed.Lignes(Index)

@@ -241,6 +241,13 @@ Public Class OrdonnanceTests
                 Assert.Contains("AMOXICILLINE 1 g", CStr(lire("select * from ordonnance where identifiant = " & id, "Texte")))
                 Assert.NotNull(lire("select * from S_LigneOrdo where IdPatient = " & id & " and Libelle = 'AMOXICILLINE 1 g'", "id"))
                 Assert.Equal("J45", CStr(lire("select S_Dictionnaire.code from S_DonneeOrdo inner join S_Dictionnaire on S_DonneeOrdo.iddictionnaire = S_Dictionnaire.id", "code")))
+
+                ' Fermer (the prescription cancelled), then another patient's prescription: the structured part is his.
+                f.BTfermer.PerformClick()
+                Dim autre As Integer = patientCourant("DURAND", "Luc")
+                gereform1("Form4ord", 2)
+                Assert.True(f.Os.Visible)
+                Assert.Equal(autre, f.Os.IdPatient)
             Finally
                 f.Dispose()
                 fermerTout(True)
