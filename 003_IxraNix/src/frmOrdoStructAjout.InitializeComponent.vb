@@ -253,7 +253,7 @@ Partial Class frmOrdoStructAjout
         Me.Button1.Name = "Button1"
         Me.Button1.Text = "Fermer"
         Me.DatedeDebut.Location = New System.Drawing.Point(70, 36)
-        Me.DatedeDebut.Size = New System.Drawing.Size(180, 22)
+        Me.DatedeDebut.Size = New System.Drawing.Size(200, 22)
         Me.DatedeDebut.Name = "DatedeDebut"
         Me.btReprendrePrescription.Location = New System.Drawing.Point(620, 430)
         Me.btReprendrePrescription.Size = New System.Drawing.Size(90, 26)
@@ -282,12 +282,12 @@ Partial Class frmOrdoStructAjout
         Me.Button4.Size = New System.Drawing.Size(90, 26)
         Me.Button4.Name = "Button4"
         Me.Button4.Text = "Button4"
-        Me.Label12.Location = New System.Drawing.Point(258, 39)
+        Me.Label12.Location = New System.Drawing.Point(276, 39)
         Me.Label12.Size = New System.Drawing.Size(30, 20)
         Me.Label12.Name = "Label12"
         Me.Label12.Text = "au"
-        Me.DateFin.Location = New System.Drawing.Point(290, 36)
-        Me.DateFin.Size = New System.Drawing.Size(180, 22)
+        Me.DateFin.Location = New System.Drawing.Point(306, 36)
+        Me.DateFin.Size = New System.Drawing.Size(200, 22)
         Me.DateFin.Name = "DateFin"
         Me.Button3.Location = New System.Drawing.Point(586, 344)
         Me.Button3.Size = New System.Drawing.Size(90, 26)
@@ -335,7 +335,7 @@ Partial Class frmOrdoStructAjout
         Me.Label19.Size = New System.Drawing.Size(60, 20)
         Me.Label19.Name = "Label19"
         Me.Label19.Text = "Date de"
-        Me.btRechercherPrescription.Location = New System.Drawing.Point(485, 35)
+        Me.btRechercherPrescription.Location = New System.Drawing.Point(516, 35)
         Me.btRechercherPrescription.Size = New System.Drawing.Size(100, 26)
         Me.btRechercherPrescription.Name = "btRechercherPrescription"
         Me.btRechercherPrescription.Text = "Rechercher"
