@@ -34,8 +34,8 @@ Partial Friend Class Form4ord
         load_function()
     End Sub
 
-    ''' <summary>What belongs to the patient: his name, prescriptions, history and physiological data;
-    ''' the screen hidden by its Fermer is shown again.</summary>
+    ''' <summary>What belongs to the patient: his name, prescriptions, structured prescription, history and
+    ''' physiological data; the screen hidden by its Fermer is shown again.</summary>
     Public Sub load_function_patient()
         Label7.Text = " " & Form2.nom.Text
         Label6.Text = " " & Form2.Prenom.Text
@@ -44,6 +44,8 @@ Partial Friend Class Form4ord
             Label6.Text = replace_all(Label6.Text, "*")
         End If
         me_hided = False
+        ' The structured prescription, of this patient, shown again (the screen's Fermer hid it).
+        loadIni_OrdoStruct()
         comboordoprecedente()
         loadante_patient()
         loadphysio()
@@ -321,6 +323,8 @@ Partial Friend Class Form4ord
     End Function
 
     Private Sub BTenregistrer_Click(sender As Object, e As EventArgs) Handles BTenregistrer.Click
+        ' The structured prescription is copied into the text first, as printing and the window's closing do.
+        If Os.Visible Then RecupererOrdostruct()
         If Not enregistrerOrdonnance(False) Then MsgBox("L'ordonnance est enregistrée.", MsgBoxStyle.Information, Me.Text)
     End Sub
 
