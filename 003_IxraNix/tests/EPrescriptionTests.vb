@@ -120,11 +120,16 @@ Public Class EPrescriptionTests
         rs.AddNew()
         rs.Fields("nom").Value = "LEROI"
         rs.Fields("identifiant").Value = "10009876543"
+        rs.Fields("adresse").Value = "1 rue Ancienne"
         rs.Update()
         rs.Close()
         IxraNix.My.MyProject.Forms.MDIForm1.MiseÀJourManuelleAnnuaireSantéToolStripMenuItem.PerformClick()
         Assert.Equal("LEROY", CStr(lire("select * from confrere where identifiant = '10009876543'", "nom")))
         Assert.Equal("Anne", CStr(lire("select * from confrere where identifiant = '10009876543'", "prenom")))
+        Assert.Equal("3 avenue de la Gare", CStr(lire("select * from confrere where identifiant = '10009876543'", "adresse")))
+        ' The user ([licence] RPPS): the telephone the VSM's MSSanté send needs, and his MSSanté box.
+        Assert.Equal("01 43 00 00 01", lireIni("licence", "telephone"))
+        Assert.Equal("medecin@cabinet.localhost:1", lireIni("MsSante", "emails"))
     End Sub
 
 End Class

@@ -110,6 +110,29 @@ Public Class MailTests
         End Using
     End Sub
 
+    ' "Nouveau mail" to the patient's address through MSSanté (the shipped [MAIL] MsSante=1): the text goes as HTML.
+    <Fact>
+    Public Sub Mail_MSSante_au_patient_en_HTML()
+        Dim serveur As Process = Nothing
+        Using r As New Repondeur(DialogResult.OK)
+            Try
+                Dim run As String = demarrer(serveur)
+                mydb.Execute("UPDATE patient SET telsup1 = 'paul@patient.localhost' WHERE identifiant = " & patientCourant())
+                Fm.MDIForm1.NouveauMailToolStripMenuItem.PerformClick()
+                Dim f As Teleservices.FrmMail = Application.OpenForms.OfType(Of Teleservices.FrmMail)().Single()
+                f.Controls.Find("tbObjet", True)(0).Text = "Résultats"
+                f.Controls.Find("RichTextBox2", True)(0).Text = "Vos résultats sont normaux."
+                cliquer(f.Controls.Find("btEnvoyer", True)(0))
+                Dim m As String = messages(run).Single()
+                Assert.Contains("To: paul@patient.localhost", m)
+                Assert.Contains("Content-Type: text/html", m)
+            Finally
+                If serveur IsNot Nothing Then serveur.Kill()
+                fermerTout(True)
+            End Try
+        End Using
+    End Sub
+
     ' "Nouveau mail" for a patient with no address: the mail window refuses it with SMTPUtil's message.
     <Fact>
     Public Sub Destinataire_vide_refuse()

@@ -87,6 +87,7 @@ Public Module accesMSSante
             p.adresseEnvoie = expediteur
             p.sujetMessage = If(prioritaire, "[URGENT] ", "") & objet
             p.bodyMessage = If(String.IsNullOrEmpty(messageRTF), objet, messageRTF)
+            p.bodyhtml = Not String.IsNullOrEmpty(messageRTF)
             p.typeFichier = typeDocument
             p.piecesJointes = pjs
             Return SMTPUtil.envoyerSMTP(p, False, False)
@@ -155,19 +156,20 @@ Public Module accesMSSante
     End Function
 
     ''' <summary>
-    ''' Reads the lines "idNational;nom;prenom;mail" of a directory answer.
+    ''' Reads the lines "idNational;nom;prenom;mail;adresse;cp;ville;specialite;titre;tel;tel2" of a directory answer.
     ''' </summary>
     Private Function lireLignesAnnuaire(ByVal reponse As String) As List(Of String())
         Dim res As New List(Of String())
         For Each ligne As String In reponse.Split({vbCrLf, vbLf}, StringSplitOptions.RemoveEmptyEntries)
             Dim champs As String() = ligne.Split(";"c)
-            If champs.Length >= 4 Then res.Add(champs)
+            If champs.Length >= 11 Then res.Add(champs)
         Next
         Return res
     End Function
 
     ''' <summary>
-    ''' MSSanté addresses of the professional with this RPPS/ADELI number.
+    ''' The professional with this RPPS/ADELI number: his MSSanté address and his practice (address, postcode, town,
+    ''' speciality, title, telephones).
     ''' </summary>
     Public Function rechercherMailsMedecinParId(ByVal idNational As String) As List(Of CDAReader.annuaireSante)
         Dim res As New List(Of CDAReader.annuaireSante)
@@ -175,6 +177,7 @@ Public Module accesMSSante
         For Each c In lireLignesAnnuaire(interrogerAnnuaire("mssante?id=" & Uri.EscapeDataString(idNational)))
             Dim a As New CDAReader.annuaireSante
             a.idNational = c(0) : a.nom = c(1) : a.prenom = c(2) : a.mailMsSante = c(3)
+            a.adresse = c(4) : a.rue = c(4) : a.cp = c(5) : a.ville = c(6) : a.secteurActivite = c(7) : a.titre = c(8) : a.tel = c(9) : a.tel2 = c(10)
             a.typeIdNational = If(c(0).Length = 11, "8", "0")
             res.Add(a)
         Next

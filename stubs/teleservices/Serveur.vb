@@ -1,7 +1,7 @@
 ' Stand-in for the outside servers of the health-insurance teleservices and of the health directory,
 ' which can't be had here: the INSi identity search (ICIR) and check (IDIR), the ePrescription create
 ' and search (EPRESC), and the directory lookups of accesMSSante (GET <annuaireUrl>/mssante?nom= / ?id=,
-' answered as "id;nom;prenom;mail" lines). An HttpListener on 127.0.0.1, at the port the shipped ini
+' answered as "id;nom;prenom;mail;adresse;cp;ville;spécialité;titre;tel;tel2" lines). An HttpListener on 127.0.0.1, at the port the shipped ini
 ' names ([urlServices], [MsSante] annuaireUrl). Requests are read by their elements' local names;
 ' the answers are computed from the data file (donnees.txt: identities and professionals) and from
 ' the state file, where the ePrescriptions it was sent are kept.
@@ -83,7 +83,7 @@ Module Serveur
             Dim lignes As New StringBuilder()
             For Each p As String() In professionnels
                 If (id IsNot Nothing AndAlso (p(1) = id.Trim() OrElse "8" & p(1) = id.Trim())) OrElse (nom IsNot Nothing AndAlso nom.Trim().Length > 0 AndAlso (p(2) & " " & p(3)).StartsWith(nom.Trim(), StringComparison.OrdinalIgnoreCase)) Then
-                    lignes.Append(String.Join(";", p, 1, 4)).Append(vbLf)
+                    lignes.Append(String.Join(";", p.Skip(1))).Append(vbLf)
                 End If
             Next
             Console.WriteLine("annuaire " & req.Url.Query & " -> " & lignes.ToString().Replace(vbLf, " | "))
