@@ -23,7 +23,7 @@ Module DeclareWin32
 
     ''' <summary>
     ''' Opens a document with its program, or starts a program with its parameters (verb "open" or
-    ''' "print"). As shell32 does, returns more than 32 when it starts, else an error code (2: file
+    ''' "print"; a rich text file is printed by printRTFSimple). As shell32 does, returns more than 32 when it starts, else an error code (2: file
     ''' not found).
     ''' </summary>
     Public Function ShellExecute(ByVal hwnd As Integer, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Integer
@@ -32,6 +32,8 @@ Module DeclareWin32
             ' A Windows path (folder\program.exe) names the file with this system's separator, so that a
             ' program started from it finds the files of its folder.
             If System.IO.File.Exists(fichier.Replace("\"c, System.IO.Path.DirectorySeparatorChar)) Then fichier = fichier.Replace("\"c, System.IO.Path.DirectorySeparatorChar)
+            ' A rich text file printed as the shell prints it with its program: on the default printer.
+            If LCase(Trim(lpOperation)) = "print" AndAlso LCase(System.IO.Path.GetExtension(fichier)) = ".rtf" Then Return If(printRTFSimple(System.IO.File.ReadAllText(fichier, System.Text.Encoding.GetEncoding(1252))), 42, 0)
             Dim psi As New ProcessStartInfo(fichier)
             psi.UseShellExecute = True
             If lpParameters IsNot Nothing AndAlso Trim(lpParameters) <> "" Then psi.Arguments = lpParameters

@@ -284,7 +284,7 @@ Partial Friend Class Form4ord
             If LCase(System.IO.Path.GetExtension(dlg.FileName)) = ".txt" Then
                 System.IO.File.WriteAllText(dlg.FileName, TexteAImprimer())
             Else
-                ordonnance.SaveFile(dlg.FileName, RichTextBoxStreamType.RichText)
+                System.IO.File.WriteAllText(dlg.FileName, numerotationRTF(ordonnance, "", True))
             End If
             Exit Sub
         End If
@@ -312,10 +312,10 @@ Partial Friend Class Form4ord
         End Try
     End Sub
 
-    ''' <summary>The text printed: date, then the two parts of the prescription.</summary>
+    ''' <summary>The text printed: date, then the two parts of the prescription, their drugs numbered.</summary>
     Private Function TexteAImprimer() As String
-        Dim t As String = "Le " & Format(Text1.Value, "dd/MM/yyyy") & vbCrLf & vbCrLf & ordonnance.Text
-        If Trim(ordo2.Text) <> "" Then t &= vbCrLf & vbCrLf & ordo2.Text
+        Dim t As String = "Le " & Format(Text1.Value, "dd/MM/yyyy") & vbCrLf & vbCrLf & numerotation_(ordonnance.Text)
+        If Trim(ordo2.Text) <> "" Then t &= vbCrLf & vbCrLf & numerotation_(ordo2.Text)
         If lf_Duplicata Then t = "DUPLICATA" & vbCrLf & vbCrLf & t
         Return t
     End Function

@@ -130,6 +130,11 @@ Public Class ComptaBioTests
             Dim l As String = lignes(f)
             Assert.Contains("|" & Format(Today, "dd/MM/yyyy") & "|DUPONT Jean|DUPONT Jean|30,00|30,00||30,00||", l)
             Assert.EndsWith("||||TOTAUX :|30,00||||30,00", l)
+            ' Printed (Imprimer) on the PDF printer: its lines, wider as printed than the page at 120 characters, printed whole.
+            Dim avant As Date = Now.AddSeconds(-1)
+            cliquer(f.btprint)
+            Dim texte As String = pdfImprime(avant, "TOTAUX")
+            Assert.Matches("TOTAUX : +30,00 +30,00", texte)
         Finally
             t.Dispose()
             fermerTout(True)

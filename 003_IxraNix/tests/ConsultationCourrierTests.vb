@@ -170,7 +170,7 @@ Public Class ConsultationCourrierTests
     End Sub
 
     ' A letter from a model of [path] modele, chosen by a double click: filed in the record with the
-    ' patient's fields merged in, listed, then deleted.
+    ' patient's fields merged in, listed, printed, then deleted.
     <Fact>
     Public Sub Courrier_fait_d_un_modele_avec_les_champs_du_patient()
         Using r As New Repondeur(DialogResult.Yes)
@@ -198,6 +198,11 @@ Public Class ConsultationCourrierTests
                 Assert.Contains("je vois MARTIN Paul.", File.ReadAllText(fichier))
                 Assert.Equal(1, f.Combocourrier.Items.Count)
                 f.Combocourrier.Items(0).Selected = True
+                ' Its Imprimer prints it (the shell's "print" of a rich text file) on the PDF printer: printRTFSimple's
+                ' pages are pictures of the letter, of the size that the Spire stand-in renders (794 x 1123).
+                Dim avant As Date = Now.AddSeconds(-1)
+                cliquer(f.SSCommand9)
+                Assert.NotEqual("", pdfImprime(avant, "794  1123", "pdfimages -list {0}"))
                 f.BTsupprimer.PerformClick()
                 Assert.Null(lire("select * from courrier where identifiant = " & id, "nom"))
                 Assert.False(r.titres.Any(Function(t) t.Contains("a été générée par")), String.Join(" | ", r.titres))

@@ -184,6 +184,27 @@ Friend Module DonneesDeTest
         Return id
     End Function
 
+    ' What the tool given ({0}: the file) reads (its text by default) from a PDF that the PDF printer (start.sh, .ci/run)
+    ' wrote into ~/PDF since avant and that holds contenu (other prints land there too); "" when none comes within 30 s.
+    Friend Function pdfImprime(ByVal avant As Date, ByVal contenu As String, Optional ByVal outil As String = "pdftotext -layout {0} -") As String
+        Dim mots() As String = outil.Split({" "c}, 2)
+        Dim pdf As New DirectoryInfo(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF"))
+        Dim limite As Date = Now.AddSeconds(30)
+        While Now < limite
+            Threading.Thread.Sleep(500)
+            pdf.Refresh()
+            If Not pdf.Exists Then Continue While
+            For Each f As FileInfo In pdf.GetFiles("*.pdf").Where(Function(x) x.LastWriteTime >= avant AndAlso x.Length > 0)
+                Dim p As New Process With {.StartInfo = New ProcessStartInfo(mots(0), String.Format(mots(1), """" & f.FullName & """")) With {.UseShellExecute = False, .RedirectStandardOutput = True}}
+                p.Start()
+                Dim texte As String = p.StandardOutput.ReadToEnd()
+                p.WaitForExit()
+                If texte.Contains(contenu) Then Return texte
+            Next
+        End While
+        Return ""
+    End Function
+
     ' A key or a click given to a control as the keyboard and the mouse give them to its handlers
     ' (PerformClick needs the button shown on screen); appeler raises any of its events by its On method.
     Friend Sub touche(ByVal c As Control, ByVal k As Keys)

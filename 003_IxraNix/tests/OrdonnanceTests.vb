@@ -80,8 +80,8 @@ Public Class OrdonnanceTests
                 Assert.NotNull(lire(sql, "date"))
 
                 ' Printed on the default printer (the PDF printer that start.sh and .ci/run set up), its print
-                ' dialog (Mono's DialogForm) answered OK: the page lands as a PDF file in ~/PDF holding the prescription's text.
-                Dim pdf As New DirectoryInfo(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.UserProfile), "PDF"))
+                ' dialog (Mono's DialogForm) answered OK: the page lands as a PDF file in ~/PDF holding the prescription's text,
+                ' each drug numbered in its part as the first commit numbers them (numerotation_).
                 Dim avant As Date = Now.AddSeconds(-1)
                 Using t As New Timer With {.Interval = 200}
                     AddHandler t.Tick, Sub()
@@ -92,18 +92,9 @@ Public Class OrdonnanceTests
                     t.Start()
                     f.BTimprimer.PerformClick()
                 End Using
-                Dim imprimee As FileInfo = Nothing
-                Dim limite As Date = Now.AddSeconds(30)
-                While imprimee Is Nothing AndAlso Now < limite
-                    Threading.Thread.Sleep(500)
-                    If pdf.Exists Then imprimee = pdf.GetFiles("*.pdf").Where(Function(x) x.LastWriteTime >= avant AndAlso x.Length > 0).FirstOrDefault()
-                    pdf.Refresh()
-                End While
-                Assert.NotNull(imprimee)
-                Dim texte As New Process With {.StartInfo = New ProcessStartInfo("pdftotext", """" & imprimee.FullName & """ -") With {.UseShellExecute = False, .RedirectStandardOutput = True}}
-                texte.Start()
-                Assert.Contains("AMOXICILLINE 1 g", texte.StandardOutput.ReadToEnd())
-                texte.WaitForExit()
+                Dim texte As String = pdfImprime(avant, "AMOXICILLINE 1 g")
+                Assert.Contains("1) .AMOXICILLINE 1 g", texte)
+                Assert.Contains("1) .PARACETAMOL 500 mg", texte)
 
                 ' Found again by its date, then renewed into a new prescription.
                 f.ordonnance.Clear()
