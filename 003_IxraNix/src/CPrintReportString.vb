@@ -136,12 +136,14 @@ Public Class CPrintReportString
         End Sub
 
         Private Sub imprimerPage(ByVal sender As Object, ByVal e As PrintPageEventArgs)
-            ' The page laid out in points, the unit in which the printer's graphics (Mono's too) draw the text as they measure it.
-            e.Graphics.PageUnit = GraphicsUnit.Point
-            Dim zone As New RectangleF(e.MarginBounds.X * 0.72F, e.MarginBounds.Y * 0.72F, e.MarginBounds.Width * 0.72F, e.MarginBounds.Height * 0.72F)
+            ' A printed page laid out in points: the printer's graphics (Mono's) draw text in points whatever the page unit;
+            ' the preview's picture, in the unit given.
+            If Not CType(sender, PrintDocument).PrintController.IsPreview Then e.Graphics.PageUnit = GraphicsUnit.Point
+            Dim k As Single = If(e.Graphics.PageUnit = GraphicsUnit.Point, 0.72F, 1.0F)
+            Dim zone As New RectangleF(e.MarginBounds.X * k, e.MarginBounds.Y * k, e.MarginBounds.Width * k, e.MarginBounds.Height * k)
             ' The font size that puts CharsPerLine characters of Courier New on the printed width, made smaller where the
             ' widest line, as measured, would pass the margins.
-            Dim taille As Single = CSng(zone.Width / CInt(options.CharsPerLine) / 0.6)
+            Dim taille As Single = CSng(zone.Width / CInt(options.CharsPerLine) / 0.6 * 0.72 / k)
             police = New Font("Courier New", Math.Max(5.0F, taille))
             Dim largeur As Single = e.Graphics.MeasureString({options.Title, options.SubTitle1, options.ColHdr1, options.ColHdr2}.Concat(lignes).OrderByDescending(Function(l) l.Length).First(), police).Width
             If largeur > zone.Width Then police = New Font("Courier New", police.Size * zone.Width / largeur)
