@@ -23,8 +23,8 @@ Module DeclareWin32
 
     ''' <summary>
     ''' Opens a document with its program, or starts a program with its parameters (verb "open" or
-    ''' "print"; a rich text file is printed by printRTFSimple). As shell32 does, returns more than 32 when it starts, else an error code (2: file
-    ''' not found).
+    ''' "print"; a rich text file is printed by printRTFSimple). As shell32 does, returns more than 32
+    ''' when it starts, else an error code (2: file not found).
     ''' </summary>
     Public Function ShellExecute(ByVal hwnd As Integer, ByVal lpOperation As String, ByVal lpFile As String, ByVal lpParameters As String, ByVal lpDirectory As String, ByVal nShowCmd As Integer) As Integer
         Try
