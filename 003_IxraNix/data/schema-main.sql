@@ -334,14 +334,8 @@ CREATE TABLE flashtype (
   nom TEXT(255) COLLATE NOCASE
 );
 
-CREATE TABLE Ligne_examen_type (
-  libelle_lign_ex_type TEXT(255) COLLATE NOCASE,
-  comment_lign_ex LONGTEXT COLLATE NOCASE,
-  max_lign_ex TEXT(255) COLLATE NOCASE,
-  min_lign_ex TEXT(255) COLLATE NOCASE,
-  unite_lign_ex TEXT(255) COLLATE NOCASE,
-  valeur_lign_ex TEXT(255) COLLATE NOCASE
-);
+CREATE VIEW Ligne_examen_type AS SELECT libelle_lign_ex_type, comment_lign_ex_type AS comment_lign_ex, max_lign_ex_type AS max_lign_ex,
+  min_lign_ex_type AS min_lign_ex, unite_lign_ex_type AS unite_lign_ex FROM BioLigneExamenType;
 
 CREATE TABLE medtraitant (
   identmedtarit INTEGER PRIMARY KEY AUTOINCREMENT,

@@ -229,7 +229,7 @@ Partial Friend Class Bio_Form
     End Sub
 
     Private Sub FisiPresc_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles FisiPresc.DoubleClick
-        If FisiOldPresc.Items.Count > 0 Then
+        If FisiPresc.Items.Count > 0 Then
             Comment(0)
         End If
     End Sub

@@ -259,11 +259,10 @@ Partial Friend Class Bio_Form
             rs.AddNew()
             rs.Fields("id_exam").Value = idExam
             rs.Fields("libelle_lign_ex").Value = Strings.Left(item.Text, 50)
-            rs.Fields("valeur_lign_ex").Value = Strings.Left(item.SubItems(1).Text, 50)
-            rs.Fields("unite_lign_ex").Value = item.SubItems(2).Text
-            rs.Fields("min_lign_ex").Value = item.SubItems(3).Text
-            rs.Fields("max_lign_ex").Value = item.SubItems(4).Text
-            rs.Fields("comment_lign_ex").Value = item.SubItems(5).Text
+            rs.Fields("unite_lign_ex").Value = item.SubItems(1).Text
+            rs.Fields("min_lign_ex").Value = item.SubItems(2).Text
+            rs.Fields("max_lign_ex").Value = item.SubItems(3).Text
+            rs.Fields("comment_lign_ex").Value = item.SubItems(4).Text
             rs.Fields("result_lign_ex").Value = DTPBio.Value.Date
             rs.Update()
         Next

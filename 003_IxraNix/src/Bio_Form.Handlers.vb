@@ -58,7 +58,7 @@ Partial Class Bio_Form
         vdowncombo = False
         Cursor.Current = Cursors.WaitCursor
         FisiPresent.Items.Clear()
-        Dim qd As DAO.QueryDef = BioBd.CreateQueryDef("", "PARAMETERS pFam Long; select *, unite_lign_ex_type as unite_lign_ex, min_lign_ex_type as min_lign_ex, max_lign_ex_type as max_lign_ex, comment_lign_ex_type as comment_lign_ex, Null as valeur_lign_ex from BioLigneExamenType where BioLigneExamenType.id_fam = pFam order by BioLigneExamenType.libelle_lign_ex_type")
+        Dim qd As DAO.QueryDef = BioBd.CreateQueryDef("", "PARAMETERS pFam Long; select *, unite_lign_ex_type as unite_lign_ex, min_lign_ex_type as min_lign_ex, max_lign_ex_type as max_lign_ex, comment_lign_ex_type as comment_lign_ex from BioLigneExamenType where BioLigneExamenType.id_fam = pFam order by BioLigneExamenType.libelle_lign_ex_type")
         qd.Parameters("pFam").Value = CLng(CType(CmbFamille.SelectedItem, ValueDescriptionPair).Value)
         BioPs = qd.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
         If Not BioPs.EOF And Not BioPs.BOF Then RemplirGrilleAvecResultats(BioPs, FisiPresent)

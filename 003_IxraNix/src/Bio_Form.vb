@@ -4,7 +4,6 @@ Partial Friend Class Bio_Form
     Inherits System.Windows.Forms.Form
 
     Private Sub chargeLigneCommunDeSQL(ByRef mItem As ListViewItem, sql As DAO.Recordset)
-        mItem.SubItems.Add(Trim(videsinull(sql.Fields("valeur_lign_ex"))))
         mItem.SubItems.Add(Trim(videsinull(sql.Fields("unite_lign_ex"))))
         mItem.SubItems.Add(Trim(videsinull(sql.Fields("min_lign_ex"))))
         mItem.SubItems.Add(Trim(videsinull(sql.Fields("max_lign_ex"))))
@@ -22,8 +21,8 @@ Partial Friend Class Bio_Form
             sLibelleLigneCourante = Trim(videsinull(Sql.Fields("libelle_lign_ex_type")))
             mItem = MSF.Items.Add(sLibelleLigneCourante)
 
-            ' The order of the SubItems.Add calls fixes the column each value lands in: value,
-            ' unit, min, max, then comment.
+            ' The order of the SubItems.Add calls fixes the column each value lands in: unit,
+            ' min, max, then comment (a prescription has no result column).
             chargeLigneCommunDeSQL(mItem, Sql)
 
             Sql.MoveNext()
@@ -85,7 +84,7 @@ Partial Friend Class Bio_Form
             BioMs.Move(Index) '' position sur le record selectionne 
 
             ' charger les lignes associes a cet metier type  
-            BioPs = BioBd.OpenRecordset("select *, unite_lign_ex_type as unite_lign_ex, min_lign_ex_type as min_lign_ex, max_lign_ex_type as max_lign_ex, comment_lign_ex_type as comment_lign_ex, Null as valeur_lign_ex from bioligneexamentype where id_ex =" & CLng(BioMs.Fields("id_ex_type").Value) & " order by BIOligneexamentype.libelle_lign_ex_type", DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions, System.Reflection.Missing.Value)
+            BioPs = BioBd.OpenRecordset("select *, unite_lign_ex_type as unite_lign_ex, min_lign_ex_type as min_lign_ex, max_lign_ex_type as max_lign_ex, comment_lign_ex_type as comment_lign_ex from bioligneexamentype where id_ex =" & CLng(BioMs.Fields("id_ex_type").Value) & " order by BIOligneexamentype.libelle_lign_ex_type", DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions, System.Reflection.Missing.Value)
 
             'remplir FisiPresent a partir de biops
             If Not BioPs.EOF And Not BioPs.BOF Then
@@ -209,6 +208,8 @@ Partial Friend Class Bio_Form
         Else
             CmbOldLabo.SelectedIndex = -1
         End If
+        ' The result date of the exam shown (today while it has none), as its save writes it.
+        DTPResult.Value = IIf(IsDBNull(BioDDs.Fields("date_result").Value), Today, BioDDs.Fields("date_result").Value)
 
 
         ''''''''''''''''''''''''''''''''''''''''''''''''''

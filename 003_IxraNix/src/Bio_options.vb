@@ -28,6 +28,8 @@ Partial Friend Class Bio_options
     Dim Neue As Boolean
     Dim DejaChanG As Boolean
     Dim first As Boolean
+    ''' <summary>The last "height,width" of TLP2 handled by TLP2_Resize (its Tag names the table the panel edits).</summary>
+    Dim TailleTLP2 As String
 
     Private Sub ChargeFam(ByRef Rech As String)
 
@@ -978,9 +980,9 @@ Partial Friend Class Bio_options
         If MDIForm1.WindowState = FormWindowState.Minimized Then Exit Sub
         If TLP2.Visible = False Then Exit Sub
         If enresize = True Then Exit Sub
-        ' Same size check as TLP1: rescale only when "height,width" differs from the stored Tag.
-        If TLP2.Tag <> CStr(TLP2.Height) & "," & CStr(TLP2.Width) Then
-            TLP2.Tag = CStr(TLP2.Height) & "," & CStr(TLP2.Width)
+        ' Same size check as TLP1: rescale only when "height,width" differs from the stored one.
+        If TailleTLP2 <> CStr(TLP2.Height) & "," & CStr(TLP2.Width) Then
+            TailleTLP2 = CStr(TLP2.Height) & "," & CStr(TLP2.Width)
             TLP2.SuspendLayout()
 
             Gere_Resize_police(Me, False)

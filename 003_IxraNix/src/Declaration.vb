@@ -46,7 +46,7 @@ Module Declaration
     Public BioReFam As DAO.Recordset
     Public BioRs As DAO.Recordset
     ' The results of the biology exam shown, and whether an earlier prescription is being changed.
-    Public BioTab As List(Of Teleservices.CommunBiologie.type_biologie)
+    Public BioTab As New List(Of Teleservices.CommunBiologie.type_biologie)
     Public ModifOldPresc As Boolean
     Public l_FisiOldPresc_sel As Boolean
     Public situcps() As SSVBloc

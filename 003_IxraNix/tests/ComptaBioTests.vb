@@ -239,17 +239,36 @@ Public Class ComptaBioTests
         Return b
     End Function
 
-    ' Lines of an exam entered: name, result, unit, lower and upper bounds (and an empty comment), then saved.
+    ' Lines of an exam prescribed (name, unit, lower and upper bounds, an empty comment) and saved, then their results
+    ' (lines: name, result, unit, lower and upper bounds) entered on the exam shown and saved.
     Private Shared Sub enregistrer(ByVal b As Bio_Form, ByVal libelle As String, ByVal ParamArray lignes()() As String)
         For Each l As String() In lignes
             Dim it As ListViewItem = b.FisiPresc.Items.Add(l(0))
-            For k As Integer = 1 To 4
+            For k As Integer = 2 To 4
                 it.SubItems.Add(l(k))
             Next
             it.SubItems.Add("")
         Next
         b.TxtLibEx.Text = libelle
         cliquer(b.BTenregistrer)
+        resultats(b, lignes)
+    End Sub
+
+    ' The results (name, result) entered line after line in the line editor of the exam shown, then saved.
+    Private Shared Sub resultats(ByVal b As Bio_Form, ByVal ParamArray lignes()() As String)
+        Using p As New Pilote(Of Bio_Comment)(
+            Sub(o)
+                For k As Integer = 1 To b.FisiOldPresc.Items.Count
+                    For Each l As String() In lignes.Where(Function(x) x(0) = o.TxtLib.Text)
+                        o.TxtResult.Text = l(1)
+                    Next
+                    If k < b.FisiOldPresc.Items.Count Then o.CmdLignSui.PerformClick() Else o.CmdRetPresc.PerformClick()
+                Next
+            End Sub)
+            b.FisiOldPresc.FocusedItem = b.FisiOldPresc.Items(0)
+            appeler(b.FisiOldPresc, "OnDoubleClick")
+        End Using
+        cliquer(b.SSCmdSResult)
     End Sub
 
     <Fact>
@@ -296,8 +315,9 @@ Public Class ComptaBioTests
     End Sub
 
     ' A family with two lines set up in the exam settings (Bio_options, its buttons inside its window, closed by its
-    ' own button), its lines offered on choosing it with their units and bounds, a result entered and saved, saved again
-    ' from the results, and read back in the history (the line without result too) with its colour.
+    ' own button), its lines offered on choosing it with their units and bounds (under their headers, and in the line editor
+    ' of a first prescription), the prescription saved, a result entered with its date and saved from the results, read back
+    ' in the history (the line without result too) with its colour, its date shown again with the exam.
     <Fact>
     Public Sub Famille_et_lignes_configurees_resultat_enregistre_et_relu_dans_l_historique()
         Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
@@ -330,26 +350,39 @@ Public Class ComptaBioTests
             vkeycombo = True
             b.CmbFamille.SelectedIndex = b.CmbFamille.Items.Cast(Of ValueDescriptionPair).ToList().FindIndex(Function(v) v.Description = "Hématologie")
             Assert.Equal({"Hémoglobine", "Plaquettes"}, b.FisiPresent.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
-            ' Each line with its unit and bounds set up in Bio_options; only the result is entered.
-            Assert.Equal({"", "g/dl", "13", "17"}, b.FisiPresent.Items(0).SubItems.Cast(Of ListViewItem.ListViewSubItem).Skip(1).Take(4).Select(Function(c) c.Text).ToArray())
+            ' Each line with its unit and bounds set up in Bio_options, under their headers (a prescription has no result).
+            Assert.Equal({"Unité", "g/dl", "13", "17"}, {b.FisiPresent.Columns(1).Text, b.FisiPresent.Items(0).SubItems(1).Text, b.FisiPresent.Items(0).SubItems(2).Text, b.FisiPresent.Items(0).SubItems(3).Text})
             b.CmdDown.PerformClick()
-            b.FisiPresc.Items(0).SubItems(1).Text = "12,1"
+            ' The line editor of this first prescription shows them in their boxes.
+            Using p As New Pilote(Of Bio_Comment)(
+                Sub(o)
+                    Assert.Equal({"g/dl", "13", "17"}, {o.TxtUnit.Text, o.TxtMin.Text, o.TxtMax.Text})
+                    o.CmdRetPresc.PerformClick()
+                End Sub)
+                appeler(b.FisiPresc, "OnDoubleClick")
+                Assert.True(p.fait)
+            End Using
             b.TxtLibEx.Text = "NFS"
             cliquer(b.BTenregistrer)
-            Assert.Equal(2, CInt(lire("select count(*) as n from bioligneexamen", "n")))
-            ' The history of each line: below its bounds in blue; the line without result listed as it is.
-            For Each ligne As String In {"Plaquettes", "Hémoglobine"}
-                b.FisiOldPresc.FocusedItem = b.FisiOldPresc.Items.Cast(Of ListViewItem).First(Function(i) i.Text = ligne)
-                b.PP1_Historique.PerformClick()
-            Next
-            Dim h As ListViewItem = IxraNix.My.MyProject.Forms.Bio_Histo.FisiHisto.Items(0)
-            Assert.Equal("12,1", h.SubItems(1).Text)
-            Assert.Equal(Color.LightBlue.ToArgb(), b.FisiOldPresc.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "Hémoglobine").BackColor.ToArgb())
-            ' Saved again from the results: its lines rewritten with their date (a line without result is not kept).
-            cliquer(b.SSCmdSResult)
+            Assert.Equal("g/dl", lire("select * from bioligneexamen where libelle_lign_ex = 'Hémoglobine'", "unite_lign_ex"))
+            ' The history of a line without result: listed as it is.
+            b.FisiOldPresc.FocusedItem = b.FisiOldPresc.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "Plaquettes")
+            b.PP1_Historique.PerformClick()
+            ' A result entered on the exam, with its date, and saved: below its bounds in blue, its lines rewritten with that
+            ' date (a line without result is not kept), read back in the history.
+            b.DTPResult.Value = New Date(2026, 3, 1)
+            resultats(b, {"Hémoglobine", "12,1"})
             Assert.Equal(1, CInt(lire("select count(*) as n from bioligneexamen", "n")))
             Assert.Equal("12,1", lire("select * from bioligneexamen where libelle_lign_ex = 'Hémoglobine'", "valeur_lign_ex"))
-            Assert.Equal(Format(Today, "dd/MM/yyyy"), lire("select * from bioligneexamen", "result_lign_ex"))
+            Assert.Equal("01/03/2026", lire("select * from bioligneexamen", "result_lign_ex"))
+            Assert.Equal(Color.LightBlue.ToArgb(), b.FisiOldPresc.Items(0).BackColor.ToArgb())
+            b.FisiOldPresc.FocusedItem = b.FisiOldPresc.Items(0)
+            b.PP1_Historique.PerformClick()
+            Assert.Equal("12,1", IxraNix.My.MyProject.Forms.Bio_Histo.FisiHisto.Items(0).SubItems(1).Text)
+            ' The exam shown again (its changes dropped) gives its result date back to the picker.
+            b.DTPResult.Value = Today
+            cliquer(b.SSCmdanul)
+            Assert.Equal(New Date(2026, 3, 1), b.DTPResult.Value.Date)
         Finally
             t.Dispose()
             fermerTout(True)
