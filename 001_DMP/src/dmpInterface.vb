@@ -114,9 +114,10 @@ Public Module dmpInterface
     ''' False when the patient has no qualified INS.
     ''' </summary>
     Public Function selectionnerPatientDMP(ByVal idPatient As String, ByVal rechercheStatut As Boolean) As Boolean
+        ' Another patient's status (or none read) is not his: his DMP is not open until it is read.
+        If patient <> CInt(Val(idPatient)) Then statutDMP = New tInfosDMP With {.statutDMP = tStatutDMP.dmpNonCree, .statutAutorisation = tStatutAutorisation.non_existe}
         patient = CInt(Val(idPatient))
         ins_individu_courant = Nothing
-        statutDMP = New tInfosDMP
         If structures_publiques_generalesVB.teleservices_librairie IsNot Nothing Then
             Dim infos = structures_publiques_generalesVB.teleservices_librairie.getInfosPatientBaseIdent(patient)
             If infos IsNot Nothing Then

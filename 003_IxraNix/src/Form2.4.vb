@@ -29,11 +29,10 @@ Partial Friend Class Form2
             ' record does not query again.
             If DMP.RechercheDocumentsDMP.listeDocs.Count = 0 Then
                 If DeclareCS32.GetPrivateProfileInt("DMP", "recupDocDMP", 1, structures_publiques_generales.Filenameini) = 1 Then
-                    ' Messages are muted for the automatic search and turned back on once it
-                    ' returns.
+                    ' Messages are muted for the automatic search, which turns them back on when it
+                    ' ends.
                     DMP.dmp.afficherMessagesDMP = False
                     Call rechercherDerniersDocumentsDMP()
-                    DMP.dmp.afficherMessagesDMP = True
                 End If
             End If
             PictureBox_DMP.Image = My.Resources.BoutonDMP_PSautorise20x20

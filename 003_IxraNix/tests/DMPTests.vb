@@ -79,6 +79,9 @@ Public Class DMPTests
         Using r As New Repondeur(DialogResult.OK)
             Try
                 Dim id As Integer = session()
+                ' His DMP status read, as showing his record reads it.
+                Assert.True(DMP.dmpInterface.selectionnerPatientDMP(CStr(id), True))
+                DMP.dmpInterface.rechercheStatutThread.Join(30000)
                 Dim source As String = Path.Combine(Environment.CurrentDirectory, "echographie.pdf")
                 File.WriteAllText(source, "%PDF-1.4 echographie")
                 Dim f As Form6cor = Fm.Form6cor
@@ -119,6 +122,44 @@ Public Class DMPTests
                 Dim fichier As String = CStr(lire("select * from correspondance where identifiant = " & id & " and nom = '" & nom & "'", "NomFichier"))
                 Assert.Equal("%PDF-1.4 echographie", File.ReadAllText(fichier))
                 Assert.True(DMP.RechercheDocumentsDMP.dejaCharge("echographie", "11488-4", DMP.RechercheDocumentsDMP.listeDocs.First(Function(d) d.nomDocument = "echographie").dateCreation))
+            Finally
+                fermerTout(True)
+            End Try
+        End Using
+    End Sub
+
+    ' Issue 35: clicked in the list after a record whose DMP is read active (its search of the last documents runs),
+    ' a record without INS, shown and clicked again, starts no DMP search and shows no message.
+    <Fact>
+    Public Sub Dossier_sans_INS_clique_sans_recherche_DMP_ni_message()
+        Using r As New Repondeur(DialogResult.OK)
+            Try
+                session()
+                patientCourant("AUBERT", "Luc")
+                ' (the birth date's colour, as the record screen saves it)
+                mydb.Execute("update patient set fcdnaiss = -2147483640 where fcdnaiss is null")
+                Dim liste As ListView = Fm.Form2.ListViewVirtualMode
+                Fm.Form2.LVVM_loadList("", "")
+                Dim montrer = Sub(nom As String)
+                                  liste.SelectedIndices.Clear()
+                                  liste.Items(Enumerable.Range(0, liste.VirtualListSize).Last(Function(i) liste.Items(i).Text.Trim() = nom)).Selected = True
+                                  Application.DoEvents()
+                              End Sub
+                Dim avant As Threading.Thread = DMP.RechercheDocumentsDMP.rechercherDMPThread
+                montrer("MARTIN")
+                DMP.dmpInterface.rechercheStatutThread.Join(30000)
+                Dim limite As Date = Now.AddSeconds(30)
+                While DMP.RechercheDocumentsDMP.rechercherDMPThread Is avant AndAlso Now < limite
+                    Application.DoEvents()
+                End While
+                Dim recherche As Threading.Thread = DMP.RechercheDocumentsDMP.rechercherDMPThread
+                Assert.NotSame(avant, recherche)
+                montrer("AUBERT")
+                montrer("AUBERT")
+                recherche.Join(30000)
+                Application.DoEvents()
+                Assert.Same(recherche, DMP.RechercheDocumentsDMP.rechercherDMPThread)
+                Assert.Empty(r.textes)
             Finally
                 fermerTout(True)
             End Try
