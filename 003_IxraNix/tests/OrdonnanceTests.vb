@@ -130,7 +130,10 @@ Public Class OrdonnanceTests
                 Assert.True(f.Visible)
                 Assert.Equal(" MARTIN", f.Label7.Text)
                 f.BTfermer.PerformClick()
+                Application.DoEvents()
                 Assert.False(f.Visible)
+                ' The patient screen, minimized while the prescription was shown, is back.
+                Assert.NotEqual(FormWindowState.Minimized, IxraNix.My.MyProject.Forms.Form2.WindowState)
             Finally
                 ' The main window stays for the next test that opens the prescription (it starts once per process).
                 f.Dispose()
