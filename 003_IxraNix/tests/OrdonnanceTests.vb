@@ -124,6 +124,7 @@ Public Class OrdonnanceTests
                 ' Closed by its Fermer, then opened again as the menu opens it: with the current patient, and
                 ' Fermer closes it again.
                 f.BTfermer.PerformClick()
+                Application.DoEvents()
                 Assert.False(f.Visible)
                 IxraNix.My.MyProject.Forms.Form2.nom.Text = "MARTIN"
                 gereform1("Form4ord", 2)
