@@ -268,6 +268,8 @@ EventExitSub:
 					End Try
 				End If
 			Else
+				' Mono restores a minimized MDI child at its icon's size unless through Maximized, as its icon's double-click does.
+				If WindowState = FormWindowState.Minimized Then WindowState = FormWindowState.Maximized
 				' always
 				WindowState = FormWindowState.Normal
 			End If

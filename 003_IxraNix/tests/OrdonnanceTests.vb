@@ -127,14 +127,16 @@ Public Class OrdonnanceTests
                 Application.DoEvents()
                 Assert.False(f.Visible)
                 IxraNix.My.MyProject.Forms.Form2.nom.Text = "MARTIN"
+                Dim taille As Size = IxraNix.My.MyProject.Forms.Form2.Size
                 gereform1("Form4ord", 2)
                 Assert.True(f.Visible)
                 Assert.Equal(" MARTIN", f.Label7.Text)
                 f.BTfermer.PerformClick()
                 Application.DoEvents()
                 Assert.False(f.Visible)
-                ' The patient screen, minimized while the prescription was shown, is back.
+                ' The patient screen, minimized while the prescription was shown, is back at its size.
                 Assert.NotEqual(FormWindowState.Minimized, IxraNix.My.MyProject.Forms.Form2.WindowState)
+                Assert.Equal(taille, IxraNix.My.MyProject.Forms.Form2.Size)
             Finally
                 ' The main window stays for the next test that opens the prescription (it starts once per process).
                 f.Dispose()
