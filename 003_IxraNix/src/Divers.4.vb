@@ -6,6 +6,15 @@ Partial Module Divers
     Public lastForm As New Stack
     Public currentForm As String
 
+    ''' <summary>
+    ''' After a screen's Fermer hid it: Windows activates the next screen, and the patient screen's Activated restores it;
+    ''' Mono raises no Activated for it, so its handler runs once the close is over (Mono disposes a screen that its
+    ''' Activated's resize closes while it is closing).
+    ''' </summary>
+    Public Sub activerDossierApresFermeture()
+        If MDIForm1.ActiveMdiChild Is Form2 Then MDIForm1.BeginInvoke(New EventHandler(AddressOf Form2.Form2_Activated), Form2, EventArgs.Empty)
+    End Sub
+
     Public Sub gereform1(ByVal l_name As String, ByVal l_long As Integer, Optional ByVal param1 As String = "")
 
         MDIForm1.SuspendLayout()

@@ -312,10 +312,7 @@ LABEL1:
             me_hided = True
             If g_form_max = False Then
                 Me.Hide()
-                ' Windows activates the next screen once this one hides, and the patient screen's Activated restores it;
-                ' Mono raises no Activated for it, so its handler runs once this close is over (Mono disposes a screen
-                ' that its Activated's resize closes while it is closing).
-                If MDIForm1.ActiveMdiChild Is Form2 Then MDIForm1.BeginInvoke(New EventHandler(AddressOf Form2.Form2_Activated), Form2, EventArgs.Empty)
+                activerDossierApresFermeture()
             Else
                 If Label2.Text = "" And Label3.Text = "" Then Me.SendToBack()
             End If
