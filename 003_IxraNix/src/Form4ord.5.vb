@@ -35,10 +35,10 @@ Partial Friend Class Form4ord
         End If
     End Sub
     Public Sub Mode_détail(ByRef l_index As Short)
-        load_Ordo_struct()
-        ' A zero id starts from an empty prescription. The colours and font weight are copied from
-        ' the form's own controls.
+        ' A zero id starts from an empty prescription (of the patient shown, not the one saved last).
         Os.IdOrdoStruct = 0
+        load_Ordo_struct()
+        ' The colours and font weight are copied from the form's own controls.
         Os.FMforecolor = Label1.ForeColor
         Os.FMbackcolorZS = Label7.BackColor
         Os.FMforecolorZS = Label7.ForeColor

@@ -241,10 +241,18 @@ Public Class OrdonnanceTests
 
                 ' Fermer (the prescription cancelled), then another patient's prescription: the structured part is his.
                 f.BTfermer.PerformClick()
+                Application.DoEvents()
                 Dim autre As Integer = patientCourant("DURAND", "Luc")
                 gereform1("Form4ord", 2)
                 Assert.True(f.Os.Visible)
                 Assert.Equal(autre, f.Os.IdPatient)
+                ' He has no prescription: the structured part opens empty, no message, and Enregistrer saves nothing for him.
+                Assert.Equal(0, UBound(S_General.OrdoStruct_Renamed.Lignes))
+                Assert.Equal(0, f.Os.g.Rows.Cast(Of DataGridViewRow)().Count(Function(l) Not l.IsNewRow))
+                Assert.DoesNotContain(r.textes, Function(t) t.Contains("BCB"))
+                If f.BTenregistrer.Enabled Then f.BTenregistrer.PerformClick()
+                Assert.Null(lire("select * from S_LigneOrdo where IdPatient = " & autre, "id"))
+                Assert.Null(lire("select * from ordonnance where identifiant = " & autre, "identordonnance"))
             Finally
                 f.Dispose()
                 fermerTout(True)
