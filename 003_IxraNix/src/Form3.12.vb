@@ -30,7 +30,7 @@ Partial Friend Class Form3
         load_Function()
     End Sub
 
-    ''' <summary>Shows the current patient of Form2 and its consultations.</summary>
+    ''' <summary>Shows the current patient of Form2, his history and his consultations.</summary>
     Public Sub load_function_patient()
         enresize = True
         Label2.Text = " " + Form2.nom.Text
@@ -41,6 +41,7 @@ Partial Friend Class Form3
             Label5.Text = Form2.Label20.Text
         End If
         Text1.Text = Now.ToString("dd/MM/yyyy")
+        loadpa()
         loadphysio(False)
         l_savephysio = False
         varcomboconsultdate = -1
@@ -301,6 +302,7 @@ Partial Friend Class Form3
         motif.Text = ""
         Text3.Clear()
         SSLabel_nbrC.Text = "0/0"
+        Labelnbs.Text = ""
         Combodate.Items.Clear()
         Combomotif.Items.Clear()
         For j As Integer = 0 To 6

@@ -68,7 +68,8 @@ Public Class ConsultationCourrierTests
     End Sub
 
     ' A consultation whose text was typed and erased is saved (its RTF holds no text, on which Mono's box
-    ' fails where Windows shows nothing) and shown again when the screen, closed by Fermer, is reopened.
+    ' fails where Windows shows nothing) and shown again when the screen, closed by Fermer, is reopened;
+    ' reopened for another patient, it shows his.
     <Fact>
     Public Sub Consultation_vierge_enregistree_et_rouverte()
         Using r As New Repondeur(DialogResult.Yes)
@@ -82,12 +83,25 @@ Public Class ConsultationCourrierTests
                 f.BTenregistrer.PerformClick()
                 Assert.NotNull(lire("select * from consultation where identifiant = " & id, "Rtf"))
                 f.BTfermer.PerformClick()
+                Application.DoEvents()
                 Assert.False(f.Visible)
                 gereform1("Form3", 2)
                 Assert.Equal(" MARTIN", f.Label2.Text)
                 Assert.Equal("1/1", f.SSLabel_nbrC.Text)
                 Assert.Equal("Dernière consultation il y a 0 jour", f.text2.Text)
+
+                ' Closed again, then another patient's: his history, none of the first one's count of this year.
+                f.BTfermer.PerformClick()
+                Application.DoEvents()
+                patientCourant("DURAND", "Luc")
+                Fm.Form2.nom.Text = "DURAND"
+                Fm.Form2.antecedent.Text = "Diabete"
+                gereform1("Form3", 2)
+                Assert.Equal(" DURAND", f.Label2.Text)
+                Assert.Equal("Diabete", f.textante(0).Text)
+                Assert.Equal("", f.Labelnbs.Text)
             Finally
+                Fm.Form2.antecedent.Text = ""
                 fermerTout(True)
             End Try
         End Using
