@@ -66,6 +66,8 @@ Partial Friend Class Form7cou
             prenom.Text = replace_all(prenom.Text, "*")
         End If
         ladate.Text = Format(Now, "dd/MM/yyyy")
+        ' The search typed for the previous patient would hide this one's letters (as Form6cor empties its own).
+        Text1.Text = ""
         majcomboinfos()
         majcombocourrier()
         _BTdestinataire_Click(_BTdestinataire_0, EventArgs.Empty)

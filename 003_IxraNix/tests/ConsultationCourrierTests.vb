@@ -143,8 +143,8 @@ Public Class ConsultationCourrierTests
         End Using
     End Sub
 
-    ' The letters screen, closed by Fermer, opens again from the program's screen switch; a model added
-    ' since is listed at the first click of Modèles.
+    ' The letters screen, closed by Fermer, opens again from the program's screen switch, on the next
+    ' patient's letters; a model added since is listed at the first click of Modèles.
     <Fact>
     Public Sub Courrier_rouvert_apres_fermeture()
         Using r As New Repondeur(DialogResult.Yes)
@@ -153,10 +153,24 @@ Public Class ConsultationCourrierTests
                 gereform1("Form7cou", 1)
                 Dim f As Form7cou = Fm.Form7cou
                 Assert.True(f.Visible)
+                ' A search typed on this patient's letters, Fermer, then another patient with a letter: his letter is listed.
+                f.Text1.Text = "arret"
                 f.BTfermer.PerformClick()
+                Application.DoEvents()
                 Assert.False(f.Visible)
+                Dim autre As Integer = patientCourant("DURAND", "Luc")
+                Fm.Form2.nom.Text = "DURAND"
+                Dim rs As DAO.Recordset = mydb.OpenRecordset("select * from courrier", DAO.RecordsetTypeEnum.dbOpenDynaset)
+                rs.AddNew()
+                rs.Fields("identifiant").Value = autre
+                rs.Fields("nom").Value = "Bilan"
+                rs.Fields("Date").Value = Today
+                rs.Update()
+                rs.Close()
                 gereform1("Form7cou", 1)
                 Assert.True(f.Visible)
+                Assert.Equal(" DURAND", f.nom.Text)
+                Assert.Equal("Bilan", f.Combocourrier.Items.Cast(Of ListViewItem)().Single().Text)
 
                 If f.Grid2.Visible Then f.Button1.PerformClick()
                 File.WriteAllText(Path.Combine(varpathmod, "arret.rtf"), "{\rtf1\ansi Arret.\par}")
