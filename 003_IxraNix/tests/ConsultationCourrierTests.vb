@@ -208,6 +208,9 @@ Public Class ConsultationCourrierTests
                 Dim f As Form7cou = Fm.Form7cou
                 f.Show()
                 Application.DoEvents()
+                ' The patient himself as addressee: his name in the address fields.
+                f._BTdestinataire_5.PerformClick()
+                Assert.Equal("MARTIN", f.Text4.Text)
                 ' New letter as the GUI makes it: the choice box (FormMSG) answered by a click on option 2 (the
                 ' model chosen in Grid2) and OK; closed after 3 s if it takes no click.
                 Dim essais As Integer
