@@ -173,6 +173,7 @@ Partial Friend Class Bio_Form
         CmbLibelEx.Items.Clear()
         FisiOldPresc.Items.Clear()
         TxtComGenOld.Text = ""
+        DTPResult.Value = Today
         Dim qd As DAO.QueryDef = BioBd.CreateQueryDef("", "PARAMETERS pPatient Long; select * from bioexamen where bioexamen.id_patient = pPatient order by bioexamen.date_presc desc, bioexamen.id_ex desc")
         qd.Parameters("pPatient").Value = CLng(Val(identgene))
         rs = qd.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
@@ -189,12 +190,13 @@ Partial Friend Class Bio_Form
         ' The patient's exams stay in BioDs: the history of a line goes through them.
         BioDs = rs
         EnCouRequet = False
-        ModifOldPresc = False
         If CmbLibelEx.Items.Count > 0 Then
             Dim n As Integer = forceExamenOuverture
             If n < 0 Or n >= CmbLibelEx.Items.Count Then n = 0
             CmbLibelEx.SelectedIndex = n
         End If
+        ' The exam shown fills its comment, laboratory and result date, whose change handlers mark it changed: it is not.
+        ModifOldPresc = False
         forceExamenOuverture = 0
         RendreBo()
     End Sub

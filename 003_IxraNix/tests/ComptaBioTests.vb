@@ -368,6 +368,7 @@ Public Class ComptaBioTests
                 Assert.True(p.fait)
             End Using
             b.TxtLibEx.Text = "NFS"
+            b.TxtComGen.Text = "A jeun"
             cliquer(b.BTenregistrer)
             Assert.Equal("g/dl", lire("select * from bioligneexamen where libelle_lign_ex = 'Hémoglobine'", "unite_lign_ex"))
             ' The history of a line without result: listed as it is.
@@ -388,6 +389,27 @@ Public Class ComptaBioTests
             b.DTPResult.Value = Today
             cliquer(b.SSCmdanul)
             Assert.Equal(New Date(2026, 3, 1), b.DTPResult.Value.Date)
+            ' Merely looked at on the screen opened again, the exam (with its comment) asks nothing on Fermer, a change of it
+            ' asks; the next patient, who has none, is shown no result date of it in Retour. (Shown again, the screen is
+            ' activated, which reloads it: here, out of the main window, the test activates it.)
+            cliquer(b.BTfermer)
+            Application.DoEvents()
+            b.Show()
+            appeler(b, "OnActivated")
+            t.textes.Clear()
+            cliquer(b.BTfermer)
+            Application.DoEvents()
+            Assert.Empty(t.textes)
+            b.Show()
+            appeler(b, "OnActivated")
+            b.TxtComGenOld.Text = "Contrôle"
+            cliquer(b.BTfermer)
+            Application.DoEvents()
+            Assert.Contains("Enregistrer avant de quitter ?", t.textes)
+            patientCourant("MOREAU", "Eve")
+            b.Show()
+            appeler(b, "OnActivated")
+            Assert.Equal(Today, b.DTPResult.Value.Date)
         Finally
             t.Dispose()
             fermerTout(True)
