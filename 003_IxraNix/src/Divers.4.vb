@@ -77,7 +77,8 @@ Partial Module Divers
                     If Form2.chargee Then
                         Form2.BringToFront()
                         ' When windows are not maximised, an already loaded form runs its
-                        ' activation logic directly.
+                        ' activation logic directly. Maximised, Windows raises Activated as a screen comes to the
+                        ' front; Mono's BringToFront raises none, so the screens below run theirs directly too.
                         If Not g_form_max Then Form2.Form2_Activated(Form2, New System.EventArgs)
 
                     Else
@@ -90,7 +91,7 @@ Partial Module Divers
 
                     If Form3.chargee Then
                         Form3.BringToFront()
-                        If Not g_form_max Then Form3.Form3_Activated(Form3, New System.EventArgs)
+                        Form3.Form3_Activated(Form3, New System.EventArgs)
 
                     Else
                         l_cache = Form3.IsHandleCreated
@@ -104,7 +105,7 @@ Partial Module Divers
 
                     If Form4ord.chargee Then
                         Form4ord.BringToFront()
-                        If Not g_form_max Then Form4ord.Form4ord_Activated(Form4ord, New System.EventArgs)
+                        Form4ord.Form4ord_Activated(Form4ord, New System.EventArgs)
 
                     Else
                         l_cache = Form4ord.IsHandleCreated
@@ -117,7 +118,7 @@ Partial Module Divers
                     currentForm = "Form5cer"
                     If Form5cer.chargee Then
                         Form5cer.BringToFront()
-                        If Not g_form_max Then Form5cer.Form5cer_Activated(Form5cer, New System.EventArgs)
+                        Form5cer.Form5cer_Activated(Form5cer, New System.EventArgs)
 
                     Else
                         Form5cer.Show()
@@ -129,7 +130,7 @@ Partial Module Divers
                     currentForm = "Form6cor"
                     If Form6cor.chargee Then
                         Form6cor.BringToFront()
-                        If Not g_form_max Then Form6cor.Form6cor_Activated(Form6cor, New System.EventArgs)
+                        Form6cor.Form6cor_Activated(Form6cor, New System.EventArgs)
 
                     Else
                         l_cache = Form6cor.IsHandleCreated
@@ -142,7 +143,7 @@ Partial Module Divers
                     currentForm = "Form7cou"
                     If Form7cou.chargee Then
                         Form7cou.BringToFront()
-                        If Not g_form_max Then Form7cou.Form7cou_Activated(Form7cou, New System.EventArgs)
+                        Form7cou.Form7cou_Activated(Form7cou, New System.EventArgs)
 
                     Else
                         l_cache = Form7cou.IsHandleCreated
@@ -164,7 +165,7 @@ Partial Module Divers
                     If Form8cro.chargee Then
                         Form8cro.BringToFront()
                         ' Form8cro is a Form7cou, so it has Form7cou's activation handler.
-                        If Not g_form_max Then Form8cro.Form7cou_Activated(Form8cro, New System.EventArgs)
+                        Form8cro.Form7cou_Activated(Form8cro, New System.EventArgs)
 
                     Else
                         l_cache = Form8cro.IsHandleCreated

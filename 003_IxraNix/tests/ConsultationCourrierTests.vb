@@ -100,7 +100,22 @@ Public Class ConsultationCourrierTests
                 Assert.Equal(" DURAND", f.Label2.Text)
                 Assert.Equal("Diabete", f.textante(0).Text)
                 Assert.Equal("", f.Labelnbs.Text)
+
+                ' Windows maximized ([option] maxform=yes): the screen opened anew, its Fermer only sends it back; brought
+                ' to the front for a third patient, it is his.
+                g_form_max = True
+                f.Dispose()
+                f = Fm.Form3
+                gereform1("Form3", 2)
+                Assert.Equal(" DURAND", f.Label2.Text)
+                f.BTfermer.PerformClick()
+                Application.DoEvents()
+                patientCourant("PETIT", "Jean")
+                Fm.Form2.nom.Text = "PETIT"
+                gereform1("Form3", 2)
+                Assert.Equal(" PETIT", f.Label2.Text)
             Finally
+                g_form_max = False
                 Fm.Form2.antecedent.Text = ""
                 fermerTout(True)
             End Try
