@@ -48,6 +48,9 @@ Module Serveur
         ctx.Response.StatusCode = statut
         ctx.Response.ContentType = type
         ctx.Response.ContentLength64 = octets.Length
+        ' Each answer closes its connection: Mono's WCF client, reusing a kept-alive one, now and then waits out its
+        ' minute for an answer already sent.
+        ctx.Response.KeepAlive = False
         ctx.Response.OutputStream.Write(octets, 0, octets.Length)
         ctx.Response.Close()
     End Sub
