@@ -95,6 +95,9 @@ Public Class DMPTests
                 Using p As New Pilote(Of DMP.frmNouveauDocumentDmp)(Sub(ecran)
                                                                    Dim types As ComboBox = controle(Of ComboBox)(ecran, "cbTypeDoc")
                                                                    types.SelectedIndex = types.Items.Cast(Of Object).ToList().FindIndex(Function(t) t.ToString().Contains("11488-4"))
+                                                                   ' Hidden from the patient, with a comment: both reach the DMP.
+                                                                   controle(Of CheckBox)(ecran, "cbVisiblePatient").Checked = False
+                                                                   controle(Of TextBox)(ecran, "tbCommentaire").Text = "Echo abdominale"
                                                                    controle(Of Button)(ecran, "btEnvoyer").PerformClick()
                                                                End Sub)
                     appeler(f.ContextMenuStrip2, "OnItemClicked", New ToolStripItemClickedEventArgs(envoi))
@@ -102,7 +105,7 @@ Public Class DMPTests
                 End Using
                 Assert.True(DMP.dmpInterface.getEtatDocumentDmp("30", idDocument) = Teleservices.structures_publiques_dmp.etat_dmp.Accessible, String.Join(" | ", r.textes))
                 Assert.Contains(DMP.dmp.getListeDocumentsDmpPatient(DMPLibrary.ServicesDMP.XDSDocumentBaseService.eTypeRequeteRechercheAttribut.SansFiltre, "", New List(Of String) From {DMPLibrary.ServicesDMP.XDSDocumentBaseService.statutApprouve},
-                                Nothing, "", "", "", DMPLibrary.DocumentRegistry_Service2.ResponseOptionTypeReturnType.LeafClass), Function(d) d.nomDocument = "echographie" And d.codeTypeDeDocument = "11488-4")
+                                Nothing, "", "", "", DMPLibrary.DocumentRegistry_Service2.ResponseOptionTypeReturnType.LeafClass), Function(d) d.nomDocument = "echographie" And d.codeTypeDeDocument = "11488-4" And d.visibilite = "INVISIBLE_PATIENT" And d.commentaireDocument = "Echo abdominale")
                 fermerTout(True)
 
                 ' Found by the search and filed back.
