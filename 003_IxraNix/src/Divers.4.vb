@@ -78,8 +78,9 @@ Partial Module Divers
                         Form2.BringToFront()
                         ' When windows are not maximised, an already loaded form runs its
                         ' activation logic directly. Maximised, Windows raises Activated as a screen comes to the
-                        ' front; Mono's BringToFront raises none, so the screens below run theirs directly too.
-                        If Not g_form_max Then Form2.Form2_Activated(Form2, New System.EventArgs)
+                        ' front; Mono's BringToFront raises none, so the screens below run theirs directly too, and
+                        ' this one once the switch is over (the Focus below raises its LostFocus, which greys its buttons).
+                        If Not g_form_max Then Form2.Form2_Activated(Form2, New System.EventArgs) Else activerDossierApresFermeture()
 
                     Else
                         Form2.Show()

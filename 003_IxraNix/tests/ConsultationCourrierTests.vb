@@ -102,20 +102,24 @@ Public Class ConsultationCourrierTests
                 Assert.Equal("", f.Labelnbs.Text)
 
                 ' Windows maximized ([option] maxform=yes): the screen opened anew, its Fermer only sends it back; brought
-                ' to the front for a third patient, it is his.
+                ' to the front for a third patient, it is his. The patient screen loaded as in that mode.
                 g_form_max = True
+                Fm.Form2.chargee = True
                 f.Dispose()
                 f = Fm.Form3
                 gereform1("Form3", 2)
                 Assert.Equal(" DURAND", f.Label2.Text)
                 f.BTfermer.PerformClick()
                 Application.DoEvents()
+                ' The patient screen back in front: its buttons of the main toolbar come back, as in the other mode.
+                Assert.True(Fm.MDIForm1.ToolStrip1.Items.Cast(Of ToolStripItem)().First(Function(i) i.Text = "Nouveau").Enabled)
                 patientCourant("PETIT", "Jean")
                 Fm.Form2.nom.Text = "PETIT"
                 gereform1("Form3", 2)
                 Assert.Equal(" PETIT", f.Label2.Text)
             Finally
                 g_form_max = False
+                Fm.Form2.chargee = False
                 Fm.Form2.antecedent.Text = ""
                 fermerTout(True)
             End Try
