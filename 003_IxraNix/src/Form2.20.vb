@@ -80,7 +80,6 @@ Partial Friend Class Form2
     Private utilisateurs As Object
     Private l_cip As Long
     Private l_ident As Object
-    Private FCPTA As Short
 
     ''' <summary>Reports the author of a physiological value entered on this screen.</summary>
     Public Sub updateCompAuteurPhysio(ByVal l_champ As String)

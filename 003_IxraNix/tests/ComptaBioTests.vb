@@ -55,6 +55,22 @@ Public Class ComptaBioTests
             Assert.Equal("-5,5", FC.Label3.Text)
             Assert.Equal("Consultation", lire("select * from ACTESPAIEMENTS", "LIBACTE", mydbc))
             Assert.Equal(0, FC.Grid1.Items.Count)
+            ' Another patient chosen from the list while the screen stays open: it shows him, and his fee is recorded as his.
+            Dim id2 As Integer = patientCourant("LEROY", "Marc")
+            F2.recherche.Text = "LEROY"
+            appeler(F2.recherche, "OnKeyUp", New KeyEventArgs(Keys.R))
+            Dim limite As Date = Now.AddSeconds(10)
+            While F2.Timer1.Enabled AndAlso Now < limite
+                Application.DoEvents()
+            End While
+            F2.LVVM_Affiche_Fiche("0")
+            gereform1("Formcptabilisation", 9)
+            Assert.Equal("LEROY", FC.Text1.Text)
+            FC.TSMI_Nouveau.PerformClick()
+            FC.EditBox.Text = "consultation"
+            taper(FC.EditBox, ChrW(13))
+            cliquer(FC.btenregistrer)
+            Assert.Equal("LEROY Marc", lire("select * from PAIEMENT where identpatient = '" & id2 & "'", "PATIENT", mydbc))
         Finally
             t.Dispose()
             fermerTout(True)
