@@ -405,6 +405,7 @@ Partial Module Divers
         MDIForm1._menufichier_2.Enabled = False
         TSB_Button_enabled(MDIForm1.ToolStrip1, "enregistrer", False)
         Formcptabilisation.Text4.Text = identgene
+        calculpassifcompta(Formcptabilisation.Option_f_e(1).Visible)
 
     End Sub
 End Module

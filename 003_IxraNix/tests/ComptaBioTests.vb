@@ -66,6 +66,7 @@ Public Class ComptaBioTests
             F2.LVVM_Affiche_Fiche("0")
             gereform1("Formcptabilisation", 9)
             Assert.Equal("LEROY", FC.Text1.Text)
+            Assert.Equal("", FC.Label3.Text)
             FC.TSMI_Nouveau.PerformClick()
             FC.EditBox.Text = "consultation"
             taper(FC.EditBox, ChrW(13))
