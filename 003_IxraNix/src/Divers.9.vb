@@ -390,10 +390,11 @@ Partial Module Divers
         TSB_Button_enabled(MDIForm1.ToolStrip1, "cocher,decocher,listecocher,fichec,recherche", vetat)
     End Sub
     ''' <summary>
-    ''' Prefills the billing form with today's date and the name and first name currently on Form2.
+    ''' Prefills the billing form (its entry in progress dropped) with today's date and the name and first name currently on Form2.
     ''' The save button and menu stay disabled here.
     ''' </summary>
     Public Sub nouveaucpta()
+        Formcptabilisation.RAZ_function()
         Formcptabilisation.text2.Value = Format(Now, "dd/MM/yyyy")
         Formcptabilisation.Text1.Text = Form2.nom.Text
         Formcptabilisation.Text3.Text = Form2.Prenom.Text

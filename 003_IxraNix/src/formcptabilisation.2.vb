@@ -104,7 +104,7 @@ Partial Friend Class Formcptabilisation
     ''' <summary>
     ''' Empties the stay's reference fields, then cancels the entry in progress.
     ''' </summary>
-    Private Sub RAZ_function()
+    Friend Sub RAZ_function()
 
         Text9.Text = "" ' Le N° ENC
         Text1.Text = "" ' Le réf ALD

@@ -55,7 +55,11 @@ Public Class ComptaBioTests
             Assert.Equal("-5,5", FC.Label3.Text)
             Assert.Equal("Consultation", lire("select * from ACTESPAIEMENTS", "LIBACTE", mydbc))
             Assert.Equal(0, FC.Grid1.Items.Count)
-            ' Another patient chosen from the list while the screen stays open: it shows him, and his fee is recorded as his.
+            ' Another patient chosen from the list while the screen stays open: it shows him (neither the balance nor an act
+            ' entered but not saved of the previous one), and his fee is recorded as his.
+            FC.TSMI_Nouveau.PerformClick()
+            FC.EditBox.Text = "consultation"
+            taper(FC.EditBox, ChrW(13))
             Dim id2 As Integer = patientCourant("LEROY", "Marc")
             F2.recherche.Text = "LEROY"
             appeler(F2.recherche, "OnKeyUp", New KeyEventArgs(Keys.R))
@@ -67,6 +71,7 @@ Public Class ComptaBioTests
             gereform1("Formcptabilisation", 9)
             Assert.Equal("LEROY", FC.Text1.Text)
             Assert.Equal("", FC.Label3.Text)
+            Assert.Equal(0, FC.Grid1.Items.Count)
             FC.TSMI_Nouveau.PerformClick()
             FC.EditBox.Text = "consultation"
             taper(FC.EditBox, ChrW(13))
