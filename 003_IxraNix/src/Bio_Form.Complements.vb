@@ -174,6 +174,7 @@ Partial Friend Class Bio_Form
         FisiOldPresc.Items.Clear()
         TxtComGenOld.Text = ""
         DTPResult.Value = Today
+        CmbOldLabo.SelectedIndex = -1
         Dim qd As DAO.QueryDef = BioBd.CreateQueryDef("", "PARAMETERS pPatient Long; select * from bioexamen where bioexamen.id_patient = pPatient order by bioexamen.date_presc desc, bioexamen.id_ex desc")
         qd.Parameters("pPatient").Value = CLng(Val(identgene))
         rs = qd.OpenRecordset(DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
@@ -273,6 +274,8 @@ Partial Friend Class Bio_Form
         TxtComGen.Text = ""
         forceExamenOuverture = 0
         load_function_patient()
+        ' The new exam shown, whatever its date among the patient's (newest first).
+        CmbLibelEx.SelectedIndex = CmbLibelEx.Items.Cast(Of ValueDescriptionPair).ToList().FindIndex(Function(v) v.Value = idExam)
     End Sub
 
     ''' <summary>Writes back the exam shown: its lines (BioTab, through the shared biology save), comment, laboratory and result date.</summary>

@@ -239,6 +239,9 @@ Partial Friend Class Bio_Form
         End If
 
         Call RechargeTab()
+        ' The exam shown fills its comment, laboratory and result date, whose change handlers mark it changed: it is not.
+        ModifOldPresc = False
+        RendreBo()
         Call InitSSR()
 
         EnCouRequet = False

@@ -330,6 +330,7 @@ Public Class ComptaBioTests
         Dim t As Repondeur = repondeur()
         Try
             mydb.Execute("INSERT INTO BioFamille (libelle_fam) VALUES ('Hématologie')")
+            mydb.Execute("INSERT INTO biolabo (nom_labo) VALUES ('Labo Sud')")
             Dim b As Bio_Form = biologie("DURAND", "Luc")
             Using p As New Pilote(Of Bio_options)(
                 Sub(o)
@@ -377,6 +378,7 @@ Public Class ComptaBioTests
             ' A result entered on the exam, with its date, and saved: below its bounds in blue, its lines rewritten with that
             ' date (a line without result is not kept), read back in the history.
             b.DTPResult.Value = New Date(2026, 3, 1)
+            b.CmbOldLabo.SelectedIndex = 0
             resultats(b, {"Hémoglobine", "12,1"})
             Assert.Equal(1, CInt(lire("select count(*) as n from bioligneexamen", "n")))
             Assert.Equal("12,1", lire("select * from bioligneexamen where libelle_lign_ex = 'Hémoglobine'", "valeur_lign_ex"))
@@ -385,18 +387,19 @@ Public Class ComptaBioTests
             b.FisiOldPresc.FocusedItem = b.FisiOldPresc.Items(0)
             b.PP1_Historique.PerformClick()
             Assert.Equal("12,1", IxraNix.My.MyProject.Forms.Bio_Histo.FisiHisto.Items(0).SubItems(1).Text)
-            ' The exam shown again (its changes dropped) gives its result date back to the picker.
+            ' The exam shown again (its changes dropped) gives its result date back to the picker, and Fermer asks nothing.
             b.DTPResult.Value = Today
             cliquer(b.SSCmdanul)
             Assert.Equal(New Date(2026, 3, 1), b.DTPResult.Value.Date)
+            t.textes.Clear()
             ' Merely looked at on the screen opened again, the exam (with its comment) asks nothing on Fermer, a change of it
-            ' asks; the next patient, who has none, is shown no result date of it in Retour. (Shown again, the screen is
+            ' asks; the next patient, who has none, is shown no result date nor laboratory of it. (Shown again, the screen is
             ' activated, which reloads it: here, out of the main window, the test activates it.)
             cliquer(b.BTfermer)
             Application.DoEvents()
+            Assert.Empty(t.textes)
             b.Show()
             appeler(b, "OnActivated")
-            t.textes.Clear()
             cliquer(b.BTfermer)
             Application.DoEvents()
             Assert.Empty(t.textes)
@@ -410,6 +413,20 @@ Public Class ComptaBioTests
             b.Show()
             appeler(b, "OnActivated")
             Assert.Equal(Today, b.DTPResult.Value.Date)
+            Assert.Equal(-1, b.CmbOldLabo.SelectedIndex)
+            ' Its exam of today, then one of an earlier date, shown once saved (its result typed into it); the other exam
+            ' merely looked at through the arrows asks nothing on Fermer.
+            enregistrer(b, "Bilan du jour", New String() {"Glycémie", "1,05", "g/l", "0,70", "1,10"})
+            b.DTPBio.Value = New Date(2026, 1, 5)
+            b.TxtComGen.Text = "A jeun"
+            enregistrer(b, "Bilan ancien", New String() {"Glycémie", "0,95", "g/l", "0,70", "1,10"})
+            Assert.Equal({"Bilan ancien", "0,95"}, {b.CmbLibelEx.Text, b.FisiOldPresc.Items(0).SubItems(1).Text})
+            t.textes.Clear()
+            cliquer(b.SSRUp)
+            Assert.Equal("Bilan du jour", b.CmbLibelEx.Text)
+            cliquer(b.BTfermer)
+            Application.DoEvents()
+            Assert.Empty(t.textes)
         Finally
             t.Dispose()
             fermerTout(True)
