@@ -124,6 +124,8 @@ Partial Friend Class Bio_Form
 
     ''' <summary>The laboratories, in the order of BioTs, for a new exam (CmbLabo) and for the exam shown (CmbOldLabo).</summary>
     Public Sub load_combos_labo()
+        ' The laboratory chosen in each list is chosen again once they are refilled, the exam shown not marked changed by it.
+        Dim labo As ValueDescriptionPair = TryCast(CmbLabo.SelectedItem, ValueDescriptionPair), oldLabo As ValueDescriptionPair = TryCast(CmbOldLabo.SelectedItem, ValueDescriptionPair), modif As Boolean = ModifOldPresc
         CmbLabo.Items.Clear()
         CmbOldLabo.Items.Clear()
         BioTs = BioBd.OpenRecordset("select * from biolabo order by biolabo.nom_labo", DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
@@ -133,6 +135,12 @@ Partial Friend Class Bio_Form
             CmbOldLabo.Items.Add(New ValueDescriptionPair(BioTs.Fields("id_labo").Value, nom))
             BioTs.MoveNext()
         Loop
+        For i As Integer = 0 To CmbLabo.Items.Count - 1
+            If labo IsNot Nothing AndAlso CType(CmbLabo.Items(i), ValueDescriptionPair).Value = labo.Value Then CmbLabo.SelectedIndex = i
+            If oldLabo IsNot Nothing AndAlso CType(CmbOldLabo.Items(i), ValueDescriptionPair).Value = oldLabo.Value Then CmbOldLabo.SelectedIndex = i
+        Next
+        ModifOldPresc = modif
+        RendreBo()
     End Sub
 
     ''' <summary>Once per opening of the screen: its size and position, lists and lookups.</summary>
