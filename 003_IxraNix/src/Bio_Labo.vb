@@ -217,8 +217,16 @@ Partial Friend Class Bio_Labo
 
     Private Sub CmdFermer_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdFermer.Click
 
-        ' Refills both laboratory lists of Bio_Form, the laboratory chosen in each kept.
-        Bio_Form.load_combos_labo()
+        ' Rebuilds Bio_Form.CmbLabo as "name ( town )". For example, name "Alpha  " and town
+        ' "Lyon" give "Alpha ( Lyon )". Only the name is trimmed.
+        BioTs = BioBd.OpenRecordset("select * from biolabo order by biolabo.nom_labo", DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
+
+        Bio_Form.CmbLabo.Items.Clear()
+
+        Do While BioTs.EOF = False
+            Bio_Form.CmbLabo.Items.Add(Trim(BioTs.Fields("nom_labo").Value) & " ( " & BioTs.Fields("ville_labo").Value & " )")
+            BioTs.MoveNext()
+        Loop
 
         Me.Close()
 

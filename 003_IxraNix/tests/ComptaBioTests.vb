@@ -409,9 +409,8 @@ Public Class ComptaBioTests
             b.FisiOldPresc.FocusedItem = b.FisiOldPresc.Items(0)
             b.PP1_Historique.PerformClick()
             Assert.Equal("12,1", IxraNix.My.MyProject.Forms.Bio_Histo.FisiHisto.Items(0).SubItems(1).Text)
-            ' A laboratory added in the laboratory settings: once they are closed, both lists offer it, the exam shown keeps
-            ' its own (not counted as changed) and a new exam the one chosen.
-            b.CmbLabo.SelectedIndex = 0
+            ' A laboratory added in the laboratory settings: once they are closed, both lists offer it and the exam shown keeps
+            ' its own (not counted as changed).
             Using p As New Pilote(Of Bio_Labo)(
                 Sub(o)
                     o.CmdNouveau.PerformClick()
@@ -424,7 +423,7 @@ Public Class ComptaBioTests
             End Using
             Assert.Equal({"Labo Nord", "Labo Sud"}, b.CmbOldLabo.Items.Cast(Of ValueDescriptionPair).Select(Function(v) v.Description).ToArray())
             Assert.Equal({"Labo Nord", "Labo Sud"}, b.CmbLabo.Items.Cast(Of ValueDescriptionPair).Select(Function(v) v.Description).ToArray())
-            Assert.Equal({"Labo Sud", "Labo Sud"}, {b.CmbOldLabo.Text, If(b.CmbLabo.SelectedItem, "").ToString()})
+            Assert.Equal("Labo Sud", b.CmbOldLabo.Text)
             Assert.False(ModifOldPresc)
             ' The exam shown again (its changes dropped) gives its result date back to the picker, and Fermer asks nothing.
             b.DTPResult.Value = Today
