@@ -76,7 +76,7 @@ Friend Class Formcorrection
                 BTenregistrexam.PerformClick()
             End If
         End If
-        Me.Hide()
+        Me.Close()
     End Sub
 
 End Class

@@ -115,6 +115,19 @@ Public Class OrdonnanceTests
                 Assert.Contains("MARTIN", imprime)
                 Assert.Contains(" 1) .AMOXICILLINE", imprime)
 
+                ' Corrected (Corri): the correction is saved on the correction window's Fermer, which gives
+                ' the screen back (its Hide left the program disabled under Mono).
+                f.Combodateordo.SelectedIndex = 0
+                r.reponse = DialogResult.Yes
+                Using p As New Pilote(Of Formcorrection)(Sub(c)
+                                                             c.Text2.AppendText("corrigée")
+                                                             c.BTfermer.PerformClick()
+                                                         End Sub)
+                    f.Command3D1.PerformClick()
+                End Using
+                Assert.True(f.Enabled)
+                Assert.Contains("corrigée", CStr(lire(sql, "Texte")))
+
                 ' Deleted, once confirmed.
                 f.Combodateordo.SelectedIndex = 0
                 r.reponse = DialogResult.Yes
