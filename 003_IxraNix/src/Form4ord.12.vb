@@ -81,6 +81,7 @@ Partial Friend Class Form4ord
 						Cancel = SaveDel.saveordonnance()
 						Cancel = False
 					Case MsgBoxResult.No
+						Btannuler.Tag = ""
 						BtAnnuler_Click(Btannuler, New System.EventArgs())
 						' BtAnnuler_Click signals a cancelled close by setting Btannuler.Tag to
 						' "true". The tag is reset to "" so the next close is not blocked too.

@@ -144,7 +144,16 @@ Public Class OrdonnanceTests
                 gereform1("Form4ord", 2)
                 Assert.True(f.Visible)
                 Assert.Equal(" MARTIN", f.Label7.Text)
-                f.BTfermer.PerformClick()
+                ' A draft kept (Annuler, No), then on Fermer not saved (No) and cancelled (Yes): the screen closes.
+                f.ordonnance.Text = "brouillon"
+                r.reponse = DialogResult.No
+                f.Btannuler.PerformClick()
+                Dim vues As Integer = r.textes.Count
+                Using t As New Timer With {.Interval = 20}
+                    AddHandler t.Tick, Sub() If r.textes.Count > vues Then r.reponse = DialogResult.Yes
+                    t.Start()
+                    f.BTfermer.PerformClick()
+                End Using
                 Application.DoEvents()
                 Assert.False(f.Visible)
                 ' The patient screen, minimized while the prescription was shown, is back at its size.
