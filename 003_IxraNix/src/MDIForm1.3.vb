@@ -1767,6 +1767,9 @@ Partial Friend Class MDIForm1
     ToolStripQrCode.HideDropDown()
     ToolStripChat.HideDropDown()
     Teleservices.ApcvService.frmSync = Me
+    ' Windows raises the patient screen's Activated as this window comes up; under Mono its showing gives the focus on
+    ' to the screen's controls (its LostFocus greys Nouveau and Imprimer) and raises none: it is run once the start is over.
+    activerDossierApresFermeture()
 
     ' The normal path stops here so it never runs into the handler.
     Exit Sub

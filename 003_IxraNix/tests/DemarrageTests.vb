@@ -56,6 +56,8 @@ Public Class DemarrageTests
             Assert.True(m.Visible AndAlso m.Enabled, String.Join(" | ", r.textes))
             Assert.Contains(m.MainMenu1.Items.Cast(Of ToolStripItem)(), Function(i) i.Text.Replace("&", "") = "Fichier")
             Assert.Contains(m.ToolStrip1.Items.Cast(Of ToolStripItem)(), Function(i) i.Text = "Consultation")
+            ' The patient screen is the active one: the bar's Nouveau is on, as its own.
+            Assert.True(m.ToolStrip1.Items.Cast(Of ToolStripItem)().First(Function(i) i.Text = "Nouveau").Enabled)
             Assert.True(m.Statusbar1.Visible)
             Assert.Same(m, IxraNix.My.MyProject.Forms.Form2.MdiParent)
 
