@@ -191,6 +191,12 @@ Partial Friend Class Form5cer
         load_btsuite_ecran(5)
     End Sub
 
+    Private Sub Form5cer_FormClosing(ByVal sender As Object, ByVal e As FormClosingEventArgs) Handles Me.FormClosing
+        ' Mono activates the patient screen while this one closes: restored then, its Resize would close this screen a
+        ' second time (and the main window with it). Its activation runs once the close is over (FormClosed).
+        enresize = True
+    End Sub
+
     Private Sub Form5cer_FormClosed(ByVal sender As Object, ByVal e As FormClosedEventArgs) Handles Me.FormClosed
         Dim A, FF, t, l, w, H As Integer
         Try
@@ -210,6 +216,8 @@ Partial Friend Class Form5cer
         End If
         chargee = False
         varformulaire = "aucun"
+        enresize = False
+        activerDossierApresFermeture()
         If g_form_max Then Check_Form2_visible(Me.Name)
     End Sub
 

@@ -170,6 +170,13 @@ Public Class ConsultationCourrierTests
                 f.BTrediger.PerformClick()
                 Dim fichier As String = CStr(lire("select * from courrier where identifiant = " & id, "NomFichier"))
                 Assert.Contains("examine MARTIN Paul.", File.ReadAllText(fichier))
+                ' Its Fermer, the patient screen minimized behind it as the screen switch leaves it: the patient screen comes back.
+                Fm.Form2.WindowState = FormWindowState.Minimized
+                f.BTfermer.PerformClick()
+                Application.DoEvents()
+                Assert.False(Fm.MDIForm1.IsDisposed)
+                Assert.True(f.IsDisposed)
+                Assert.Equal(FormWindowState.Normal, Fm.Form2.WindowState)
             Finally
                 fermerTout(True)
             End Try
