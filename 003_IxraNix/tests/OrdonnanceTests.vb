@@ -148,12 +148,20 @@ Public Class OrdonnanceTests
                 f.ordonnance.Text = "brouillon"
                 r.reponse = DialogResult.No
                 f.Btannuler.PerformClick()
-                Dim vues As Integer = r.textes.Count
+                ' Its two questions answered here in turn (the first No, the next Yes), the common answerer giving none.
+                r.reponse = DialogResult.None
+                Dim boites As New List(Of Form)
                 Using t As New Timer With {.Interval = 20}
-                    AddHandler t.Tick, Sub() If r.textes.Count > vues Then r.reponse = DialogResult.Yes
+                    AddHandler t.Tick, Sub()
+                                           For Each b As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.GetType().Name.Contains("MessageBox")).ToList()
+                                               If Not boites.Contains(b) Then boites.Add(b)
+                                               b.DialogResult = If(boites.IndexOf(b) = 0, DialogResult.No, DialogResult.Yes)
+                                           Next
+                                       End Sub
                     t.Start()
                     f.BTfermer.PerformClick()
                 End Using
+                r.reponse = DialogResult.Yes
                 Application.DoEvents()
                 Assert.False(f.Visible)
                 ' The patient screen, minimized while the prescription was shown, is back at its size.
