@@ -103,7 +103,7 @@ Partial Module Divers
                 rs.Fields("NomFichier").Value = l_file
                 rs.Fields("ttx").Value = l_ttx
                 rs.Fields("Date").Value = Format(Now(), "dd/MM/yyyy")
-                rs.Fields("Datemaj").Value = Format(Now(), "dd/MM/yyyy hh:mm:ss")
+                rs.Fields("Datemaj").Value = Format(Now(), "dd/MM/yyyy HH:mm:ss")
                 rs.Fields("consultant").Value = varconsultant
                 rs.Update()
 
@@ -138,7 +138,7 @@ Partial Module Divers
                 rs.Fields("NomFichier").Value = l_file
                 rs.Fields("ttx").Value = l_ttx
                 rs.Fields("Date").Value = Format(Now(), "dd/MM/yyyy")
-                rs.Fields("Datemaj").Value = Format(Now(), "dd/MM/yyyy hh:mm:ss")
+                rs.Fields("Datemaj").Value = Format(Now(), "dd/MM/yyyy HH:mm:ss")
                 rs.Fields("consultant").Value = varconsultant
                 rs.Update()
                 DAODBEngine_definst.CommitTrans()
