@@ -434,7 +434,7 @@ Public Module dmp
             Dim idDocument As String = getDMPParameter("idDocumentDansTable")
             Dim fichier As String = IO.Path.Combine(dossier, patient & "_" & idTable & "_" & idDocument & "_" & dateDocument.ToString("yyyyMMddHHmmss") & ".xml")
             document.Save(fichier)
-            choixFile(fichier) = New Object() {alim.visibiliteDocument, alim.commentaireDocument}
+            choixFile(fichier) = Tuple.Create(alim.visibiliteDocument, alim.commentaireDocument)
 
             If dbaseDMP IsNot Nothing Then
                 Dim rs As DAO.Recordset = documentBdd(idTable, idDocument)
@@ -470,7 +470,7 @@ Public Module dmp
 
     Private WithEvents minuteurEnvoi As Timer = Nothing
     ' The visibility and the comment chosen for each queued file, which its send takes.
-    Private ReadOnly choixFile As New Dictionary(Of String, Object())
+    Private ReadOnly choixFile As New Dictionary(Of String, Tuple(Of String(), String))
 
     ''' <summary>
     ''' After a document is queued: with [DMP] envoiAutoDMP = 1 the queue is sent in the background [DMP]
@@ -568,10 +568,12 @@ Public Module dmp
             setDMPParameter("idTableDocument", idTable)
             setDMPParameter("idDocumentDansTable", idDocument)
             setDMPParameter("titreDocument", titre)
-            setDMPParameter("commentaireDocument", If(choixFile.ContainsKey(fichier), CStr(choixFile(fichier)(1)), ""))
+            Dim choix As Tuple(Of String(), String) = Nothing
+            choixFile.TryGetValue(fichier, choix)
+            setDMPParameter("commentaireDocument", If(choix Is Nothing, "", choix.Item2))
             ancienneInstanceDocument = If(ancienne Is Nothing, "", ancienne.Value)
             alim = initialiserEnvoiDocument(instance, typeDocument, Nothing, getDMPParameter("connectionSecreteParDefaut") = "1", True, True, False, VIHF.tPurposeOfUse.NON_DEFINI, "", False)
-            If alim IsNot Nothing AndAlso choixFile.ContainsKey(fichier) Then alim.visibiliteDocument = CType(choixFile(fichier)(0), String())
+            If alim IsNot Nothing AndAlso choix IsNot Nothing Then alim.visibiliteDocument = choix.Item1
             If alim Is Nothing Then
                 resultat.LibelleErreur = "Le patient n'a pas d'INS qualifiée"
             Else

@@ -199,13 +199,12 @@ Partial Friend Class Bio_Form
         ' The patient's exams stay in BioDs: the history of a line goes through them.
         BioDs = rs
         EnCouRequet = False
+        ModifOldPresc = False
         If CmbLibelEx.Items.Count > 0 Then
             Dim n As Integer = forceExamenOuverture
             If n < 0 Or n >= CmbLibelEx.Items.Count Then n = 0
             CmbLibelEx.SelectedIndex = n
         End If
-        ' The exam shown fills its comment, laboratory and result date, whose change handlers mark it changed: it is not.
-        ModifOldPresc = False
         forceExamenOuverture = 0
         RendreBo()
     End Sub
