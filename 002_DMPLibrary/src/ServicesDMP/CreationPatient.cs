@@ -110,17 +110,18 @@ namespace DMPLibrary.ServicesDMP
                     serializer.Serialize(file, response);
                 }
 
-                // Set before branching so only the unknown-code paths below need to overwrite it.
+                // Set before branching so only the error paths below need to overwrite it.
                 retour.erreur.CodeErreur = "DMPOk";
-                // A null queryResponseCode means the service rejected the query; erreur keeps
-                // "DMPOk" and statutDMP keeps its default ACTIF, so callers cannot tell this case
-                // from an active record by the return value alone.
+                // A null queryResponseCode means the service rejected the query; erreur is set
+                // to "DMPSystemError" so callers do not read the default ACTIF as a valid status.
                 if (response.controlActProcess.queryAck.queryResponseCode == null)
                 {
+                    retour.erreur.CodeErreur = "DMPSystemError";
                     Console.WriteLine("Erreur de retour du service");
                     // Assumes a rejected response carries at least one acknowledgement with one
                     // detail; an empty array throws here and lands in the catch as
                     // "DMPSystemError".
+                    retour.erreur.LibelleErreur = "Erreur DMP : " + response.acknowledgement[0].acknowledgementDetail[0].code.code;
                     Console.WriteLine("Erreur DMP : " + response.acknowledgement[0].acknowledgementDetail[0].code.code);
                     Console.WriteLine(response.acknowledgement[0].acknowledgementDetail[0].text.Text[0]);
                 }
