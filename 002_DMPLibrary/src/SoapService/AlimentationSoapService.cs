@@ -14,10 +14,15 @@ namespace DMPLibrary.SoapService
         private DocumentRepository_Service service;
 
         /// <summary>
-        /// The header is built by creerHeader and reused by both calls below. It stays null until
+        /// The header is built by creerHeader and used by ProvideAndRegisterDocumentSetb. It stays null until
         /// creerHeader runs.
         /// </summary>
         public SoapUnknownHeader[] header;
+
+        private X509Certificate2 headerSignatureCertificate;
+        private DMPLibrary.VIHF.VIHF headerVihf;
+        private bool headerSignVIHF;
+        private bool headerUseCPS;
         #endregion proprietes
 
         #region constructors
@@ -47,6 +52,10 @@ namespace DMPLibrary.SoapService
         public void creerHeader(X509Certificate2 signatureCertificate, DMPLibrary.VIHF.VIHF vihf,  bool signVIHF, bool useCPS)
         {
             header = SoapServiceBase.createHeader("urn:ihe:iti:2007:ProvideAndRegisterDocumentSet-b", vihf, signatureCertificate, signVIHF, useCPS);
+            headerSignatureCertificate = signatureCertificate;
+            headerVihf = vihf;
+            headerSignVIHF = signVIHF;
+            headerUseCPS = useCPS;
         }
 
         public DocumentRegistry_Service.RegistryResponseType ProvideAndRegisterDocumentSetb(DocumentRegistry_Service.ProvideAndRegisterDocumentSetRequestType request)
@@ -68,8 +77,8 @@ namespace DMPLibrary.SoapService
 
         public DocumentRegistry_Service.RetrieveDocumentSetResponseType RetrieveDocumentSet(DocumentRegistry_Service.RetrieveDocumentSetRequestTypeDocumentRequest[] request)
         {
-            service.defineVihf(header);
-            // RetrieveDocumentSet sends the same header that creerHeader built.
+            service.defineVihf(SoapServiceBase.createHeader("urn:ihe:iti:2007:RetrieveDocumentSet", headerVihf, headerSignatureCertificate, headerSignVIHF, headerUseCPS));
+            // RetrieveDocumentSet sends a header built from the creerHeader parameters with the retrieve action.
             service.RequireMtom = true;
 
             //Serialisation de la requête et sauvegarde pour host en http post
