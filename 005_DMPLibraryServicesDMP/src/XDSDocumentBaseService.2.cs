@@ -184,12 +184,13 @@ namespace DMPLibrary.ServicesDMP
             templateId = creerTemplateIdElement(document, "1.2.250.1.213.1.1.3.49");
             organizerElt.AppendChild(templateId);
             creerCodeElement(document, organizerElt, "85353-1", "Signes vitaux", "2.16.840.1.113883.6.1", "LOINC");
-            creerEffectiveTime(document, System.DateTime.Now.ToString("yyyyMMdd"), "", false);
+            XmlElement organizerEffectiveElt = creerEffectiveTime(document, System.DateTime.Now.ToString("yyyyMMdd"), "", false);
             XmlElement statusCodeElt = document.CreateElement("statusCode", hl7Uri);
             att2 = document.CreateAttribute("code");
             att2.Value = "completed";
             statusCodeElt.Attributes.Append(att2);
             organizerElt.AppendChild(statusCodeElt);
+            organizerElt.AppendChild(organizerEffectiveElt);
 
             // Only the three measurement codes shown in the table produce an observation, and each
             // one follows the order of synthese.signesVitaux. A duplicated code yields one
