@@ -295,7 +295,6 @@ namespace DMPLibrary.ServicesDMP
             this.creerComponentOf(document, eltDoc);
             this.ajoutDocumentNonStructure(document, eltDoc, path);
             document.AppendChild(eltDoc);
-            document.Save("testDoc.xml");
             return document;
         }
 
@@ -445,7 +444,7 @@ namespace DMPLibrary.ServicesDMP
                 // The specialty is first looked up by profession plus RPPS know-how code. If that
                 // gives an empty display name, the lookup falls back to the profession code alone.
                 Role role = creerRoleDeTableEtCode("JDV_J56-AuthorSpecialty-DMP.xml", "G15_" + AuthentificationUtil.AuthentificationUtil_instance.profession + "/" + AuthentificationUtil.AuthentificationUtil_instance.savoirFaireRPPS);
-                if (role.displayName.Length == 0)
+                if (role == null || role.displayName.Length == 0)
                     role = creerRoleDeTableEtCode("JDV_J56-AuthorSpecialty-DMP.xml", "G15_" + AuthentificationUtil.AuthentificationUtil_instance.profession);
 
                 createBasicSubElement(document, tr, "td", roleReference + " " + AuthentificationUtil.AuthentificationUtil_instance.nom_Patronymique_medecin + " " + AuthentificationUtil.AuthentificationUtil_instance.prenom_Usuel_medecin + "-" + role.displayName.Replace(" - ", "-"), "");
@@ -677,8 +676,8 @@ namespace DMPLibrary.ServicesDMP
             // child of mmt. The two codes that follow are nested inside it.
             cmt = (XmlElement)mmt.LastChild;
 
-            creerCodeElement(document, cmt, donneesVaccination.codeForme.TrimStart('0'), "", "2.16.840.1.113883.6.73", "ATC", "code");
-            creerCodeElement(document, cmt, donneesVaccination.codeATC.TrimStart('0'), "", "1.2.250.1.213.2.3.2", "CIP", "code");
+            creerCodeElement(document, cmt, donneesVaccination.codeATC.TrimStart('0'), "", "2.16.840.1.113883.6.73", "ATC", "code");
+            creerCodeElement(document, cmt, donneesVaccination.codeForme.TrimStart('0'), "", "1.2.250.1.213.2.3.2", "CIP", "code");
 
             rc = document.CreateElement("originalText", hl7Uri);
             rf = document.CreateElement("reference", hl7Uri);
