@@ -1,6 +1,7 @@
 using System;
 using System.Collections.Generic;
 using System.IO;
+using System.Linq;
 using System.Text;
 using System.Xml;
 using System.Xml.Serialization;
@@ -91,9 +92,12 @@ namespace DMPLibrary.Tests
             string chemin = TestData.ecrireFichier("compte-rendu.txt", "Examen clinique normal.");
             Alimentation alim = TestData.creerAlimentation(chemin);
             alim.initialiserVariablesXDS(false);
+            alim.codeMaladieCIM10 = "E11";
 
             XmlDocument soumission = serialiser(alim.createXDSb(alim.identifiant_structure, XDSDocumentBaseService.eChangeAttribut.Change_Rien));
             XmlNamespaceManager ns = espaces(soumission);
+            // Every id of the submission is its own: the registry refuses a submission that names one twice.
+            Assert.Empty(soumission.SelectNodes("//@id").Cast<XmlAttribute>().GroupBy(id => id.Value).Where(g => g.Count() > 1).Select(g => g.Key));
             Assert.Equal(1, soumission.SelectNodes("//rim:RegistryPackage", ns).Count);
             Assert.Equal(3, soumission.SelectNodes("//rim:Association", ns).Count);
             XmlElement document = (XmlElement)soumission.SelectSingleNode("//rim:ExtrinsicObject[@id='Document01']", ns);

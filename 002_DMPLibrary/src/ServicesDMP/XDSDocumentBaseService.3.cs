@@ -330,7 +330,7 @@ namespace DMPLibrary.ServicesDMP
             // still adds to nbClassifications.
             if (visibiliteDocument.Length > 0)
             {
-                classificationDoc1[3] = createClassification("urn:uuid:f4f85eac-e6cb-4883-b524-f2705394840f", nom_doc, "cla" + Convert.ToString(16),
+                classificationDoc1[3] = createClassification("urn:uuid:f4f85eac-e6cb-4883-b524-f2705394840f", nom_doc, "cla" + Convert.ToString(18),
                     "JDV_J58-ConfidentialityCode-DMP.xml", visibiliteDocument[0]);	// Confidentialite
                 offsetSlots = 1;
             }
@@ -345,7 +345,7 @@ namespace DMPLibrary.ServicesDMP
             }
             else
             {
-                classificationDoc1[3 + offsetSlots] = createClassification("urn:uuid:2c6b8cb7-8b2a-4051-b291-b1ae6a575ef4", nom_doc, "cla68",
+                classificationDoc1[3 + offsetSlots] = createClassification("urn:uuid:2c6b8cb7-8b2a-4051-b291-b1ae6a575ef4", nom_doc, "cla62",
                     codeMaladieCIM10, new SlotType1[] { createSlot("codingScheme", "2.16.840.1.113883.6.3") },
                     libelleMaladieCIM10); // Type Activite;
             }
