@@ -717,9 +717,6 @@ namespace DMPLibrary.ServicesDMP
             // The root is attached only after all its children are built.
             document.AppendChild(rootElt);
 
-            // A copy is written to testDoc.xml in the current working directory on every call,
-            // overwriting the previous one.
-            document.Save("testDoc.xml");
             return document;
         }
 
