@@ -6,7 +6,7 @@
 # national id, SN, G, OU = structure) and the extensions chargerInformationsMedecinDeCertificat reads
 # (profession 1.2.250.1.71.1.2.7, savoir-faire 1.2.250.1.71.4.2.5). Made with openssl and put with their
 # keys into Mono's CurrentUser\My store with certmgr, where the store does not hold them yet.
-#   stubs/cartes/certificats-cps.sh        (003_IxraNix/start.sh and the tests call it)
+#   stubs/cartes/certificats-cps.sh        (IxraNix/start.sh and the tests call it)
 set -e
 CN=899900012345
 if certmgr -list -c My 2>/dev/null | grep -q "CN=$CN"; then exit 0; fi

@@ -1,6 +1,6 @@
 /*
  * Stand-in for FISISV32.DLL, the card reader library (CPS and Vitale cards) that the program declares in
- * 001_DMP/src/Fisisv32.vb: the entry points the code calls, built with gcc into libfisisv32.so by the
+ * DMP/src/Fisisv32.vb: the entry points the code calls, built with gcc into libfisisv32.so by the
  * Teleservices build and reached through the dllmap of Teleservices.dll.config.
  * There is no reader: the card in a reader is a text file named after the reader's resource (the ini's
  * rescps / resvitale, "CPS" and "Log_SV" by default) with ".txt", in the folder FISISV32_CARTES names
@@ -19,7 +19,7 @@ static int nb_groupes = 0;
 static int types[MAX_GROUPES];
 static char groupes[MAX_GROUPES][4 * MAX_LIGNE + 16];
 
-/* The codes of TrapSSVError (001_DMP/src/Fisisv32.vb) the stand-in returns. */
+/* The codes of TrapSSVError (DMP/src/Fisisv32.vb) the stand-in returns. */
 #define ERR_STRUCTURE_NON_EXISTANTE (-4)
 #define ERR_BUFFER_TROP_PETIT (-2)
 #define ERR_NON_INITIALISEE 62976

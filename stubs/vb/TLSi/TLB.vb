@@ -1,5 +1,5 @@
 ' Stand-in for TLB.TLB_Outils (the TLB helper library, which can't be had here; its TLB_IxraNix class is the
-' project's own, in 004_Teleservices/src/TLB_IxraNix.vb): the file tools the program calls.
+' project's own, in Teleservices/src/TLB_IxraNix.vb): the file tools the program calls.
 Imports System.IO
 
 Namespace TLB

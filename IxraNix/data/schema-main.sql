@@ -1,0 +1,720 @@
+-- schema-main.sql
+-- SQLite schema of the main ([path] mdb) base that the DAO stand-in (stubs/vb/DAO) opens as the .mdb file.
+-- Tables and columns are those the code of IxraNix, Teleservices and DMP reads and writes (its SQL
+-- strings, OpenRecordset(table), Fields("x") and rs!x, and the fields creerChampsBase adds), with the declared types
+-- the stand-in maps back to DAO types: TEXT(n) = dbText, LONGTEXT = dbMemo, INTEGER = dbLong, SMALLINT = dbInteger,
+-- BOOLEAN = dbBoolean (-1/0), DATETIME = dbDate, DOUBLE = dbDouble, CURRENCY = dbCurrency; INTEGER PRIMARY KEY
+-- AUTOINCREMENT = an AutoNumber (counter). Text compares without regard to case, as in Jet (COLLATE NOCASE).
+-- Tables the program creates itself when missing are left to it (HistoriqueMAJ, ordotype, cpville, HistoriqueDMT).
+
+
+CREATE TABLE BCB_Type_PosoDec (
+  id INTEGER PRIMARY KEY AUTOINCREMENT,
+  Code_UP1 INTEGER,
+  Code_UP2 INTEGER,
+  Commentaire LONGTEXT COLLATE NOCASE,
+  idligneordo INTEGER,
+  idordo INTEGER,
+  MaxUP1 SINGLE,
+  MaxUP2 SINGLE,
+  NbUP1 SINGLE,
+  NbUP2 SINGLE,
+  Nombre_UnitesUP1 TEXT(255) COLLATE NOCASE,
+  Nombre_UnitesUP2 TEXT(255) COLLATE NOCASE,
+  noperiode INTEGER,
+  PosologieUP1 TEXT(255) COLLATE NOCASE,
+  PosologieUP2 TEXT(255) COLLATE NOCASE,
+  Qte1UP1 SINGLE,
+  Qte1UP2 SINGLE,
+  Qte2UP1 SINGLE,
+  Qte2UP2 SINGLE,
+  typeligne INTEGER,
+  UtilUP1 SINGLE,
+  UtilUP2 SINGLE
+);
+
+CREATE TABLE BCB_Type_Posologie (
+  id INTEGER PRIMARY KEY AUTOINCREMENT,
+  Adequation_UP1_UP2 INTEGER,
+  Code_CIP TEXT(255) COLLATE NOCASE,
+  Code_Duree1 INTEGER,
+  Code_Duree2 INTEGER,
+  Code_Duree3 INTEGER,
+  Code_Moment INTEGER,
+  Code_Par TEXT(255) COLLATE NOCASE,
+  Code_Posologie TEXT(255) COLLATE NOCASE,
+  Code_Prise1 INTEGER,
+  Code_Prise2 INTEGER,
+  Code_Unite_De_Prise INTEGER,
+  Code_Unite_De_Prise2 INTEGER,
+  Combien1 INTEGER,
+  Combien2 INTEGER,
+  Commentaire LONGTEXT COLLATE NOCASE,
+  idligneordo INTEGER,
+  idordo INTEGER,
+  Maximum SINGLE,
+  Maximum_Pds INTEGER,
+  Nombre_Unites INTEGER,
+  noperiode INTEGER,
+  P_Kg SINGLE,
+  Pendant1 INTEGER,
+  Pendant2 INTEGER,
+  Quantite1 SINGLE,
+  Quantite2 SINGLE,
+  Terrain TEXT(255) COLLATE NOCASE,
+  Tous_Les INTEGER,
+  typeligne INTEGER
+);
+
+CREATE TABLE BioExamen (
+  id_ex INTEGER PRIMARY KEY AUTOINCREMENT,
+  Commentaire LONGTEXT COLLATE NOCASE,
+  consultant TEXT(255) COLLATE NOCASE,
+  date DATETIME,
+  date_presc DATETIME,
+  date_result DATETIME,
+  datemaj DATETIME,
+  id_labo INTEGER,
+  id_patient INTEGER,
+  identifiant INTEGER,
+  libelle_ex TEXT(255) COLLATE NOCASE,
+  nom TEXT(255) COLLATE NOCASE
+);
+
+CREATE TABLE BioExamenType (
+  id_ex_type INTEGER PRIMARY KEY AUTOINCREMENT,
+  creation_ex_type DATETIME,
+  libelle_ex_type TEXT(255) COLLATE NOCASE
+);
+
+CREATE TABLE BioFamille (
+  id_fam INTEGER PRIMARY KEY AUTOINCREMENT,
+  creation_fam DATETIME,
+  libelle_fam TEXT(255) COLLATE NOCASE
+);
+
+CREATE TABLE BioLabo (
+  id_labo INTEGER PRIMARY KEY AUTOINCREMENT,
+  Ad1_labo TEXT(255) COLLATE NOCASE,
+  ad2_labo TEXT(255) COLLATE NOCASE,
+  cp_labo TEXT(255) COLLATE NOCASE,
+  creation_labo DATETIME,
+  email_labo TEXT(255) COLLATE NOCASE,
+  fax_labo TEXT(255) COLLATE NOCASE,
+  nom_labo TEXT(255) COLLATE NOCASE,
+  resp_labo TEXT(255) COLLATE NOCASE,
+  tel1_labo TEXT(255) COLLATE NOCASE,
+  tel2_labo TEXT(255) COLLATE NOCASE,
+  ville_labo TEXT(255) COLLATE NOCASE
+);
+
+CREATE TABLE BioLigneExamen (
+  id_lign_ex INTEGER PRIMARY KEY AUTOINCREMENT,
+  code_loinc TEXT(8) COLLATE NOCASE,
+  comment_lign_ex LONGTEXT COLLATE NOCASE,
+  id_exam INTEGER,
+  id_lign_ex_liee INTEGER,
+  id_lign_ex_type INTEGER,
+  libelle_lign_ex TEXT(255) COLLATE NOCASE,
+  max_lign_ex TEXT(255) COLLATE NOCASE,
+  min_lign_ex TEXT(255) COLLATE NOCASE,
+  presc_lign_ex TEXT(255) COLLATE NOCASE,
+  result_lign_ex LONGTEXT COLLATE NOCASE,
+  unite_lign_ex TEXT(255) COLLATE NOCASE,
+  valeur_lign_ex TEXT(255) COLLATE NOCASE
+);
+
+CREATE TABLE BioLigneExamenType (
+  id_lign_ex_type INTEGER PRIMARY KEY AUTOINCREMENT,
+  comment_lign_ex_type TEXT(255) COLLATE NOCASE,
+  creation_lign_ex_type DATETIME,
+  id_ex INTEGER,
+  id_fam INTEGER,
+  libelle_lign_ex_type TEXT(255) COLLATE NOCASE,
+  max_lign_ex_type TEXT(255) COLLATE NOCASE,
+  min_lign_ex_type TEXT(255) COLLATE NOCASE,
+  unite_lign_ex_type TEXT(255) COLLATE NOCASE
+);
+
+CREATE TABLE BioPreferencesVariables (
+  loinc_code TEXT(8) COLLATE NOCASE,
+  unite_lign_ex TEXT(50) COLLATE NOCASE
+);
+
+CREATE TABLE civilite (
+  civilite TEXT(255) COLLATE NOCASE
+);
+
+CREATE TABLE comboallerg (
+  Texte LONGTEXT COLLATE NOCASE
+);
+
+CREATE TABLE comboante (
+  identcomboante INTEGER,
+  Texte LONGTEXT COLLATE NOCASE
+);
+
+CREATE TABLE comboante5 (
+  identcomboante INTEGER,
+  Texte LONGTEXT COLLATE NOCASE
+);
+
+CREATE TABLE comboantechi (
+  identcomboante INTEGER,
+  Texte LONGTEXT COLLATE NOCASE
+);
+
+CREATE TABLE comboantefa (
+  identcomboante INTEGER,
+  Texte LONGTEXT COLLATE NOCASE
+);
+
+CREATE TABLE comboanteob (
+  identcomboante INTEGER,
+  Texte LONGTEXT COLLATE NOCASE
+);
+
+CREATE TABLE comboantetrans (
+  identcomboante INTEGER,
+  Texte LONGTEXT COLLATE NOCASE
+);
+
+CREATE TABLE combocertif (
+  identcombocertif INTEGER PRIMARY KEY AUTOINCREMENT,
+  nom TEXT(255) COLLATE NOCASE,
+  NomFichier TEXT(255) COLLATE NOCASE
+);
+
+CREATE TABLE comboconsult (
+  identcomboconsult INTEGER PRIMARY KEY AUTOINCREMENT,
+  soustexte LONGTEXT COLLATE NOCASE,
+  texte LONGTEXT COLLATE NOCASE
+);
+
+CREATE TABLE comboconsultype (
+  Ident INTEGER,
+  Rtf LONGTEXT COLLATE NOCASE,
+  separateur TEXT(255) COLLATE NOCASE,
+  Texte LONGTEXT COLLATE NOCASE,
+  titre TEXT(255) COLLATE NOCASE
+);
+
+CREATE TABLE combocourrier (
+  Texte LONGTEXT COLLATE NOCASE
+);
+
+CREATE TABLE comboexamen (
+  IDENT INTEGER PRIMARY KEY AUTOINCREMENT,
+  cip TEXT(255) COLLATE NOCASE,
+  rmo TEXT(255) COLLATE NOCASE,
+  Rtf LONGTEXT COLLATE NOCASE,
+  rtf2 LONGTEXT COLLATE NOCASE,
+  separateur TEXT(255) COLLATE NOCASE,
+  Texte LONGTEXT COLLATE NOCASE,
+  texte2 LONGTEXT COLLATE NOCASE,
+  titre TEXT(255) COLLATE NOCASE,
+  typeprescription TEXT(15) COLLATE NOCASE
+);
+
+CREATE TABLE comboordo (
+  identcomboordo INTEGER PRIMARY KEY AUTOINCREMENT,
+  CIP TEXT(255) COLLATE NOCASE,
+  rmo TEXT(255) COLLATE NOCASE,
+  texte LONGTEXT COLLATE NOCASE
+);
+
+CREATE TABLE comboposo (
+  identcomboordo INTEGER PRIMARY KEY AUTOINCREMENT,
+  texte LONGTEXT COLLATE NOCASE
+);
+
+CREATE TABLE confautre (
+  identconfrere INTEGER PRIMARY KEY AUTOINCREMENT,
+  identifiant TEXT(20) COLLATE NOCASE,
+  nom TEXT(255) COLLATE NOCASE
+);
+
+CREATE TABLE confrere (
+  identconfrere INTEGER PRIMARY KEY AUTOINCREMENT,
+  adresse TEXT(255) COLLATE NOCASE,
+  autres LONGTEXT COLLATE NOCASE,
+  civilite TEXT(255) COLLATE NOCASE,
+  cp TEXT(255) COLLATE NOCASE,
+  cpa TEXT(255) COLLATE NOCASE,
+  Email TEXT(255) COLLATE NOCASE,
+  fax TEXT(255) COLLATE NOCASE,
+  identifiant TEXT(20) COLLATE NOCASE,
+  identspe INTEGER,
+  nom TEXT(255) COLLATE NOCASE,
+  prenom TEXT(255) COLLATE NOCASE,
+  tel TEXT(255) COLLATE NOCASE,
+  telp TEXT(255) COLLATE NOCASE,
+  telsup0 TEXT(255) COLLATE NOCASE,
+  Titre TEXT(255) COLLATE NOCASE,
+  ville TEXT(255) COLLATE NOCASE
+);
+
+CREATE TABLE consultation (
+  Identconsultation INTEGER PRIMARY KEY AUTOINCREMENT,
+  actes LONGTEXT COLLATE NOCASE,
+  consultant TEXT(255) COLLATE NOCASE,
+  date DATETIME,
+  datemaj DATETIME,
+  identifiant INTEGER,
+  motif LONGTEXT COLLATE NOCASE,
+  prix DOUBLE,
+  Rtf LONGTEXT COLLATE NOCASE,
+  Texte LONGTEXT COLLATE NOCASE
+);
+
+CREATE TABLE correspondance (
+  identcorrespondance INTEGER PRIMARY KEY AUTOINCREMENT,
+  consultant TEXT(255) COLLATE NOCASE,
+  date DATETIME,
+  datemaj DATETIME,
+  identifiant INTEGER,
+  nom TEXT(255) COLLATE NOCASE,
+  nomfichier TEXT(255) COLLATE NOCASE,
+  Type INTEGER
+);
+
+CREATE TABLE correstype (
+  identifiant INTEGER PRIMARY KEY AUTOINCREMENT,
+  abreviation TEXT(255) COLLATE NOCASE,
+  nom TEXT(255) COLLATE NOCASE
+);
+
+CREATE TABLE courrier (
+  identCourrier INTEGER PRIMARY KEY AUTOINCREMENT,
+  consultant TEXT(255) COLLATE NOCASE,
+  Date DATETIME,
+  datemaj DATETIME,
+  destinataires LONGTEXT COLLATE NOCASE,
+  identifiant INTEGER,
+  nom TEXT(255) COLLATE NOCASE,
+  NomFichier TEXT(255) COLLATE NOCASE,
+  ttx TEXT(255) COLLATE NOCASE,
+  typeDoc TEXT(20) COLLATE NOCASE
+);
+
+CREATE TABLE courrierType (
+  typeDoc TEXT(20) COLLATE NOCASE
+);
+
+CREATE TABLE cro (
+  identcro INTEGER PRIMARY KEY AUTOINCREMENT,
+  consultant TEXT(255) COLLATE NOCASE,
+  Date DATETIME,
+  datemaj DATETIME,
+  identifiant INTEGER,
+  nom TEXT(255) COLLATE NOCASE,
+  nomfichier TEXT(255) COLLATE NOCASE,
+  ttx TEXT(255) COLLATE NOCASE
+);
+
+CREATE TABLE DocumentsInvisibles (
+  consultant TEXT(20) COLLATE NOCASE,
+  id_table SMALLINT,
+  index_dans_table INTEGER
+);
+
+CREATE TABLE famille_lien (
+  Code TEXT(255) COLLATE NOCASE,
+  ident_d INTEGER,
+  ident_o INTEGER
+);
+
+CREATE TABLE famille_type (
+  code TEXT(255) COLLATE NOCASE,
+  libelle TEXT(255) COLLATE NOCASE
+);
+
+CREATE TABLE flashtype (
+  identflash INTEGER PRIMARY KEY AUTOINCREMENT,
+  nom TEXT(255) COLLATE NOCASE
+);
+
+CREATE VIEW Ligne_examen_type AS SELECT libelle_lign_ex_type, comment_lign_ex_type AS comment_lign_ex, max_lign_ex_type AS max_lign_ex,
+  min_lign_ex_type AS min_lign_ex, unite_lign_ex_type AS unite_lign_ex FROM BioLigneExamenType;
+
+CREATE TABLE medtraitant (
+  identmedtarit INTEGER PRIMARY KEY AUTOINCREMENT,
+  color TEXT(255) COLLATE NOCASE,
+  convention TEXT(255) COLLATE NOCASE,
+  identconfrere INTEGER,
+  identgene INTEGER,
+  texte LONGTEXT COLLATE NOCASE
+);
+
+CREATE TABLE objet (
+  identobjet INTEGER PRIMARY KEY AUTOINCREMENT,
+  attachobjet TEXT(255) COLLATE NOCASE,
+  Chemin TEXT(255) COLLATE NOCASE,
+  datemaj DATETIME,
+  dateobjet DATETIME,
+  etatobjet INTEGER,
+  identattach INTEGER,
+  identifiant INTEGER,
+  identpatient INTEGER,
+  NomFichier TEXT(255) COLLATE NOCASE,
+  nomicone TEXT(255) COLLATE NOCASE,
+  typeobjet TEXT(255) COLLATE NOCASE
+);
+
+CREATE TABLE ordonnance (
+  identordonnance INTEGER PRIMARY KEY AUTOINCREMENT,
+  cip TEXT(255) COLLATE NOCASE,
+  consultant TEXT(255) COLLATE NOCASE,
+  date DATETIME,
+  datemaj DATETIME,
+  identepresc TEXT(18) COLLATE NOCASE,
+  identifiant INTEGER,
+  rmo TEXT(255) COLLATE NOCASE,
+  Rtf LONGTEXT COLLATE NOCASE,
+  rtf2 LONGTEXT COLLATE NOCASE,
+  Texte LONGTEXT COLLATE NOCASE,
+  texte2 LONGTEXT COLLATE NOCASE
+);
+
+CREATE TABLE patient (
+  identifiant INTEGER PRIMARY KEY AUTOINCREMENT,
+  adresse TEXT(255) COLLATE NOCASE,
+  adresseassu TEXT(255) COLLATE NOCASE,
+  ald TEXT(255) COLLATE NOCASE,
+  Allaitement TEXT(10) COLLATE NOCASE,
+  allergie LONGTEXT COLLATE NOCASE,
+  ante5 LONGTEXT COLLATE NOCASE,
+  antecedent LONGTEXT COLLATE NOCASE,
+  antechi LONGTEXT COLLATE NOCASE,
+  antefa LONGTEXT COLLATE NOCASE,
+  anteob LONGTEXT COLLATE NOCASE,
+  antetrans LONGTEXT COLLATE NOCASE,
+  archivage BOOLEAN DEFAULT 0,
+  auto_trans BOOLEAN DEFAULT 0,
+  auto_trans_MSS_med BOOLEAN DEFAULT 0,
+  auto_trans_MSS_pat BOOLEAN DEFAULT 0,
+  autorisationINS LONGTEXT COLLATE NOCASE,
+  caissegest TEXT(255) COLLATE NOCASE,
+  centregest TEXT(255) COLLATE NOCASE,
+  clesecuassu TEXT(255) COLLATE NOCASE,
+  coche TEXT(50) COLLATE NOCASE,
+  code_INSEE TEXT(10) COLLATE NOCASE,
+  compAuteurPhysio LONGTEXT COLLATE NOCASE,
+  convention TEXT(255) COLLATE NOCASE,
+  couleur TEXT(255) COLLATE NOCASE,
+  CP TEXT(255) COLLATE NOCASE,
+  cpassu TEXT(255) COLLATE NOCASE,
+  Creatinine TEXT(10) COLLATE NOCASE,
+  dateAllait DATETIME,
+  DateAmeno DATETIME,
+  datecoche DATETIME,
+  datecre DATETIME,
+  dateDFG DATETIME,
+  datelunaire DATETIME,
+  datemaj DATETIME,
+  dateMAJ_VSM DATETIME,
+  Datemajgene DATETIME,
+  dcreatinine DATETIME,
+  ddeces DATETIME,
+  description LONGTEXT COLLATE NOCASE,
+  DFG SMALLINT,
+  divers LONGTEXT COLLATE NOCASE,
+  dnaiss DATETIME,
+  dpoids DATETIME,
+  dpouls DATETIME,
+  dtaille DATETIME,
+  dtamax DATETIME,
+  dtamin DATETIME,
+  fcadresse TEXT(255) COLLATE NOCASE,
+  fccp TEXT(255) COLLATE NOCASE,
+  fcdnaiss INTEGER,
+  fclnaiss TEXT(255) COLLATE NOCASE,
+  fcnom TEXT(255) COLLATE NOCASE,
+  fcprenom TEXT(255) COLLATE NOCASE,
+  fcsecu TEXT(255) COLLATE NOCASE,
+  fctel TEXT(255) COLLATE NOCASE,
+  fctelp TEXT(255) COLLATE NOCASE,
+  fcville TEXT(255) COLLATE NOCASE,
+  free0 TEXT(255) COLLATE NOCASE,
+  free1 TEXT(255) COLLATE NOCASE,
+  free2 TEXT(255) COLLATE NOCASE,
+  free3 TEXT(255) COLLATE NOCASE,
+  gps LONGTEXT COLLATE NOCASE,
+  heuredebut TEXT(255) COLLATE NOCASE,
+  identconfrere INTEGER,
+  "INS-A" TEXT(50) COLLATE NOCASE,
+  "INS-C" TEXT(50) COLLATE NOCASE,
+  InsuffisanceHepatique TEXT(50) COLLATE NOCASE,
+  lentilles TEXT(10) COLLATE NOCASE,
+  lienassu TEXT(255) COLLATE NOCASE,
+  lnaiss TEXT(255) COLLATE NOCASE,
+  mrassu TEXT(255) COLLATE NOCASE,
+  nom TEXT(255) COLLATE NOCASE,
+  nomassu TEXT(255) COLLATE NOCASE,
+  nomjf TEXT(255) COLLATE NOCASE,
+  nomUtilise TEXT(30) COLLATE NOCASE,
+  notes LONGTEXT COLLATE NOCASE,
+  notesituassu LONGTEXT COLLATE NOCASE,
+  numbdixranix INTEGER,
+  numdossier TEXT(50) COLLATE NOCASE,
+  numsecu TEXT(255) COLLATE NOCASE,
+  Option1 TEXT(255) COLLATE NOCASE,
+  pautres TEXT(255) COLLATE NOCASE,
+  pdent TEXT(255) COLLATE NOCASE,
+  pension TEXT(255) COLLATE NOCASE,
+  pguerre TEXT(255) COLLATE NOCASE,
+  poids TEXT(10) COLLATE NOCASE,
+  pouls TEXT(10) COLLATE NOCASE,
+  prenom TEXT(255) COLLATE NOCASE,
+  prenomassu TEXT(255) COLLATE NOCASE,
+  prenoms TEXT(30) COLLATE NOCASE,
+  prenomUtilise TEXT(30) COLLATE NOCASE,
+  profession TEXT(255) COLLATE NOCASE,
+  ranggem TEXT(10) COLLATE NOCASE,
+  regime TEXT(255) COLLATE NOCASE,
+  secu TEXT(255) COLLATE NOCASE,
+  secuassu TEXT(255) COLLATE NOCASE,
+  sexe TEXT(255) COLLATE NOCASE,
+  situassu TEXT(255) COLLATE NOCASE,
+  taille TEXT(10) COLLATE NOCASE,
+  tamax TEXT(10) COLLATE NOCASE,
+  tamin TEXT(10) COLLATE NOCASE,
+  tel TEXT(255) COLLATE NOCASE,
+  telp TEXT(255) COLLATE NOCASE,
+  telsup0 TEXT(255) COLLATE NOCASE,
+  telsup1 TEXT(255) COLLATE NOCASE,
+  telsup2 TEXT(255) COLLATE NOCASE,
+  telsup3 TEXT(255) COLLATE NOCASE,
+  telsup4 TEXT(255) COLLATE NOCASE,
+  telsup5 TEXT(255) COLLATE NOCASE,
+  telsup6 TEXT(255) COLLATE NOCASE,
+  telsup7 TEXT(255) COLLATE NOCASE,
+  Titre TEXT(255) COLLATE NOCASE,
+  ville TEXT(255) COLLATE NOCASE,
+  villeassu TEXT(255) COLLATE NOCASE
+);
+
+CREATE TABLE planDeSoin (
+  identifiant INTEGER,
+  rtf LONGTEXT COLLATE NOCASE
+);
+
+CREATE TABLE Protocoles (
+  id INTEGER PRIMARY KEY AUTOINCREMENT,
+  Coordinateur TEXT(100) COLLATE NOCASE,
+  DateInclusion DATETIME,
+  identifiant DOUBLE,
+  NomProtocole TEXT(100) COLLATE NOCASE,
+  TexteProtocole LONGTEXT COLLATE NOCASE
+);
+
+CREATE TABLE recherchetype (
+  identrecherche INTEGER PRIMARY KEY AUTOINCREMENT,
+  champs TEXT(255) COLLATE NOCASE,
+  critere TEXT(255) COLLATE NOCASE,
+  etoufin TEXT(255) COLLATE NOCASE,
+  identifiant INTEGER,
+  operateur TEXT(255) COLLATE NOCASE,
+  titre TEXT(255) COLLATE NOCASE
+);
+
+CREATE TABLE S_Categorie (
+  id INTEGER PRIMARY KEY AUTOINCREMENT,
+  DateSuppression DATETIME,
+  Libelle TEXT(255) COLLATE NOCASE,
+  modifiable BOOLEAN DEFAULT 0,
+  numero INTEGER,
+  peutcontenir BOOLEAN DEFAULT 0,
+  Supprime BOOLEAN DEFAULT 0,
+  SupprimePar TEXT(255) COLLATE NOCASE
+);
+
+CREATE TABLE S_Dictionnaire (
+  id INTEGER PRIMARY KEY AUTOINCREMENT,
+  BdM TEXT(255) COLLATE NOCASE,
+  classification TEXT(255) COLLATE NOCASE,
+  code TEXT(255) COLLATE NOCASE,
+  libelle TEXT(255) COLLATE NOCASE,
+  type TEXT(255) COLLATE NOCASE
+);
+
+CREATE TABLE S_DonneeOrdo (
+  id INTEGER PRIMARY KEY AUTOINCREMENT,
+  ajoutepar TEXT(255) COLLATE NOCASE,
+  dateajout DATETIME,
+  datesuppression DATETIME,
+  iddictionnaire INTEGER,
+  Idligneordo INTEGER,
+  idordo INTEGER,
+  numero INTEGER,
+  supprime BOOLEAN DEFAULT 0,
+  supprimepar TEXT(255) COLLATE NOCASE
+);
+
+CREATE TABLE S_DonneePatient (
+  id INTEGER PRIMARY KEY AUTOINCREMENT,
+  commentaire TEXT(255) COLLATE NOCASE,
+  couleur TEXT(255) COLLATE NOCASE,
+  dateajout DATETIME,
+  datesuppression DATETIME,
+  etat TEXT(100) COLLATE NOCASE,
+  idcategorie INTEGER,
+  iddictionnaire INTEGER,
+  IdPatient INTEGER,
+  numero INTEGER,
+  Supprime BOOLEAN DEFAULT 0
+);
+
+CREATE TABLE S_LigneOrdo (
+  id INTEGER PRIMARY KEY AUTOINCREMENT,
+  AAC BOOLEAN DEFAULT 0,
+  AAP BOOLEAN DEFAULT 0,
+  ABS BOOLEAN DEFAULT 0,
+  ALD TEXT(255) COLLATE NOCASE,
+  BDM TEXT(255) COLLATE NOCASE,
+  BIO BOOLEAN DEFAULT 0,
+  Code TEXT(255) COLLATE NOCASE,
+  codeLPP TEXT(7) COLLATE NOCASE,
+  Commentaire LONGTEXT COLLATE NOCASE,
+  DateDebut DATETIME,
+  DateFin DATETIME,
+  DateRenouvellement DATETIME,
+  DateSuppression DATETIME,
+  Duree TEXT(255) COLLATE NOCASE,
+  Duree_En TEXT(255) COLLATE NOCASE,
+  HAMM BOOLEAN DEFAULT 0,
+  HN BOOLEAN DEFAULT 0,
+  idordo INTEGER,
+  idpatient INTEGER,
+  Information LONGTEXT COLLATE NOCASE,
+  Libelle TEXT(255) COLLATE NOCASE,
+  libelleLPP LONGTEXT COLLATE NOCASE,
+  MEX BOOLEAN DEFAULT 0,
+  motifnonsubstitution TEXT(3) COLLATE NOCASE,
+  NbRenouv TEXT(255) COLLATE NOCASE,
+  NombreUP TEXT(255) COLLATE NOCASE,
+  NonRemb BOOLEAN DEFAULT 0,
+  numero INTEGER,
+  Posologie LONGTEXT COLLATE NOCASE,
+  PosoManu BOOLEAN DEFAULT 0,
+  PR BOOLEAN DEFAULT 0,
+  Presentation LONGTEXT COLLATE NOCASE,
+  Prix DOUBLE,
+  PRO BOOLEAN DEFAULT 0,
+  Renouvelle BOOLEAN DEFAULT 0,
+  RenouvellePar TEXT(255) COLLATE NOCASE,
+  RTFOrigine LONGTEXT COLLATE NOCASE,
+  RTU BOOLEAN DEFAULT 0,
+  Supprime BOOLEAN DEFAULT 0,
+  SupprimePar TEXT(255) COLLATE NOCASE,
+  tlc TEXT(255) COLLATE NOCASE,
+  TrtAntiBio BOOLEAN DEFAULT 0,
+  TypeCode TEXT(255) COLLATE NOCASE
+);
+
+CREATE TABLE S_Ordo (
+  id INTEGER PRIMARY KEY AUTOINCREMENT,
+  allaitement TEXT(10) COLLATE NOCASE,
+  Consentement BOOLEAN DEFAULT 0,
+  consultant TEXT(255) COLLATE NOCASE,
+  controleBdM TEXT(255) COLLATE NOCASE,
+  controleOK TEXT(255) COLLATE NOCASE,
+  creatinine TEXT(10) COLLATE NOCASE,
+  dateameno DATETIME,
+  datecontrole DATETIME,
+  dateordo DATETIME,
+  datesuppression DATETIME,
+  dnaiss DATETIME,
+  EstEnRapportAccident BOOLEAN DEFAULT 0,
+  EstEnRapportPrev BOOLEAN DEFAULT 0,
+  idordosimple INTEGER,
+  idpatient INTEGER,
+  insuffisancehepatique TEXT(50) COLLATE NOCASE,
+  libelle TEXT(255) COLLATE NOCASE,
+  pharmacie TEXT(255) COLLATE NOCASE,
+  poids TEXT(10) COLLATE NOCASE,
+  prescripteur TEXT(255) COLLATE NOCASE,
+  sexe TEXT(255) COLLATE NOCASE,
+  supprime BOOLEAN DEFAULT 0,
+  supprimepar TEXT(255) COLLATE NOCASE,
+  taille TEXT(10) COLLATE NOCASE,
+  typeordo TEXT(255) COLLATE NOCASE,
+  Urgence BOOLEAN DEFAULT 0
+);
+
+CREATE TABLE specialites (
+  identspe INTEGER PRIMARY KEY AUTOINCREMENT,
+  identconfrere INTEGER,
+  nom TEXT(255) COLLATE NOCASE,
+  prenom TEXT(255) COLLATE NOCASE,
+  specialite TEXT(255) COLLATE NOCASE,
+  tel TEXT(255) COLLATE NOCASE,
+  ville TEXT(255) COLLATE NOCASE
+);
+
+CREATE TABLE "sécurit" (
+  identifiant INTEGER,
+  motdepasse TEXT(255) COLLATE NOCASE,
+  Niveau INTEGER
+);
+
+CREATE TABLE titre (
+  Titre TEXT(255) COLLATE NOCASE
+);
+
+CREATE TABLE tld (
+  cip TEXT(255) COLLATE NOCASE,
+  codeALD1 TEXT(20) COLLATE NOCASE,
+  codeALD2 TEXT(20) COLLATE NOCASE,
+  codeALD3 TEXT(20) COLLATE NOCASE,
+  codeCIM1 TEXT(20) COLLATE NOCASE,
+  codeCIM2 TEXT(20) COLLATE NOCASE,
+  codeCIM3 TEXT(20) COLLATE NOCASE,
+  debALD1 DATETIME,
+  debALD2 DATETIME,
+  debALD3 DATETIME,
+  finALD1 DATETIME,
+  finALD2 DATETIME,
+  finALD3 DATETIME,
+  Ident INTEGER,
+  identifiant INTEGER,
+  rmo TEXT(255) COLLATE NOCASE,
+  rtf LONGTEXT COLLATE NOCASE,
+  rtf2 LONGTEXT COLLATE NOCASE,
+  separateur TEXT(255) COLLATE NOCASE,
+  texte LONGTEXT COLLATE NOCASE,
+  texte2 LONGTEXT COLLATE NOCASE,
+  Titre TEXT(255) COLLATE NOCASE
+);
+
+CREATE TABLE typeobjet (
+  modegestion TEXT(255) COLLATE NOCASE,
+  nomcomplet TEXT(255) COLLATE NOCASE,
+  nomcour TEXT(255) COLLATE NOCASE,
+  nomecran TEXT(255) COLLATE NOCASE,
+  nomexecreate TEXT(255) COLLATE NOCASE,
+  parametre2 TEXT(255) COLLATE NOCASE,
+  poste TEXT(255) COLLATE NOCASE,
+  tjs INTEGER,
+  typeobjet TEXT(255) COLLATE NOCASE
+);
+
+CREATE TABLE TypeProtocole (
+  nom TEXT(100) COLLATE NOCASE,
+  TexteProtocole LONGTEXT COLLATE NOCASE
+);
+
+CREATE TABLE utilisateurs (
+  Identifiant INTEGER PRIMARY KEY AUTOINCREMENT,
+  am TEXT(9) COLLATE NOCASE,
+  cub TEXT(255) COLLATE NOCASE,
+  droits LONGTEXT COLLATE NOCASE,
+  Ini TEXT(255) COLLATE NOCASE,
+  mdp TEXT(255) COLLATE NOCASE,
+  noidentnat TEXT(255) COLLATE NOCASE,
+  nom TEXT(255) COLLATE NOCASE,
+  nomuti TEXT(255) COLLATE NOCASE,
+  prenom TEXT(255) COLLATE NOCASE,
+  rpps TEXT(12) COLLATE NOCASE,
+  specialite TEXT(255) COLLATE NOCASE
+);
