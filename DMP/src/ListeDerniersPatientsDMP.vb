@@ -79,11 +79,11 @@ Public Class ListeDerniersPatientsDMP
     End Sub
 
     Private Sub Button2_Click(sender As Object, e As EventArgs) Handles Button2.Click
-        Dim createurportePhysique As New DMPLibrary.ServicesDMP.CreationPatient
-        dmp.fillStandardFields(createurportePhysique)
+        Dim service As New DMPLibrary.ServicesDMP.CreationPatient
+        dmp.fillStandardFields(service)
         ' The picker's value is sent as a 14-digit timestamp. Ticking cbDate searches by
         ' authorisation date instead of document date.
-        createurportePhysique.getListePatientDocDeposeDepuisDateDate(True, dateDebut.Value.ToString("yyyyMMddHHmmss"), listePatients, IIf(cbDate.Checked, dateTypeEnum.LAST_AUTO_UPDATE_DATE, dateTypeEnum.LAST_DOCUMENT_DATE))
+        service.getListePatientDocDeposeDepuisDateDate(True, dateDebut.Value.ToString("yyyyMMddHHmmss"), listePatients, IIf(cbDate.Checked, dateTypeEnum.LAST_AUTO_UPDATE_DATE, dateTypeEnum.LAST_DOCUMENT_DATE))
 
         rafraichirListe()
     End Sub

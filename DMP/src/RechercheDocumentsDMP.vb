@@ -404,13 +404,13 @@ Partial Public Class RechercheDocumentsDMP
                         ' With no embedded file, the HTML is written as UTF-8 under the name
                         ' ajouteFichier returns for "Fic.html".
                         If _cdaFile.contenuFichier Is Nothing Then
-                            Dim NomDansFacture = ajouteFichier("Fic.html", listeDocs(listeIndex(item.Tag)).nomDocument _
+                            Dim nomFichier = ajouteFichier("Fic.html", listeDocs(listeIndex(item.Tag)).nomDocument _
                                                                    & " (" & listeDocs(listeIndex(item.Tag)).dateCreation.ToShortDateString & ")", typeDoc, listeDocs(listeIndex(item.Tag)).codeTypeDeDocument)
-                            StreamUtil.ExporterDataDansFichier(System.Text.Encoding.UTF8.GetBytes(_cdaFile.contenuHTML), NomDansFacture)
+                            StreamUtil.ExporterDataDansFichier(System.Text.Encoding.UTF8.GetBytes(_cdaFile.contenuHTML), nomFichier)
                         Else
-                            Dim NomDansFacture = ajouteFichier("Fic" & XDSDocumentBaseService.getExtensionFromType(_cdaFile.typeFichier), listeDocs(listeIndex(item.Tag)).nomDocument _
+                            Dim nomFichier = ajouteFichier("Fic" & XDSDocumentBaseService.getExtensionFromType(_cdaFile.typeFichier), listeDocs(listeIndex(item.Tag)).nomDocument _
                                                             & " (" & listeDocs(listeIndex(item.Tag)).dateCreation.ToShortDateString & ")", typeDoc, listeDocs(listeIndex(item.Tag)).codeTypeDeDocument)
-                            StreamUtil.ExporterDataDansFichier(_cdaFile.contenuFichier, NomDansFacture)
+                            StreamUtil.ExporterDataDansFichier(_cdaFile.contenuFichier, nomFichier)
                         End If
                     End If
                 Catch ex As Exception
@@ -462,12 +462,12 @@ Partial Public Class RechercheDocumentsDMP
                         End If
                     Next
                 End If
-                Dim NomDansFacture As String = ""
+                Dim nomFichier As String = ""
                 If _cdaFile.contenuFichier Is Nothing Then
-                    NomDansFacture = Tools.CDAReader.createFichierTempFromCDA(ressource)
+                    nomFichier = Tools.CDAReader.createFichierTempFromCDA(ressource)
                 End If
 
-                afficheCDABasique(_cdaFile, NomDansFacture)
+                afficheCDABasique(_cdaFile, nomFichier)
             Else
                 ' Opens whatever testCDA.xml creerCDATemp(False, ...) last wrote; this method does
                 ' not write that file.
