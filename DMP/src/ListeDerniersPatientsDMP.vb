@@ -21,19 +21,15 @@ Public Class ListeDerniersPatientsDMP
                 item.SubItems.Add(listePatients(i).patronymicalName)
                 item.SubItems.Add(listePatients(i).firstName)
                 ' ParseExact throws if the birth date is not exactly eight digits in this form.
-                Dim dateNaissance As Date = DateTime.ParseExact(listePatients(i).dateOfBirth, "yyyyMMdd", Nothing)
-                item.SubItems.Add(dateNaissance)
+                item.SubItems.Add(DateTime.ParseExact(listePatients(i).dateOfBirth, "yyyyMMdd", Nothing))
                 ' Missing dates fall back in a chain: the update date takes the addition date,
                 ' then the access date takes the update date, so this order matters. The array
                 ' entries themselves are overwritten.
                 If listePatients(i).lastUpdateDate Is Nothing Then listePatients(i).lastUpdateDate = listePatients(i).lastAddDate
                 If listePatients(i).lastAccessDate Is Nothing Then listePatients(i).lastAccessDate = listePatients(i).lastUpdateDate
-                Dim DernieracDate As Date = DateTime.ParseExact(listePatients(i).lastAccessDate, "yyyyMMddHHmmss", Nothing)
-                item.SubItems.Add(DernieracDate)
-                Dim DernierAjoutDate As Date = DateTime.ParseExact(listePatients(i).lastAddDate, "yyyyMMddHHmmss", Nothing)
-                item.SubItems.Add(DernierAjoutDate)
-                Dim DernierMAJDate As Date = DateTime.ParseExact(listePatients(i).lastUpdateDate, "yyyyMMddHHmmss", Nothing)
-                item.SubItems.Add(DernierMAJDate)
+                item.SubItems.Add(DateTime.ParseExact(listePatients(i).lastAccessDate, "yyyyMMddHHmmss", Nothing))
+                item.SubItems.Add(DateTime.ParseExact(listePatients(i).lastAddDate, "yyyyMMddHHmmss", Nothing))
+                item.SubItems.Add(DateTime.ParseExact(listePatients(i).lastUpdateDate, "yyyyMMddHHmmss", Nothing))
                 Dim NIRPatient As String = ""
                 ' When several identifiers carry this type the last one wins; with none the column
                 ' stays empty.

@@ -28,14 +28,12 @@ Module Mmain
 
         ' The timermain value is a number of loop passes, not milliseconds; each pass handles
         ' pending window messages once. The default is 10000 when the DMP section lacks the key.
-        Dim finTimer = DeclareCS32.GetPrivateProfileInt("DMP", "timermain", 10000, Filenameini)
-        For i = 1 To finTimer
+        For i = 1 To DeclareCS32.GetPrivateProfileInt("DMP", "timermain", 10000, Filenameini)
             Application.DoEvents()
         Next
 
         ' When no patient is selected the function returns False before the main window can open.
-        Dim result = dmpInterface.selectionnerPatientDMP(param, True)
-        If result = False Then
+        If dmpInterface.selectionnerPatientDMP(param, True) = False Then
             Return False
         End If
 

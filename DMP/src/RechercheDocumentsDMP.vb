@@ -471,8 +471,7 @@ Partial Public Class RechercheDocumentsDMP
             Else
                 ' Opens whatever testCDA.xml creerCDATemp(False, ...) last wrote; this method does
                 ' not write that file.
-                Dim nomFic2 As String = My.Application.Info.DirectoryPath & "/temp/testCDA.xml"
-                ouvrirCDA(nomFic2)
+                ouvrirCDA(My.Application.Info.DirectoryPath & "/temp/testCDA.xml")
 
             End If
         Catch ex As Exception
@@ -570,10 +569,9 @@ Partial Public Class RechercheDocumentsDMP
     Private Sub btMaj_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btMaj.Click
         If Me.ListView1.SelectedItems.Count = 0 Then Exit Sub
 
-        Dim fichierDocument As String = ""
         ' Before the replacement dialog, the document parameter and table ids are cleared.
         ' ancienneInstanceDocument takes the oid of the document being replaced.
-        dmp.setDMPParameter("document", fichierDocument)
+        dmp.setDMPParameter("document", "")
 
         dmp.ancienneInstanceDocument = listeDocs(listeIndex(Me.ListView1.SelectedItems(0).Tag)).oid
         dmp.setDMPParameter("idTableDocument", "")
@@ -610,8 +608,7 @@ Partial Public Class RechercheDocumentsDMP
         If trouve = False Then
             If Me.ListView1.SelectedItems.Count = 0 Then Exit Sub
 
-            Dim fichierDocument As String = ""
-            dmp.setDMPParameter("document", fichierDocument)
+            dmp.setDMPParameter("document", "")
 
             dmp.ancienneInstanceDocument = RechercheDocumentsDMP.listeDocs(RechercheDocumentsDMP.listeIndex(Me.ListView1.SelectedItems(0).Tag)).oid
             dmp.setDMPParameter("idTableDocument", "")

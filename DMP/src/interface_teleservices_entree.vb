@@ -97,10 +97,8 @@ Public Class interface_teleservices_entree
 
     End Sub
     Public Overrides Function estInsQualifiePourPatientADate(ByVal idPatient As Integer, ByVal dateRef As Date) As Boolean
-        Dim sql As String
         Dim dt As Date
-        sql = "SELECT * FROM StatutIns WHERE idPatient=" & CStr(idPatient) & " order by N°"
-        Dim mydynaTmp = Teleservices.structures_publiques_dmp.dbaseDMP.OpenRecordset(sql, DAO.RecordsetTypeEnum.dbOpenDynaset)
+        Dim mydynaTmp = Teleservices.structures_publiques_dmp.dbaseDMP.OpenRecordset("SELECT * FROM StatutIns WHERE idPatient=" & CStr(idPatient) & " order by N°", DAO.RecordsetTypeEnum.dbOpenDynaset)
         ' Returns False when the patient has no StatutIns rows.
         estInsQualifiePourPatientADate = False
         While Not mydynaTmp.EOF
