@@ -361,7 +361,7 @@ Partial Public Class RechercheDocumentsDMP
 
     Private Sub btRecherche_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btRecherche.Click
         ' A non-zero authorization status closes the form instead of searching.
-        If dmpInterface.statutDMP.statutAutorisation <> 0 Then
+        If dmpInterface.statutDMP.statutAutorisation <> tStatutAutorisation.en_vigueur Then
             MsgBox("Vous devez d'abord donner les autorisations d'accès au DMP")
             Me.Close()
         Else

@@ -85,12 +85,12 @@ Public Class interface_teleservices_entree
             End If
             ' Counts sends: the first is 1, and a third send of the same document leaves 3.
             mydyna1.Fields("version").Value = 1
-            mydyna1.Update(1, False)
+            mydyna1.Update(DAO.UpdateTypeEnum.dbUpdateRegular, False)
         Else
             mydyna1.Edit()
             mydyna1.Fields("version").Value = mydyna1.Fields("version").Value + 1
             mydyna1.Fields("date_envoi").Value = dtLocal
-            mydyna1.Update(1, False)
+            mydyna1.Update(DAO.UpdateTypeEnum.dbUpdateRegular, False)
         End If
 
         mydyna1.Close()
@@ -110,7 +110,7 @@ Public Class interface_teleservices_entree
                     mydynaTmp.Close()
                     Return estInsQualifiePourPatientADate
                 Else
-                    estInsQualifiePourPatientADate = IIf(mydynaTmp.Fields("StatutIns").Value = 1, True, False)
+                    estInsQualifiePourPatientADate = IIf(mydynaTmp.Fields("StatutIns").Value = Structures_publiques_services.statutIdentite.qualifiee, True, False)
                 End If
             End If
 
