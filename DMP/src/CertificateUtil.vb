@@ -91,10 +91,10 @@ Public Module CertificateUtil
         ' InsertLineBreaks wraps the base64 body at 76 characters per line.
         builder.AppendLine(Convert.ToBase64String(cert.Export(X509ContentType.Cert), Base64FormattingOptions.InsertLineBreaks))
         builder.AppendLine("-----END CERTIFICATE-----")
-        Dim bdd = builder.ToString()
+        Dim pem = builder.ToString()
 
         Dim sw As StreamWriter = New StreamWriter(path)
-        sw.Write(bdd)
+        sw.Write(pem)
         sw.Close()
 
     End Sub
