@@ -361,7 +361,7 @@ Partial Public Class RechercheDocumentsDMP
 
     Private Sub btRecherche_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btRecherche.Click
         ' A non-zero authorization status closes the form instead of searching.
-        If dmpInterface.statutDMP.statutAutorisation <> 0 Then
+        If dmpInterface.statutDMP.statutAutorisation <> tStatutAutorisation.en_vigueur Then
             MsgBox("Vous devez d'abord donner les autorisations d'accès au DMP")
             Me.Close()
         Else
@@ -404,13 +404,13 @@ Partial Public Class RechercheDocumentsDMP
                         ' With no embedded file, the HTML is written as UTF-8 under the name
                         ' ajouteFichier returns for "Fic.html".
                         If _cdaFile.contenuFichier Is Nothing Then
-                            Dim NomDansFacture = ajouteFichier("Fic.html", listeDocs(listeIndex(item.Tag)).nomDocument _
+                            Dim nomFichier = ajouteFichier("Fic.html", listeDocs(listeIndex(item.Tag)).nomDocument _
                                                                    & " (" & listeDocs(listeIndex(item.Tag)).dateCreation.ToShortDateString & ")", typeDoc, listeDocs(listeIndex(item.Tag)).codeTypeDeDocument)
-                            StreamUtil.ExporterDataDansFichier(System.Text.Encoding.UTF8.GetBytes(_cdaFile.contenuHTML), NomDansFacture)
+                            StreamUtil.ExporterDataDansFichier(System.Text.Encoding.UTF8.GetBytes(_cdaFile.contenuHTML), nomFichier)
                         Else
-                            Dim NomDansFacture = ajouteFichier("Fic" & XDSDocumentBaseService.getExtensionFromType(_cdaFile.typeFichier), listeDocs(listeIndex(item.Tag)).nomDocument _
+                            Dim nomFichier = ajouteFichier("Fic" & XDSDocumentBaseService.getExtensionFromType(_cdaFile.typeFichier), listeDocs(listeIndex(item.Tag)).nomDocument _
                                                             & " (" & listeDocs(listeIndex(item.Tag)).dateCreation.ToShortDateString & ")", typeDoc, listeDocs(listeIndex(item.Tag)).codeTypeDeDocument)
-                            StreamUtil.ExporterDataDansFichier(_cdaFile.contenuFichier, NomDansFacture)
+                            StreamUtil.ExporterDataDansFichier(_cdaFile.contenuFichier, nomFichier)
                         End If
                     End If
                 Catch ex As Exception
@@ -462,17 +462,16 @@ Partial Public Class RechercheDocumentsDMP
                         End If
                     Next
                 End If
-                Dim NomDansFacture As String = ""
+                Dim nomFichier As String = ""
                 If _cdaFile.contenuFichier Is Nothing Then
-                    NomDansFacture = Tools.CDAReader.createFichierTempFromCDA(ressource)
+                    nomFichier = Tools.CDAReader.createFichierTempFromCDA(ressource)
                 End If
 
-                afficheCDABasique(_cdaFile, NomDansFacture)
+                afficheCDABasique(_cdaFile, nomFichier)
             Else
                 ' Opens whatever testCDA.xml creerCDATemp(False, ...) last wrote; this method does
                 ' not write that file.
-                Dim nomFic2 As String = My.Application.Info.DirectoryPath & "/temp/testCDA.xml"
-                ouvrirCDA(nomFic2)
+                ouvrirCDA(My.Application.Info.DirectoryPath & "/temp/testCDA.xml")
 
             End If
         Catch ex As Exception
@@ -570,10 +569,9 @@ Partial Public Class RechercheDocumentsDMP
     Private Sub btMaj_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btMaj.Click
         If Me.ListView1.SelectedItems.Count = 0 Then Exit Sub
 
-        Dim fichierDocument As String = ""
         ' Before the replacement dialog, the document parameter and table ids are cleared.
         ' ancienneInstanceDocument takes the oid of the document being replaced.
-        dmp.setDMPParameter("document", fichierDocument)
+        dmp.setDMPParameter("document", "")
 
         dmp.ancienneInstanceDocument = listeDocs(listeIndex(Me.ListView1.SelectedItems(0).Tag)).oid
         dmp.setDMPParameter("idTableDocument", "")
@@ -610,8 +608,7 @@ Partial Public Class RechercheDocumentsDMP
         If trouve = False Then
             If Me.ListView1.SelectedItems.Count = 0 Then Exit Sub
 
-            Dim fichierDocument As String = ""
-            dmp.setDMPParameter("document", fichierDocument)
+            dmp.setDMPParameter("document", "")
 
             dmp.ancienneInstanceDocument = RechercheDocumentsDMP.listeDocs(RechercheDocumentsDMP.listeIndex(Me.ListView1.SelectedItems(0).Tag)).oid
             dmp.setDMPParameter("idTableDocument", "")

@@ -85,22 +85,20 @@ Public Class interface_teleservices_entree
             End If
             ' Counts sends: the first is 1, and a third send of the same document leaves 3.
             mydyna1.Fields("version").Value = 1
-            mydyna1.Update(1, False)
+            mydyna1.Update(DAO.UpdateTypeEnum.dbUpdateRegular, False)
         Else
             mydyna1.Edit()
             mydyna1.Fields("version").Value = mydyna1.Fields("version").Value + 1
             mydyna1.Fields("date_envoi").Value = dtLocal
-            mydyna1.Update(1, False)
+            mydyna1.Update(DAO.UpdateTypeEnum.dbUpdateRegular, False)
         End If
 
         mydyna1.Close()
 
     End Sub
     Public Overrides Function estInsQualifiePourPatientADate(ByVal idPatient As Integer, ByVal dateRef As Date) As Boolean
-        Dim sql As String
         Dim dt As Date
-        sql = "SELECT * FROM StatutIns WHERE idPatient=" & CStr(idPatient) & " order by N°"
-        Dim mydynaTmp = Teleservices.structures_publiques_dmp.dbaseDMP.OpenRecordset(sql, DAO.RecordsetTypeEnum.dbOpenDynaset)
+        Dim mydynaTmp = Teleservices.structures_publiques_dmp.dbaseDMP.OpenRecordset("SELECT * FROM StatutIns WHERE idPatient=" & CStr(idPatient) & " order by N°", DAO.RecordsetTypeEnum.dbOpenDynaset)
         ' Returns False when the patient has no StatutIns rows.
         estInsQualifiePourPatientADate = False
         While Not mydynaTmp.EOF
@@ -112,7 +110,7 @@ Public Class interface_teleservices_entree
                     mydynaTmp.Close()
                     Return estInsQualifiePourPatientADate
                 Else
-                    estInsQualifiePourPatientADate = IIf(mydynaTmp.Fields("StatutIns").Value = 1, True, False)
+                    estInsQualifiePourPatientADate = IIf(mydynaTmp.Fields("StatutIns").Value = Structures_publiques_services.statutIdentite.qualifiee, True, False)
                 End If
             End If
 
