@@ -213,7 +213,7 @@ Namespace DAO
                     cmd.Dispose()
                 End Try
                 _fields = New Fields(Me)
-                _mode = 0
+                _mode = EditModeEnum.dbEditNone
                 If _colsIndex IsNot Nothing Then Trier()
                 _pos = Premier()
             End SyncLock
@@ -308,7 +308,7 @@ Namespace DAO
 
         Friend ReadOnly Property EnEdition As Boolean
             Get
-                Return _mode <> 0
+                Return _mode <> EditModeEnum.dbEditNone
             End Get
         End Property
 
@@ -349,7 +349,7 @@ Namespace DAO
 
         Friend Function LireValeur(i As Integer) As Object
             Verifier()
-            If _mode <> 0 Then Return _tampon(i)
+            If _mode <> EditModeEnum.dbEditNone Then Return _tampon(i)
             If Vide OrElse _pos < 0 OrElse _pos >= _lignes.Count Then Lever(3021)
             Actualiser(_lignes(_pos))
             If _lignes(_pos).Supprimee Then Lever(3167)
@@ -385,7 +385,7 @@ Namespace DAO
 
         Friend Sub EcrireValeur(i As Integer, v As Object)
             Verifier()
-            If _mode = 0 Then Lever(3020)
+            If _mode = EditModeEnum.dbEditNone Then Lever(3020)
             Dim ci As ColonneInfo = Cols(i)
             If ci.Table Is Nothing Then Lever(3164, description:="Le champ '" & ci.Nom & "' ne peut pas être mis à jour.")
             _tampon(i) = TypeMap.VersType(v, ci.Type)
@@ -437,7 +437,7 @@ Namespace DAO
         End Sub
 
         Private Sub Annuler()
-            _mode = 0
+            _mode = EditModeEnum.dbEditNone
         End Sub
 
         Public Sub Requery(Optional NewQueryDef As Object = Nothing)
@@ -450,7 +450,7 @@ Namespace DAO
             Verifier()
             Dim c As Recordset = DirectCast(MemberwiseClone(), Recordset)
             c._fields = New Fields(c)
-            c._mode = 0
+            c._mode = EditModeEnum.dbEditNone
             c._pos = c.Premier()
             _db.Recordsets.Elements.Add(c)
             Return c
@@ -499,7 +499,7 @@ Namespace DAO
                     _modifie(i) = True
                 End If
             Next
-            _mode = 2
+            _mode = EditModeEnum.dbEditAdd
         End Sub
 
         Private Shared Function ValeurDefaut(defaut As String, type As Integer) As Object
@@ -520,14 +520,14 @@ Namespace DAO
             If _lignes(_pos).Supprimee Then Lever(3167)
             _tampon = DirectCast(_lignes(_pos).Valeurs.Clone(), Object())
             ReDim _modifie(Cols.Count - 1)
-            _mode = 1
+            _mode = EditModeEnum.dbEditInProgress
         End Sub
 
         ''' <summary>Writes the record being added or edited.</summary>
-        Public Sub Update(Optional UpdateType As Integer = 1, Optional Force As Boolean = False)
+        Public Sub Update(Optional UpdateType As Integer = UpdateTypeEnum.dbUpdateRegular, Optional Force As Boolean = False)
             SyncLock Verrou
                 Verifier()
-                If _mode = 0 Then Lever(3020)
+                If _mode = EditModeEnum.dbEditNone Then Lever(3020)
                 Dim b As SqlBase = _db.Base
                 ' columns to write, by table
                 Dim parTable As New Dictionary(Of String, List(Of Integer))(StringComparer.OrdinalIgnoreCase)
@@ -537,7 +537,7 @@ Namespace DAO
                         parTable(Cols(i).Table).Add(i)
                     End If
                 Next
-                If _mode = 2 Then
+                If _mode = EditModeEnum.dbEditAdd Then
                     Dim table As String = _table
                     If table Is Nothing Then
                         If parTable.Count <> 1 Then Lever(3027)
@@ -591,7 +591,7 @@ Namespace DAO
                     ligne.Valeurs = _tampon
                     ligne.Version = b.Version
                 End If
-                _mode = 0
+                _mode = EditModeEnum.dbEditNone
             End SyncLock
         End Sub
 
