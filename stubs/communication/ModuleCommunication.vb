@@ -41,8 +41,7 @@ Module ModuleCommunication
 
     ' The folder of a new message under general.rep.
     Private Function dossierMessage(ByVal rep As String, ByVal nom As String) As String
-        Dim d As String = Path.Combine(rep, Now.ToString("yyyyMMddHHmmssfff") & "_" & nom)
-        Return d
+        Return Path.Combine(rep, Now.ToString("yyyyMMddHHmmssfff") & "_" & nom)
     End Function
 
     Private Sub deposerFichier(ByVal fichier As String, ByVal rep As String)

@@ -262,8 +262,7 @@ Namespace Spire.Pdf
                 End Using
                 If File.Exists(sortie) Then
                     Using fs As New FileStream(sortie, FileMode.Open, FileAccess.Read)
-                        Dim img As Image = New Bitmap(Image.FromStream(fs))
-                        Return img
+                        Return New Bitmap(Image.FromStream(fs))
                     End Using
                 End If
             Catch ex As ComponentModel.Win32Exception
