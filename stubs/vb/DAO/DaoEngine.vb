@@ -132,7 +132,7 @@ Namespace DAO
             Workspaces(0).BeginTrans()
         End Sub
 
-        Public Sub CommitTrans(Optional Option_Renamed As Integer = 0)
+        Public Sub CommitTrans(Optional [Option] As Integer = 0)
             Workspaces(0).CommitTrans()
         End Sub
 
@@ -141,7 +141,7 @@ Namespace DAO
         End Sub
 
         ''' <summary>Jet's tuning options (lock counts...): SQLite has no such limits.</summary>
-        Public Sub SetOption(Option_Renamed As Integer, Value As Object)
+        Public Sub SetOption([Option] As Integer, Value As Object)
         End Sub
 
         ''' <summary>Jet's background work (lock release, cache refresh): SQLite needs none.</summary>
@@ -252,7 +252,7 @@ Namespace DAO
             _niveaux.Push(niveau)
         End Sub
 
-        Public Sub CommitTrans(Optional Option_Renamed As Integer = 0)
+        Public Sub CommitTrans(Optional [Option] As Integer = 0)
             If _niveaux.Count = 0 Then Lever(3034)
             For Each b As SqlBase In _niveaux.Pop()
                 If b.Profondeur > 0 Then b.Valider()
