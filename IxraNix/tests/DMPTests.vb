@@ -131,7 +131,7 @@ Public Class DMPTests
         End Using
     End Sub
 
-    ' Issue 35: clicked in the list after a record whose DMP is read active (its search of the last documents runs),
+    ' Clicked in the list after a record whose DMP is read active (its search of the last documents runs),
     ' a record without INS, shown and clicked again, starts no DMP search and shows no message.
     <Fact>
     Public Sub Dossier_sans_INS_clique_sans_recherche_DMP_ni_message()
