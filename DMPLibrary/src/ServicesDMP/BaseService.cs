@@ -469,17 +469,17 @@ namespace DMPLibrary.ServicesDMP
             // int.MaxValue bytes. Read can return fewer bytes than asked, hence the loop. If the
             // stream ends early, the tail of the buffer stays zero.
             byte[] buffer = new byte[ms.Length]; //declare arraysize
-            int popo = (int)ms.Length; ;
-            int reference = 0; ;
-            while (popo > 0)
+            int restant = (int)ms.Length; ;
+            int position = 0; ;
+            while (restant > 0)
             {
-                int m = ms.Read(buffer, reference, popo);
+                int m = ms.Read(buffer, position, restant);
                 if (m == 0)
                     break;
-                reference += m;
-                popo -= m;
+                position += m;
+                restant -= m;
             }
-            popo = buffer.Length;
+            restant = buffer.Length;
             return buffer;
         }
 

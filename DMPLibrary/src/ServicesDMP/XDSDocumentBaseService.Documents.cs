@@ -38,7 +38,7 @@ namespace DMPLibrary.ServicesDMP
 
         private static ClassificationType createClassification(string classificationScheme, string classifiedObject, string id, string table, string code)
         {
-            ClassificationType clX = createClassificationScheme(classificationScheme, classifiedObject, id, code);
+            ClassificationType cl = createClassificationScheme(classificationScheme, classifiedObject, id, code);
             Role role = BaseService.creerRoleDeTableEtCode(table, code);
             // When the table or code lookup returns null, the classification keeps only its
             // scheme, object, id and node, with no codingScheme slot and no name.
@@ -46,21 +46,21 @@ namespace DMPLibrary.ServicesDMP
             {
                 // The codingScheme slot carries the code system of the looked-up role. The name is
                 // set only when the role has a display name.
-                clX.Slot = new SlotType1[]{createSlot("codingScheme",role.codeSystem )};
+                cl.Slot = new SlotType1[]{createSlot("codingScheme",role.codeSystem )};
                 if (role.displayName != null)
-                    clX.Name = createInternationalStringType(role.displayName, "FR", "UTF8");
+                    cl.Name = createInternationalStringType(role.displayName, "FR", "UTF8");
             }
-            return clX;
+            return cl;
 
         }
 
         private static ClassificationType createClassification(string classificationScheme, string classifiedObject, string id, string nodeRepresentation, SlotType1[] slots, string name)
         {
-            ClassificationType clY = createClassificationScheme(classificationScheme, classifiedObject, id, nodeRepresentation);
-            clY.Slot = slots;
+            ClassificationType cl = createClassificationScheme(classificationScheme, classifiedObject, id, nodeRepresentation);
+            cl.Slot = slots;
             if (name != null)
-                clY.Name = createInternationalStringType(name, "FR", "UTF8");
-            return clY;
+                cl.Name = createInternationalStringType(name, "FR", "UTF8");
+            return cl;
         }
 
         private static ClassificationType createClassificationScheme(string classificationScheme, string classifiedObject, string id, string nodeRepresentation)
