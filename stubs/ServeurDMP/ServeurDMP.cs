@@ -110,7 +110,7 @@ namespace ServeurDMP
             {
                 code = 500;
                 reponse = "<soap:Fault xmlns:soap=\"" + soap12 + "\"><soap:Code><soap:Value>soap:Receiver</soap:Value></soap:Code><soap:Reason><soap:Text xml:lang=\"fr\">"
-                    + SecurityElement(ex.Message) + "</soap:Text></soap:Reason></soap:Fault>";
+                    + echapperXml(ex.Message) + "</soap:Text></soap:Reason></soap:Fault>";
             }
             Console.WriteLine(DateTime.Now.ToString("HH:mm:ss") + " " + ctx.Request.Url.AbsolutePath + " -> " + code);
             byte[] octets = Encoding.UTF8.GetBytes("<?xml version=\"1.0\" encoding=\"utf-8\"?><soap:Envelope xmlns:soap=\"" + soap12 + "\"><soap:Body>" + reponse + "</soap:Body></soap:Envelope>");
@@ -121,7 +121,7 @@ namespace ServeurDMP
             ctx.Response.Close();
         }
 
-        static string SecurityElement(string s) { return System.Security.SecurityElement.Escape(s); }
+        static string echapperXml(string s) { return System.Security.SecurityElement.Escape(s); }
 
         string repondre(XmlElement message)
         {
