@@ -21,7 +21,7 @@ namespace DMPLibrary.ServicesDMP
     {
         private static ExternalIdentifierType createExternalIdentifier(string id, string identificationScheme, string registryObject, string value, string name)
         {
-            ExternalIdentifierType externalIdentifierType = XDSDocumentBaseService.createExternalIdentifier(id, identificationScheme, registryObject, value) as ExternalIdentifierType;
+            ExternalIdentifierType externalIdentifierType = XDSDocumentBaseService.createExternalIdentifier(id, identificationScheme, registryObject, value);
             externalIdentifierType.Name = XDSDocumentBaseService.createInternationalStringType(name, "FR", "UTF8");
             return externalIdentifierType;
         }
