@@ -376,10 +376,9 @@ namespace DMPLibrary.ServicesDMP
             vihf.Ressource_URN = "urn:dmp";
 
 
-            string employe = "EMPLOYE";
             // When the certificate surname is exactly "EMPLOYE", a single fixed role is sent
             // instead of the profession and savoir-faire roles.
-            if (nom_Patronymique_medecin == employe)
+            if (nom_Patronymique_medecin == "EMPLOYE")
             {
                 VIHF.Role r = creerRoleDeTableEtCode("JDV_J65-SubjectRole-DMP.jv", "SECRETARIAT_MEDICAL");
                 vihf.addRole(r);
@@ -459,8 +458,7 @@ namespace DMPLibrary.ServicesDMP
                     break;
                 }
             }
-            VIHF.Role r = new VIHF.Role(code, displayName, codeSystem);
-            return r;
+            return new VIHF.Role(code, displayName, codeSystem);
         }
 
         protected static byte[] getBytesFromStream(Stream ms)

@@ -27,8 +27,7 @@ namespace DMPLibrary.ServicesDMP
                 PatientsSpecificEndPointImplService service = new PatientsSpecificEndPointImplService();
                 SoapServiceBase.initialiserProxy(authCertificate, service, "patientsSpecific");
                 service.defineVihf(SoapServiceBase.createHeader("urn:si-dmp-patients-specific:PatientsSpecificEndPoint:listPatients", vihf, signatureCertificate, useCPS == false, useCPS));
-                PatientListData[] liste = service.listPatients(date, typeDate);
-                listePatients = liste ?? new PatientListData[0];
+                listePatients = service.listPatients(date, typeDate) ?? new PatientListData[0];
             }
             catch (Exception e)
             {

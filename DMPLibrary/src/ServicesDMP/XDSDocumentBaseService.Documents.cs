@@ -141,8 +141,7 @@ namespace DMPLibrary.ServicesDMP
             // change to content, comments or namespace declarations changes the hash.
             XmlDsigC14NWithCommentsTransform transform = new XmlDsigC14NWithCommentsTransform();
             transform.LoadInput(doc);
-            SHA1 sha1 = SHA1.Create();
-            return transform.GetDigestedOutput(sha1);
+            return transform.GetDigestedOutput(SHA1.Create());
         }
 
         public XmlElement creerDocumentCommun(XmlDocument document, System.DateTime dateEnvoi, List<annuaireSante> destinataires = null, Boolean pourMssante = false)

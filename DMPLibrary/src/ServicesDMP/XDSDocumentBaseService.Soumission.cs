@@ -193,8 +193,7 @@ namespace DMPLibrary.ServicesDMP
 
             if (changementAttributs != eChangeAttribut.Change_Rien)
             {
-                string hash = "6CC2A95B261E11A0492F2BE97BEF118CB504D65A";
-                slotsDoc0[1] = createSlot("hash", hash);
+                slotsDoc0[1] = createSlot("hash", "6CC2A95B261E11A0492F2BE97BEF118CB504D65A");
                 slotsDoc0[2] = createSlot("size", Convert.ToString(infosDocument.size));
             }
 
