@@ -86,8 +86,7 @@ namespace DMPLibrary.ServicesDMP
             objet.Id = "IHEManifest";
             objet.Data = doc.ChildNodes;
             signature.AddObject(objet);
-            Reference refManifest = new Reference("#IHEManifest");
-            signature.AddReference(refManifest);
+            signature.AddReference(new Reference("#IHEManifest"));
             KeyInfo infos = new KeyInfo();
             infos.AddClause(new KeyInfoX509Data(signatureCertificate));
             signature.KeyInfo = infos;

@@ -47,8 +47,7 @@ namespace DMPLibrary.Tools
         public static Dictionary<string, string> chargerTableMap_xml(string table)
         {
             Dictionary<string, string> map = new Dictionary<string, string>();
-            Role[] roles = chargerTable(table);
-            foreach (Role r in roles)
+            foreach (Role r in chargerTable(table))
             {
                 if (!map.ContainsKey(r.code))
                     map.Add(r.code, r.displayName);
@@ -62,8 +61,7 @@ namespace DMPLibrary.Tools
         /// </summary>
         public static Role getRole(string table, string code)
         {
-            Role[] roles = chargerTable(table);
-            foreach (Role r in roles)
+            foreach (Role r in chargerTable(table))
             {
                 if (r.code == code)
                     return r;
