@@ -376,10 +376,9 @@ namespace DMPLibrary.ServicesDMP
             vihf.Ressource_URN = "urn:dmp";
 
 
-            string employe = "EMPLOYE";
             // When the certificate surname is exactly "EMPLOYE", a single fixed role is sent
             // instead of the profession and savoir-faire roles.
-            if (nom_Patronymique_medecin == employe)
+            if (nom_Patronymique_medecin == "EMPLOYE")
             {
                 VIHF.Role r = creerRoleDeTableEtCode("JDV_J65-SubjectRole-DMP.jv", "SECRETARIAT_MEDICAL");
                 vihf.addRole(r);
@@ -459,8 +458,7 @@ namespace DMPLibrary.ServicesDMP
                     break;
                 }
             }
-            VIHF.Role r = new VIHF.Role(code, displayName, codeSystem);
-            return r;
+            return new VIHF.Role(code, displayName, codeSystem);
         }
 
         protected static byte[] getBytesFromStream(Stream ms)
@@ -469,17 +467,17 @@ namespace DMPLibrary.ServicesDMP
             // int.MaxValue bytes. Read can return fewer bytes than asked, hence the loop. If the
             // stream ends early, the tail of the buffer stays zero.
             byte[] buffer = new byte[ms.Length]; //declare arraysize
-            int popo = (int)ms.Length; ;
-            int reference = 0; ;
-            while (popo > 0)
+            int restant = (int)ms.Length; ;
+            int position = 0; ;
+            while (restant > 0)
             {
-                int m = ms.Read(buffer, reference, popo);
+                int m = ms.Read(buffer, position, restant);
                 if (m == 0)
                     break;
-                reference += m;
-                popo -= m;
+                position += m;
+                restant -= m;
             }
-            popo = buffer.Length;
+            restant = buffer.Length;
             return buffer;
         }
 
