@@ -140,7 +140,7 @@ Partial Friend Class Form2
                 If Txt.Length = 15 Then
                     If fonctionsCommunes.isNirEtCleValide(Txt.Substring(0, 13), Txt.Substring(13, 2)) Then
                         recherche2.ForeColor = Color.Blue
-                        Dim Liste_id As ArrayList = DMP.dmp.rechercherInsC(CStr(Txt))
+                        Dim Liste_id As ArrayList = DMP.dmp.rechercherInsC(Txt)
                         If Liste_id.Count > 0 Then
                             sTxtparSQL = " And identifiant IN (" & String.Join(",", Liste_id.ToArray) & ") "
                             STRsangria += ",'" & Txt & "' as INS "

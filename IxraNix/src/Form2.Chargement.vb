@@ -291,7 +291,7 @@ Partial Friend Class Form2
             varnom = Space(255)
             ' The keys are LibAnte0 to LibAnte6. A missing or empty key falls back to the built-in
             ' caption for that index.
-            varcombo1 = CStr(CStr("LibAnte") & CStr(i))
+            varcombo1 = "LibAnte" & CStr(i)
             res = DeclareCS32.GetPrivateProfileString(appnameini, varcombo1, "", varnom, 250,
                                                   structures_publiques_generales.Filenameini)
             varnom = Microsoft.VisualBasic.Left(varnom, res)
@@ -300,19 +300,19 @@ Partial Friend Class Form2
             Else
                 Select Case i
                     Case 0
-                        varcomboante(i) = CStr("Antécédents médicaux")
+                        varcomboante(i) = "Antécédents médicaux"
                     Case 1
-                        varcomboante(i) = CStr("Antécédents chirurgicaux")
+                        varcomboante(i) = "Antécédents chirurgicaux"
                     Case 2
-                        varcomboante(i) = CStr("Antécédents obstétricaux")
+                        varcomboante(i) = "Antécédents obstétricaux"
                     Case 3
-                        varcomboante(i) = CStr("Antécédents familiaux")
+                        varcomboante(i) = "Antécédents familiaux"
                     Case 4
-                        varcomboante(i) = CStr("Transfusions")
+                        varcomboante(i) = "Transfusions"
                     Case 5
-                        varcomboante(i) = CStr("allergies")
+                        varcomboante(i) = "allergies"
                     Case 6
-                        varcomboante(i) = CStr("Option libre")
+                        varcomboante(i) = "Option libre"
                 End Select
             End If
         Next i
@@ -348,7 +348,7 @@ Partial Friend Class Form2
         Else
             recherche2.Visible = True
             recherche2.Enabled = True
-            recherche2.Tag = CStr("actif")
+            recherche2.Tag = "actif"
         End If
 
         vardossierant = Space(255)
@@ -472,7 +472,7 @@ Partial Friend Class Form2
             ListViewVirtualMode.Columns(1).Text = "Prénom"
         End If
         ListViewVirtualMode.Columns(3).Text = majfirst(varlistecol3)
-        If recherche2.Tag = CStr("actif") Then
+        If recherche2.Tag = "actif" Then
             recherche2.Visible = True
             If recherche2.Text <> "" Then recherche2.Text = ""
             Call Choix_col_TLP0_4_2(2, 2, 1, 0)

@@ -151,7 +151,7 @@ ERR_Timer1_Tick:
         For Each ctrl In panel_new_liste.Controls
             ' The menu's Tag holds the name of the icon control that was right-clicked. The
             ' control's Tag is its index in liste_ico_new.
-            If CStr(ctrl.Name) = ContextMenuStrip_objet.Tag Then
+            If ctrl.Name = ContextMenuStrip_objet.Tag Then
                 Select Case e.ClickedItem.Text
                     Case "Ouvrir"
                         panel_new_icon_DoubleClick(ctrl, New EventArgs)

@@ -321,7 +321,7 @@ Partial Friend Class Form2
     ''' <summary>Envoie au DMP la synthèse médicale (VSM) du patient, avec ses mesures.</summary>
     Private Sub PictureBox2_Click(ByVal sender As Object, ByVal e As EventArgs)
         Dim l_interface As New Interface_teleservices_dossier_patient_entree
-        l_interface.EnvoyerVSM_DMP_Patient(CStr(identgene))
+        l_interface.EnvoyerVSM_DMP_Patient(identgene)
     End Sub
 
     Public mem_sexe As Short

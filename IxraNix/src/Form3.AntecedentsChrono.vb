@@ -348,25 +348,25 @@ Partial Friend Class Form3
                     ' Each CAv0 to CAv6 key defaults to 1, so a field is written unless its key
                     ' holds another value. For example, CAv5=0 leaves both the allergie column and
                     ' Form2.allergies as they were.
-                    If GetPrivateProfileInt(appnameini, CStr("CAv" & Trim(0)), 1, Filenameini) = 1 Then
+                    If GetPrivateProfileInt(appnameini, "CAv" & Trim(0), 1, Filenameini) = 1 Then
                         temprs.Fields.Item("antecedent").Value = textante(0).Text
                     End If
-                    If GetPrivateProfileInt(appnameini, CStr("CAv" & Trim(1)), 1, Filenameini) = 1 Then
+                    If GetPrivateProfileInt(appnameini, "CAv" & Trim(1), 1, Filenameini) = 1 Then
                         temprs.Fields.Item("antechi").Value = textante(1).Text
                     End If
-                    If GetPrivateProfileInt(appnameini, CStr("CAv" & Trim(2)), 1, Filenameini) = 1 Then
+                    If GetPrivateProfileInt(appnameini, "CAv" & Trim(2), 1, Filenameini) = 1 Then
                         temprs.Fields.Item("anteob").Value = textante(2).Text
                     End If
-                    If GetPrivateProfileInt(appnameini, CStr("CAv" & Trim(3)), 1, Filenameini) = 1 Then
+                    If GetPrivateProfileInt(appnameini, "CAv" & Trim(3), 1, Filenameini) = 1 Then
                         temprs.Fields.Item("antefa").Value = textante(3).Text
                     End If
-                    If GetPrivateProfileInt(appnameini, CStr("CAv" & Trim(4)), 1, Filenameini) = 1 Then
+                    If GetPrivateProfileInt(appnameini, "CAv" & Trim(4), 1, Filenameini) = 1 Then
                         temprs.Fields.Item("antetrans").Value = textante(4).Text
                     End If
-                    If GetPrivateProfileInt(appnameini, CStr("CAv" & Trim(5)), 1, Filenameini) = 1 Then
+                    If GetPrivateProfileInt(appnameini, "CAv" & Trim(5), 1, Filenameini) = 1 Then
                         temprs.Fields.Item("allergie").Value = textante(5).Text
                     End If
-                    If GetPrivateProfileInt(appnameini, CStr("CAv" & Trim(6)), 1, Filenameini) = 1 Then
+                    If GetPrivateProfileInt(appnameini, "CAv" & Trim(6), 1, Filenameini) = 1 Then
                         temprs.Fields.Item("ante5").Value = textante(6).Text
                     End If
                     ' Datemaj is stamped on every save, whichever fields the CAv keys allowed.
@@ -376,25 +376,25 @@ Partial Friend Class Form3
                 End If
                 ' This runs even when no patient row was found. It reads the same CAv keys, so the
                 ' patient card shows the same fields that were written.
-                If GetPrivateProfileInt(appnameini, CStr("CAv" & Trim(0)), 1, Filenameini) = 1 Then
+                If GetPrivateProfileInt(appnameini, "CAv" & Trim(0), 1, Filenameini) = 1 Then
                     Form2.antecedent.Text = textante(0).Text
                 End If
-                If GetPrivateProfileInt(appnameini, CStr("CAv" & Trim(1)), 1, Filenameini) = 1 Then
+                If GetPrivateProfileInt(appnameini, "CAv" & Trim(1), 1, Filenameini) = 1 Then
                     Form2.antechi.Text = textante(1).Text
                 End If
-                If GetPrivateProfileInt(appnameini, CStr("CAv" & Trim(2)), 1, Filenameini) = 1 Then
+                If GetPrivateProfileInt(appnameini, "CAv" & Trim(2), 1, Filenameini) = 1 Then
                     Form2.anteobste.Text = textante(2).Text
                 End If
-                If GetPrivateProfileInt(appnameini, CStr("CAv" & Trim(3)), 1, Filenameini) = 1 Then
+                If GetPrivateProfileInt(appnameini, "CAv" & Trim(3), 1, Filenameini) = 1 Then
                     Form2.antefa.Text = textante(3).Text
                 End If
-                If GetPrivateProfileInt(appnameini, CStr("CAv" & Trim(4)), 1, Filenameini) = 1 Then
+                If GetPrivateProfileInt(appnameini, "CAv" & Trim(4), 1, Filenameini) = 1 Then
                     Form2.antetrans.Text = textante(4).Text
                 End If
-                If GetPrivateProfileInt(appnameini, CStr("CAv" & Trim(5)), 1, Filenameini) = 1 Then
+                If GetPrivateProfileInt(appnameini, "CAv" & Trim(5), 1, Filenameini) = 1 Then
                     Form2.allergies.Text = textante(5).Text
                 End If
-                If GetPrivateProfileInt(appnameini, CStr("CAv" & Trim(6)), 1, Filenameini) = 1 Then
+                If GetPrivateProfileInt(appnameini, "CAv" & Trim(6), 1, Filenameini) = 1 Then
                     Form2.ante5.Text = textante(6).Text
                 End If
             End If

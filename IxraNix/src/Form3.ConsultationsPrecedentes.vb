@@ -398,7 +398,7 @@ Partial Friend Class Form3
 
             System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
             'Commande dans le champs consultation
-            Soustexte = CStr(Combosoustexte.Text)
+            Soustexte = Combosoustexte.Text
             If Not Len(Trim(consultation.Text)) = consultation.SelectionLength Then
                 If Not consultation.SelectionStart = 0 Then
                     ' Mid is 1-based, so this reads the character just before the caret. A space
@@ -482,7 +482,7 @@ combosoustexte_KeyUp_Error_I:
         Teleservices.UpgradeSupport.DAODBEngine_definst.BeginTrans()
         Teleservices.UpgradeSupport.DAODBEngine_definst.Rollback()
 
-        g_MSG_titre = CStr(FlashScreen.ChargerRessource(103, Err.Number))
+        g_MSG_titre = FlashScreen.ChargerRessource(103, Err.Number)
         g_MSG1 = FlashScreen.ChargerRessource(148)
         MsgBox(g_MSG1, MsgBoxStyle.Critical, g_MSG_titre)
 

@@ -183,7 +183,7 @@ Partial Friend Class Form4ord
 
             Try
 
-                ChDrivechrdir(CStr(vevidal))
+                ChDrivechrdir(vevidal)
 
                 ' If the code check fails, the button turns blue and both checks are skipped.
                 If vctlcip Then

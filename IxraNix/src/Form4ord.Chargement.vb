@@ -212,14 +212,14 @@ Partial Friend Class Form4ord
 			chppath = Trim(chppath)
 			chppath = Strings.Left(chppath, Len(chppath) - 1)
 			'UPGRADE_WARNING: Couldn't resolve default property of object formatTab(). Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-			formatTab(i).rtftext = CStr(chppath)
+			formatTab(i).rtftext = chppath
 			
 			chppath = Space(255)
 			index = GetPrivateProfileString("ordonnance", "formatFont" & Trim(CStr(i)), "MS sans Serif", chppath, 255, Filenameini)
 			chppath = Trim(chppath)
 			chppath = Strings.Left(chppath, Len(chppath) - 1)
 			'UPGRADE_WARNING: Couldn't resolve default property of object i. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-			formatTab(i).FontName = CStr(chppath)
+			formatTab(i).FontName = chppath
 			'UPGRADE_WARNING: Couldn't resolve default property of object GetPrivateProfileInt(). Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 			formatTab(i).size_Renamed = GetPrivateProfileInt("ordonnance", "formatSize" & Trim(CStr(i)), 8, Filenameini)
 			'UPGRADE_WARNING: Couldn't resolve default property of object GetPrivateProfileInt(). Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'

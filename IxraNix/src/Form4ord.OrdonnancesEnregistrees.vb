@@ -374,7 +374,7 @@ Partial Friend Class Form4ord
 
             End If
             'Charge le titre correspondant à "Modification de l'"
-            Formcorrection.Text = FlashScreen.ChargerRessource(192) & CStr(Combodateordo.Text)
+            Formcorrection.Text = FlashScreen.ChargerRessource(192) & Combodateordo.Text
 
 
             'Appel a la fonction de l'ordinateur de couleur.
