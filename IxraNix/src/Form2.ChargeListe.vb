@@ -12,7 +12,7 @@ Partial Friend Class Form2
         Dim ctr As Integer
 
         Dim garde_Requete As Boolean
-        Dim STRsangria, SQL, STRsaug, STRListe_cache, STRFromSQL, STRre, strNOMdejf, STRx, stry As String
+        Dim STRselect, SQL, STRsaug, STRListe_cache, STRFromSQL, STRre, strNOMdejf, STRx, stry As String
         Dim Txt As String = ""
         Dim txtNum As String = ""
         Dim NUMERO_RECHERCHE As String = ""
@@ -83,7 +83,7 @@ Partial Friend Class Form2
 
             Case UCase(FlashScreen.ChargerRessource(347))
                 ''------- date de naissance
-                STRsangria = "Select DISTINCTROW patient.identifiant, patient.nom, patient.nomjf, patient.fcnom, patient.prenom, patient.prenomUtilise, patient.fcprenom, patient.dnaiss, patient.fcdnaiss, patient.sexe "
+                STRselect = "Select DISTINCTROW patient.identifiant, patient.nom, patient.nomjf, patient.fcnom, patient.prenom, patient.prenomUtilise, patient.fcprenom, patient.dnaiss, patient.fcdnaiss, patient.sexe "
 
                 If Txt.Length > 8 Then
                     If IsDate(Txt) Then
@@ -98,7 +98,7 @@ Partial Friend Class Form2
                     Txt = formatTEL(Txt)
                 End If
                 If Txt <> "" Then sTxtparSQL = " And tel Like """ & Trim(Txt) & "*"""
-                STRsangria = "Select DISTINCTROW patient.identifiant, patient.nom, patient.nomjf, patient.fcnom, patient.prenom, patient.prenomUtilise, patient.fcprenom, " &
+                STRselect = "Select DISTINCTROW patient.identifiant, patient.nom, patient.nomjf, patient.fcnom, patient.prenom, patient.prenomUtilise, patient.fcprenom, " &
                     "patient.dnaiss, patient.tel, patient.fctel, patient.sexe   "
 
             Case UCase(FlashScreen.ChargerRessource(344))
@@ -107,13 +107,13 @@ Partial Friend Class Form2
                     Txt = formatTEL(Txt)
                 End If
                 If Txt <> "" Then sTxtparSQL = " And (tel Like """ & Trim(Txt) & "*"" Or telp Like """ & Trim(Txt) & "*"" Or telsup0 Like """ & Trim(Txt) & "*""  Or telsup1 Like """ & Trim(Txt) & "*"" Or telsup2 Like """ & Trim(Txt) & "*""  Or telsup3 Like """ & Trim(Txt) & "*"" Or telsup4 Like """ & Trim(Txt) & "*""  Or telsup5 Like """ & Trim(Txt) & "*"" Or telsup6 Like """ & Trim(Txt) & "*""  Or telsup7 Like """ & Trim(Txt) & "*"" )"
-                STRsangria = "Select DISTINCTROW patient.identifiant, patient.nom, patient.nomjf, patient.fcnom, patient.prenom, patient.prenomUtilise, patient.fcprenom, " &
+                STRselect = "Select DISTINCTROW patient.identifiant, patient.nom, patient.nomjf, patient.fcnom, patient.prenom, patient.prenomUtilise, patient.fcprenom, " &
                     " patient.dnaiss, patient.tel, patient.fctel, patient.telp, patient.telsup0, patient.telsup1, patient.telsup2, patient.telsup3, patient.telsup4, patient.telsup5, patient.telsup6, patient.telsup7, patient.sexe "
 
             Case UCase(FlashScreen.ChargerRessource(348))
                 ''-------  code postal
                 If Txt <> "" Then sTxtparSQL = " And cp Like """ & Trim(Txt) & "*"""
-                STRsangria = "Select DISTINCTROW patient.identifiant, patient.nom, patient.nomjf, patient.fcnom, patient.prenom, patient.prenomUtilise, patient.fcprenom, patient.dnaiss, patient.CP, patient.fcCP, patient.sexe  "
+                STRselect = "Select DISTINCTROW patient.identifiant, patient.nom, patient.nomjf, patient.fcnom, patient.prenom, patient.prenomUtilise, patient.fcprenom, patient.dnaiss, patient.CP, patient.fcCP, patient.sexe  "
             Case UCase(FlashScreen.ChargerRessource(346))
                 ''-------  Identifiant ou n°Dossier
                 If recherche2.Tag = "actif" Then
@@ -123,7 +123,7 @@ Partial Friend Class Form2
                         If Txt <> "" Then sTxtparSQL = " And numdossier Like """ & Trim(Txt) & "*"""
                     End If
                 End If
-                STRsangria = "Select patient.identifiant, patient.nom, patient.nomjf, patient.fcnom, patient.prenom, patient.prenomUtilise, patient.fcprenom, patient.dnaiss, patient.numdossier, patient.sexe  "
+                STRselect = "Select patient.identifiant, patient.nom, patient.nomjf, patient.fcnom, patient.prenom, patient.prenomUtilise, patient.fcprenom, patient.dnaiss, patient.numdossier, patient.sexe  "
 
             Case UCase(FlashScreen.ChargerRessource(345))
                 ''-------  coche
@@ -131,11 +131,11 @@ Partial Friend Class Form2
                     recherche2.Visible = False
                 End If
 
-                STRsangria = "Select DISTINCTROW patient.identifiant, patient.nom, patient.nomjf, patient.fcnom, patient.prenom, patient.prenomUtilise, patient.fcprenom, patient.dnaiss, patient.datecoche, patient.sexe  "
+                STRselect = "Select DISTINCTROW patient.identifiant, patient.nom, patient.nomjf, patient.fcnom, patient.prenom, patient.prenomUtilise, patient.fcprenom, patient.dnaiss, patient.datecoche, patient.sexe  "
 
             Case UCase(FlashScreen.ChargerRessource(401))
                 ''------- nom prenom Numéro de Sécurité sociale
-                STRsangria = "Select DISTINCTROW patient.identifiant, patient.nom, patient.nomjf, patient.fcnom, patient.prenom, patient.prenomUtilise, patient.fcprenom, patient.dnaiss, patient.sexe ,patient.`INS-C` "
+                STRselect = "Select DISTINCTROW patient.identifiant, patient.nom, patient.nomjf, patient.fcnom, patient.prenom, patient.prenomUtilise, patient.fcprenom, patient.dnaiss, patient.sexe ,patient.`INS-C` "
 
                 If Txt.Length = 15 Then
                     If fonctionsCommunes.isNirEtCleValide(Txt.Substring(0, 13), Txt.Substring(13, 2)) Then
@@ -143,9 +143,9 @@ Partial Friend Class Form2
                         Dim Liste_id As ArrayList = DMP.dmp.rechercherInsC(Txt)
                         If Liste_id.Count > 0 Then
                             sTxtparSQL = " And identifiant IN (" & String.Join(",", Liste_id.ToArray) & ") "
-                            STRsangria += ",'" & Txt & "' as INS "
+                            STRselect += ",'" & Txt & "' as INS "
                         Else
-                            STRsangria += ", """" as INS "
+                            STRselect += ", """" as INS "
                         End If
                     Else
                         recherche2.ForeColor = Color.Red
@@ -155,19 +155,19 @@ Partial Friend Class Form2
                     If Txt.Length > 0 Then
                         recherche2.ForeColor = Color.Red
                         sTxtparSQL = " And identifiant = 0"
-                        STRsangria += ", """" as INS "
+                        STRselect += ", """" as INS "
                     Else
                         recherche2.ForeColor = Color.Black
-                        STRsangria += ", """" as INS "
+                        STRselect += ", """" as INS "
                     End If
                 End If
 
             Case UCase(FlashScreen.ChargerRessource(405))
-                STRsangria = "Select DISTINCTROW patient.identifiant, patient.nom, patient.nomjf, patient.fcnom, patient.prenom, patient.prenomUtilise, patient.fcprenom, patient.dnaiss, patient.sexe "
+                STRselect = "Select DISTINCTROW patient.identifiant, patient.nom, patient.nomjf, patient.fcnom, patient.prenom, patient.prenomUtilise, patient.fcprenom, patient.dnaiss, patient.sexe "
 
             Case Else
                 ''-------  nom prenom
-                STRsangria = "Select DISTINCTROW patient.identifiant, patient.nom, patient.nomjf, patient.fcnom, patient.prenom, patient.prenomUtilise, patient.fcprenom, patient.dnaiss, patient.sexe  "
+                STRselect = "Select DISTINCTROW patient.identifiant, patient.nom, patient.nomjf, patient.fcnom, patient.prenom, patient.prenomUtilise, patient.fcprenom, patient.dnaiss, patient.sexe  "
 
         End Select
 
@@ -184,7 +184,7 @@ Partial Friend Class Form2
         End If
 
 
-        STRsangria = STRsangria & " from patient"
+        STRselect = STRselect & " from patient"
 
         Try
             varchangelist = 0
@@ -204,8 +204,8 @@ Partial Friend Class Form2
 
             If P_SQL <> "" Then
                 g_requete = True
-                STRsangria = P_SQL
-                g_SQL_string = STRsangria & g_order_by
+                STRselect = P_SQL
+                g_SQL_string = STRselect & g_order_by
                 mydynalist = mydb.OpenRecordset(g_SQL_string, DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
 
                 GoTo Recordset_Ouvert
@@ -218,16 +218,16 @@ Partial Friend Class Form2
 
                 g_order_by = " order by rv.heuredebut"
 
-                STRsangria = "Select  rv.* , salleattente.couleur As sa_color" &
+                STRselect = "Select  rv.* , salleattente.couleur As sa_color" &
                     " FROM rv" &
                     " LEFT JOIN salleattente On rv.salleattente = salleattente.ident" &
                     " Where rv.praticien = """ & Trim(LCase(g_pratag)) & """ And " &
                     "rv.daterv = #" & System.Convert.ToDateTime(g_agdate).ToString("MM/dd/yyyy") & "# And " &
                     "rv.situation = " & nbsitu & "  ORDER BY rv.heuredebut"
 
-                g_SQL_string = STRsangria
+                g_SQL_string = STRselect
 
-                mydynalist = mydbag.OpenRecordset(STRsangria, DAO.RecordsetTypeEnum.dbOpenSnapshot, DAO.RecordsetOptionEnum.dbReadOnly)
+                mydynalist = mydbag.OpenRecordset(STRselect, DAO.RecordsetTypeEnum.dbOpenSnapshot, DAO.RecordsetOptionEnum.dbReadOnly)
                 GoTo Recordset_Ouvert
 
             End If
@@ -239,10 +239,10 @@ Partial Friend Class Form2
                 GoTo Open_Recordset
             End If
 
-            If STRsangria = "" Then STRsangria = "Select * from patient"
+            If STRselect = "" Then STRselect = "Select * from patient"
 
             If identunique <> "" Then
-                g_SQL_string = STRsangria & " where identifiant= " & identunique & " And  archivage=" & bool2string(varchive)
+                g_SQL_string = STRselect & " where identifiant= " & identunique & " And  archivage=" & bool2string(varchive)
                 GoTo Open_Recordset
             End If
 
@@ -337,7 +337,7 @@ Partial Friend Class Form2
 
             If Picture1.Visible Then
                 If varlcoche = "" Then
-                    g_SQL_string = STRsangria &
+                    g_SQL_string = STRselect &
                                     " where ((" & STRre & ")" &
                                     sTxtparSQL & ")" &
                                     " And coche<>'' and " &
@@ -364,7 +364,7 @@ Partial Friend Class Form2
                     End If
                 End If
             Else
-                g_SQL_string = STRsangria &
+                g_SQL_string = STRselect &
                                 " where ((" & STRre & ")" & sTxtparSQL & ")" &
                                 " and  archivage=" & bool2string(varchive) & stry & g_order_by
             End If

@@ -24,10 +24,10 @@ Partial Friend Class Form2
 
     Sub CFTDEsub()
         'si modele existe
-        Dim ITKFileABS, READinfo, READinfo1, READadresse, READsession As String
+        Dim ITKFileABS, READinfo, READprenom, READnom, READidentconfrere As String
         Dim result As Short
         Dim Retour As Integer
-        Dim tmprr As String
+        Dim READspecialite As String
         Dim mydyna As Recordset
 
         ' The profile API writes into this space-filled buffer and returns how many characters it
@@ -43,21 +43,21 @@ Partial Friend Class Form2
 
             ' A focused row is required. Its fourth column is taken as the colleague identifier.
             Retour = Me.ListView1.FocusedItem.Index
-            READsession = Me.ListView1.Items(Retour).SubItems(3).Text
+            READidentconfrere = Me.ListView1.Items(Retour).SubItems(3).Text
 
             ' The identifier is inserted unquoted, so it must be numeric text.
-            mydyna = mydb.OpenRecordset("select * from confrere where confrere.identconfrere=" & Trim(READsession), RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
+            mydyna = mydb.OpenRecordset("select * from confrere where confrere.identconfrere=" & Trim(READidentconfrere), RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
 
             If Not (mydyna.BOF And mydyna.EOF) Then
-                READadresse = ""
-                READinfo1 = ""
+                READnom = ""
+                READprenom = ""
                 If IsDBNull(mydyna.Fields("nom").Value) = False Then
-                    READadresse = mydyna.Fields("nom").Value
+                    READnom = mydyna.Fields("nom").Value
                 End If
                 If IsDBNull(mydyna.Fields("prenom").Value) = False Then
-                    READinfo1 = mydyna.Fields("prenom").Value
+                    READprenom = mydyna.Fields("prenom").Value
                 End If
-                tmprr = ListView1.Items(Retour).SubItems(1).Text
+                READspecialite = ListView1.Items(Retour).SubItems(1).Text
                 ' The values are copied before the recordset is closed, and the replacements below
                 ' use only those copies.
                 mydyna.Close()
@@ -65,9 +65,9 @@ Partial Friend Class Form2
                 ' Placeholders are replaced case-insensitively wherever they occur, e.g. "where
                 ' nom='%nom'" with colleague nom "X" becomes "where nom='X'". A null field is
                 ' replaced by an empty string.
-                READinfo = Replace(READinfo, "%nom", READadresse, 1, -1, CompareMethod.Text)
-                READinfo = Replace(READinfo, "%prenom", READinfo1, 1, -1, CompareMethod.Text)
-                READinfo = Replace(READinfo, "%specialite", tmprr, 1, -1, CompareMethod.Text)
+                READinfo = Replace(READinfo, "%nom", READnom, 1, -1, CompareMethod.Text)
+                READinfo = Replace(READinfo, "%prenom", READprenom, 1, -1, CompareMethod.Text)
+                READinfo = Replace(READinfo, "%specialite", READspecialite, 1, -1, CompareMethod.Text)
                 'ecrire la requete SQL dans ini
                 result = WritePrivateProfileString("RequetSQL_OUT", "SQL", READinfo, Filenameini)
 

@@ -7,11 +7,11 @@ Partial Friend Class Form3
 
     Dim varco As Short
     Dim l_savetextante As Boolean
-    Private Const blockSize As Int32 = 1048576
+    Private Const valeurBoutonGauche As Int32 = 1048576
     Private Sub RichTextBoxflash_MouseDown(ByVal eventSender As Object, ByVal eventArgs As MouseEventArgs) Handles RichTextBoxflash.MouseDown
-        ' MouseButtons.Left is &H100000, the same as blockSize, so Left gives 1, Right (&H200000)
+        ' MouseButtons.Left is &H100000, the same as valeurBoutonGauche, so Left gives 1, Right (&H200000)
         ' gives 2 and Middle (&H400000) gives 4.
-        Dim Index As Short = (eventArgs.Button \ blockSize)
+        Dim Bouton As Short = (eventArgs.Button \ valeurBoutonGauche)
         ' Keys.Shift is &H10000, so Shift gives 1, Control 2 and Alt 4. Combinations add up.
         Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
         ' Pixels become twips at 15 twips per pixel, which is the 96 DPI ratio. For example, a
@@ -19,7 +19,7 @@ Partial Friend Class Form3
         Dim X As Single = 15 * eventArgs.X
         Dim Y As Single = 15 * eventArgs.Y
 
-        If Index = 1 Then
+        If Bouton = 1 Then
             If g_viewlink Then
                 loadRTFLink(X, Y, RichTextBoxflash)
             End If
@@ -27,7 +27,7 @@ Partial Friend Class Form3
     End Sub
 
     Private Sub RichTextBoxflash_MouseMove(ByVal eventSender As Object, ByVal eventArgs As MouseEventArgs) Handles RichTextBoxflash.MouseMove
-        Dim Index As Short = (eventArgs.Button \ blockSize)
+        Dim Bouton As Short = (eventArgs.Button \ valeurBoutonGauche)
         Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
         Dim X As Single = 15 * eventArgs.X
         Dim Y As Single = 15 * eventArgs.Y
@@ -36,7 +36,7 @@ Partial Friend Class Form3
         End If
     End Sub
     Private Sub SScommand1_MouseUp(ByVal eventSender As Object, ByVal eventArgs As MouseEventArgs) Handles SScommand1.MouseUp
-        Dim Index As Short = eventArgs.Button \ blockSize
+        Dim Bouton As Short = eventArgs.Button \ valeurBoutonGauche
         Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
         Dim X As Single = 15 * eventArgs.X
         Dim Y As Single = 15 * eventArgs.Y
@@ -114,7 +114,7 @@ Partial Friend Class Form3
         System.Windows.Forms.Cursor.Current = Cursors.Default
     End Sub
     Private Sub sscommand2_MouseUp(ByVal eventSender As Object, ByVal eventArgs As MouseEventArgs) Handles sscommand2.MouseUp
-        Dim Index As Short = eventArgs.Button \ blockSize
+        Dim Bouton As Short = eventArgs.Button \ valeurBoutonGauche
         Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
         Dim X As Single = 15 * eventArgs.X
         Dim Y As Single = 15 * eventArgs.Y
@@ -223,13 +223,13 @@ Partial Friend Class Form3
         Combodate.SelectionStart = Combodate.Text.Length
     End Sub
     Private Sub Text3_MouseDown(ByVal eventSender As Object, ByVal eventArgs As MouseEventArgs) Handles Text3.MouseDown
-        Dim Index As Short = (eventArgs.Button \ blockSize)
+        Dim Bouton As Short = (eventArgs.Button \ valeurBoutonGauche)
         Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
         ' Text3 passes raw pixel coordinates, while the RichTextBoxflash handlers multiply by 15.
         Dim X As Single = eventArgs.X
         Dim Y As Single = eventArgs.Y
         ' 2 is the right button, which never opens a link.
-        If Index = 2 Then
+        If Bouton = 2 Then
             Exit Sub
         End If
         ' ViewLinkObj is read from the INI file on every mouse event. A missing key reads 0 and
