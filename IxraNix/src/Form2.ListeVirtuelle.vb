@@ -133,7 +133,7 @@ Partial Friend Class Form2
             ' answer.
             DgDef = 36
             Response = MsgBox(Msg, DgDef, Title)
-            If Response = 7 Then Exit Sub
+            If Response = vbNo Then Exit Sub
         End If
 
         ' Errors 70 and 75 are the file-access errors raised when the target file is locked or

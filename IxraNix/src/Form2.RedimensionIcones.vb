@@ -371,7 +371,7 @@ Partial Class Form2
             Response = MsgBox(g_MSG1, DgDef, g_MSG_titre)
             ' A response of 7 is No. No is also the default button, so pressing Enter cancels a
             ' launch that has no program set.
-            If Response = 7 Then Cursor.Current = Cursors.Default : Exit Sub
+            If Response = vbNo Then Cursor.Current = Cursors.Default : Exit Sub
         End If
         ' When Dir finds no file at the document path, " /i" and the ini file name are passed as
         ' the argument instead.

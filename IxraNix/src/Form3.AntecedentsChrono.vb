@@ -120,7 +120,7 @@ Partial Friend Class Form3
         Dim Y As Single = 15 * eventArgs.Y
         sscommand2.PerformClick()
         ' 7 is the value of vbNo.
-        Response = 7
+        Response = vbNo
         If vsupconsultold = 0 Then
             If controle_droit(Me.Name, "Suppression") Then
                 g_MSG_titre = FlashScreen.ChargerRessource(103)

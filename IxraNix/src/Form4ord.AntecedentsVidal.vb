@@ -33,7 +33,7 @@ Partial Friend Class Form4ord
         ' A value of 6 is the MsgBox code for Yes, so automatic saving takes the same path as a
         ' Yes answer.
         If GetPrivateProfileInt(appnameini, "saveauto", 0, Filenameini) = 1 Then
-            Response = 6
+            Response = vbYes
         Else
             g_MSG_titre = FlashScreen.ChargerRessource(103)
             g_MSG1 = FlashScreen.ChargerRessource(271)
@@ -41,7 +41,7 @@ Partial Friend Class Form4ord
             DgDef = 36 + 16
             Response = MsgBox(g_MSG1, DgDef, g_MSG_titre)
         End If
-        If Response = 6 Then
+        If Response = vbYes Then
             vloadantetxt = GetPrivateProfileInt("option", "AnteStruct", 0, Filenameini)
 
             ' Structured history does no database write here. Only this form's AnteStruct1 is

@@ -40,7 +40,7 @@ Partial Friend Class Form4ord
         '  'verifie les droits de suppression
         'si suppression d'un droit autorise
         'demande la confirmation de suppression
-        Response = 7
+        Response = vbNo
         If vsupordoold = 0 Then
 
             If controle_droit(Me.Name, "Suppression") Then

@@ -83,7 +83,7 @@ Partial Friend Class Form4ord
 
         End If
         ' 6 is vbYes. Any other answer saves nothing and calls loadphysio(False) instead.
-        If Response = 6 Then
+        If Response = vbYes Then
             mrsphystemp = mydb.OpenRecordset("select * from patient where identifiant = " & identgene, DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
             ' A missing patient row skips the whole save, and the other forms are not refreshed.
             If Not (mrsphystemp.BOF And mrsphystemp.EOF) Then
@@ -260,7 +260,7 @@ Partial Friend Class Form4ord
             DgDef = vbYesNo + vbExclamation
             Response = MsgBox(g_MSG1, DgDef, g_MSG_titre)
         End If
-        If Response = 6 Then
+        If Response = vbYes Then
 
 
             MrsaldTemp = mydb.OpenRecordset("select * from patient where identifiant = " & identgene, DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)

@@ -52,7 +52,7 @@ Partial Friend Class Form4ord
             ' Response starts at 7 (No) and only becomes 6 (Yes) through the question below. So
             ' the old prescription is removed only when the user has the right, vsupordoold is 0
             ' and the answer is Yes.
-            Response = 7
+            Response = vbNo
             'contrôle des droits du praticien
             If vsupordoold = 0 Then
 
@@ -64,7 +64,7 @@ Partial Friend Class Form4ord
                     DgDef = 563
 
                     Response = MsgBox(g_MSG1, DgDef, g_MSG_titre)
-                    If Response = 2 Then Exit Sub
+                    If Response = vbCancel Then Exit Sub
                 End If
             End If
 
@@ -168,7 +168,7 @@ Partial Friend Class Form4ord
 sortie:         myresultset.Close()
             End If
 
-            If Response = 6 Then
+            If Response = vbYes Then
                 Commandsup.Tag = "no_msg"
                 Commandsup.PerformClick()
             End If
