@@ -72,8 +72,7 @@ Partial Friend Class Form2
 
         If g_SEGUR Then
             n = n.Replace("-", "?")
-            Dim r As String = "([',-])\1+|\s|'|-"
-            n = New System.Text.RegularExpressions.Regex(r).Replace(n, "?")
+            n = New System.Text.RegularExpressions.Regex("([',-])\1+|\s|'|-").Replace(n, "?")
         End If
 
         Dim sTxtparSQL As String = ""

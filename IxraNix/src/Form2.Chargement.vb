@@ -578,8 +578,7 @@ Partial Friend Class Form2
         Call LoadCombomedtrait()
         Call loadcombotitre()
 
-        Dim exportOK As Boolean = ExportDossiers.ExportInstalle()
-        If exportOK Then
+        If ExportDossiers.ExportInstalle() Then
             Choix_row_TLP0_4_6(1, 1, 1, 1, 0)
         Else
             bt_requete.Visible = True

@@ -775,8 +775,7 @@ Partial Friend Class Form2
                 ListViewVirtualMode_mode_agenda()
                 ' A value of 1 in [dossier] listeagrdv clicks _ssCommand4_1, but only when the
                 ' agenda list is still empty.
-                Dim loadlistagrdv As Integer = GetPrivateProfileInt("dossier", "listeagrdv", 0, Filenameini)
-                If loadlistagrdv = 1 And ListViewVirtualMode.Items.Count = 0 Then _ssCommand4_1.PerformClick()
+                If GetPrivateProfileInt("dossier", "listeagrdv", 0, Filenameini) = 1 And ListViewVirtualMode.Items.Count = 0 Then _ssCommand4_1.PerformClick()
             Else
                 'mode dossier
                 If recherche.Text = "" Then

@@ -248,9 +248,8 @@ ERR_Timer1_Tick:
                         ' Column 3 shows whichever field Listcol3 chose. The sort is picked by
                         ' comparing varlistecol3 with the same resource texts, ignoring case, so
                         ' both must come from the same resources.
-                        Dim varcolumn As String = UCase(varlistecol3)
                         ''C.Postal
-                        Select Case varcolumn
+                        Select Case UCase(varlistecol3)
                             Case UCase(FlashScreen.ChargerRessource(348, "", "", "", "", ""))
                                 If g_order_by = " order by patient.CP DESC, patient.nom, patient.identifiant " Then
                                     g_order_by = " order by patient.CP ASC, patient.nom, patient.identifiant "

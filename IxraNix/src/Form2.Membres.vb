@@ -258,8 +258,7 @@ Partial Friend Class Form2
         Dim rtf As Object = sender
         If e.Control AndAlso e.KeyCode = Keys.V Then
             e.SuppressKeyPress = True
-            Dim txt As Object = Clipboard.GetText(TextDataFormat.Text)
-            rtf.SelectedText = txt
+            rtf.SelectedText = Clipboard.GetText(TextDataFormat.Text)
         End If
     End Sub
 

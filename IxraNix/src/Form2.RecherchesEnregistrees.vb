@@ -87,8 +87,7 @@ Partial Friend Class Form2
     ''' <summary>Renames the search chosen: a box opens over its line; Enter saves.</summary>
     Private Sub Renommer_RT_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Renommer_RT.Click
         If Listrecherchetype.SelectedIndex < 0 Then Exit Sub
-        Dim l_rect As Rectangle = Listrecherchetype.GetItemRectangle(Listrecherchetype.SelectedIndex)
-        Dim l_pos As Point = Me.PointToClient(Listrecherchetype.PointToScreen(l_rect.Location))
+        Dim l_pos As Point = Me.PointToClient(Listrecherchetype.PointToScreen(Listrecherchetype.GetItemRectangle(Listrecherchetype.SelectedIndex).Location))
         text_renommer.Left = l_pos.X
         text_renommer.Top = l_pos.Y
         text_renommer.Width = Listrecherchetype.ClientSize.Width

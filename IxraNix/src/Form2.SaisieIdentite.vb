@@ -108,11 +108,10 @@ Partial Friend Class Form2
         End If
         ' The 50-character cut comes after the casing change, so it applies to the final text.
         If VB.Len(Prenom.Text) > 50 Then Prenom.Text = VB.Left(Prenom.Text, 50)
-        Dim var As String = ""
 
         ' An empty argument means the birth date must already be filled when the dbln_dnaiss
         ' option is on.
-        pre_cherchedoublon(var)
+        pre_cherchedoublon("")
     End Sub
 
     Private Sub Prenom_MouseDown(eventSender As Object, eventArgs As MouseEventArgs) Handles Prenom.MouseDown

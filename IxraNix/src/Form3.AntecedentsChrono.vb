@@ -288,9 +288,8 @@ Partial Friend Class Form3
 
     Private Sub textante_Enter(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles textante.Enter
         Dim Index As Short = textante.GetIndex(eventSender)
-        Dim antefocus As Integer = GetPrivateProfileInt("consultation", "antefocus", 0, Filenameini)
         ' An INI value of 1 enlarges the history field as soon as it gets focus.
-        If antefocus = "1" Then
+        If GetPrivateProfileInt("consultation", "antefocus", 0, Filenameini) = "1" Then
             max_ante(TLP_Ante, Index + 1)
         End If
     End Sub

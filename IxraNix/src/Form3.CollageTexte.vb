@@ -8,8 +8,7 @@ Partial Friend Class Form3
             ' below is inserted.
             e.SuppressKeyPress = True
             ' Empty if the clipboard has no text, which just deletes the selection.
-            Dim txt As Object = Clipboard.GetText(TextDataFormat.Text)
-            rtf.SelectedText = txt
+            rtf.SelectedText = Clipboard.GetText(TextDataFormat.Text)
         End If
     End Sub
 

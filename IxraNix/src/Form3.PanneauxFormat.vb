@@ -439,8 +439,7 @@ Partial Friend Class Form3
             Case "Coller"
                 ' GetText returns only plain text, so formatting on the clipboard is not pasted.
                 ' When the clipboard holds no text, the selection is replaced with nothing.
-                Dim Sl_texte As String = Clipboard.GetText
-                consultation.SelectedText = Sl_texte
+                consultation.SelectedText = Clipboard.GetText
             Case "Supprimer"
                 consultation.SelectedText = ""
         End Select

@@ -296,10 +296,9 @@ Form4ord_dbl_click_err:
 
 
     Private Sub Bt_ante_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Bt_ante.Click
-        Dim op_code As Integer = GetPrivateProfileInt("option", "AnteStruct", 0, Filenameini)
         ' GetPrivateProfileInt returns the default 0 when the key is missing, which selects panel
         ' 4.
-        If op_code Then
+        If GetPrivateProfileInt("option", "AnteStruct", 0, Filenameini) Then
             Choix_Column_TLP2_2(5)
         Else
             Choix_Column_TLP2_2(4)

@@ -306,8 +306,7 @@ Partial Friend Class Form4ord
         Dim l_rouv As String = ""
         get_ALD_ordostuct = False
         Dim i As Integer = 0
-        Dim n As Integer = UBound(OrdoStruct_Renamed.Lignes)
-        For i = 1 To n
+        For i = 1 To UBound(OrdoStruct_Renamed.Lignes)
             With OrdoStruct_Renamed.Lignes(i)
                 If .Supprime = False Then
                     If .ald = True Then

@@ -307,8 +307,7 @@ quitter:
 			Case 0, 1, 2, 3
 				ListTab.SelectedIndex = index
 			Case 4
-				Dim PrivateProfileInt As Short = GetPrivateProfileInt("ordo_struct", "ordostructfull", 0, Filenameini)
-				Mode_détail(PrivateProfileInt)
+				Mode_détail(GetPrivateProfileInt("ordo_struct", "ordostructfull", 0, Filenameini))
 		End Select
 		
 		
@@ -334,8 +333,7 @@ quitter:
 	End Sub
 	
 	Private Sub Imagetab_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Imagetab.MouseMove
-		Dim index As Short = Imagetab.GetIndex(eventSender)
-		Call Imagetab_outline(index)
+		Call Imagetab_outline(Imagetab.GetIndex(eventSender))
 	End Sub
 	
 	Private Sub Label_IMC_Change()
