@@ -34,23 +34,23 @@ Partial Friend Class Form5cer
     End Sub
 
     Private Sub Form5cer_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
-        Dim itemcount As Integer
+        Dim valeurIni As Integer
         enresize = True
         varformulaire = Me.Name
         Me.BackColor = MDIForm1.BackColor
         MDIForm1.Tag = CDbl(MDIForm1.Tag) + 1
         If (Me.WindowState <> FormWindowState.Maximized) And g_form_max = False Then
-            itemcount = GetPrivateProfileInt("certificat", "width", 9870, Filenameini)
-            If itemcount <> 0 Then Me.Width = CInt(itemcount / 15)
-            itemcount = GetPrivateProfileInt("certificat", "height", 6285, Filenameini)
-            If itemcount <> 0 Then Me.Height = CInt(itemcount / 15)
+            valeurIni = GetPrivateProfileInt("certificat", "width", 9870, Filenameini)
+            If valeurIni <> 0 Then Me.Width = CInt(valeurIni / 15)
+            valeurIni = GetPrivateProfileInt("certificat", "height", 6285, Filenameini)
+            If valeurIni <> 0 Then Me.Height = CInt(valeurIni / 15)
         End If
         BCOLOR = loadsize(Me, "certificat")
         If g_form_max Then Me.WindowState = FormWindowState.Maximized
 
         SSCheck1.Checked = (GetPrivateProfileInt("certificat", "chkindiq", 0, Filenameini) = 1)
-        itemcount = GetPrivateProfileInt("certificat", "lw1View", 1, Filenameini)
-        If itemcount >= 0 And itemcount <= 4 Then ListView1.View = itemcount
+        valeurIni = GetPrivateProfileInt("certificat", "lw1View", 1, Filenameini)
+        If valeurIni >= 0 And valeurIni <= 4 Then ListView1.View = valeurIni
 
         ListView1.Columns.Add("Modèle", 300)
         ListView1.Columns.Add("", 0)
