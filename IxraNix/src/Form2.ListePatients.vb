@@ -151,7 +151,7 @@ ERR_Timer1_Tick:
         For Each ctrl In panel_new_liste.Controls
             ' The menu's Tag holds the name of the icon control that was right-clicked. The
             ' control's Tag is its index in liste_ico_new.
-            If CStr(ctrl.Name) = ContextMenuStrip_objet.Tag Then
+            If ctrl.Name = ContextMenuStrip_objet.Tag Then
                 Select Case e.ClickedItem.Text
                     Case "Ouvrir"
                         panel_new_icon_DoubleClick(ctrl, New EventArgs)
@@ -248,9 +248,8 @@ ERR_Timer1_Tick:
                         ' Column 3 shows whichever field Listcol3 chose. The sort is picked by
                         ' comparing varlistecol3 with the same resource texts, ignoring case, so
                         ' both must come from the same resources.
-                        Dim varcolumn As String = UCase(varlistecol3)
                         ''C.Postal
-                        Select Case varcolumn
+                        Select Case UCase(varlistecol3)
                             Case UCase(FlashScreen.ChargerRessource(348, "", "", "", "", ""))
                                 If g_order_by = " order by patient.CP DESC, patient.nom, patient.identifiant " Then
                                     g_order_by = " order by patient.CP ASC, patient.nom, patient.identifiant "

@@ -7,11 +7,11 @@ Partial Friend Class Form3
 
     Dim varco As Short
     Dim l_savetextante As Boolean
-    Private Const blockSize As Int32 = 1048576
+    Private Const valeurBoutonGauche As Int32 = 1048576
     Private Sub RichTextBoxflash_MouseDown(ByVal eventSender As Object, ByVal eventArgs As MouseEventArgs) Handles RichTextBoxflash.MouseDown
-        ' MouseButtons.Left is &H100000, the same as blockSize, so Left gives 1, Right (&H200000)
+        ' MouseButtons.Left is &H100000, the same as valeurBoutonGauche, so Left gives 1, Right (&H200000)
         ' gives 2 and Middle (&H400000) gives 4.
-        Dim Index As Short = (eventArgs.Button \ blockSize)
+        Dim Bouton As Short = (eventArgs.Button \ valeurBoutonGauche)
         ' Keys.Shift is &H10000, so Shift gives 1, Control 2 and Alt 4. Combinations add up.
         Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
         ' Pixels become twips at 15 twips per pixel, which is the 96 DPI ratio. For example, a
@@ -19,7 +19,7 @@ Partial Friend Class Form3
         Dim X As Single = 15 * eventArgs.X
         Dim Y As Single = 15 * eventArgs.Y
 
-        If Index = 1 Then
+        If Bouton = 1 Then
             If g_viewlink Then
                 loadRTFLink(X, Y, RichTextBoxflash)
             End If
@@ -27,7 +27,7 @@ Partial Friend Class Form3
     End Sub
 
     Private Sub RichTextBoxflash_MouseMove(ByVal eventSender As Object, ByVal eventArgs As MouseEventArgs) Handles RichTextBoxflash.MouseMove
-        Dim Index As Short = (eventArgs.Button \ blockSize)
+        Dim Bouton As Short = (eventArgs.Button \ valeurBoutonGauche)
         Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
         Dim X As Single = 15 * eventArgs.X
         Dim Y As Single = 15 * eventArgs.Y
@@ -36,7 +36,7 @@ Partial Friend Class Form3
         End If
     End Sub
     Private Sub SScommand1_MouseUp(ByVal eventSender As Object, ByVal eventArgs As MouseEventArgs) Handles SScommand1.MouseUp
-        Dim Index As Short = eventArgs.Button \ blockSize
+        Dim Bouton As Short = eventArgs.Button \ valeurBoutonGauche
         Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
         Dim X As Single = 15 * eventArgs.X
         Dim Y As Single = 15 * eventArgs.Y
@@ -114,13 +114,13 @@ Partial Friend Class Form3
         System.Windows.Forms.Cursor.Current = Cursors.Default
     End Sub
     Private Sub sscommand2_MouseUp(ByVal eventSender As Object, ByVal eventArgs As MouseEventArgs) Handles sscommand2.MouseUp
-        Dim Index As Short = eventArgs.Button \ blockSize
+        Dim Bouton As Short = eventArgs.Button \ valeurBoutonGauche
         Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
         Dim X As Single = 15 * eventArgs.X
         Dim Y As Single = 15 * eventArgs.Y
         sscommand2.PerformClick()
         ' 7 is the value of vbNo.
-        Response = 7
+        Response = vbNo
         If vsupconsultold = 0 Then
             If controle_droit(Me.Name, "Suppression") Then
                 g_MSG_titre = FlashScreen.ChargerRessource(103)
@@ -223,13 +223,13 @@ Partial Friend Class Form3
         Combodate.SelectionStart = Combodate.Text.Length
     End Sub
     Private Sub Text3_MouseDown(ByVal eventSender As Object, ByVal eventArgs As MouseEventArgs) Handles Text3.MouseDown
-        Dim Index As Short = (eventArgs.Button \ blockSize)
+        Dim Bouton As Short = (eventArgs.Button \ valeurBoutonGauche)
         Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
         ' Text3 passes raw pixel coordinates, while the RichTextBoxflash handlers multiply by 15.
         Dim X As Single = eventArgs.X
         Dim Y As Single = eventArgs.Y
         ' 2 is the right button, which never opens a link.
-        If Index = 2 Then
+        If Bouton = 2 Then
             Exit Sub
         End If
         ' ViewLinkObj is read from the INI file on every mouse event. A missing key reads 0 and
@@ -288,9 +288,8 @@ Partial Friend Class Form3
 
     Private Sub textante_Enter(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles textante.Enter
         Dim Index As Short = textante.GetIndex(eventSender)
-        Dim antefocus As Integer = GetPrivateProfileInt("consultation", "antefocus", 0, Filenameini)
         ' An INI value of 1 enlarges the history field as soon as it gets focus.
-        If antefocus = "1" Then
+        If GetPrivateProfileInt("consultation", "antefocus", 0, Filenameini) = "1" Then
             max_ante(TLP_Ante, Index + 1)
         End If
     End Sub
@@ -348,25 +347,25 @@ Partial Friend Class Form3
                     ' Each CAv0 to CAv6 key defaults to 1, so a field is written unless its key
                     ' holds another value. For example, CAv5=0 leaves both the allergie column and
                     ' Form2.allergies as they were.
-                    If GetPrivateProfileInt(appnameini, CStr("CAv" & Trim(0)), 1, Filenameini) = 1 Then
+                    If GetPrivateProfileInt(appnameini, "CAv" & Trim(0), 1, Filenameini) = 1 Then
                         temprs.Fields.Item("antecedent").Value = textante(0).Text
                     End If
-                    If GetPrivateProfileInt(appnameini, CStr("CAv" & Trim(1)), 1, Filenameini) = 1 Then
+                    If GetPrivateProfileInt(appnameini, "CAv" & Trim(1), 1, Filenameini) = 1 Then
                         temprs.Fields.Item("antechi").Value = textante(1).Text
                     End If
-                    If GetPrivateProfileInt(appnameini, CStr("CAv" & Trim(2)), 1, Filenameini) = 1 Then
+                    If GetPrivateProfileInt(appnameini, "CAv" & Trim(2), 1, Filenameini) = 1 Then
                         temprs.Fields.Item("anteob").Value = textante(2).Text
                     End If
-                    If GetPrivateProfileInt(appnameini, CStr("CAv" & Trim(3)), 1, Filenameini) = 1 Then
+                    If GetPrivateProfileInt(appnameini, "CAv" & Trim(3), 1, Filenameini) = 1 Then
                         temprs.Fields.Item("antefa").Value = textante(3).Text
                     End If
-                    If GetPrivateProfileInt(appnameini, CStr("CAv" & Trim(4)), 1, Filenameini) = 1 Then
+                    If GetPrivateProfileInt(appnameini, "CAv" & Trim(4), 1, Filenameini) = 1 Then
                         temprs.Fields.Item("antetrans").Value = textante(4).Text
                     End If
-                    If GetPrivateProfileInt(appnameini, CStr("CAv" & Trim(5)), 1, Filenameini) = 1 Then
+                    If GetPrivateProfileInt(appnameini, "CAv" & Trim(5), 1, Filenameini) = 1 Then
                         temprs.Fields.Item("allergie").Value = textante(5).Text
                     End If
-                    If GetPrivateProfileInt(appnameini, CStr("CAv" & Trim(6)), 1, Filenameini) = 1 Then
+                    If GetPrivateProfileInt(appnameini, "CAv" & Trim(6), 1, Filenameini) = 1 Then
                         temprs.Fields.Item("ante5").Value = textante(6).Text
                     End If
                     ' Datemaj is stamped on every save, whichever fields the CAv keys allowed.
@@ -376,25 +375,25 @@ Partial Friend Class Form3
                 End If
                 ' This runs even when no patient row was found. It reads the same CAv keys, so the
                 ' patient card shows the same fields that were written.
-                If GetPrivateProfileInt(appnameini, CStr("CAv" & Trim(0)), 1, Filenameini) = 1 Then
+                If GetPrivateProfileInt(appnameini, "CAv" & Trim(0), 1, Filenameini) = 1 Then
                     Form2.antecedent.Text = textante(0).Text
                 End If
-                If GetPrivateProfileInt(appnameini, CStr("CAv" & Trim(1)), 1, Filenameini) = 1 Then
+                If GetPrivateProfileInt(appnameini, "CAv" & Trim(1), 1, Filenameini) = 1 Then
                     Form2.antechi.Text = textante(1).Text
                 End If
-                If GetPrivateProfileInt(appnameini, CStr("CAv" & Trim(2)), 1, Filenameini) = 1 Then
+                If GetPrivateProfileInt(appnameini, "CAv" & Trim(2), 1, Filenameini) = 1 Then
                     Form2.anteobste.Text = textante(2).Text
                 End If
-                If GetPrivateProfileInt(appnameini, CStr("CAv" & Trim(3)), 1, Filenameini) = 1 Then
+                If GetPrivateProfileInt(appnameini, "CAv" & Trim(3), 1, Filenameini) = 1 Then
                     Form2.antefa.Text = textante(3).Text
                 End If
-                If GetPrivateProfileInt(appnameini, CStr("CAv" & Trim(4)), 1, Filenameini) = 1 Then
+                If GetPrivateProfileInt(appnameini, "CAv" & Trim(4), 1, Filenameini) = 1 Then
                     Form2.antetrans.Text = textante(4).Text
                 End If
-                If GetPrivateProfileInt(appnameini, CStr("CAv" & Trim(5)), 1, Filenameini) = 1 Then
+                If GetPrivateProfileInt(appnameini, "CAv" & Trim(5), 1, Filenameini) = 1 Then
                     Form2.allergies.Text = textante(5).Text
                 End If
-                If GetPrivateProfileInt(appnameini, CStr("CAv" & Trim(6)), 1, Filenameini) = 1 Then
+                If GetPrivateProfileInt(appnameini, "CAv" & Trim(6), 1, Filenameini) = 1 Then
                     Form2.ante5.Text = textante(6).Text
                 End If
             End If
