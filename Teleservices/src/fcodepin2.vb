@@ -147,7 +147,7 @@ Partial Public Class fcodepin2
 			System.Threading.Thread.Sleep(200)
 		End While
 
-        accesPSC.AuthentifierProSanteConnect(CStr(oup.codeAffiche), oup.mode, valeur, "")
+        accesPSC.AuthentifierProSanteConnect(oup.codeAffiche, oup.mode, valeur, "")
 		oup.Close()
 	End Sub
 

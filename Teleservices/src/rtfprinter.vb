@@ -2955,8 +2955,8 @@ imprDernLigne:
         ' maxX is the right limit in twips. maxXSave is the width used for centring: the page's
         ' right edge, or the current column's own width.
         If estTableau And Not newColonne Then
-            maxX = CType(tabInfosList(indexTableau).posXTableau + tabInfosList(indexTableau).taillesColonnesTableau(tabInfosList(indexTableau).colonneActuelleTableau), Integer)
-            maxXSave = CType(tabInfosList(indexTableau).taillesColonnesTableau(tabInfosList(indexTableau).colonneActuelleTableau), Integer)
+            maxX = tabInfosList(indexTableau).posXTableau + tabInfosList(indexTableau).taillesColonnesTableau(tabInfosList(indexTableau).colonneActuelleTableau)
+            maxXSave = tabInfosList(indexTableau).taillesColonnesTableau(tabInfosList(indexTableau).colonneActuelleTableau)
             If (tabInfosList(indexTableau).colonneActuelleTableau > 0) Then
                 maxXSave = CType(maxXSave - tabInfosList(indexTableau).taillesColonnesTableau(tabInfosList(indexTableau).colonneActuelleTableau - 1), Integer)
             End If
@@ -3028,9 +3028,9 @@ imprDernLigne:
         ' In a table, the next line starts at the cell's left plus its padding. When the first
         ' remaining word alone is too wide for the cell, it is drawn as is and wrapping stops.
         If estTableau Then
-            printerX = CType(tabInfosList(indexTableau).posXTableau + tabInfosList(indexTableau).margeGaucheTableau, Integer)
+            printerX = tabInfosList(indexTableau).posXTableau + tabInfosList(indexTableau).margeGaucheTableau
             If tabInfosList(indexTableau).colonneActuelleTableau > 0 Then
-                printerX += CType(tabInfosList(indexTableau).taillesColonnesTableau(tabInfosList(indexTableau).colonneActuelleTableau - 1), Integer)
+                printerX += tabInfosList(indexTableau).taillesColonnesTableau(tabInfosList(indexTableau).colonneActuelleTableau - 1)
             End If
             Dim longueur1 As Single = graphic.measureStringFormat(tabStr(0), printerFont, 2000, New StringFormat(StringFormatFlags.MeasureTrailingSpaces)).Width
             If printerX + (_PixelsToTwipsX(longueur1)) > maxX Then 'La coupe de la chaine n'est pas également respectée
@@ -3083,7 +3083,7 @@ imprLigneCourante:
     ''' </summary>
     Public Sub drawStringJustified(ByRef graphic As clImpression, ByVal texte As String, ByVal printerFont As Font, ByVal printerBrush As clBrush, ByVal x As Integer, ByVal y As Integer, ByVal lengthOri As Integer, ByVal lenTotal As Integer)
         texte = RTrim(texte)
-        Dim tabString() As String = texte.Split(CType(" ", String))
+        Dim tabString() As String = texte.Split(" ")
         Dim posX As Double = x
         Dim incX As Double = ((CType((lenTotal - lengthOri), Double)) * 1.0 / (tabString.Length - 1))
         If incX > printerFont.Height Then

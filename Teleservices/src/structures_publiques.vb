@@ -417,7 +417,7 @@ Public Module StringUtil
             If Ch <> "" Then NvCode = OldCode Else NvCode = CodeRetourNonRenseigne
         End If
         LibAAjouter = ExtrLibelleErreur(ChaineAjoute)
-        Res = sep0 & CStr(Ajoute2CrLf(Ch)) & MiseEnFormeChaine( _
+        Res = sep0 & Ajoute2CrLf(Ch) & MiseEnFormeChaine( _
             LibAAjouter, NvCode) & sep0 & OldCode & sep0 & NvCode & sep0
         Return Res
     End Function
