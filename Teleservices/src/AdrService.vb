@@ -57,8 +57,7 @@ Public Module AdrService
             messagecompletude = ""
 
             ' suppression des fichiers commencant par adr et passsés
-            Dim instanceAppli As String = cheminInstanceApplication
-            Dim cheminRep As String = instanceAppli & "\TLSI\Reponses_ADR\"
+            Dim cheminRep As String = cheminInstanceApplication & "\TLSI\Reponses_ADR\"
             If Directory.Exists(cheminRep) = False Then
                 Directory.CreateDirectory(cheminRep)
             End If

@@ -762,8 +762,7 @@ L0:
             Else
                 sql = "SELECT * FROM historique WHERE numero = " & numMess
             End If
-            Dim rs As DAO.Recordset = db.OpenRecordset(sql)
-            Return rs
+            Return db.OpenRecordset(sql)
         Else
             Return Nothing
         End If

@@ -270,8 +270,7 @@ Public Module accesINS
 
         writer.Options = opts
 
-        Dim DataMatrixBitMap = writer.Write(texteorigine)
-        Return DataMatrixBitMap
+        Return writer.Write(texteorigine)
     End Function
 
 

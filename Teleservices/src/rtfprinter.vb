@@ -1732,8 +1732,7 @@ Public Class RtfPrinter
     ''' </summary>
     Public Shared Function lireChaineInverse(ByVal str As String, ByVal pos As Integer) As String
         Dim res As String = ""
-        Dim idx As Integer = pos
-        For i As Integer = idx To 0 Step -1
+        For i As Integer = pos To 0 Step -1
             If str.Chars(i) = "\" Then
                 res = res + str.Chars(i)
                 Exit For
