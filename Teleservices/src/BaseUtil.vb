@@ -721,19 +721,19 @@ L0:     ' erreur technique
 
         FlgGestionErrDao = (CptErrDao = 0)
 
-        If (NumErr = 3045 Or NumErr = 3187 Or NumErr = 3160 Or NumErr = 3260 Or NumErr = 3218 Or NumErr = 3186) Then
+        If (NumErr = IdErrDaobaseInUse0 Or NumErr = IdErrDaobaseInUse1 Or NumErr = IdErrDaobaseInUse2 Or NumErr = IdErrDaobaseInUse3 Or NumErr = IdErrDaobaseInUse4 Or NumErr = IdErrDaobaseInUse5) Then
             FlgGestionErrDao = True
         End If
 
-        If NumErr = 3356 Then
+        If NumErr = IdErrDaoExclusif Then
             FlgGestionErrDao = True
         End If
 
-        If NumErr = 3167 Then
+        If NumErr = IdErrDaoEnrEfface Then
             FlgGestionErrDao = True
         End If
 
-        If NumErr = 3043 Then
+        If NumErr = IdErrDaoErrReseau Then
             FlgGestionErrDao = True
         End If
 

@@ -24,7 +24,7 @@ Public Class FrmMail
             If accesMSSante.envoyerPJVersMsSante(numMedecin, typeDocument, mailOrigine, tbObjet.Text, pjs, accuseDeReception, messageRTF, messageIdOrigine, cbPrioritaire.Checked) Then
                 ' Recorded and closed only on success; on failure the window stays open with the
                 ' text kept.
-                Call structures_publiques_generalesVB.teleservices_lib_dmp.ajouterDocumentMsSante(DateTime.Now, CStr(80), Date.Now().ToString("MMddhhmmss"), mailOrigine, tbObjet.Text)
+                Call structures_publiques_generalesVB.teleservices_lib_dmp.ajouterDocumentMsSante(DateTime.Now, CStr(CInt(typeDocumentDMP.mail)), Date.Now().ToString("MMddhhmmss"), mailOrigine, tbObjet.Text)
                 Me.Close()
             Else
                 Call structures_publiques_generalesVB.teleservices_librairie.afficherPopUp("Le mail n'a pas pu être envoyé", PopupErreurType.ERREUR, "")

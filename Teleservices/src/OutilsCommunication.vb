@@ -1605,7 +1605,7 @@ L0:
 
         ' numstatuts is the patient's most recent INS status by DateVerif. It is 0 when there
         ' is no DMP database or no row for the patient.
-        numstatuts = 0
+        numstatuts = Structures_publiques_services.statutIdentite.inconnu
         If Not dbaseDMP Is Nothing Then
             Dim rss = dbaseDMP.OpenRecordset("Select * FROM StatutINS WHERE idPatient = " & identpatient & " ORDER BY DateVerif DESC")
             If Not rss.EOF Then
@@ -1780,7 +1780,7 @@ L0:
 
                     rscorres.Fields("datemaj").Value = System.DateTime.Now
                     ' A status of -4 marks the correspondance row with type 9999.
-                    If numstatuts = -4 Then
+                    If numstatuts = Structures_publiques_services.statutIdentite.VIDE_CERTIFIEE Then
                         rscorres.Fields("type").Value = 9999
                     End If
                     rscorres.Update(1, False)

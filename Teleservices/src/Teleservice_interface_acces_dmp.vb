@@ -101,7 +101,7 @@ Public MustInherit Class Teleservice_interface_acces_dmp
             insDb.Close()
 
             ' Received documents are revalidated only when the previous raw status is -4.
-            If statutInsAnterieur = -4 And ((nouveauStatut = Structures_publiques_services.statutIdentite.fournie) Or nouveauStatut = Structures_publiques_services.statutIdentite.qualifiee) Then
+            If statutInsAnterieur = Structures_publiques_services.statutIdentite.VIDE_CERTIFIEE And ((nouveauStatut = Structures_publiques_services.statutIdentite.fournie) Or nouveauStatut = Structures_publiques_services.statutIdentite.qualifiee) Then
                 ' si le statut vient de passer qualifié il faut mettre a jour les statut de documents a recevoir
                 structures_publiques_generalesVB.teleservices_dossier_patient.validerDocumentsRecusPatient(idPatient)
             End If
@@ -350,7 +350,7 @@ Public MustInherit Class Teleservice_interface_acces_dmp
                 Dim tmpNirIndividu As String = videsinull(mydyna1.Fields("NirIndividu"))
 
                 ' A StatutINS value of 0 gives an entry with an empty number and key.
-                If mydyna1.Fields("StatutINS").Value = 0 Then tmpNirIndividu = ""
+                If mydyna1.Fields("StatutINS").Value = Structures_publiques_services.statutIdentite.inconnu Then tmpNirIndividu = ""
                 If (videsinull(mydyna1.Fields("Nom"))).Length > 0 And tmp.nom_naissance.Length = 0 Then
                     ' le nom utilisé est le nom disponible le plus récent
                     tmp.prenoms = videsinull(mydyna1.Fields("Prenoms"))
