@@ -603,11 +603,11 @@ Public Module CommunBiologie
 
             ' on va aller chercher le type de forme, l'unité et le libellé dans link NC. Ou bien on sait d'où ça vient
 
-            Dim coco As String
+            Dim codeLoinc As String
             ' Leading zeros are removed before the LOINC lookup, so "0002345-7" becomes "2345-7".
-            coco = ts.variable.codeVariable.TrimStart("0"c)
+            codeLoinc = ts.variable.codeVariable.TrimStart("0"c)
             ts.variable.uniteVariable(ts.indexParcoursLie).numForme = 0
-            ts.variable.libelleVariable = getLibelleLoinc(coco)
+            ts.variable.libelleVariable = getLibelleLoinc(codeLoinc)
             ts.couleurLibelle = color_noir
 
         Else

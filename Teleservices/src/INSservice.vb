@@ -634,7 +634,7 @@ Public Module INSservice
                                     ' whatever INSResponse.xml holds.
                                     If injection2 = 1 Then
                                         Try
-                                            Dim reash As ServiceICIR.rechercherInsAvecTraitsIdentiteResponse = proxy.rechercherInsAvecTraitsIdentite(rech)
+                                            Dim reponse As ServiceICIR.rechercherInsAvecTraitsIdentiteResponse = proxy.rechercherInsAvecTraitsIdentite(rech)
                                         Catch ex As Exception
 
                                         End Try

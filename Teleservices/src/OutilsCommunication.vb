@@ -928,11 +928,11 @@ L0:
                     If IsNumeric(keys(0)) And IsNumeric(keys(1)) Then
                         ' associer ce msg à un pat :
                         Dim id_ps As Integer
-                        Dim randocs As infosDocument = teleservices_dossier_patient.getInfosDocument(CInt(keys(0)), CInt(keys(1)))
-                        If randocs Is Nothing Then
+                        Dim infosDoc As infosDocument = teleservices_dossier_patient.getInfosDocument(CInt(keys(0)), CInt(keys(1)))
+                        If infosDoc Is Nothing Then
                             id_ps = 0
                         Else
-                            id_ps = randocs.idPatient
+                            id_ps = infosDoc.idPatient
                         End If
                         infosPat = teleservices_librairie.getInfosPatientBaseIdent(id_ps)
                     End If
@@ -1137,10 +1137,10 @@ L0:
                 If keys.Length = 2 Then
                     If IsNumeric(keys(0)) And IsNumeric(keys(1)) Then
                         ' associer ce msg à un pat :
-                        Dim randocs As infosDocument = teleservices_dossier_patient.getInfosDocument(CInt(keys(0)), CInt(keys(1)))
+                        Dim infosDoc As infosDocument = teleservices_dossier_patient.getInfosDocument(CInt(keys(0)), CInt(keys(1)))
                         Dim id_ps As Integer = 0
-                        If Not randocs Is Nothing Then
-                            id_ps = randocs.idPatient
+                        If Not infosDoc Is Nothing Then
+                            id_ps = infosDoc.idPatient
                         End If
                         infosPat = teleservices_librairie.getInfosPatientBaseIdent(id_ps)
                     End If
@@ -1216,13 +1216,13 @@ L0:
     ''' even though the documents have already been filed.
     ''' </summary>
     Public Function integrerMessageDeRS(ByRef rshis As DAO.Recordset) As Boolean
-        Dim Pasduout As Boolean
+        Dim majBoiteReception As Boolean
         Dim qrep As MsgBoxResult
 
         Dim chemicorres As String
         Dim statutint As String = ""
 
-        Dim OkPecho As Boolean
+        Dim integrationOk As Boolean
 
         ' A row already integrated needs explicit confirmation. Any answer other than Yes
         ' stops here with False.
@@ -1260,8 +1260,8 @@ L0:
         ' integration stops.
         If zerosinull(rshis.Fields("patient")) = 0 Then
 
-            Dim formknul2 As New integ()
-            formknul2.ShowDialog()
+            Dim formInteg As New integ()
+            formInteg.ShowDialog()
         Else
             integ_identifiant = zerosinull(rshis.Fields("patient"))
         End If
@@ -1274,13 +1274,13 @@ L0:
         Log("     Intégration dans IxraNix du fichier : " & rshis.Fields("fichier").Value)
 
         Dim pramedecin, pralaboratoire, pratypeMess As String
-        Dim sss As String
+        Dim valeurIni As String
         Dim numMed As String
         Dim lu As Integer
 
-        sss = New String(" "c, 255)
-        lu = GetPrivateProfileString("MsSante", "nationalId", "", sss, 255, hprimIni)
-        numMed = Strings.Left(sss, lu)
+        valeurIni = New String(" "c, 255)
+        lu = GetPrivateProfileString("MsSante", "nationalId", "", valeurIni, 255, hprimIni)
+        numMed = Strings.Left(valeurIni, lu)
         If numMed.Length > 0 Then
             Log("          Par Médecin num : " & numMed)
         End If
@@ -1301,16 +1301,16 @@ L0:
         ' case-insensitive under Option Compare Text, and a missing row gives "".
         Dim GenererBio As Boolean = IIf(LireParametreLCMKermed(KermedDb, Trim(videsinull(rshis.Fields("Emetteur"))), Trim(videsinull(rshis.Fields("Ldest"))), Trim(videsinull(rshis.Fields("Mdest"))), "genererbio", "") = "True", True, False)
 
-        OkPecho = True
-        ' A "Suppression" row files no attachment. OkPecho stays True so that the removal
+        integrationOk = True
+        ' A "Suppression" row files no attachment. integrationOk stays True so that the removal
         ' below still runs.
         If Videsinull(rshis.Fields("Mdest")) = "Suppression" Then
         Else
-            OkPecho = TraitementPieceJointeHPRIM(Videsinull(rshis.Fields("fichier")), integ_bd, KermedDb, True, integ_identifiant, Videsinull(rshis.Fields("sujetmessage")), "", "", videsinull(rshis.Fields("contenttype")), videsinull(rshis.Fields("contentdescription")), False, statutint, rshis.Fields("numero").Value, modeObjConsult, GenererBio, Nothing)
+            integrationOk = TraitementPieceJointeHPRIM(Videsinull(rshis.Fields("fichier")), integ_bd, KermedDb, True, integ_identifiant, Videsinull(rshis.Fields("sujetmessage")), "", "", videsinull(rshis.Fields("contenttype")), videsinull(rshis.Fields("contentdescription")), False, statutint, rshis.Fields("numero").Value, modeObjConsult, GenererBio, Nothing)
         End If
 
 
-        If OkPecho = False Then
+        If integrationOk = False Then
             MsgBox("Une erreur s'est produite pendant l'intégration de ce fichier dans IxraNix.", MsgBoxStyle.Critical, titreModuleCommunication)
         Else
 
@@ -1358,17 +1358,17 @@ L0:
             ' For a new patient the inbox row is always updated with the patient data.
             ' Otherwise the user decides.
             If integ_nouveaupatient Then
-                Pasduout = True
+                majBoiteReception = True
             Else
                 qrep = MsgBox("L'intégration de ce fichier dans IxraNix a été effectuée correctement." & vbCrLf & vbCrLf & "Désirez-vous mettre à jour la boite de réception avec les informations du dossier patient ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, titreModuleCommunication)
                 If qrep = MsgBoxResult.Yes Then
-                    Pasduout = True
+                    majBoiteReception = True
                 Else
-                    Pasduout = False
+                    majBoiteReception = False
                 End If
             End If
 
-            If Pasduout Then
+            If majBoiteReception Then
                 ' statut receives the result text from TraitementPieceJointeHPRIM and is used
                 ' to sort the inbox. etat 0 and dansfm True mark the row as integrated.
                 rshis.Edit()
@@ -1386,7 +1386,7 @@ L0:
                 integrerMessageDeRS = True
             End If
 
-        End If 'OkPecho = False Then
+        End If 'integrationOk = False Then
 
         Log("     Fin de l'intégration du fichier")
     End Function
@@ -1592,7 +1592,7 @@ L0:
         Dim sTmp As New VB6.FixedLengthString(255)
         Dim typedoc As String
         Dim numstatuts As Structures_publiques_services.statutIdentite
-        Dim chckflag As Boolean
+        Dim pjEstDossier As Boolean
         Log("Type Fichier = " & ct)
 
         ' With options/transaction = 1 in Filenameini, the database work below runs in one DAO
@@ -1614,7 +1614,7 @@ L0:
             rss.Close()
         End If
 
-        chckflag = False
+        pjEstDossier = False
         Try
             ' Content types are compared in lower case. A patient-folder file writes nothing
             ' here, so the transaction is rolled back and success is returned.
@@ -1706,7 +1706,7 @@ L0:
                     ' the row being updated. The transaction is committed at once, so no
                     ' correspondance row or history update is made here.
                     If System.IO.Directory.Exists(pj_hprim) Then
-                        chckflag = True
+                        pjEstDossier = True
                         traiterMessage.forcerIdentPatientCDA = identpatient
                         aj_numero_historique = NoHistoAmodifier
                         traiterMessage.interpreteMessageDossierLoc(pj_hprim, False)
@@ -1868,7 +1868,7 @@ L0:
                         ' integrated. On a re-integration dansfm is already True and the file
                         ' is kept.
                         If rschisto.Fields("dansfm").Value = False Then
-                            If chckflag Then
+                            If pjEstDossier Then
 
                                 System.IO.Directory.Delete(pj_hprim, True)
                             Else

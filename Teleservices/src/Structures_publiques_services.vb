@@ -100,20 +100,20 @@ Public Class WebSocketClient
                 'get bit 4 to 7 from byte 1 => opcode
                 Dim bit47 As Integer = bytes(0)
 
-                Dim bitAyy As New BitArray(8)
+                Dim bits As New BitArray(8)
                 For bitIndex As Integer = 0 To 7
 
                     If bit47 - Math.Pow(2, 7 - bitIndex) >= 0 Then
-                        bitAyy(bitIndex) = True
+                        bits(bitIndex) = True
                         bit47 = bit47 - Math.Pow(2, 7 - bitIndex)
                     Else
-                        bitAyy(bitIndex) = False
+                        bits(bitIndex) = False
                     End If
 
                 Next
 
                 Dim bitString As String = ""
-                For Each bit As Boolean In bitAyy
+                For Each bit As Boolean In bits
 
                     If bit Then
                         bitString = bitString + "1"

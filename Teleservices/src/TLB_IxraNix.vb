@@ -374,14 +374,14 @@ Public Class TLB_IxraNix
         rec.Close()
         rec = Nothing
     End Function
-    Public Function CreerSpecialite(ByRef db As Database, ByVal lib_Renamed As String) As Integer
+    Public Function CreerSpecialite(ByRef db As Database, ByVal libelle As String) As Integer
         Dim rec As DAO.Recordset
         ' Quotes in the name are doubled so the value stays inside the double-quoted literal, e.g.
         ' O"R becomes "O""R"; an existing specialty returns its id and no duplicate is added.
-        rec = db.OpenRecordset("select * from specialites where specialite = """ & Replace(lib_Renamed, """", """""") & """")
+        rec = db.OpenRecordset("select * from specialites where specialite = """ & Replace(libelle, """", """""") & """")
         If rec.EOF Then
             rec.AddNew()
-            rec.Fields("specialite").Value = lib_Renamed
+            rec.Fields("specialite").Value = libelle
             ' identspe is not set here either and is read before Update.
             CreerSpecialite = rec.Fields("identspe").Value
             rec.Update()

@@ -692,11 +692,11 @@ Public Module Vitale_function
             Return -4 '(page N°4 du Manuel API appli)
         End If
 
-        Dim ihc As Integer
-        ihc = struct140(iIndex + 1).Type
+        Dim typeBloc As Integer
+        typeBloc = struct140(iIndex + 1).Type
         pbuf = SSVBloc2Buffer(struct140(iIndex + 1))
         ' The block type is the return value, as with the library call.
-        Return ihc
+        Return typeBloc
     End Function
     ''' <summary>
     ''' conversion des structures CV lues en ancienne norme vers le format 140

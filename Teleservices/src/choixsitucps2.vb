@@ -17,10 +17,10 @@ Public Class choixsitucps2
             Exit Sub
         End If
 
-        Dim iii As Short
-        For iii = 1 To 5000
+        Dim i As Short
+        For i = 1 To 5000
             System.Windows.Forms.Application.DoEvents()
-        Next iii
+        Next i
         ' Both values hold the 1-based situation number, matching the indexes used in situcps.
         situec2 = List1.SelectedIndex + 1
         numSituation = List1.SelectedIndex + 1

@@ -292,13 +292,13 @@ Public Class destinataireMsSante
         Else
             ' si on ne sait pas le mail patient ou medecin, recherche de mail dans le médecinligne si on a un numna, on recherche par n°RPPS/adeli
             If videsinothing(recherche.infosMedecin.IdentificationNationalePP).Length > 0 Then
-                Dim medecinsateur As List(Of CDAReader.annuaireSante) = accesMSSante.rechercherMailsMedecinParId(recherche.infosMedecin.IdentificationNationalePP)
-                For Each m In medecinsateur
+                Dim medecins As List(Of CDAReader.annuaireSante) = accesMSSante.rechercherMailsMedecinParId(recherche.infosMedecin.IdentificationNationalePP)
+                For Each m In medecins
                     dest.Add(m.mailMsSante)
                 Next
                 'sinon on rechercher selon le nom / prenom
             Else
-                Dim medecinsateur As List(Of accesMSSante.medecinRecherche) = accesMSSante.rechercherMedecin(recherche.infosMedecin.nom & " " & recherche.infosMedecin.prenom)
+                Dim medecins As List(Of accesMSSante.medecinRecherche) = accesMSSante.rechercherMedecin(recherche.infosMedecin.nom & " " & recherche.infosMedecin.prenom)
             End If
         End If
 

@@ -2303,7 +2303,7 @@ Public Class RtfPrinter
                             max = 0
                             printerY = 0
                             estFooter = False
-                            Dim eee As Integer = optionsImpressionRTFActuelles.h(0)
+                            Dim dernierIndexH As Integer = optionsImpressionRTFActuelles.h(0)
                             ReDim Preserve optionsImpressionRTFActuelles.h(optionsImpressionRTFActuelles.h.Length + optionsImpressionRTFActuelles.indexHFooter - optionsImpressionRTFActuelles.indexHHeader - 1)
                             For i As Integer = optionsImpressionRTFActuelles.h.Length - 1 To optionsImpressionRTFActuelles.h(0) Step -1
                                 optionsImpressionRTFActuelles.h(i) = optionsImpressionRTFActuelles.h(i - (optionsImpressionRTFActuelles.indexHFooter - optionsImpressionRTFActuelles.indexHHeader))
@@ -2315,7 +2315,7 @@ Public Class RtfPrinter
                             Call imprRTF(graphic, default_font, pourMesure)
                             estSubHeaderFooter = False
                             estTableau = False
-                            optionsImpressionRTFActuelles.h(0) = eee + (optionsImpressionRTFActuelles.indexHFooter - optionsImpressionRTFActuelles.indexHHeader)
+                            optionsImpressionRTFActuelles.h(0) = dernierIndexH + (optionsImpressionRTFActuelles.indexHFooter - optionsImpressionRTFActuelles.indexHHeader)
                             printerY = printerYMoinsSautHaut
                         End If
                     End If
