@@ -262,7 +262,6 @@ Public Module ApcvService
                 Dim detail As String = ""
                 Dim error_message As String = ServiceCommon.GetMessageFault(may_fault, detail)
 
-                '#1226
                 Dim ligne_erreur As String = Date.Now.ToLongDateString & ": " & "message id = " & LPS.Id & ": cps = " & id_National & ": lpsInst = " & LPS.LPS.Instance & " : erreur = " & error_message
                 My.Computer.FileSystem.WriteAllText(cheminInstanceApplication & "/TLSI/FisiAPCV.log", ligne_erreur, True)
 
@@ -308,7 +307,6 @@ Public Module ApcvService
             End If
 
             ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
-            '#1226
             Dim ligne_erreur As String = Date.Now.ToLongDateString & ": " & "cps = " & id_National & " : erreur = " & error_message
             My.Computer.FileSystem.WriteAllText(cheminInstanceApplication & "/TLSI/FisiAPCV.log", ligne_erreur, True)
 
@@ -382,7 +380,6 @@ Public Module ApcvService
                 Dim detail As String = ""
                 Dim error_message As String = ServiceCommon.GetMessageFault(may_fault, detail)
 
-                '#1226
                 Dim ligne_erreur As String = Date.Now.ToLongDateString & ": " & "message id = " & LPS.Id & ": cps = " & id_National & ": lpsInst = " & LPS.LPS.Instance & " : erreur = " & error_message
                 My.Computer.FileSystem.WriteAllText(Application.StartupPath & "/TLSI/FisiAPCV.log", ligne_erreur, True)
 
@@ -425,7 +422,6 @@ Public Module ApcvService
             End If
 
             ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
-            '#1226
             Dim ligne_erreur As String = Date.Now.ToLongDateString & ": " & "cps = " & id_National & " : erreur = " & error_message
             My.Computer.FileSystem.WriteAllText(Application.StartupPath & "/TLSI/FisiAPCV.log", ligne_erreur, True)
 
