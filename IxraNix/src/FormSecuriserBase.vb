@@ -104,7 +104,7 @@ Public Class FormSecuriserBase
                     fr_s.Close()
 
 
-                    Dim lResultat As Byte() = CryptoUtil.edfpa(p_data_decrypter, Marshal.PtrToStringAnsi(Marshal.SecureStringToGlobalAllocAnsi(MODUL_MP.mDeLaBase)))
+                    Dim lResultat As Byte() = CryptoUtil.EncryptDataFromPassword_Aes(p_data_decrypter, Marshal.PtrToStringAnsi(Marshal.SecureStringToGlobalAllocAnsi(MODUL_MP.mDeLaBase)))
 
                     ' Runs in both modes; the source file stays in place beside its ".cry" copy.
                     StreamUtil.ExporterDataDansFichier(lResultat, rs2.Fields("nomfichier").Value & ".cry")

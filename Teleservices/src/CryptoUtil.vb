@@ -43,7 +43,7 @@ Public Module CryptoUtil
     ''' <summary>
     ''' Encrypts data with the password, in the layout DecryptDataFromPassword_Aes reads.
     ''' </summary>
-    Public Function edfpa(ByVal data As Byte(), ByVal motDePasse As String) As Byte()
+    Public Function EncryptDataFromPassword_Aes(ByVal data As Byte(), ByVal motDePasse As String) As Byte()
         Dim sel(15) As Byte
         Using rng As RandomNumberGenerator = RandomNumberGenerator.Create()
             rng.GetBytes(sel)
