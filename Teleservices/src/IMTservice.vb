@@ -216,14 +216,14 @@ Public Module IMTservice
             Try
 
                 Dim contexteBam As ContexteBAM = Create_Bam(type_Id_National & id_National, False)
-                Dim ValeurAdresseTest As SI_REQMT_SI_REQMT = Create_interrogeIMT()
-                If ValeurAdresseTest.Temps.ToString Is Nothing Or ValeurAdresseTest.ToString = "" Then
+                Dim requeteMT As SI_REQMT_SI_REQMT = Create_interrogeIMT()
+                If requeteMT.Temps.ToString Is Nothing Or requeteMT.ToString = "" Then
                     Dim exception As New Exception("<Temps> incorrect ou non défini, appel du service impossible")
                     Throw exception
                 End If
-                Teleservices.ServiceCommon.SerializeToFile(cheminInstanceApplication & "/TLSI/testIMT.xml", ValeurAdresseTest, "https://qualiflps.services-ps.ameli.fr/lps")
+                Teleservices.ServiceCommon.SerializeToFile(cheminInstanceApplication & "/TLSI/testIMT.xml", requeteMT, "https://qualiflps.services-ps.ameli.fr/lps")
 
-                Dim requeteIMT As New InfoMTRequest(contexteLps, headerSecurity, contexteBam, ServiceCommon.CreateMessageID(), ValeurAdresseTest)
+                Dim requeteIMT As New InfoMTRequest(contexteLps, headerSecurity, contexteBam, ServiceCommon.CreateMessageID(), requeteMT)
 
 
                 Dim injection As Integer = GetPrivateProfileInt("agrement", "injection", 0, tcecini)
