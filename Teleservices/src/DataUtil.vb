@@ -22,14 +22,14 @@ Module DataUtil
             ' Short, 4 for Integer, 8 for Long and Double.
             bw.Write(If(elementValue Is Nothing, CType(0, Short), CShort(elementValue)))
         ElseIf elementType Is GetType(Integer) Then
-            bw.Write(If(elementValue Is Nothing, CInt(0), CInt(elementValue)))
+            bw.Write(If(elementValue Is Nothing, 0, CInt(elementValue)))
         ElseIf elementType Is GetType(Long) Then
             bw.Write(If(elementValue Is Nothing, CLng(0), CLng(elementValue)))
         ElseIf elementType Is GetType(Double) Then
-            bw.Write(If(elementValue Is Nothing, CDbl(0.0), CDbl(elementValue)))
+            bw.Write(If(elementValue Is Nothing, 0.0, CDbl(elementValue)))
         ElseIf elementType Is GetType(Boolean) Then
             ' A Boolean takes one byte.
-            bw.Write(If(elementValue Is Nothing, CBool(False), CBool(elementValue)))
+            bw.Write(If(elementValue Is Nothing, False, CBool(elementValue)))
         End If
     End Sub
 
