@@ -1383,8 +1383,7 @@ L2:     MssgErreur(Mssg, True, True, True)
                     If fDestination.Name <> "date_preleve" Then
                         fDestination.Value = CType("1/1/1900", DateTime)
                     Else
-                        Dim MssgStrT As String = ""
-                        StopDev(MssgStrT)
+                        StopDev("")
                     End If
                     If IsDBNull(fOrigine.Value) And Not fDestination.Required Then
                         fDestination.Value = System.DBNull.Value

@@ -254,8 +254,7 @@ Public Module ImprimanteUtil
             ' pages are made and any remaining text is dropped after the popup.
             If section.Pages.Count = 10 Then structures_publiques_generalesVB.teleservices_librairie.afficherPopUp("Vous avez dépassé la maximum de page (10), les pages suivantes ne seront pas imprimées", PopupErreurType.Avertissement, "") : Exit Do
 
-            Dim page As Spire.Pdf.PdfPageBase = section.Pages.Add()
-            imp.page = page
+            imp.page = section.Pages.Add()
 
             imp.nextPage = False
 

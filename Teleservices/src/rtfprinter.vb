@@ -1227,8 +1227,7 @@ Public Class RtfPrinter
                         styllRTF.estMultiplePolice = False
                     End If
                 ElseIf fontId = "sl" Then 'Interligne
-                    Dim indexT As Integer = zerosivideInt(lireNombre(tmpstr))
-                    styllRTF.tailleInterligne = indexT
+                    styllRTF.tailleInterligne = zerosivideInt(lireNombre(tmpstr))
                 ElseIf fontId = "brdrb" Then 'bordure inférieure
                     If infBordure Is Nothing Then
                         infBordure = New infoBordure
