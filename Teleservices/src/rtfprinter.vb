@@ -397,8 +397,8 @@ Public Class RtfPrinter
         ' fin des couleurs
 
         'On recupère les marges
-        Dim marge As String = "\stylesheet"
-        Dim indexStylesheet As Integer = tmpstr.IndexOf(marge)
+        Dim baliseStylesheet As String = "\stylesheet"
+        Dim indexStylesheet As Integer = tmpstr.IndexOf(baliseStylesheet)
         'On n'a pas besoin de retenir le contenu du \stylesheet, c'est juste une balise qui ne concerne pas l'entête
         If indexStylesheet > 0 Then
             Dim strStlSheet As String = lireBalise(tmpstr, indexStylesheet)
@@ -1404,7 +1404,7 @@ Public Class RtfPrinter
     Public Function getLongueurTexte(ByRef graphic As clImpression, ByVal textToPrint As String) As Integer
         If (Right(textToPrint, 1) = " ") Then
         End If
-        Dim speciale As Long = _PixelsToTwipsX(graphic.measureStringFormat(textToPrint, printerFont, 2000, New StringFormat(StringFormatFlags.MeasureTrailingSpaces)).Width)
+        Dim longueur As Long = _PixelsToTwipsX(graphic.measureStringFormat(textToPrint, printerFont, 2000, New StringFormat(StringFormatFlags.MeasureTrailingSpaces)).Width)
         Dim compBlanc As Integer = 0
         For i As Integer = 0 To textToPrint.Length - 1
             If textToPrint.Chars(i) = " " Then
@@ -1412,15 +1412,15 @@ Public Class RtfPrinter
             Else
             End If
         Next i
-        If speciale > optionsImpressionRTFActuelles.styllRTF.tailleCaracterePolice Then
+        If longueur > optionsImpressionRTFActuelles.styllRTF.tailleCaracterePolice Then
             If (graphic.compterLesBlancsPourLaLongueur) Then
-                speciale = CType(speciale - (optionsImpressionRTFActuelles.styllRTF.tailleCaracterePolice * 0.09 * (textToPrint.Length - (compBlanc / 2))), Integer)
+                longueur = CType(longueur - (optionsImpressionRTFActuelles.styllRTF.tailleCaracterePolice * 0.09 * (textToPrint.Length - (compBlanc / 2))), Integer)
             Else
-                speciale = CType(speciale - (optionsImpressionRTFActuelles.styllRTF.tailleCaracterePolice * 0.065 * 595 / 842 * (textToPrint.Length - (compBlanc / 2))), Integer)
+                longueur = CType(longueur - (optionsImpressionRTFActuelles.styllRTF.tailleCaracterePolice * 0.065 * 595 / 842 * (textToPrint.Length - (compBlanc / 2))), Integer)
             End If
-            speciale = CType(speciale - optionsImpressionRTFActuelles.styllRTF.tailleCaracterePolice, Integer)
+            longueur = CType(longueur - optionsImpressionRTFActuelles.styllRTF.tailleCaracterePolice, Integer)
         End If
-        Return CType(speciale, Integer)
+        Return CType(longueur, Integer)
     End Function
     ''' <summary>
     ''' \picw and \pich are divided by 2540 per inch and drawn at 96 per inch, after applying the
