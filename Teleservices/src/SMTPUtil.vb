@@ -242,8 +242,8 @@ Public Module SMTPUtil
         If nomCertificat = "" Then Return Nothing
         Dim cert As X509Certificate2 = CertificateUtil.GetCertificateFromStore(StoreName.My, nomCertificat)
         Dim forcageRechargementCertificatCourant As Integer = GetPrivateProfileInt("general", "forceRechargeCertificat", 0, tcecini)
-        Dim forcageRecahrgementProchainCertificat = GetPrivateProfileInt("general", "forceRechargeProchainCertificat", 0, tcecini)
-        If forcageRecahrgementProchainCertificat = 1 Then
+        Dim forcageRechargementProchainCertificat = GetPrivateProfileInt("general", "forceRechargeProchainCertificat", 0, tcecini)
+        If forcageRechargementProchainCertificat = 1 Then
             forcageRechargementCertificatCourant = 1
             WritePrivateProfileString("general", "forceRechargeProchainCertificat", "0", tcecini)
         End If

@@ -1948,19 +1948,19 @@ Public Class RtfPrinter
     ''' Same mapping as toLowerscript, using the superscript tables.
     ''' </summary>
     Public Shared Function toSuperscript(ByVal str As String) As String
-        Dim superscrpitStr As String = ""
+        Dim superscriptStr As String = ""
         Dim strTab() As Byte = System.Text.Encoding.ASCII.GetBytes(str)
         For i As Integer = 0 To strTab.Length - 1
             Dim c As Integer = strTab(i)
             If c >= 48 And c <= 57 Then
-                superscrpitStr += superscriptNbr(c - 48)
+                superscriptStr += superscriptNbr(c - 48)
             ElseIf c >= 65 And c <= 90 Then
-                superscrpitStr += superscriptChr(c - 65)
+                superscriptStr += superscriptChr(c - 65)
             ElseIf c >= 97 And c <= 122 Then
-                superscrpitStr += superscriptChr(c - 97)
+                superscriptStr += superscriptChr(c - 97)
             End If
         Next i
-        Return superscrpitStr
+        Return superscriptStr
     End Function
     Public Shared Function LowerscriptToNormal(ByVal str As String) As String
         Dim res As String = ""
