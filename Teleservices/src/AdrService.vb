@@ -152,7 +152,7 @@ Public Module AdrService
             messagelog = Format(Now, "dd/MM/yyyy;HH:mm:ss:ff") & ";REQUETE;DEB;" & Format(noreq, "00000000") & vbCrLf
             ' Leading zeros are removed, then the value is padded back to 12: "0123" gives
             ' "000000000123".
-            Dim os As String = numserie.ToString.TrimStart("0"c).PadLeft(12, "0"c)
+            Dim os As String = numserie.TrimStart("0"c).PadLeft(12, "0"c)
             Dim identifiant As String = ServiceCommon.identifiant_Type & ServiceCommon.cle_Identifiant_Type
 
             ' In replacement mode the replaced identifier is sent. Only TELTAREX appends its key.

@@ -228,7 +228,7 @@ Public Module DMTiService
 
             Dim securityHdr As New SecurityHeaderType
 
-            Dim argIdNumPS = numserie.ToString.TrimStart("0"c).PadLeft(12, "0"c)
+            Dim argIdNumPS = numserie.TrimStart("0"c).PadLeft(12, "0"c)
             Dim argIdTypeNumPs = identifiant_Type & cle_Identifiant_Type
 
             ' In replacement mode, the replacing doctor's identifier and key are sent in place of

@@ -167,7 +167,7 @@ Public Module IMTservice
             If GetPrivateProfileInt("FisiHRI", "tracexmlrq", 0, tcecini) = 1 Then
 
             End If
-            Dim numSerieBinary As String = numserie.ToString.TrimStart("0"c).PadLeft(12, "0"c)
+            Dim numSerieBinary As String = numserie.TrimStart("0"c).PadLeft(12, "0"c)
             Dim identifiantMedecin As String = identifiant_Type & cle_Identifiant_Type
 
             ' In replacement mode the replacing doctor's identifier is sent. TELTAREX appends

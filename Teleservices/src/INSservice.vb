@@ -229,7 +229,7 @@ Public Module INSservice
             Dim numMatricule As String = ""
             Dim identifiant As String = identifiant_Type + cle_Identifiant_Type
             If numserie <> Nothing Then
-                numMatricule = numserie.ToString().TrimStart("0"c).PadLeft(12, "0"c)
+                numMatricule = numserie.TrimStart("0"c).PadLeft(12, "0"c)
             End If
             If Not nomApplication = "IXRANIX" Then 'remplacement
                 If moderemplacement = 1 Then
@@ -493,7 +493,7 @@ Public Module INSservice
             Dim assertions1(0) As ServiceICIR.AssertionType
             ' Leading zeros are stripped then padded back to 12 digits: "000123" gives
             ' "000000000123", and an all-zero or empty serial gives twelve zeros.
-            Dim numMatricule As String = numserie.ToString().TrimStart("0"c).PadLeft(12, "0"c)
+            Dim numMatricule As String = numserie.TrimStart("0"c).PadLeft(12, "0"c)
             Dim identifiant As String = identifiant_Type + cle_Identifiant_Type
             If Not nomApplication = "IXRANIX" Then 'remplacement
                 If moderemplacement = 1 Then
