@@ -286,8 +286,7 @@ L0:
 
                 Dim id = tbd.CreateIndex("num")
 
-                Dim flds = id.Fields
-                flds.Append(id.CreateField("num"))
+                id.Fields.Append(id.CreateField("num"))
                 id.Primary = True
                 id.Unique = True
 

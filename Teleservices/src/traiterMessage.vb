@@ -236,8 +236,7 @@ suite:
             Return ""
         End If
         If CDAEnCours.patient Is Nothing Then
-            Dim st As String = "Pas de Patient dans le CDA"
-            Log(st)
+            Log("Pas de Patient dans le CDA")
             annule = True
             Return ""
         End If
