@@ -156,7 +156,7 @@ Public Module IMTservice
                 End Try
             End If
 
-            Dim hriserviceclient As New Teleservices.DMTServiceClient
+            Dim imtServiceClient As New Teleservices.DMTServiceClient
             Dim headerSecurity As New Teleservices.SecurityHeaderType
 
             Dim lastSequenceNumber As Long = 0
@@ -180,7 +180,7 @@ Public Module IMTservice
                 End If
             End If
 
-            Dim common_service_initResult As Boolean = common_service_initialization(useVitale, identifiantMedecin, Code_specialite, type_Id_National & id_National, numserie.PadLeft(12, "0"c), compteur, G_resCPS, G_resVitale, hriserviceclient.Endpoint, "", "")
+            Dim common_service_initResult As Boolean = common_service_initialization(useVitale, identifiantMedecin, Code_specialite, type_Id_National & id_National, numserie.PadLeft(12, "0"c), compteur, G_resCPS, G_resVitale, imtServiceClient.Endpoint, "", "")
 
             ' If initialization fails, the method returns without any callback, so the caller
             ' is not notified and the status is left unchanged.
@@ -235,7 +235,7 @@ Public Module IMTservice
                 Else
 
 
-                    Dim RepondreIMT As InfoMTResponse = hriserviceclient.LireMT(requeteIMT)
+                    Dim RepondreIMT As InfoMTResponse = imtServiceClient.LireMT(requeteIMT)
                     ' Written twice: to the working file, which handle_IMT_response reads when
                     ' given no path, and to the day's cache file.
                     Teleservices.ServiceCommon.SerializeToFile(cheminInstanceApplication & "/TLSI/IMTResponse.xml", RepondreIMT, "https://qualiflps.services-ps.ameli.fr/lps")
