@@ -156,7 +156,7 @@ Public Module IMTservice
                 End Try
             End If
 
-            Dim hriserviceclient As New Teleservices.DMTServiceClient
+            Dim imtServiceClient As New Teleservices.DMTServiceClient
             Dim headerSecurity As New Teleservices.SecurityHeaderType
 
             Dim lastSequenceNumber As Long = 0
@@ -167,7 +167,7 @@ Public Module IMTservice
             If GetPrivateProfileInt("FisiHRI", "tracexmlrq", 0, tcecini) = 1 Then
 
             End If
-            Dim numSerieBinary As String = numserie.ToString.TrimStart("0"c).PadLeft(12, "0"c)
+            Dim numSerieBinary As String = numserie.TrimStart("0"c).PadLeft(12, "0"c)
             Dim identifiantMedecin As String = identifiant_Type & cle_Identifiant_Type
 
             ' In replacement mode the replacing doctor's identifier is sent. TELTAREX appends
@@ -180,7 +180,7 @@ Public Module IMTservice
                 End If
             End If
 
-            Dim common_service_initResult As Boolean = common_service_initialization(useVitale, identifiantMedecin, Code_specialite, type_Id_National & id_National, numserie.PadLeft(12, "0"c), compteur, G_resCPS, G_resVitale, hriserviceclient.Endpoint, "", "")
+            Dim common_service_initResult As Boolean = common_service_initialization(useVitale, identifiantMedecin, Code_specialite, type_Id_National & id_National, numserie.PadLeft(12, "0"c), compteur, G_resCPS, G_resVitale, imtServiceClient.Endpoint, "", "")
 
             ' If initialization fails, the method returns without any callback, so the caller
             ' is not notified and the status is left unchanged.
@@ -216,14 +216,14 @@ Public Module IMTservice
             Try
 
                 Dim contexteBam As ContexteBAM = Create_Bam(type_Id_National & id_National, False)
-                Dim ValeurAdresseTest As SI_REQMT_SI_REQMT = Create_interrogeIMT()
-                If ValeurAdresseTest.Temps.ToString Is Nothing Or ValeurAdresseTest.ToString = "" Then
+                Dim requeteMT As SI_REQMT_SI_REQMT = Create_interrogeIMT()
+                If requeteMT.Temps.ToString Is Nothing Or requeteMT.ToString = "" Then
                     Dim exception As New Exception("<Temps> incorrect ou non défini, appel du service impossible")
                     Throw exception
                 End If
-                Teleservices.ServiceCommon.SerializeToFile(cheminInstanceApplication & "/TLSI/testIMT.xml", ValeurAdresseTest, "https://qualiflps.services-ps.ameli.fr/lps")
+                Teleservices.ServiceCommon.SerializeToFile(cheminInstanceApplication & "/TLSI/testIMT.xml", requeteMT, "https://qualiflps.services-ps.ameli.fr/lps")
 
-                Dim requeteIMT As New InfoMTRequest(contexteLps, headerSecurity, contexteBam, ServiceCommon.CreateMessageID(), ValeurAdresseTest)
+                Dim requeteIMT As New InfoMTRequest(contexteLps, headerSecurity, contexteBam, ServiceCommon.CreateMessageID(), requeteMT)
 
 
                 Dim injection As Integer = GetPrivateProfileInt("agrement", "injection", 0, tcecini)
@@ -235,7 +235,7 @@ Public Module IMTservice
                 Else
 
 
-                    Dim RepondreIMT As InfoMTResponse = hriserviceclient.LireMT(requeteIMT)
+                    Dim RepondreIMT As InfoMTResponse = imtServiceClient.LireMT(requeteIMT)
                     ' Written twice: to the working file, which handle_IMT_response reads when
                     ' given no path, and to the day's cache file.
                     Teleservices.ServiceCommon.SerializeToFile(cheminInstanceApplication & "/TLSI/IMTResponse.xml", RepondreIMT, "https://qualiflps.services-ps.ameli.fr/lps")

@@ -286,8 +286,7 @@ L0:
 
                 Dim id = tbd.CreateIndex("num")
 
-                Dim flds = id.Fields
-                flds.Append(id.CreateField("num"))
+                id.Fields.Append(id.CreateField("num"))
                 id.Primary = True
                 id.Unique = True
 
@@ -762,8 +761,7 @@ L0:
             Else
                 sql = "SELECT * FROM historique WHERE numero = " & numMess
             End If
-            Dim rs As DAO.Recordset = db.OpenRecordset(sql)
-            Return rs
+            Return db.OpenRecordset(sql)
         Else
             Return Nothing
         End If
@@ -929,11 +927,11 @@ L0:
                     If IsNumeric(keys(0)) And IsNumeric(keys(1)) Then
                         ' associer ce msg à un pat :
                         Dim id_ps As Integer
-                        Dim randocs As infosDocument = teleservices_dossier_patient.getInfosDocument(CInt(keys(0)), CInt(keys(1)))
-                        If randocs Is Nothing Then
+                        Dim infosDoc As infosDocument = teleservices_dossier_patient.getInfosDocument(CInt(keys(0)), CInt(keys(1)))
+                        If infosDoc Is Nothing Then
                             id_ps = 0
                         Else
-                            id_ps = randocs.idPatient
+                            id_ps = infosDoc.idPatient
                         End If
                         infosPat = teleservices_librairie.getInfosPatientBaseIdent(id_ps)
                     End If
@@ -1138,10 +1136,10 @@ L0:
                 If keys.Length = 2 Then
                     If IsNumeric(keys(0)) And IsNumeric(keys(1)) Then
                         ' associer ce msg à un pat :
-                        Dim randocs As infosDocument = teleservices_dossier_patient.getInfosDocument(CInt(keys(0)), CInt(keys(1)))
+                        Dim infosDoc As infosDocument = teleservices_dossier_patient.getInfosDocument(CInt(keys(0)), CInt(keys(1)))
                         Dim id_ps As Integer = 0
-                        If Not randocs Is Nothing Then
-                            id_ps = randocs.idPatient
+                        If Not infosDoc Is Nothing Then
+                            id_ps = infosDoc.idPatient
                         End If
                         infosPat = teleservices_librairie.getInfosPatientBaseIdent(id_ps)
                     End If
@@ -1217,13 +1215,13 @@ L0:
     ''' even though the documents have already been filed.
     ''' </summary>
     Public Function integrerMessageDeRS(ByRef rshis As DAO.Recordset) As Boolean
-        Dim Pasduout As Boolean
+        Dim majBoiteReception As Boolean
         Dim qrep As MsgBoxResult
 
         Dim chemicorres As String
         Dim statutint As String = ""
 
-        Dim OkPecho As Boolean
+        Dim integrationOk As Boolean
 
         ' A row already integrated needs explicit confirmation. Any answer other than Yes
         ' stops here with False.
@@ -1261,8 +1259,8 @@ L0:
         ' integration stops.
         If zerosinull(rshis.Fields("patient")) = 0 Then
 
-            Dim formknul2 As New integ()
-            formknul2.ShowDialog()
+            Dim formInteg As New integ()
+            formInteg.ShowDialog()
         Else
             integ_identifiant = zerosinull(rshis.Fields("patient"))
         End If
@@ -1275,13 +1273,13 @@ L0:
         Log("     Intégration dans IxraNix du fichier : " & rshis.Fields("fichier").Value)
 
         Dim pramedecin, pralaboratoire, pratypeMess As String
-        Dim sss As String
+        Dim valeurIni As String
         Dim numMed As String
         Dim lu As Integer
 
-        sss = New String(" "c, 255)
-        lu = GetPrivateProfileString("MsSante", "nationalId", "", sss, 255, hprimIni)
-        numMed = Strings.Left(sss, lu)
+        valeurIni = New String(" "c, 255)
+        lu = GetPrivateProfileString("MsSante", "nationalId", "", valeurIni, 255, hprimIni)
+        numMed = Strings.Left(valeurIni, lu)
         If numMed.Length > 0 Then
             Log("          Par Médecin num : " & numMed)
         End If
@@ -1302,16 +1300,16 @@ L0:
         ' case-insensitive under Option Compare Text, and a missing row gives "".
         Dim GenererBio As Boolean = IIf(LireParametreLCMKermed(KermedDb, Trim(videsinull(rshis.Fields("Emetteur"))), Trim(videsinull(rshis.Fields("Ldest"))), Trim(videsinull(rshis.Fields("Mdest"))), "genererbio", "") = "True", True, False)
 
-        OkPecho = True
-        ' A "Suppression" row files no attachment. OkPecho stays True so that the removal
+        integrationOk = True
+        ' A "Suppression" row files no attachment. integrationOk stays True so that the removal
         ' below still runs.
         If Videsinull(rshis.Fields("Mdest")) = "Suppression" Then
         Else
-            OkPecho = TraitementPieceJointeHPRIM(Videsinull(rshis.Fields("fichier")), integ_bd, KermedDb, True, integ_identifiant, Videsinull(rshis.Fields("sujetmessage")), "", "", videsinull(rshis.Fields("contenttype")), videsinull(rshis.Fields("contentdescription")), False, statutint, rshis.Fields("numero").Value, modeObjConsult, GenererBio, Nothing)
+            integrationOk = TraitementPieceJointeHPRIM(Videsinull(rshis.Fields("fichier")), integ_bd, KermedDb, True, integ_identifiant, Videsinull(rshis.Fields("sujetmessage")), "", "", videsinull(rshis.Fields("contenttype")), videsinull(rshis.Fields("contentdescription")), False, statutint, rshis.Fields("numero").Value, modeObjConsult, GenererBio, Nothing)
         End If
 
 
-        If OkPecho = False Then
+        If integrationOk = False Then
             MsgBox("Une erreur s'est produite pendant l'intégration de ce fichier dans IxraNix.", MsgBoxStyle.Critical, titreModuleCommunication)
         Else
 
@@ -1359,17 +1357,17 @@ L0:
             ' For a new patient the inbox row is always updated with the patient data.
             ' Otherwise the user decides.
             If integ_nouveaupatient Then
-                Pasduout = True
+                majBoiteReception = True
             Else
                 qrep = MsgBox("L'intégration de ce fichier dans IxraNix a été effectuée correctement." & vbCrLf & vbCrLf & "Désirez-vous mettre à jour la boite de réception avec les informations du dossier patient ?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, titreModuleCommunication)
                 If qrep = MsgBoxResult.Yes Then
-                    Pasduout = True
+                    majBoiteReception = True
                 Else
-                    Pasduout = False
+                    majBoiteReception = False
                 End If
             End If
 
-            If Pasduout Then
+            If majBoiteReception Then
                 ' statut receives the result text from TraitementPieceJointeHPRIM and is used
                 ' to sort the inbox. etat 0 and dansfm True mark the row as integrated.
                 rshis.Edit()
@@ -1387,7 +1385,7 @@ L0:
                 integrerMessageDeRS = True
             End If
 
-        End If 'OkPecho = False Then
+        End If 'integrationOk = False Then
 
         Log("     Fin de l'intégration du fichier")
     End Function
@@ -1593,7 +1591,7 @@ L0:
         Dim sTmp As New VB6.FixedLengthString(255)
         Dim typedoc As String
         Dim numstatuts As Structures_publiques_services.statutIdentite
-        Dim chckflag As Boolean
+        Dim pjEstDossier As Boolean
         Log("Type Fichier = " & ct)
 
         ' With options/transaction = 1 in Filenameini, the database work below runs in one DAO
@@ -1606,7 +1604,7 @@ L0:
 
         ' numstatuts is the patient's most recent INS status by DateVerif. It is 0 when there
         ' is no DMP database or no row for the patient.
-        numstatuts = 0
+        numstatuts = Structures_publiques_services.statutIdentite.inconnu
         If Not dbaseDMP Is Nothing Then
             Dim rss = dbaseDMP.OpenRecordset("Select * FROM StatutINS WHERE idPatient = " & identpatient & " ORDER BY DateVerif DESC")
             If Not rss.EOF Then
@@ -1615,7 +1613,7 @@ L0:
             rss.Close()
         End If
 
-        chckflag = False
+        pjEstDossier = False
         Try
             ' Content types are compared in lower case. A patient-folder file writes nothing
             ' here, so the transaction is rolled back and success is returned.
@@ -1707,7 +1705,7 @@ L0:
                     ' the row being updated. The transaction is committed at once, so no
                     ' correspondance row or history update is made here.
                     If System.IO.Directory.Exists(pj_hprim) Then
-                        chckflag = True
+                        pjEstDossier = True
                         traiterMessage.forcerIdentPatientCDA = identpatient
                         aj_numero_historique = NoHistoAmodifier
                         traiterMessage.interpreteMessageDossierLoc(pj_hprim, False)
@@ -1781,7 +1779,7 @@ L0:
 
                     rscorres.Fields("datemaj").Value = System.DateTime.Now
                     ' A status of -4 marks the correspondance row with type 9999.
-                    If numstatuts = -4 Then
+                    If numstatuts = Structures_publiques_services.statutIdentite.VIDE_CERTIFIEE Then
                         rscorres.Fields("type").Value = 9999
                     End If
                     rscorres.Update(1, False)
@@ -1869,7 +1867,7 @@ L0:
                         ' integrated. On a re-integration dansfm is already True and the file
                         ' is kept.
                         If rschisto.Fields("dansfm").Value = False Then
-                            If chckflag Then
+                            If pjEstDossier Then
 
                                 System.IO.Directory.Delete(pj_hprim, True)
                             Else

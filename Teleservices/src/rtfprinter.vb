@@ -397,8 +397,8 @@ Public Class RtfPrinter
         ' fin des couleurs
 
         'On recupère les marges
-        Dim marge As String = "\stylesheet"
-        Dim indexStylesheet As Integer = tmpstr.IndexOf(marge)
+        Dim baliseStylesheet As String = "\stylesheet"
+        Dim indexStylesheet As Integer = tmpstr.IndexOf(baliseStylesheet)
         'On n'a pas besoin de retenir le contenu du \stylesheet, c'est juste une balise qui ne concerne pas l'entête
         If indexStylesheet > 0 Then
             Dim strStlSheet As String = lireBalise(tmpstr, indexStylesheet)
@@ -1227,8 +1227,7 @@ Public Class RtfPrinter
                         styllRTF.estMultiplePolice = False
                     End If
                 ElseIf fontId = "sl" Then 'Interligne
-                    Dim indexT As Integer = zerosivideInt(lireNombre(tmpstr))
-                    styllRTF.tailleInterligne = indexT
+                    styllRTF.tailleInterligne = zerosivideInt(lireNombre(tmpstr))
                 ElseIf fontId = "brdrb" Then 'bordure inférieure
                     If infBordure Is Nothing Then
                         infBordure = New infoBordure
@@ -1405,7 +1404,7 @@ Public Class RtfPrinter
     Public Function getLongueurTexte(ByRef graphic As clImpression, ByVal textToPrint As String) As Integer
         If (Right(textToPrint, 1) = " ") Then
         End If
-        Dim speciale As Long = _PixelsToTwipsX(graphic.measureStringFormat(textToPrint, printerFont, 2000, New StringFormat(StringFormatFlags.MeasureTrailingSpaces)).Width)
+        Dim longueur As Long = _PixelsToTwipsX(graphic.measureStringFormat(textToPrint, printerFont, 2000, New StringFormat(StringFormatFlags.MeasureTrailingSpaces)).Width)
         Dim compBlanc As Integer = 0
         For i As Integer = 0 To textToPrint.Length - 1
             If textToPrint.Chars(i) = " " Then
@@ -1413,15 +1412,15 @@ Public Class RtfPrinter
             Else
             End If
         Next i
-        If speciale > optionsImpressionRTFActuelles.styllRTF.tailleCaracterePolice Then
+        If longueur > optionsImpressionRTFActuelles.styllRTF.tailleCaracterePolice Then
             If (graphic.compterLesBlancsPourLaLongueur) Then
-                speciale = CType(speciale - (optionsImpressionRTFActuelles.styllRTF.tailleCaracterePolice * 0.09 * (textToPrint.Length - (compBlanc / 2))), Integer)
+                longueur = CType(longueur - (optionsImpressionRTFActuelles.styllRTF.tailleCaracterePolice * 0.09 * (textToPrint.Length - (compBlanc / 2))), Integer)
             Else
-                speciale = CType(speciale - (optionsImpressionRTFActuelles.styllRTF.tailleCaracterePolice * 0.065 * 595 / 842 * (textToPrint.Length - (compBlanc / 2))), Integer)
+                longueur = CType(longueur - (optionsImpressionRTFActuelles.styllRTF.tailleCaracterePolice * 0.065 * 595 / 842 * (textToPrint.Length - (compBlanc / 2))), Integer)
             End If
-            speciale = CType(speciale - optionsImpressionRTFActuelles.styllRTF.tailleCaracterePolice, Integer)
+            longueur = CType(longueur - optionsImpressionRTFActuelles.styllRTF.tailleCaracterePolice, Integer)
         End If
-        Return CType(speciale, Integer)
+        Return CType(longueur, Integer)
     End Function
     ''' <summary>
     ''' \picw and \pich are divided by 2540 per inch and drawn at 96 per inch, after applying the
@@ -1732,8 +1731,7 @@ Public Class RtfPrinter
     ''' </summary>
     Public Shared Function lireChaineInverse(ByVal str As String, ByVal pos As Integer) As String
         Dim res As String = ""
-        Dim idx As Integer = pos
-        For i As Integer = idx To 0 Step -1
+        For i As Integer = pos To 0 Step -1
             If str.Chars(i) = "\" Then
                 res = res + str.Chars(i)
                 Exit For
@@ -1950,19 +1948,19 @@ Public Class RtfPrinter
     ''' Same mapping as toLowerscript, using the superscript tables.
     ''' </summary>
     Public Shared Function toSuperscript(ByVal str As String) As String
-        Dim superscrpitStr As String = ""
+        Dim superscriptStr As String = ""
         Dim strTab() As Byte = System.Text.Encoding.ASCII.GetBytes(str)
         For i As Integer = 0 To strTab.Length - 1
             Dim c As Integer = strTab(i)
             If c >= 48 And c <= 57 Then
-                superscrpitStr += superscriptNbr(c - 48)
+                superscriptStr += superscriptNbr(c - 48)
             ElseIf c >= 65 And c <= 90 Then
-                superscrpitStr += superscriptChr(c - 65)
+                superscriptStr += superscriptChr(c - 65)
             ElseIf c >= 97 And c <= 122 Then
-                superscrpitStr += superscriptChr(c - 97)
+                superscriptStr += superscriptChr(c - 97)
             End If
         Next i
-        Return superscrpitStr
+        Return superscriptStr
     End Function
     Public Shared Function LowerscriptToNormal(ByVal str As String) As String
         Dim res As String = ""
@@ -2304,7 +2302,7 @@ Public Class RtfPrinter
                             max = 0
                             printerY = 0
                             estFooter = False
-                            Dim eee As Integer = optionsImpressionRTFActuelles.h(0)
+                            Dim dernierIndexH As Integer = optionsImpressionRTFActuelles.h(0)
                             ReDim Preserve optionsImpressionRTFActuelles.h(optionsImpressionRTFActuelles.h.Length + optionsImpressionRTFActuelles.indexHFooter - optionsImpressionRTFActuelles.indexHHeader - 1)
                             For i As Integer = optionsImpressionRTFActuelles.h.Length - 1 To optionsImpressionRTFActuelles.h(0) Step -1
                                 optionsImpressionRTFActuelles.h(i) = optionsImpressionRTFActuelles.h(i - (optionsImpressionRTFActuelles.indexHFooter - optionsImpressionRTFActuelles.indexHHeader))
@@ -2316,7 +2314,7 @@ Public Class RtfPrinter
                             Call imprRTF(graphic, default_font, pourMesure)
                             estSubHeaderFooter = False
                             estTableau = False
-                            optionsImpressionRTFActuelles.h(0) = eee + (optionsImpressionRTFActuelles.indexHFooter - optionsImpressionRTFActuelles.indexHHeader)
+                            optionsImpressionRTFActuelles.h(0) = dernierIndexH + (optionsImpressionRTFActuelles.indexHFooter - optionsImpressionRTFActuelles.indexHHeader)
                             printerY = printerYMoinsSautHaut
                         End If
                     End If
@@ -2955,8 +2953,8 @@ imprDernLigne:
         ' maxX is the right limit in twips. maxXSave is the width used for centring: the page's
         ' right edge, or the current column's own width.
         If estTableau And Not newColonne Then
-            maxX = CType(tabInfosList(indexTableau).posXTableau + tabInfosList(indexTableau).taillesColonnesTableau(tabInfosList(indexTableau).colonneActuelleTableau), Integer)
-            maxXSave = CType(tabInfosList(indexTableau).taillesColonnesTableau(tabInfosList(indexTableau).colonneActuelleTableau), Integer)
+            maxX = tabInfosList(indexTableau).posXTableau + tabInfosList(indexTableau).taillesColonnesTableau(tabInfosList(indexTableau).colonneActuelleTableau)
+            maxXSave = tabInfosList(indexTableau).taillesColonnesTableau(tabInfosList(indexTableau).colonneActuelleTableau)
             If (tabInfosList(indexTableau).colonneActuelleTableau > 0) Then
                 maxXSave = CType(maxXSave - tabInfosList(indexTableau).taillesColonnesTableau(tabInfosList(indexTableau).colonneActuelleTableau - 1), Integer)
             End If
@@ -3028,9 +3026,9 @@ imprDernLigne:
         ' In a table, the next line starts at the cell's left plus its padding. When the first
         ' remaining word alone is too wide for the cell, it is drawn as is and wrapping stops.
         If estTableau Then
-            printerX = CType(tabInfosList(indexTableau).posXTableau + tabInfosList(indexTableau).margeGaucheTableau, Integer)
+            printerX = tabInfosList(indexTableau).posXTableau + tabInfosList(indexTableau).margeGaucheTableau
             If tabInfosList(indexTableau).colonneActuelleTableau > 0 Then
-                printerX += CType(tabInfosList(indexTableau).taillesColonnesTableau(tabInfosList(indexTableau).colonneActuelleTableau - 1), Integer)
+                printerX += tabInfosList(indexTableau).taillesColonnesTableau(tabInfosList(indexTableau).colonneActuelleTableau - 1)
             End If
             Dim longueur1 As Single = graphic.measureStringFormat(tabStr(0), printerFont, 2000, New StringFormat(StringFormatFlags.MeasureTrailingSpaces)).Width
             If printerX + (_PixelsToTwipsX(longueur1)) > maxX Then 'La coupe de la chaine n'est pas également respectée
@@ -3083,7 +3081,7 @@ imprLigneCourante:
     ''' </summary>
     Public Sub drawStringJustified(ByRef graphic As clImpression, ByVal texte As String, ByVal printerFont As Font, ByVal printerBrush As clBrush, ByVal x As Integer, ByVal y As Integer, ByVal lengthOri As Integer, ByVal lenTotal As Integer)
         texte = RTrim(texte)
-        Dim tabString() As String = texte.Split(CType(" ", String))
+        Dim tabString() As String = texte.Split(" ")
         Dim posX As Double = x
         Dim incX As Double = ((CType((lenTotal - lengthOri), Double)) * 1.0 / (tabString.Length - 1))
         If incX > printerFont.Height Then
