@@ -28,7 +28,7 @@ Partial Friend Class Formparamprop
         Dim l_color As Integer
         If ComboTheme.SelectedIndex > -1 Then
             If ComboTheme.Text <> "Thème Standard" And _bttheme_0.Enabled = True Then
-                reponse = WritePrivateProfileString("option", "titretheme", CStr(ComboTheme.Text), Filenameini)
+                reponse = WritePrivateProfileString("option", "titretheme", ComboTheme.Text, Filenameini)
                 'mise en place de deux chaînes. 1 chaine lorsqu icone click, 2eme si on clique sur luttipcontrol
                 If CStr(_bttheme_0.Tag) = "true" Then
                     g_MSG_titre = FlashScreen.ChargerRessource(273)
@@ -81,7 +81,7 @@ Partial Friend Class Formparamprop
             End If
             If (ChoixImageBarre.Checked = True) Then
                 reponse = WritePrivateProfileString("option", "Perso_Barre", "2", Filenameini)
-                color = CStr(Text_Image_Barre.Text)
+                color = Text_Image_Barre.Text
                 reponse = WritePrivateProfileString("option", "image_barre", color, Filenameini)
                 ' The path is stored even when the file does not exist; the images are loaded only
                 ' when it does. Each Image.FromFile call opens its own image and keeps the file

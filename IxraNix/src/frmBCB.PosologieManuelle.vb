@@ -213,7 +213,7 @@ Partial Friend Class frmBCB
             NQ = Val(_Rtb_1.Text) + Val(_Rtb_2.Text)
         Else
             NQ = Val(_Rtb_1.Text) + Val(_Rtb_2.Text)
-            If NQ > 0 Then M1 = CInt(NQ) & " " & UP
+            If NQ > 0 Then M1 = NQ & " " & UP
         End If
 
         Q = Q & M1
@@ -259,7 +259,7 @@ Partial Friend Class frmBCB
             If _Rcb_5.SelectedItem IsNot Nothing Then
                 If Label5.Text <> "" Then
                     If Q <> "" Then Q = Q & " "
-                    Q = Q & Label5.Text.ToString
+                    Q = Q & Label5.Text
                 End If
                 If _Rtb_6.Text <> "" And _Rtb_7.Text <> "" Then
                     Naff = _Rtb_6.Text & " à " & _Rtb_7.Text
@@ -472,7 +472,7 @@ Partial Friend Class frmBCB
             Else
                 TotalPoso = G_LireChaineConditionnement(R_SaisiePoso.Code_CIP, R_SaisiePosoDec.Code_UP1, R_SaisiePosoDec.NbUP1, R_SaisiePoso.tous_les, NbModulo, NbMax, NbUPT)
             End If
-            RtbPosoDec.Text = CStr(RtbPosoDec.Text) & IIf(TotalPoso = "", "", vbCrLf & vbCrLf & TotalPoso)
+            RtbPosoDec.Text = RtbPosoDec.Text & IIf(TotalPoso = "", "", vbCrLf & vbCrLf & TotalPoso)
         Else
             RtbPosoDec.Text = ""
         End If
