@@ -559,8 +559,7 @@ Partial Friend Class Formexam
 
             Case "Coller"
                 ' Only plain text is pasted, so clipboard formatting is dropped.
-                Dim txt As String = System.Windows.Forms.Clipboard.GetText()
-                l_tld.SelectedText = txt
+                l_tld.SelectedText = System.Windows.Forms.Clipboard.GetText()
 
             Case "Supprimer"
                 l_tld.SelectedText = ""

@@ -66,8 +66,7 @@ Partial Class FormparamEtete
             cocher(CheckNomFichier, "correspondance", "nomdocnomfichier")
             TextMotif4.Text = lireini("correspondance", "motif", "")
             Text43.Text = lireini("exe", "scanexe", "")
-            Dim typedef As String = lireini("correspondance", "typedef", "vide")
-            Combo_type.SelectedIndex = Combo_type.FindStringExact(typedef)
+            Combo_type.SelectedIndex = Combo_type.FindStringExact(lireini("correspondance", "typedef", "vide"))
             cocher(cbWIA, "correspondance", "utiliserWIA")
 
             choisir(Option7, Option6, lireini("certificat", "ttxdef", "no"))

@@ -633,8 +633,7 @@ Partial Friend Class Formparamfliens
                         appnameini = "Options"
                         ' GetPrivateProfileInt returns the given default 0 when the key is absent,
                         ' so a missing setting leads to loadconfsave.
-                        Dim iniz As Integer = DeclareCS32.GetPrivateProfileInt(appnameini, "compressionZip", 0, Filenameini)
-                        If iniz = 0 Then
+                        If DeclareCS32.GetPrivateProfileInt(appnameini, "compressionZip", 0, Filenameini) = 0 Then
                             loadconfsave()
                             cmdApply.Enabled = False
                         Else

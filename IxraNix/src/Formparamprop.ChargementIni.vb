@@ -533,8 +533,7 @@ Partial Friend Class Formparamprop
             Lbl_2.Enabled = True
         End If
 
-        Dim psc As Integer = GetPrivateProfileInt("option", "PSC", 0, Filenameini)
-        If psc <> 0 Then
+        If GetPrivateProfileInt("option", "PSC", 0, Filenameini) <> 0 Then
             Bt_3.ImageIndex = 8
             Lbl_3.Enabled = True
         End If
@@ -549,8 +548,7 @@ Partial Friend Class Formparamprop
             Lbl_5.Enabled = True
         End If
 
-        Dim pharma As Integer = GetPrivateProfileInt("option", "Eprescription", 0, Filenameini)
-        If pharma <> 0 Then
+        If GetPrivateProfileInt("option", "Eprescription", 0, Filenameini) <> 0 Then
             Bt_6.ImageIndex = 8
             Lbl_6.Enabled = True
         End If

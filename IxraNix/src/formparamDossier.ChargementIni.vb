@@ -578,8 +578,7 @@ Partial Class formparamDossier
             If Not j.Contains(".") And j.Length > 3 Then
                 j = Mid(j, 1, 3) & "." & Mid(j, 4, Len(j) - 3)
             End If
-            Dim libCIM As String = getCIMLibelleFromCode(j)
-            Liste.Nodes.Add(j, libCIM)
+            Liste.Nodes.Add(j, getCIMLibelleFromCode(j))
         Next
 
         outtxt = Space(511)

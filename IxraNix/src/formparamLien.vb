@@ -93,8 +93,7 @@ Partial Friend Class formparamLien
         If intNum > 0 Then
             vitaleSerial = Strings.Left(pstrvalue, intNum)
         End If
-        Dim valueNumSerie As Integer = GetPrivateProfileInt("general", "detectionAutoLecteurs", 0, Filenameini)
-        cbAutoDetectLecteurs.Checked = (valueNumSerie = 1)
+        cbAutoDetectLecteurs.Checked = (GetPrivateProfileInt("general", "detectionAutoLecteurs", 0, Filenameini) = 1)
 
         Dim listeNumCPS As List(Of String) = New List(Of String)
         Dim listeNoNumCPS As List(Of String) = New List(Of String)

@@ -85,8 +85,7 @@ Partial Friend Class frmBCB
                 For i = 0 To UBound(tClasse)
                     ' The label of the top-level class is looked up from the first character of
                     ' the code.
-                    Dim infos As String = Microsoft.VisualBasic.Left(tClasse(i).Classe, 1)
-                    ibcb = LibelleClasse_Bcb(infos, libelle)
+                    ibcb = LibelleClasse_Bcb(Microsoft.VisualBasic.Left(tClasse(i).Classe, 1), libelle)
                     ' The buffer is sized from GetLenString_Bcb before GetString_Bcb fills it. A
                     ' trailing Chr(0) is then removed.
                     libelle = Space(GetLenString_Bcb)

@@ -56,8 +56,7 @@ Partial Class frmOrdoStructAjout
           nirP = res(j).PATIENT.NumNIROD
           nirP = nirP & fonctionsCommunes.getCleNir(nirP)
         End If
-        Dim cleNir As String = fonctionsCommunes.getCleNir(nirP)
-        nirP = nirP & cleNir
+        nirP = nirP & fonctionsCommunes.getCleNir(nirP)
         ' Dashes are stripped, so "1980-05-12" becomes "19800512".
         Dim dnaiss As String = res(j).PATIENT.DateNai.Replace("-", "")
 

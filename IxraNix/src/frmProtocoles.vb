@@ -114,8 +114,7 @@ Public Class frmProtocoles
     End Sub
 
     Private Sub DataGridView1_CellClick(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs) Handles DataGridView1.CellClick
-        Dim iColumn As Integer = e.ColumnIndex
-        If iColumn = 0 Then
+        If e.ColumnIndex = 0 Then
             Dim oRectangle As Rectangle = DataGridView1.GetCellDisplayRectangle(e.ColumnIndex, e.RowIndex, True)
             dtp.Size = New Size(oRectangle.Width, oRectangle.Height)
             dtp.Location = New Point(oRectangle.X, oRectangle.Y)
