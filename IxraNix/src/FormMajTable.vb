@@ -19,7 +19,7 @@ Friend Class FormMajTable
 			' 20 is Yes/No buttons (4) plus the critical icon (16); 6 is the Yes answer.
 			DgDef = 20
 			Response = MsgBox(g_MSG1, DgDef, g_MSG_titre)
-			If Response = 6 Then
+			If Response = vbYes Then
 				Try
 					m_da.Update(m_dt)
 				Catch x As Exception

@@ -84,9 +84,9 @@ Partial Friend Class Formexam
     Private Sub list1_KeyUp(ByVal eventSender As Object, ByVal eventArgs As KeyEventArgs) Handles List1.KeyUp
         Dim KeyCode As Short = eventArgs.KeyCode
         Dim Shift As Short = eventArgs.KeyData \ &H10000
-        ' 46 is Keys.Delete. Deletion goes through the button handler only while the button is
+        ' Deletion goes through the button handler only while the button is
         ' enabled, so the same state rules apply.
-        If KeyCode = 46 Then
+        If KeyCode = Keys.Delete Then
             If BTsupprimexam.Enabled Then
                 BTsupprimexam_Click(BTsupprimexam, New System.EventArgs())
             End If

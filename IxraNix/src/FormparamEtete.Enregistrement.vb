@@ -39,10 +39,10 @@ Partial Friend Class FormparamEtete
         reslt = WritePrivateProfileString("lexique", "liste", tempo, Filenameini)
 
         ' CheckState 1 is Checked. An indeterminate box (2) is written as "0".
-        If CheckimpO.CheckState = 1 Then ChaineCR = "1" Else ChaineCR = "0"
+        If CheckimpO.CheckState = CheckState.Checked Then ChaineCR = "1" Else ChaineCR = "0"
         reslt = WritePrivateProfileString("ordonnance", "formatIMP", ChaineCR, Filenameini)
 
-        If CheckimpC.CheckState = 1 Then ChaineCR = "1" Else ChaineCR = "0"
+        If CheckimpC.CheckState = CheckState.Checked Then ChaineCR = "1" Else ChaineCR = "0"
         reslt = WritePrivateProfileString("consultation", "formatIMP", ChaineCR, Filenameini)
 
         If is_form_load("Formparam", False) Then Formparam.cmdOK.Tag = True
@@ -172,7 +172,7 @@ Partial Friend Class FormparamEtete
         End If
         reslt = WritePrivateProfileString("courrier", "ttxdef", vcouttxdef, Filenameini)
         'titre du courrier
-        If Checktitrecourrier.CheckState = 1 Then
+        If Checktitrecourrier.CheckState = CheckState.Checked Then
             tempo = "yes"
         Else
             tempo = "no"
@@ -186,7 +186,7 @@ Partial Friend Class FormparamEtete
         End If
         reslt = WritePrivateProfileString("cro", "ttxdef", vcrottxdef, Filenameini)
         'titre du cro si True le nom du type TTX
-        If Checktitrecro.CheckState = 1 Then
+        If Checktitrecro.CheckState = CheckState.Checked Then
             tempo = "yes"
         Else
             tempo = "no"

@@ -124,7 +124,7 @@ Err_Renamed:
                 Response = MsgBox(g_MSG1, DgDef, g_MSG_titre)
                 ' 52 is Yes/No with the exclamation icon. Any answer other than No (7) deletes the
                 ' file.
-                If Not Response = 7 Then ' User chose Delete
+                If Not Response = vbNo Then ' User chose Delete
                     If System.IO.File.Exists(arraythemepath(CType(ComboTheme.SelectedItem, ValueDescriptionPair).Value)) Then
                         Kill(arraythemepath(CType(ComboTheme.SelectedItem, ValueDescriptionPair).Value))
                         Call loadcombotheme(False)
@@ -210,7 +210,7 @@ Err_Renamed:
     Private Sub Check_tbsmall_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Check_tbsmall.CheckStateChanged
         Call changetheme()
         ' CheckState 1 is Checked. The text option only makes sense with small toolbar buttons.
-        If Check_tbsmall.CheckState = 1 Then
+        If Check_tbsmall.CheckState = CheckState.Checked Then
             Check_tbtext.Enabled = True
         Else
             Check_tbtext.Enabled = False
@@ -224,7 +224,7 @@ Err_Renamed:
     End Sub
 
     Private Sub Check2_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Check2.CheckStateChanged
-        If Check2.CheckState = 1 Then
+        If Check2.CheckState = CheckState.Checked Then
             arrayprop(List3.SelectedIndex).boldfont = True
             Label_Picture_degrade.Font = New System.Drawing.Font(Label_Picture_degrade.Font, System.Drawing.FontStyle.Bold)
             SSPanel_objet.Font = New System.Drawing.Font(SSPanel_objet.Font, System.Drawing.FontStyle.Bold)
@@ -243,7 +243,7 @@ Err_Renamed:
         ' as "1".
         arraydegrade(List3.SelectedIndex).pathimage = CStr(Combo_sens.SelectedIndex + 1)
         If Combo_sens.Tag = "DropDown" Then Combo_sens.Tag = ""
-        If Check_degrade.CheckState <> 0 Then form_degrade(Picture_degrade, panel_depart.BackColor, panel_arrivee.BackColor, Combo_sens.SelectedIndex + 1, 1)
+        If Check_degrade.CheckState <> CheckState.Unchecked Then form_degrade(Picture_degrade, panel_depart.BackColor, panel_arrivee.BackColor, Combo_sens.SelectedIndex + 1, 1)
         Call changetheme()
     End Sub
     Private Sub Combo_sens_DropDown(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Combo_sens.DropDown
@@ -329,12 +329,12 @@ Err_Renamed:
     End Sub
     Private Sub E_Check1_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles E_Check1.CheckStateChanged
         btOK.Tag = True
-        If E_Check1.CheckState = 1 Then
+        If E_Check1.CheckState = CheckState.Checked Then
             Check_tbwrap.Enabled = True
             Check_tbsmall.Enabled = True
             ' When the toolbar is turned back on, the text option follows the small-button setting
             ' rather than being enabled unconditionally.
-            If Check_tbsmall.CheckState = 1 Then
+            If Check_tbsmall.CheckState = CheckState.Checked Then
                 Check_tbtext.Enabled = True
             Else
                 Check_tbtext.Enabled = False
@@ -350,7 +350,7 @@ Err_Renamed:
     End Sub
     Private Sub E_Check3_CheckStateChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles E_Check3.CheckStateChanged
         btOK.Tag = True
-        If E_Check3.CheckState = 1 Then
+        If E_Check3.CheckState = CheckState.Checked Then
             Text1.Enabled = True
         Else
             Text1.Enabled = False

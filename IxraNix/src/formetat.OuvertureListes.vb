@@ -260,7 +260,7 @@ Partial Friend Class formetat
         DgDef = 36
         Response = MsgBox(Msg, DgDef, Title)
         ' DgDef 36 is Yes/No buttons plus the question icon; 6 is the Yes answer.
-        If Response = 6 Then
+        If Response = vbYes Then
             ' The account is concatenated unquoted into the UPDATE, so it must be non-empty and
             ' digits only. The pattern matches any text containing a non-digit.
             If Combo1.Text = "" OrElse Combo1.Text Like "*[!0-9]*" Then

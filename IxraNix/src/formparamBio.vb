@@ -52,17 +52,17 @@ Friend Class formparamBio
         appnameini = "biologie"
         i = GetPrivateProfileInt(appnameini, "supexamold", 0, Filenameini)
         If i = 1 Then
-            Check1.CheckState = 1
+            Check1.CheckState = CheckState.Checked
         Else
-            Check1.CheckState = 0
+            Check1.CheckState = CheckState.Unchecked
         End If
 
         appnameini = "biologie"
         i = GetPrivateProfileInt(appnameini, "msg", 0, Filenameini)
         If i = 1 Then
-            Check2.CheckState = 1
+            Check2.CheckState = CheckState.Checked
         Else
-            Check2.CheckState = 0
+            Check2.CheckState = CheckState.Unchecked
         End If
 
         ' From here any error resumes at the next line, so an unreadable colour leaves the

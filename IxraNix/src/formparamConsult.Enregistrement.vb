@@ -125,7 +125,7 @@ Partial Friend Class formparamConsult
         ii = DeclareCS32.WritePrivateProfileString("consultation", "colormsg", chaine, Filenameini)
 
         ' Only CheckState 1 counts as "yes". An indeterminate box (2) is saved as "no".
-        If Check10.CheckState = 1 Then
+        If Check10.CheckState = CheckState.Checked Then
             Varconsultantcons = True
             ii = DeclareCS32.WritePrivateProfileString("consultation", "consultant", "yes", Filenameini)
         Else
@@ -133,7 +133,7 @@ Partial Friend Class formparamConsult
             ii = DeclareCS32.WritePrivateProfileString("consultation", "consultant", "no", Filenameini)
         End If
 
-        If Check14.CheckState = 1 Then
+        If Check14.CheckState = CheckState.Checked Then
             vsupconsultold = True
             ii = DeclareCS32.WritePrivateProfileString("consultation", "supconsultold", "yes", Filenameini)
         Else
@@ -142,7 +142,7 @@ Partial Friend Class formparamConsult
         End If
 
         Dim s As String
-        If Check17.CheckState = 1 Then
+        If Check17.CheckState = CheckState.Checked Then
             g_Ttes_consult = True
             s = "yes"
         Else
@@ -152,7 +152,7 @@ Partial Friend Class formparamConsult
         ii = DeclareCS32.WritePrivateProfileString("consultation", "ttesconsult", s, Filenameini)
 
         ' Both branches write the current CheckState, so "ViewLinkObj" holds 0, 1 or 2.
-        If Check3.CheckState = 2 Then
+        If Check3.CheckState = CheckState.Indeterminate Then
             Dim var As String = "2"
             var = Check3.CheckState
             ii = DeclareCS32.WritePrivateProfileString("consultation", "ViewLinkObj", var, Filenameini)
@@ -161,7 +161,7 @@ Partial Friend Class formparamConsult
             var = Check3.CheckState
             ii = DeclareCS32.WritePrivateProfileString("consultation", "ViewLinkObj", var, Filenameini)
         End If
-        If Check8.CheckState = 2 Then
+        If Check8.CheckState = CheckState.Indeterminate Then
             Dim var As String = "2"
             var = Check8.CheckState
             ii = DeclareCS32.WritePrivateProfileString("consultation", "ViewLibObj", var, Filenameini)
@@ -218,21 +218,21 @@ Partial Friend Class formparamConsult
             ii = DeclareCS32.WritePrivateProfileString("consultation", "CAv" & Trim(CStr(i)), s, Filenameini)
         Next i
 
-        If Check1.CheckState = 1 Then
+        If Check1.CheckState = CheckState.Checked Then
             s = "1"
         Else
             s = "0"
         End If
         ii = DeclareCS32.WritePrivateProfileString("consultation", "queconsultant", s, Filenameini)
 
-        If Check2.CheckState = 1 Then
+        If Check2.CheckState = CheckState.Checked Then
             s = "1"
         Else
             s = "0"
         End If
         ii = DeclareCS32.WritePrivateProfileString("consultation", "sansconsultant", s, Filenameini)
 
-        If CheckAantefocus.CheckState = 1 Then
+        If CheckAantefocus.CheckState = CheckState.Checked Then
             s = "1"
         Else
             s = "0"

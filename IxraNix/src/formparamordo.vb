@@ -447,8 +447,7 @@ traitementTextefocus:
         DgDef = 52
 
         Response = MsgBox(Msg, DgDef, Title)
-        ' 7 is the No answer.
-        If Response = 7 Then Exit Sub
+        If Response = vbNo Then Exit Sub
         ' Dir returns an empty string when the file does not exist.
         If Dir(fichiermod) = "" Then
             MsgBox("Impossible de trouver le fichier '" & fichiermod & "'." & Chr(13) & Chr(10) & "Vérifier s'il n'a pas été supprimé ou déplacé. ", MsgBoxStyle.Critical, "Attention")
@@ -509,7 +508,7 @@ traitementTextefocus:
         DgDef = 52
 
         Response = MsgBox(Msg, DgDef, Title)
-        If Response = 7 Then Exit Sub 'Appui du bouton Non
+        If Response = vbNo Then Exit Sub 'Appui du bouton Non
         If Dir(fichiermod) = "" Then
             MsgBox("Impossible de trouver le fichier '" & fichiermod & "'." & Chr(13) & Chr(10) & "Vérifier s'il n'a pas été supprimé ou déplacé. ", MsgBoxStyle.Critical, "Attention")
             Exit Sub

@@ -172,7 +172,7 @@ Partial Friend Class frmBCB
                 ' a maximum. Any other value leaves the box as it is.
                 Select Case DeclareCS32.GetPrivateProfileInt("BCB", "CocherMaxPrise", 0, Filenameini)
                     Case 0
-                        RcMax.CheckState = 0
+                        RcMax.CheckState = CheckState.Unchecked
                         R_SaisiePoso.Maximum = 0
                     Case 1
                         RcMax.CheckState = vb.IIf(R_ModeSaisie = eModeSaisie.Creation, 1, vb.IIf(R_SaisiePoso.Maximum <> 0, 1, 0))
