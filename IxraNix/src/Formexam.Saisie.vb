@@ -85,36 +85,35 @@ Partial Friend Class Formexam
     Private Sub Text6_KeyDown(eventSender As Object, eventArgs As KeyEventArgs) Handles text6.KeyDown
         Dim Shift As Short = eventArgs.KeyData \ &H10000
         Dim KeyAscii As Short = eventArgs.KeyCode
-        If KeyAscii = 17 Then vkeys = 1 : Exit Sub
+        If KeyAscii = Keys.ControlKey Then vkeys = 1 : Exit Sub
 
         If vkeys = 1 Then
 
             Select Case KeyAscii
-                Case 49
+                Case Keys.D1
                     ' Each phrase goes through the clipboard and a Ctrl+V sent with SendKeys, so
-                    ' whatever the user had copied before is overwritten. Keys 49 to 54 are the
-                    ' digit keys 1 to 6, 57 is 9, 48 is 0, and 65, 81 and 87 are A, Q and W.
+                    ' whatever the user had copied before is overwritten.
                     My.Computer.Clipboard.SetText(" 1 fois par jour ")
                     SendKeys.Send("^v")
-                Case 50
+                Case Keys.D2
                     My.Computer.Clipboard.SetText(" 2 fois par jour ")
                     SendKeys.Send("^v")
-                Case 51
+                Case Keys.D3
                     My.Computer.Clipboard.SetText(" 3 fois par jour ")
                     SendKeys.Send("^v")
-                Case 52
+                Case Keys.D4
                     My.Computer.Clipboard.SetText(" 4 fois par jour ")
                     SendKeys.Send("^v")
-                Case 53
+                Case Keys.D5
                     My.Computer.Clipboard.SetText(" 5 fois par jour ")
                     SendKeys.Send("^v")
-                Case 54
+                Case Keys.D6
                     My.Computer.Clipboard.SetText(" 6 fois par jour ")
                     SendKeys.Send("^v")
-                Case 57
+                Case Keys.D9
                     My.Computer.Clipboard.SetText(" le matin ")
                     SendKeys.Send("^v")
-                Case 48
+                Case Keys.D0
                     My.Computer.Clipboard.SetText(" le midi ")
                     SendKeys.Send("^v")
                 ' 219, 187 and 220 are OEM key codes, so the character printed on those keys
@@ -128,13 +127,13 @@ Partial Friend Class Formexam
                 Case 220
                     My.Computer.Clipboard.SetText(" matin, midi et soir ")
                     SendKeys.Send("^v")
-                Case 65
+                Case Keys.A
                     My.Computer.Clipboard.SetText(" avant les repas ")
                     SendKeys.Send("^v")
-                Case 81
+                Case Keys.Q
                     My.Computer.Clipboard.SetText(" pendant les repas ")
                     SendKeys.Send("^v")
-                Case 87
+                Case Keys.W
                     My.Computer.Clipboard.SetText(" aprés les repas ")
                     SendKeys.Send("^v")
             End Select
