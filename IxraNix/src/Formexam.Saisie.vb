@@ -84,12 +84,12 @@ Partial Friend Class Formexam
     ''' </summary>
     Private Sub Text6_KeyDown(eventSender As Object, eventArgs As KeyEventArgs) Handles text6.KeyDown
         Dim Shift As Short = eventArgs.KeyData \ &H10000
-        Dim KeyAscii As Short = eventArgs.KeyCode
-        If KeyAscii = Keys.ControlKey Then vkeys = 1 : Exit Sub
+        Dim KeyCode As Short = eventArgs.KeyCode
+        If KeyCode = Keys.ControlKey Then vkeys = 1 : Exit Sub
 
         If vkeys = 1 Then
 
-            Select Case KeyAscii
+            Select Case KeyCode
                 Case Keys.D1
                     ' Each phrase goes through the clipboard and a Ctrl+V sent with SendKeys, so
                     ' whatever the user had copied before is overwritten.
