@@ -443,7 +443,7 @@ namespace DMPLibrary.ServicesDMP
                 // The specialty is first looked up by profession plus RPPS know-how code. If that
                 // gives an empty display name, the lookup falls back to the profession code alone.
                 Role role = creerRoleDeTableEtCode("JDV_J56-AuthorSpecialty-DMP.xml", "G15_" + AuthentificationUtil.AuthentificationUtil_instance.profession + "/" + AuthentificationUtil.AuthentificationUtil_instance.savoirFaireRPPS);
-                if (role == null || role.displayName.Length == 0)
+                if (role.displayName.Length == 0)
                     role = creerRoleDeTableEtCode("JDV_J56-AuthorSpecialty-DMP.xml", "G15_" + AuthentificationUtil.AuthentificationUtil_instance.profession);
 
                 createBasicSubElement(document, tr, "td", roleReference + " " + AuthentificationUtil.AuthentificationUtil_instance.nom_Patronymique_medecin + " " + AuthentificationUtil.AuthentificationUtil_instance.prenom_Usuel_medecin + "-" + role.displayName.Replace(" - ", "-"), "");
