@@ -150,7 +150,7 @@ Public Class AccesDirect
             ' When every field is empty, b64 stays empty and the URL ends in "/CreationDMP/".
             stringaencoder = stringaencoder.Substring(0, stringaencoder.Length - 1)
             'FIN ENCODE BASE64
-            Dim stringBytes() As Byte = System.Text.Encoding.ASCII.GetBytes(stringaencoder)
+            Dim stringBytes() As Byte = System.Text.Encoding.UTF8.GetBytes(stringaencoder)
             b64 = Convert.ToBase64String(stringBytes)
             ' Turns standard Base64 into the URL-safe alphabet and drops the trailing "=" padding,
             ' so the value can sit in one path segment. For example, 4 bytes give 8 characters
