@@ -105,6 +105,7 @@ Public Module CertificateUtil
 
         ' read the existing PEM file
         Dim fs As FileStream = File.Open(path, FileMode.Open)
+        Try
 
         Dim bytes = StreamUtil.getBytesFromStream(fs)
 
@@ -114,6 +115,7 @@ Public Module CertificateUtil
             ' The extra character dropped is a line-break character. Convert.FromBase64String
             ' ignores any whitespace left behind.
             base64 = base64.Remove(0, "-----BEGIN CERTIFICATE-----".Length + 1)
+            base64 = base64.TrimEnd()
             base64 = base64.Remove(base64.Length - "-----END CERTIFICATE-----".Length - 1, "-----END CERTIFICATE-----".Length + 1)
 
             Dim x509Bytes As Byte() = Convert.FromBase64String(base64)
@@ -123,7 +125,9 @@ Public Module CertificateUtil
             End If
         End If
 
-        fs.Close()
+        Finally
+            fs.Close()
+        End Try
 
         Return cert
     End Function
