@@ -48,7 +48,7 @@ Partial Public Module Fisisv32
     ''' </summary>
     Declare Function FISISV_ZLIB_Compresser_buffer_GZIP_Name Lib "FISISV32.DLL" (ByVal dest As Byte(), ByRef destLen As Integer, ByVal source As Byte(), ByVal sourceLen As Integer, ByVal pName As String) As Integer
     Declare Sub FISISV_ZLIB_Compresser_GZIP Lib "FISISV32.DLL" (ByVal pFile As String, ByVal outFile As String)
-    Declare Function FISISV_ZLIB_Decompresser_GZIP Lib "FISISV32.DLL" (ByVal pZipFile As String) As Long
+    Declare Function FISISV_ZLIB_Decompresser_GZIP Lib "FISISV32.DLL" (ByVal pZipFile As String) As Integer
 
     ' Fonctions de Compression ZIP 
     Declare Function FISISV_ZLIB_Compresser_ZIP Lib "FISISV32.DLL" (ByVal pFile As String, ByVal pZipFile As String) As Integer
