@@ -122,7 +122,7 @@ Public Module Mobjet
                     k = i
                 Else
                     param = param + 1
-                    params(param) = Mid(entree, k, j)
+                    params(param) = Mid(entree, k + 1, i - k - 1)
                     trtparam(params(param))
                     k = i
                 End If
