@@ -440,7 +440,7 @@ Public Module structures_publiques_cartevitale
     ''' and VITALE must have been initialised. indm is passed ByRef but is not changed here.
     ''' </summary>
     Public Sub conversionmutuelle131140(ByRef indm As Short)
-        VITALE.cbenef(indm).nbmutuelle = VITALE.cbenef(indbvit).nbmutuelle + 1
+        VITALE.cbenef(indm).nbmutuelle = VITALE.cbenef(indm).nbmutuelle + 1
         ' ReDim Preserve keeps the blocks already stored and sizes the array to the new count. The
         ' new block therefore takes the last slot, and with a count of 0 beforehand it lands at
         ' mutuelle(1), leaving mutuelle(0) as an empty SSVBloc.

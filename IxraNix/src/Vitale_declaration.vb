@@ -57,9 +57,7 @@ Module Vitale_declaration
         Dim j As Short
         Dim nbper As Short
         Dim nbprod As Short
-        ' The new count comes from beneficiary indbvit, not indm, and the entry is written at that
-        ' index.
-        VITALE.cbenef(indm).nbmutuelle = VITALE.cbenef(Teleservices.Vitale_declaration.indbvit).nbmutuelle + 1
+        VITALE.cbenef(indm).nbmutuelle = VITALE.cbenef(indm).nbmutuelle + 1
         ReDim Preserve VITALE.cbenef(indm).mutuelle(VITALE.cbenef(indm).nbmutuelle)
         ' Six fields, indices 0 to 5, matching FieldsCount.
         ReDim Preserve VITALE.cbenef(indm).mutuelle(VITALE.cbenef(indm).nbmutuelle).Fields(5)
