@@ -318,7 +318,7 @@ Module Vitale_function
         Next indl
 
 
-        If indbvit = 0 Then
+        If indbvit > 1 Then
             vitpresente = True
             'ici on choisit systématiquement le premier beneficiaire
             benec = 1
@@ -524,6 +524,7 @@ Module Vitale_function
 
         ficCPS = New fcodepin
         ficCPS.ShowDialog()
+        ficCPS.Dispose()
 
         ' lectureOK is read only after the modal dialog has closed.
         If lectureOK = True Then
@@ -1034,7 +1035,7 @@ Module Vitale_function
                 ' above (index 20, n = 2) they start at 26.
                 tmppos = CShort(VITALE_NOMBRE_PERIODES_DROITS_AMO + (2 * Val(VITALE.benef(indicebenef).Fields(VITALE_NOMBRE_PERIODES_DROITS_AMO))) + 1 + 1)
                 'recherche si periode non cmu
-                For tmpdate = tmppos To tmppos + (2 * nbperdtsaldcmu)
+                For tmpdate = tmppos To tmppos + (2 * nbperdtsaldcmu) - 2 Step 2
                     tmpstr = VITALE.benef(indicebenef).Fields(tmpdate)
                     preninccum = True
 
@@ -1125,7 +1126,7 @@ sortiefonctionZ:
         Return retour
 
     End Function ' voir droits
-    Function MyVerySpecial_RecupStruct(ByVal iIndex As Integer, ByVal pbuf As String, ByVal lbuf As Integer) As Integer
+    Function MyVerySpecial_RecupStruct(ByVal iIndex As Integer, ByRef pbuf As String, ByVal lbuf As Integer) As Integer
         'Cette fonction appelle soit Fisisv32 soit effectue une conversion simplifiée
         If (ModeLecteurSV = eModeLecteur.eModeLecteur131) Then
 

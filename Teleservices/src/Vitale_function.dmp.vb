@@ -60,6 +60,7 @@ Partial Public Module Vitale_function
 
         ficCPS = New fcodepin
         ficCPS.ShowDialog()
+        ficCPS.Dispose()
 
         ' lectureOK is read only after the modal dialog has closed.
         If lectureOK = True Then

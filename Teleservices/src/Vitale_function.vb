@@ -257,7 +257,7 @@ Public Module Vitale_function
                 VITALE.cbenef(index).nbmutuelle = 0
             Next
         Next
-        If indbvit = 0 Then
+        If indbvit > 1 Then
             vitpresente = True
             benec = 1
             Call charger_donnees_vitale(Teleservices.benec)
@@ -622,7 +622,7 @@ Public Module Vitale_function
             Dim finperiode As Short = debutperiode + 2 * nbperiodes
             Dim temp As String
             Dim f As Boolean
-            For i = debutperiode To finperiode
+            For i = debutperiode To finperiode - 2 Step 2
                 temp = VITALE.benef(indicebenef).Fields(i)
                 f = True
                 ' f is cleared when the mutuelle field equals NO_CONTRAT_CMU or
@@ -674,7 +674,7 @@ Public Module Vitale_function
     ''' <param name="iIndex">sructure à lire</param>
     ''' <param name="pbuf">buffer retour des données</param>
     ''' <param name="lbuf"></param>
-    Public Function MyVerySpecial_RecupStruct(ByVal iIndex As Integer, ByVal pbuf As String, ByVal lbuf As Integer) As Integer
+    Public Function MyVerySpecial_RecupStruct(ByVal iIndex As Integer, ByRef pbuf As String, ByVal lbuf As Integer) As Integer
         'cette fonction : je ne voulais pas ajouter une surcharge à la fonction Fisisv32.FISISV_RecupStruct, car pour Iris V5 on ne lit qu'en mode 140. Donc cela fonctionne déjà en natif sans codage.
         'mais si on lit en 131 uniquement, on garde Fisisv32.FISISV_RecupStruct
 
