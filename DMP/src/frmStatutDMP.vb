@@ -32,7 +32,7 @@ Public Class frmStatutDMP
         ' With no authorised record, authorisation and treating-doctor consent do not apply, so
         ' they show "Sans Objet" and lblMedecin keeps its designer text "Non".
         If infosdmp.statutDMP = DMPLibrary.ServicesDMP.tStatutDMP.dmpNonAutorise Or infosdmp.statutDMP = DMPLibrary.ServicesDMP.tStatutDMP.dmpNonCree Then
-            imgAutorisation.ImageLocation = "BoutonDMP_PSnonAutorise20x20.png"
+            imgAutorisation.ImageLocation = Nothing
             imgAutorisation.Image = My.Resources.BoutonDMP_PSnonAutorise20x20
             imgMedecinTraitant.Image = My.Resources.Invalid
             lblAutorisation.Text = "Sans Objet"
@@ -66,6 +66,7 @@ Public Class frmStatutDMP
             Dim frmclose As New frmCloseInfos
             frmclose.infosdmp = Me.infosdmp
             frmclose.ShowDialog()
+            frmclose.Dispose()
         End If
 
     End Sub
