@@ -153,6 +153,7 @@ Module Module1
                     Else
                         'est en 0
                         niveau = 1
+                        lepere = 0
                         ' At the top, only labels are loaded and niveau is reset to 1.
                         instr = "select * from " & ntable & _
                         " where identpere=0"
@@ -163,6 +164,7 @@ Module Module1
                             Dim nouatt As Integer
                             Do While Not snapb.EOF
                                 nouatt = fen.List1.Items.Add(snapb.Fields("libelle").Value)
+                                fen.list1ItemData(nouatt) = snapb.Fields("ident").Value
                                 snapb.MoveNext()
                             Loop
                         End If
