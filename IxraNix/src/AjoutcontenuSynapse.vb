@@ -123,7 +123,7 @@ Public Class AjoutcontenuSynapse
         ' Index 2 is the button column only because Titre and Contenu are added before it.
         ' Reordering the columns breaks this check. A negative RowIndex means the header was
         ' clicked.
-        If (e.RowIndex >= 0 AndAlso e.ColumnIndex = 2) Then ' Check the button column index
+        If (e.RowIndex >= 0 AndAlso e.ColumnIndex = 2 AndAlso Not DataGridView1.Rows(e.RowIndex).IsNewRow) Then ' Check the button column index
             ' Retrieve the value from the selected row and a specific column
             Dim AdditionalValue As Object = DataGridView1.Rows(e.RowIndex).Cells(0).Value.ToString()
 
@@ -151,7 +151,7 @@ Public Class AjoutcontenuSynapse
     End Sub
 
     Private Sub DataGridView2_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles DataGridView2.CellContentClick
-        If (e.RowIndex >= 0 AndAlso e.ColumnIndex = 2) Then ' Check the button column index
+        If (e.RowIndex >= 0 AndAlso e.ColumnIndex = 2 AndAlso Not DataGridView2.Rows(e.RowIndex).IsNewRow) Then ' Check the button column index
             ' Retrieve the value from the selected row and a specific column
             Dim AdditionalValue As Object = DataGridView2.Rows(e.RowIndex).Cells(0).Value.ToString()
 
@@ -202,7 +202,7 @@ Public Class AjoutcontenuSynapse
 
     Private Sub btAddDossierPatient_Click() Handles btAddDossierPatient.Click
 
-        For Each pair In dictionaryResume
+        For Each pair In dictionaryExtract
 
             Select Case pair.Key
                 Case "address"
