@@ -269,7 +269,7 @@ Public Class AnteStruct
 	Public WriteOnly Property FMAddIdxItemNS() As String
 		Set(ByVal Value As String) ' s0 retour à la ligne s\r\n
 			' Value format: the first character is a section digit and the rest is the text, with
-			' one item per CRLF. A value "2..." looks for a node whose name starts with "A3".
+			' one item per CRLF. A value "2..." looks for a node whose name starts with "A2".
 			If Value <> "" Then
 				Dim i, j As Integer
 				Dim s_add As String
@@ -278,29 +278,30 @@ Public Class AnteStruct
 
 				i = Val(Strings.Left(Value, 1))
 				s_add = Strings.Right(Value, Len(Value) - 1)
-				If s_add <> "" Then
-					For j = 0 To TreeView1.Nodes.Count - 1
-						If Strings.Left(TreeView1.Nodes(j).Name, 2) = "A" & (i + 1) Then
-							If TreeView1.Nodes(j).GetNodeCount(False) = 1 Then
-								If TreeView1.Nodes(TreeView1.Nodes(j).Parent.FirstNode.Index).Text = Space(50) Then
-									TreeView1.Nodes.RemoveAt(TreeView1.Nodes(j).Parent.FirstNode.Index)
+				If s_add <> "" And TreeView1.Nodes.ContainsKey("R2") Then
+					Dim s_sections As TreeNodeCollection = TreeView1.Nodes("R2").Nodes
+					For j = 0 To s_sections.Count - 1
+						If Strings.Left(s_sections(j).Name, 2) = "A" & i Then
+							If s_sections(j).GetNodeCount(False) = 1 Then
+								If s_sections(j).FirstNode.Text = Space(50) Then
+									s_sections(j).FirstNode.Remove()
 								End If
 							End If
 
 							s_split = Split(s_add, vbCrLf)
 							Dim nodeiitemR2_child As Integer
-							nodeiitemR2_child = TreeView1.Nodes(j).GetNodeCount(False)
-							TreeView1.Nodes(j).Checked = True
+							nodeiitemR2_child = s_sections(j).GetNodeCount(False)
+							s_sections(j).Checked = True
 							For Each s_rajoute In s_split
 								nodeiitemR2_child = nodeiitemR2_child + 1
-								TreeView1.Nodes.Add(s_rajoute)
-								TreeView1.Nodes(TreeView1.Nodes.Count).BackColor = m_backcolorZS
-								TreeView1.Nodes(TreeView1.Nodes.Count).ForeColor = m_forecolorZS
-								TreeView1.Nodes(j).Expand()
+								Dim s_item As TreeNode = s_sections(j).Nodes.Add(CStr(s_rajoute))
+								s_item.BackColor = m_backcolorZS
+								s_item.ForeColor = m_forecolorZS
+								s_sections(j).Expand()
 							Next
 							RaiseEvent SauvegarderAntecedentNS(Me, Nothing)
 							SSCheck_Supp.Enabled = False
-							j = TreeView1.Nodes.Count
+							j = s_sections.Count
 						End If
 					Next
 				End If
@@ -591,7 +592,7 @@ Public Class AnteStruct
 		' pressed since. KeyDown clears vkeycombo, so arrow-key browsing does not add items.
 		If vdowncombo And vkeycombo Then
 			vdowncombo = False
-            Dim id = TreeView1.SelectedNode.Index
+            Dim id As Integer = Val(Strings.Right(TreeView1.SelectedNode.Name, 1))
 			Dim ss = Trim(Combo1.Text)
 			Combo_Add_Ante(id, ss)
 		End If
@@ -628,7 +629,7 @@ Public Class AnteStruct
                 ' is then appended to the section under the selected node.
                 Combo_Add_item(Trim(x3), x2)
                 Combo_load(Trim(x3))
-                x1 = TreeView1.SelectedNode.Index
+                x1 = Val(Strings.Right(x3, 1))
 				Combo_Add_Ante(x1, x2)
 				Combo1.Text = x2
 				Combo1.Visible = False
@@ -704,7 +705,7 @@ Public Class AnteStruct
 	End Sub
     Private Sub TreeView1_MouseDown(ByVal eventSender As Object, ByVal EventArgs As MouseEventArgs) Handles TreeView1.MouseDown
         vm_y = EventArgs.Y
-        vm_b = EventArgs.Button
+        vm_b = CInt(EventArgs.Button) \ CInt(MouseButtons.Left)
         vm_click = True
         Dim noeudClique As TreeNode = TreeView1.GetNodeAt(EventArgs.Location)
         If noeudClique IsNot Nothing Then
@@ -733,12 +734,12 @@ Public Class AnteStruct
         End If
     End Sub
     Public Sub addPathologie()
-        ' Takes the last entry the search added, and adds it under the node the search was opened
-        ' from (nodeEnCours).
+        ' Takes the last entry the search added, and adds it under the category the search was
+        ' opened from (nodeEnCours).
         Dim sql = "SELECT DISTINCTROW S_DonneePatient.IdCategorie, S_DonneePatient.id AS idDonnee, S_DonneePatient.iddictionnaire AS idDico, S_DonneePatient.couleur as backcolor, S_Dictionnaire.type, S_DonneePatient.numero, S_Dictionnaire.BdM, S_Dictionnaire.classification,S_DonneePatient.Supprime, S_Dictionnaire.code, S_Dictionnaire.libelle, S_DonneePatient.commentaire FROM S_DonneePatient LEFT JOIN S_Dictionnaire ON S_DonneePatient.iddictionnaire = S_Dictionnaire.id Where S_DonneePatient.Id = " & f.m_Donnees(f.m_Donnees.Count - 1).IdDonnee
         Dim rs = m_Base.OpenRecordset(sql, DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
         If rs.EOF Then
-            structures_publiques_generalesVB.teleservices_librairie.afficherPopUp("Erreur id non trouve dans s_donneespatient" & f.m_Donnees(0).IdDonnee, PopupErreurType.Erreur, "")
+            structures_publiques_generalesVB.teleservices_librairie.afficherPopUp("Erreur id non trouve dans s_donneespatient" & f.m_Donnees(f.m_Donnees.Count - 1).IdDonnee, PopupErreurType.Erreur, "")
         Else
             addNode(nodeEnCours, rs)
         End If
@@ -753,10 +754,11 @@ Public Class AnteStruct
             rs.Fields("datesuppression").Value = Date.Now
             rs.Update()
         End If
+        rs.Close()
     End Sub
     Private Sub TreeView1_MouseMove(sender As Object, e As MouseEventArgs) Handles TreeView1.MouseMove
         vm_y = e.Y
-        vm_b = e.Button
+        vm_b = CInt(e.Button) \ CInt(MouseButtons.Left)
         vm_click = True
     End Sub
     Private Sub TreeView1_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles TreeView1.MouseUp
@@ -768,7 +770,7 @@ Public Class AnteStruct
     ''' </summary>
     Public Sub ouvrirRecherchePourNode(node As TreeNode)
         If node.Parent Is Nothing Then Return
-        nodeEnCours = node
+        nodeEnCours = If(node.Tag Is Nothing, node, node.Parent)
         Dim p = TreeView1.PointToScreen(node.Bounds.Location)
         Dim p2 = PointToClient(p)
         p2.Y = Val(vm_y / TreeView1.ItemHeight) * TreeView1.ItemHeight
@@ -783,6 +785,7 @@ Public Class AnteStruct
         ' TreeView1_GotFocus).
         disablenextnodeSelect = True
         Dim idcategorie As Integer = Val(Strings.Right(node.Name, Len(node.Name) - 1))
+        idcategorie = indexCategorie(idcategorie)
         Dim onglet As Integer = 3
         ' The search tab follows what the category may contain: 1 for pathologies, 2 for
         ' substances, 3 otherwise.
@@ -796,6 +799,12 @@ Public Class AnteStruct
         End Select
         ouvrir_RechercheDictionnaireCommun(m_CategoStruct(idcategorie).id, onglet, True)
     End Sub
+    Private Function indexCategorie(ByVal l_id As Integer) As Integer
+        For l_k As Integer = 1 To UBound(m_CategoStruct)
+            If m_CategoStruct(l_k).id = l_id Then Return l_k
+        Next
+        Return 0
+    End Function
     Private Sub TreeView1_NodeMouseDoubleClick(ByVal sender As Object, ByVal EventArgs As TreeNodeMouseClickEventArgs) Handles TreeView1.NodeMouseDoubleClick
         If Strings.Left(EventArgs.Node.Name, 1) <> "C" Then Return
         Dim l_NodeStruct As TreeNode = EventArgs.Node
@@ -960,6 +969,7 @@ Public Class AnteStruct
         Dim numerope As Integer
         Dim valant As String
         Dim lpathrs As String
+        Dim l_trans As Boolean
         For i1 = 0 To TreeView1.Nodes.Count - 1
             If TreeView1.Nodes(i1).Name = "R2" Then
                 For i2 = 0 To TreeView1.Nodes(i1).Nodes.Count - 1
@@ -969,7 +979,7 @@ Public Class AnteStruct
                         numerope = Strings.Right(TreeView1.Nodes(i1).Nodes(i2).Name, 1)
                         valant = ""
                         i3 = TreeView1.Nodes(i1).Nodes(i2).FirstNode.Index
-                        If TreeView1.Nodes(i1).Nodes(i2).Parent.GetNodeCount(False) = 1 And TreeView1.Nodes(i1).Nodes(i2).Parent.FirstNode.Text = Space(50) Then
+                        If TreeView1.Nodes(i1).Nodes(i2).GetNodeCount(False) = 1 And TreeView1.Nodes(i1).Nodes(i2).FirstNode.Text = Space(50) Then
 
                         Else
                             valant = TreeView1.Nodes(i1).Nodes(i2).Nodes(i3).Text
@@ -992,6 +1002,7 @@ Public Class AnteStruct
                         m_recordset = m_Base.OpenRecordset(lpathrs, DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
                         If m_recordset.EOF = False Then
                             DAODBEngine_definst.BeginTrans()
+                            l_trans = True
                             m_recordset.Edit()
                             Select Case numerope
                                 Case 0
@@ -1011,6 +1022,7 @@ Public Class AnteStruct
                             End Select
                             m_recordset.Update()
                             DAODBEngine_definst.CommitTrans(0)
+                            l_trans = False
                         End If
                     End If
                 Next i2
@@ -1021,6 +1033,7 @@ Public Class AnteStruct
         SSCheck_Supp.Enabled = True
         Exit Sub
 suite:
+        If l_trans Then DAODBEngine_definst.Rollback()
         g_MSG_titre = "Attention l'erreur " & Str(Err.Number) & " a été générée par " & Err.Source
         g_MSG1 = numerope & ": " & Err.Description & vbLf & vbCr & " Tous les antécédents n'ont pas été enregistrés."
         MsgBox(g_MSG1, MsgBoxStyle.Critical, g_MSG_titre)
@@ -1112,7 +1125,7 @@ fin:
                 End If
                 l_rs_categ_struct = m_Base.OpenRecordset(l_SQL, DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
                 If l_rs_categ_struct.EOF = False Then
-                    l_rs_categ_struct.MoveNext()
+                    l_rs_categ_struct.MoveLast()
                     l_rs_categ_struct.MoveFirst()
                     Erase me_Ante_ident
                     For k = 0 To l_rs_categ_struct.RecordCount - 1
@@ -1291,6 +1304,7 @@ suivant_baba:
                         s_s = Space(255)
                         l_validform = GetPrivateProfileString("Option", "LibAnte" & Trim(li), "", s_s, 250, m_FileNameIni)
                         If s_s <> "" Then
+                            s_s = Strings.Left(s_s, l_validform)
 
                             nodeiitem1 = node.Nodes.Add(s_s)
                             nodeiitem1.Name = "A" & li
@@ -1690,7 +1704,7 @@ suite:
             ' The first rectangle with this node's name is dropped together with the comment key,
             ' and the node is repainted without the icon.
             For Each dt In imageBoundsDict
-                If dt.Value.node.Name = clickedNode.Name Then
+                If dt.Value.node Is clickedNode AndAlso dt.Value.typeImg = typeImage.Commentaire Then
                     imageBoundsDict.Remove(dt.Key)
                     comments.Remove(clickedNode)
                     TreeView1.Invalidate(clickedNode.Bounds)
@@ -1703,7 +1717,7 @@ suite:
     Private Sub treeCtxMenu_Opening(sender As Object, e As CancelEventArgs)
         Dim clickedNodePoint = TreeView1.PointToClient(treeCtxMenu.Location)
         Dim clickedNode = TreeView1.GetNodeAt(clickedNodePoint)
-        If clickedNode IsNot Nothing Then
+        If clickedNode IsNot Nothing AndAlso clickedNode.Tag IsNot Nothing Then
             Dim rs = m_Base.OpenRecordset("SELECT * FROM S_DonneePatient Where id = " & clickedNode.Tag)
             ' The menu labels follow whether the database row already holds a comment.
             If rs.EOF = False Then
