@@ -153,7 +153,7 @@ Partial Friend Class Bio_Form
     End Sub
     'UPGRADE_WARNING: Gestionnaire d'événements Event CmbLibelEx.SelectedIndexChanged peut se déclencher lors de l'initialisation du formulaire. Cliquez pour en savoir plus : 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="88B12AE1-6DE0-48A0-86F1-60C0686C026A"'
     Private Sub CmbLibelEx_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmbLibelEx.SelectedIndexChanged
-        Dim AncienIdExam As Short
+        Dim AncienIdExam As Integer
         Dim i As Short
 
         ' Re-entry guard. Setting CmbDate.SelectedIndex below can raise further selection events,
@@ -166,7 +166,7 @@ Partial Friend Class Bio_Form
         LblDate.Text = ""
 
 
-        ' AncienIdExam is a Short, so an exam id above 32767 raises an overflow here.
+        ' AncienIdExam receives the id of the selected exam.
         AncienIdExam = CType(CmbLibelEx.SelectedItem, ValueDescriptionPair).Value
 
         For i = 0 To CmbDate.Items.Count - 1 Step 1
@@ -271,6 +271,7 @@ Partial Friend Class Bio_Form
     Private Sub CmdAll_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdAll.Click
 
         InitFisiPresc(FisiPresent)
+        FisiPresent.Items.Clear()
 
         'charge tous les examens bio type et remplir FisiPresent
 
@@ -629,6 +630,7 @@ Partial Friend Class Bio_Form
                 Case MsgBoxResult.Cancel
 
                     Cancel = True
+                    eventArgs.Cancel = True
                     Exit Sub
 
             End Select
@@ -655,6 +657,7 @@ Partial Friend Class Bio_Form
                 Case MsgBoxResult.Cancel
 
                     Cancel = True
+                    eventArgs.Cancel = True
             End Select
         End If ' If BTenregistrer.Enabled Then
 
@@ -742,7 +745,6 @@ Partial Friend Class Bio_Form
                         ' panel rather than in pixels.
                         row.SizeType = System.Windows.Forms.SizeType.Percent
                         row.Height += i / 10
-                        TxtComGenOld.Text = CStr(row.Height)
                     End If
 
                 End If
