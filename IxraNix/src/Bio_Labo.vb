@@ -40,14 +40,14 @@ Partial Friend Class Bio_Labo
                     CmdEnregLabo.Enabled = True
                 End If
             Else
-                If (Trim(TxtNomLabo.Text) <> "") Or Not IsDBNull(TxtNomLabo.Text) Then
+                If (Trim(TxtNomLabo.Text) <> "") And Not IsDBNull(TxtNomLabo.Text) Then
                     CmdEnregLabo.Enabled = True
                 Else
                     CmdEnregLabo.Enabled = False
                 End If
             End If
         Else
-            If (Trim(TxtNomLabo.Text) <> "") Or Not IsDBNull(TxtNomLabo.Text) Then
+            If (Trim(TxtNomLabo.Text) <> "") And Not IsDBNull(TxtNomLabo.Text) Then
                 CmdEnregLabo.Enabled = True
             Else
                 CmdEnregLabo.Enabled = False
@@ -227,6 +227,7 @@ Partial Friend Class Bio_Labo
             Bio_Form.CmbLabo.Items.Add(Trim(BioTs.Fields("nom_labo").Value) & " ( " & BioTs.Fields("ville_labo").Value & " )")
             BioTs.MoveNext()
         Loop
+        BioTs.Close()
 
         Me.Close()
 
@@ -403,6 +404,7 @@ Partial Friend Class Bio_Labo
         ListViewLabo.Items.Clear()
 
         ' The recordset is reopened on each call so that its order matches the list being rebuilt.
+        If Not first Then BioRl.Close()
         BioRl = BioBd.OpenRecordset("select * from biolabo order by nom_labo;", DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
 
         ' An empty table switches straight to new-laboratory mode, leaving the list empty.
@@ -565,6 +567,7 @@ Partial Friend Class Bio_Labo
         TxtFax.Text = Trim(Teleservices.fonctionsCommunes.videsinull(BioRl.Fields("fax_labo")))
         TxtEmail.Text = Trim(Teleservices.fonctionsCommunes.videsinull(BioRl.Fields("email_labo")))
         LblDateCreation.Text = "Date d'enregistrement du laboratoire : " & BioRl.Fields("creation_labo").Value & "."
+        If Not nouveau Then CmdEnregLabo.Enabled = False
 
     End Sub
 
