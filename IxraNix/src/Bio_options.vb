@@ -41,7 +41,7 @@ Partial Friend Class Bio_options
         BioFam = BioBd.OpenRecordset("select id_fam, libelle_fam, creation_fam from biofamille where biofamille.libelle_fam like '" & MySQLConv(Rech) & "*' order by biofamille.libelle_fam ", RecordsetTypeEnum.dbOpenDynaset, dbOptions)
         If BioFam.EOF And BioFam.BOF Then
             Neue = True
-            CmdNouveau.PerformClick()
+            BTnouveau_Click(btNouveau, New System.EventArgs())
         Else
             Do While Not BioFam.EOF()
                 BioFam.Edit()
@@ -158,7 +158,7 @@ Partial Friend Class Bio_options
 
                 Else
                     'si c'est une neuve
-                    If Trim(TxtLibelle.Text) <> "" Or Not IsDBNull(TxtLibelle.Text) Then
+                    If Trim(TxtLibelle.Text) <> "" Then
                         CmdEnregistrer.Enabled = True
                     Else
                         CmdEnregistrer.Enabled = False
@@ -166,7 +166,7 @@ Partial Friend Class Bio_options
                 End If
             Else
                 'si l'enregistrement est vide
-                If Trim(TxtLibelle.Text) <> "" Or Not IsDBNull(TxtLibelle.Text) Then
+                If Trim(TxtLibelle.Text) <> "" Then
                     CmdEnregistrer.Enabled = True
                 Else
                     CmdEnregistrer.Enabled = False
@@ -287,7 +287,7 @@ Partial Friend Class Bio_options
             Else
                 LblDateCreation.Text = "Examen"
             End If
-            If Not IsDBNull(BIOREt.Fields("id_fam").Value) Or BIOREt.Fields("id_fam").Value = 0 Then
+            If Not IsDBNull(BIOREt.Fields("id_fam").Value) Then
                 CmbFamille.Text = ""
                 ' Each item is selected in turn and compared by Value. The scan stops on a match
                 ' and leaves no selection otherwise; an id of 0 also leaves no selection.
@@ -309,7 +309,7 @@ Partial Friend Class Bio_options
             End If
 
 
-            If Not IsDBNull(BIOREt.Fields("id_ex").Value) Or BIOREt.Fields("id_ex").Value = 0 Then
+            If Not IsDBNull(BIOREt.Fields("id_ex").Value) Then
                 CmbExType.Text = ""
                 For i = 0 To CmbExType.Items.Count - 1
                     If BIOREt.Fields("id_ex").Value = 0 Then
@@ -364,7 +364,11 @@ Partial Friend Class Bio_options
             TxtRechercher2.Text = ""
             ModNormal()
             xt = "*"
-            Call ChargeEx(xt)
+            If TLP2.Tag = "examen" Then
+                Call ChargeEx(xt)
+            Else
+                Call ChargeFam(xt)
+            End If
             TxtLibelle.Text = ""
         End If
     End Sub
@@ -389,7 +393,7 @@ Partial Friend Class Bio_options
                     BioEx.Fields("creation_ex_type").Value = Today
                     BioEx.Update()
                 Else
-                    a = LstExam.SelectedIndex
+                    a = LstExam2.SelectedIndex
                     If a <> -1 Then
                         BioEx.MoveFirst
                         BioEx.Move(a)
@@ -829,8 +833,8 @@ Partial Friend Class Bio_options
         first = True
         xt = "*"
         ChargeEx(xt)
-        If LstExam.Items.Count <> 0 Then
-            LstExam.SelectedIndex = 0
+        If LstExam2.Items.Count <> 0 Then
+            LstExam2.SelectedIndex = 0
         End If
         TxtRechercher2.Focus()
         first = False
