@@ -314,6 +314,7 @@ Module Courbemodule1
                 x2 = GetPrivateProfilesingle(nomcourbe, wcx2, 400, filename) * (1 + (organe / 100))
 
                 cpwpen.Width = 1
+                cpwpen.DashStyle = Drawing2D.DashStyle.Solid
                 For nb = 1 To tks_nbp
                     If organe = (tab_poidconstante(nb)) Then
                         cpwpen.DashStyle = Drawing2D.DashStyle.DashDot
@@ -333,19 +334,20 @@ Module Courbemodule1
                 With tab_pt(UBound(tab_pt))
 
 #Disable Warning BC42016 ' La conversion de type 'Double' en type 'Single' peut entraîner une perte de données.
-                    ' x = 10 lands at 10 × 15 + 30 = 180 drawing units.
-                    .X = CInt(x * pasenti + decalegauche)
+                    ' With XO 0, x = 10 lands at 10 × 15 + 30 = 180 drawing units.
+                    .X = CInt((x - stepoa) * pasenti + decalegauche)
 #Disable Warning BC42016 ' La conversion de type 'Double' en type 'Single' peut entraîner une perte de données.
                     ' Screen Y grows downward, so larger values are subtracted from hordo.
-                    ' With hordo 1500 and x2 = 20, the point lands at 1500 - 300 + 40 = 1240.
+                    ' With hordo 1500, YO 0 and x2 = 20, the point lands at 1500 - 300 + 40 = 1240.
                     ' CInt rounds the value before it is stored as Single.
-                    .Y = CInt(hordo - (x2 * pasenti) + decalehaut)
+                    .Y = CInt(hordo - ((x2 - stepoo) * pasenti) + decalehaut)
 
                 End With
 
             Next i1
             e.Graphics.DrawLines(cpwpen, tab_pt)
         Next organe
+        cpwpen.Dispose()
     End Sub
 
     Public Function initaxe(ByRef desobj As PictureBox, ByVal iniage As Object, ByVal inisexe As String, ByVal initypcourbe As String, ByVal file_name As String, ByVal e As System.Windows.Forms.PaintEventArgs) As Short ' d2.00
@@ -364,6 +366,7 @@ Module Courbemodule1
         Dim ages As Object
         Dim coulcb, i2 As Integer
         Dim cpwpen As New Pen(Color.Black) ' d2.35
+        Dim grafont As New Font("MS Sans Serif", 10, FontStyle.Regular)
         Dim cercle As Integer
 
         cpwpen.Width = 2
@@ -493,6 +496,8 @@ Module Courbemodule1
         ' reported through laretour2 = 3.
         If stepc = 0 And stepo = 0 And stepoa = 0 And ordomax = 0 And absmax = 0 Then
             laretour2 = 3 ' courbe vide
+            cpwpen.Dispose()
+            grafont.Dispose()
             Exit Function
         End If
 
@@ -558,6 +563,9 @@ Module Courbemodule1
                             For i1 = 0 To 9
                                 If GetPrivateProfileInt("courbep" & Trim(Str(i2)) & Support.Format(i1, "#"), "xmax", 0, file_name) = 0 Then
                                     Exit For
+                                Else
+                                    cbminmax(desobj, "courbep" & Trim(Str(i2)) & Support.Format(i1, "#"), file_name, ordomax, 2, inisexe, e, cpwpen)
+                                    cbminmax(desobj, "courbep" & Trim(Str(i2)) & "bis", file_name, ordomax, 1, inisexe, e, cpwpen)
                                 End If
                             Next i1
                         End If
@@ -618,15 +626,15 @@ Module Courbemodule1
             ' shows 2.5, while 36 / 12 shows 3.
             If iniage < 1080 Then
                 If Right(Support.Format(stepoa + ((typcourbeused) / pasenti), "###0.0"), 1) = "0" Then
-                    e.Graphics.DrawString(Support.Format(stepoa + ((typcourbeused) / pasenti), "###0"), New Font("MS Sans Serif", 10, FontStyle.Regular), Brushes.Black, typcourbeused + decalegauche - 10, ordomax + decalehaut)
+                    e.Graphics.DrawString(Support.Format(stepoa + ((typcourbeused) / pasenti), "###0"), grafont, Brushes.Black, typcourbeused + decalegauche - 10, ordomax + decalehaut)
                 Else
-                    e.Graphics.DrawString(Support.Format(stepoa + ((typcourbeused) / pasenti), "###0.0"), New Font("MS Sans Serif", 10, FontStyle.Regular), Brushes.Black, typcourbeused + decalegauche - 5, ordomax + decalehaut)
+                    e.Graphics.DrawString(Support.Format(stepoa + ((typcourbeused) / pasenti), "###0.0"), grafont, Brushes.Black, typcourbeused + decalegauche - 5, ordomax + decalehaut)
                 End If
             Else
                 If Right(Support.Format((stepoa + ((typcourbeused) / pasenti)) / 12, "###0.0"), 1) = "0" Then
-                    e.Graphics.DrawString(Support.Format((stepoa + ((typcourbeused) / pasenti)) / 12, "###0"), New Font("MS Sans Serif", 10, FontStyle.Regular), Brushes.Black, typcourbeused + decalegauche - 5, ordomax + decalehaut)
+                    e.Graphics.DrawString(Support.Format((stepoa + ((typcourbeused) / pasenti)) / 12, "###0"), grafont, Brushes.Black, typcourbeused + decalegauche - 5, ordomax + decalehaut)
                 Else
-                    e.Graphics.DrawString(Support.Format((stepoa + ((typcourbeused) / pasenti)) / 12, "###0.0"), New Font("MS Sans Serif", 10, FontStyle.Regular), Brushes.Black, typcourbeused + decalegauche - 5, ordomax + decalehaut)
+                    e.Graphics.DrawString(Support.Format((stepoa + ((typcourbeused) / pasenti)) / 12, "###0.0"), grafont, Brushes.Black, typcourbeused + decalegauche - 5, ordomax + decalehaut)
                 End If
             End If
         Next typcourbeused
@@ -645,7 +653,7 @@ Module Courbemodule1
             End If
             ' Labels count down from Ymax. Ymax 100, YO 40 and nbpartio 10 give stepc 6,
             ' ordomax 900, and labels 100, 94, … 40.
-            e.Graphics.DrawString(Str(lpas - Int(c1 / pasenti)), New Font("MS Sans Serif", 10, FontStyle.Regular), Brushes.Black, 0, c1 + decalehaut - 4)
+            e.Graphics.DrawString(Str(lpas - Int(c1 / pasenti)), grafont, Brushes.Black, 0, c1 + decalehaut - 4)
         Next c1
         cpwpen.Width = 2
         cpwpen.Color = Color.Black
@@ -655,6 +663,8 @@ Module Courbemodule1
         e.Graphics.DrawLine(cpwpen, decalegauche, decalehaut, decalegauche, CSng(ordomax + decalehaut))
         e.Graphics.DrawLine(cpwpen, decalegauche, CSng(ordomax + decalehaut), CSng(absmax + decalegauche), CSng(ordomax + decalehaut))
         e.Graphics.DrawLine(cpwpen, CSng(absmax + decalegauche), decalehaut, CSng(absmax + decalegauche), CSng(ordomax + decalehaut))
+        cpwpen.Dispose()
+        grafont.Dispose()
 
     End Function
 
@@ -747,6 +757,7 @@ Module Courbemodule1
         ' the result is empty, which is all this test needs. On an empty result no table is
         ' resized, and the counts keep their earlier values.
         If nbrec = 0 Then
+            objectrst.Close()
             Cursor.Current = Cursors.Default
             rmptableaujc = 3 ' courbe vide
             Exit Function
@@ -1103,6 +1114,7 @@ enregsuivant:
         End If
 
         rmptableaujc = 0
+        objectrst.Close()
         Cursor.Current = Cursors.Default
 
     End Function
@@ -1190,6 +1202,7 @@ enregsuivant:
         If image < 12 Then
             If ndj = 0 Then
                 monrestedelage = ""
+                chainefin = ""
             Else
                 monrestedelage = ndj
                 chainefin = "jour"
@@ -1200,10 +1213,15 @@ enregsuivant:
         If image < 1 Then
             monrestedelage = ""
             resterestedelage2 = "jour"
+            chainefin = ""
         End If
-        ' From here image holds whole years, which the title shows. Under 12 months, an stays
-        ' 0.
-        image = an
+        ' From here image holds what the title shows: whole years, months under 12 months,
+        ' or days under one month.
+        If image >= 12 Then
+            image = an
+        ElseIf image < 1 Then
+            image = ndj
+        End If
 
         annee = DateDiff(DateInterval.Year, annaiss, Now())
         agediff = DateDiff(DateInterval.Day, annaiss, Now())
