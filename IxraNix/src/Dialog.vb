@@ -129,6 +129,7 @@ Friend Class Dialog
                     Loop
                     Teleservices.UpgradeSupport.DAODBEngine_definst.CommitTrans()
                 End If
+                rectype.Close()
                 rectype = mydb.OpenRecordset("select * from " & vtb_correstype & "  where identifiant =" & Val(gf_ident), RecordsetTypeEnum.dbOpenDynaset, dbOptions)
                 If Not (rectype.BOF And rectype.EOF) Then
                     Teleservices.UpgradeSupport.DAODBEngine_definst.BeginTrans()
