@@ -344,14 +344,14 @@ Partial Module Divers
     ''' <returns></returns>
     Public Function iscodeclasseatc(entree As String) As Boolean
         ' The input is upper-cased first, so "n02be" is read as "N02BE". At least three characters
-        ' are needed, the first must be A to Z, and characters two and three are compared as text
-        ' between "00" and "99"; here "02" passes and the result is True. Empty or two-character
+        ' are needed, the first must be A to Z, and characters two and three must both be digits;
+        ' here "02" passes and the result is True. Empty or two-character
         ' input returns False.
         iscodeclasseatc = False
         entree = UCase(entree)
         If Len(entree) > 2 Then
             If (Mid(entree, 1, 1) >= "A" And Mid(entree, 1, 1) <= "Z") Then
-                If Mid(entree, 2, 2) >= "00" And Mid(entree, 2, 2) <= "99" Then
+                If Mid(entree, 2, 2) Like "##" Then
                     iscodeclasseatc = True
                 End If
             End If
