@@ -145,12 +145,12 @@ Partial Module Divers
                 Msg = "select * from consultation where consultation.identifiant = " & identgene & " and consultation.consultant = """ & Replace(varconsultant, """", """""") & """ order by consultation.date DESC,consultation.identconsultation DESC  "
             Else
                 ' sansconsultant also brings in consultations with no consultant set.
-                Msg = "select * from consultation where consultation.identifiant = " & identgene & " and (consultation.consultant = """ & Replace(varconsultant, """", """""") & """ or consultation.consultant Not Like '*'or consultation.consultant=""""" & ") order by consultation.date  DESC,consultation.identconsultation DESC  "
+                Msg = "select * from consultation where consultation.identifiant = " & identgene & " and (consultation.consultant = """ & Replace(varconsultant, """", """""") & """ or consultation.consultant Is Null or consultation.consultant=""""" & ") order by consultation.date  DESC,consultation.identconsultation DESC  "
             End If
         End If
 
 
-        Dim RsCons As DAO.Recordset
+        Dim RsCons As DAO.Recordset = Nothing
         RsCons = mydb.OpenRecordset(Msg, DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
         While RsCons.EOF = False
             If Not IsDBNull(RsCons.Fields("motif").Value) Then
@@ -162,6 +162,7 @@ Partial Module Divers
             RsCons.MoveNext()
         End While
         RsCons.Close()
+        RsCons = Nothing
         v_combo.SelectedIndex = 0
 
         v_combo.Visible = True
@@ -169,6 +170,7 @@ Partial Module Divers
         Exit Sub
 ' On any error the combo stays visible but disabled, with whatever entries were already added.
 Error_Handler:
+        If Not RsCons Is Nothing Then RsCons.Close()
         v_combo.Visible = True
         v_combo.Enabled = False
     End Sub
@@ -184,6 +186,7 @@ Error_Handler:
             Catch ex As Exception
 
             End Try
+            If rc <= 31 Then
             Try
 
                 ' Setting 32 first means a Shell call that throws, including an overflow of the
@@ -192,6 +195,7 @@ Error_Handler:
                 rc = VB.Shell(myFunction.URL, 1)
             Catch ex As Exception
             End Try
+            End If
         ElseIf myFunction.EstUnLiens = True And myFunction.Email = False Then 'c'est un liens internet
             Try
 
@@ -285,7 +289,11 @@ Error_Handler:
                 b2 = New System.Drawing.Drawing2D.LinearGradientBrush(New Point(l_form.Width, 0), New Point(0, l_form.Height), l_color1, l_color2)
                 g.FillRectangle(b2, l_form.ClientRectangle)
         End Select
+        g.Dispose()
+        If Not b2 Is Nothing Then b2.Dispose()
+        Dim oldImg As Image = l_form.BackgroundImage
         l_form.BackgroundImage = bmp
+        If Not oldImg Is Nothing Then oldImg.Dispose()
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         g_degrade = False
     End Sub
