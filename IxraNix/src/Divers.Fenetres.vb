@@ -23,6 +23,7 @@ Partial Module Divers
         ' A positive l_long needs a current patient. Without one the switch is dropped.
         If l_long > 0 Then
             If identgene = "" Or identgene = "0" Then
+                MDIForm1.ResumeLayout()
                 Exit Sub
             End If
 
@@ -233,6 +234,7 @@ Partial Module Divers
         enresize = False
         If l_long > 0 Then
             If identgene = "" Or identgene = "0" Then
+                MDIForm1.ResumeLayout()
                 Exit Sub
             End If
 
@@ -508,10 +510,13 @@ Partial Module Divers
 
         ' Every occurrence of asup is replaced with aremp. The text after a match starts at
         ' position val_asup + Len(asup).
+        Dim debut As Integer = 1
         Do
-            val_asup = CStr(InStr(1, srtf, asup))
+            If asup = "" Then Exit Do
+            val_asup = CStr(InStr(debut, srtf, asup))
             If val_asup > 0 Then
                 srtf = Left(srtf, val_asup - 1) & aremp & Right(srtf, Len(srtf) - (val_asup + (Len(asup) - 1)))
+                debut = CInt(val_asup) + Len(aremp)
             End If
         Loop Until val_asup <= 0
         supRTF = srtf
