@@ -119,9 +119,9 @@ Partial Module Divers
             A = .SelectedText
             .SelectionColor = color
 
-            ' Xor flips underline rather than setting it. Text that is already underlined comes
-            ' out plain, so colouring the same range twice takes the underline off again.
-            .SelectionFont = New System.Drawing.Font(.SelectionFont, .SelectionFont.Style Xor System.Drawing.FontStyle.Underline)
+            ' Underline and bold are added when requested, never flipped, so colouring the same
+            ' range twice leaves it as it was after the first time.
+            .SelectionFont = New System.Drawing.Font(.SelectionFont, .SelectionFont.Style Or If(CBool(Underline), System.Drawing.FontStyle.Underline, System.Drawing.FontStyle.Regular) Or If(CBool(Bold), System.Drawing.FontStyle.Bold, System.Drawing.FontStyle.Regular))
 
         End With
     End Sub
@@ -204,9 +204,9 @@ Partial Module Divers
                     Form3.SSPanel3.Item(2).Font = New System.Drawing.Font(Form3.SSPanel3.Item(2).Font, System.Drawing.FontStyle.Bold)
                     Form3.SSPanel3.Item(3).Font = New System.Drawing.Font(Form3.SSPanel3.Item(3).Font, System.Drawing.FontStyle.Bold)
                     Form3.SSPanel3.Item(4).Font = New System.Drawing.Font(Form3.SSPanel3.Item(4).Font, System.Drawing.FontStyle.Bold)
-                    Form3.SSCheck1.Font = New System.Drawing.Font(Form2.SSCheck1.Font, System.Drawing.FontStyle.Bold)
-                    Form3.SSCheck2.Font = New System.Drawing.Font(Form2.SSCheck2.Font, System.Drawing.FontStyle.Bold)
-                    Form3.SSCheckAllait.Font = New System.Drawing.Font(Form2.SSCheckAllait.Font, System.Drawing.FontStyle.Bold)
+                    Form3.SSCheck1.Font = New System.Drawing.Font(Form3.SSCheck1.Font, System.Drawing.FontStyle.Bold)
+                    Form3.SSCheck2.Font = New System.Drawing.Font(Form3.SSCheck2.Font, System.Drawing.FontStyle.Bold)
+                    Form3.SSCheckAllait.Font = New System.Drawing.Font(Form3.SSCheckAllait.Font, System.Drawing.FontStyle.Bold)
                 End If
             Case "form4ord", "ordonnance"
                 If vbold Then
