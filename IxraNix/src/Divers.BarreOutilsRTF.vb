@@ -232,8 +232,8 @@ Partial Module Divers
         'ajout plugin rtf
         Dim mv_cheminrtf As String
 
-        ' Until the output file is opened, any error jumps to fin, whose Resume retries the same
-        ' statement.
+        ' Until the output file is opened, any error jumps to fin, which ends the merge as a
+        ' failure.
         On Error GoTo fin
 
         ' The screen name picks the page-break setting used between recipients: "yes" inserts an
@@ -348,7 +348,7 @@ Partial Module Divers
                             lastligne = False
                         End If
                         If Not j = ifdn Then
-                            If Not findword("\par }}", Right(linedata, 20)) Or Not findword("\par}}", Right(linedata, 20)) Then
+                            If Not findword("\par }}", Right(linedata, 20)) And Not findword("\par}}", Right(linedata, 20)) Then
                                 linedata = Left(linedata, Len(linedata) - 2)
                                 PrintLine(2, linedata)
                                 linedata = ""
@@ -452,7 +452,7 @@ Partial Module Divers
         Exit Sub
 
 fin:
-        Resume
+        Resume bcl_zero
 
         'contournement d'erreur lié au fichier temporaire sortie courrier
 bcl_dem:
@@ -466,6 +466,7 @@ bcl_dem:
         If Response = MsgBoxResult.Yes Then
             Resume
         End If
+        Resume bcl_zero
 
 ferm:
         Title = "Attention, modèle d'ordonnance ouvert."
@@ -481,6 +482,7 @@ ferm:
 
 bcl_zero:
         MDIForm1.Enabled = True
+        g_word = False
         FileClose(1)
         FileClose(2)
         g_echec = True
