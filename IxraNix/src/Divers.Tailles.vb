@@ -102,7 +102,11 @@ Partial Module Divers
             If InStrRev(tab, "\") = 0 Then tab = varpathmod & tab
             ' When the file is missing, the current image stays but the layout below is still
             ' applied.
-            If System.IO.File.Exists(tab) Then l_form.BackgroundImage = System.Drawing.Image.FromFile(tab)
+            If System.IO.File.Exists(tab) Then
+                Dim ancienneImage As System.Drawing.Image = l_form.BackgroundImage
+                l_form.BackgroundImage = System.Drawing.Image.FromFile(tab)
+                If ancienneImage IsNot Nothing Then ancienneImage.Dispose()
+            End If
             numero = GetPrivateProfileInt(l_appnameini, "typeimage", 0, Filenameini)
             Select Case numero
                 Case 0
