@@ -18,7 +18,7 @@ Partial Module Divers
         Dim fontcolor, Res_Fcolor, Res_Bcolor As Color
         Dim BtColor, ZsaisieBcolor, ZsaisieFcolor, cshape As Color
         '=== Récupération de la couleur dans le fichier Ini
-        key = Space(11)
+        key = Space(16)
         s = ""
         Dim zsaisiepicture As New PictureBox
         ' Any statement that raises an error jumps to ErrorHandler, which resumes at the next
@@ -33,30 +33,30 @@ Partial Module Divers
         ZsaisieBcolor = ColorTranslation(key)
         ' The buffer is refilled with spaces before each read because the previous Left call
         ' shortened it.
-        key = Space(11)
+        key = Space(16)
         Dim FCchar As Integer
         FCchar = GetPrivateProfileString(appnameini, "colorfontzs", "&H00000000", key, 16, FichierIni)
         key = Left(key, FCchar)
         ZsaisieFcolor = ColorTranslation(key)
-        key = Space(11)
+        key = Space(16)
         [cchar] = GetPrivateProfileString(appnameini, "color", "&HFFFFFFFF", key, 16, FichierIni)
         key = Left(key, [cchar])
         Bcolor1 = ColorTranslation(key)
 
-        key = Space(11)
+        key = Space(16)
         FCchar = GetPrivateProfileString(appnameini, "colorfont", "&H00000000", key, 16, FichierIni)
         key = Left(key, FCchar)
         fontcolor = ColorTranslation(key)
         Dim txtstyle As Boolean
         ' The bold-toggle setting is read once, and that value is used for every field below.
         txtstyle = vstyletext
-        key = Space(11)
+        key = Space(16)
         ' colorUser1 and colorUser2 are always read from the mdiform section, whatever appnameini
         ' is. BtColor and Res_Bcolor are therefore shared by every window.
         FCchar = GetPrivateProfileString("mdiform", "colorUser1", "&H00E6DDC1&", key, 16, FichierIni)
         key = Left(key, FCchar)
         BtColor = ColorTranslation(key)
-        key = Space(11)
+        key = Space(16)
         FCchar = GetPrivateProfileString("mdiform", "colorUser2", "&H00CEBC86&", key, 16, FichierIni)
         key = Left(key, FCchar)
 
