@@ -281,13 +281,15 @@ Errtaille:
 					'si la fenetre exist : on continue à sauvegarder
 					While True
 						processlist = Process.GetProcesses()
+						l_wind = -1
 						For Each processStructure In processlist
 							l_RTFstring = processStructure.ProcessName
 							l_wind = l_RTFstring.IndexOf(l_fichier)
+							If l_wind >= 0 Then Exit For
 						Next
 
 						' Pas de fichier ouvert : on sort
-						If l_wind <= 0 Then
+						If l_wind < 0 Then
 							Exit While
 						End If
 
@@ -339,13 +341,15 @@ Errtaille:
 					'si la fenetre exist : on continue à sauvegarder
 					While True
 						processlist = Process.GetProcesses()
+						l_wind = -1
 						For Each processStructure In processlist
 							l_RTFstring = processStructure.ProcessName
 							l_wind = l_RTFstring.IndexOf(l_fichier)
+							If l_wind >= 0 Then Exit For
 						Next
 
 						' Pas de fichier ouvert : on sort
-						If l_wind <= 0 Then
+						If l_wind < 0 Then
 							Exit While
 						End If
 
