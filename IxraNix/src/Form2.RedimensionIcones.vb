@@ -188,7 +188,7 @@ Partial Class Form2
                 ListViewVirtualMode.Columns(0).Width = Math.Max(0, ListViewVirtualMode.Columns(0).Width - (fixecol - ListViewVirtualMode.ClientSize.Width))
             End If
         End If
-        ListViewVirtualMode.Font = New Font(nom.Name, nom.Font.Size)
+        ListViewVirtualMode.Font = New Font(nom.Font.FontFamily, nom.Font.Size)
 
         Listcol1.Left = 0
         '-------------------------------------------positionne le bouton monter
@@ -442,9 +442,8 @@ traiterror:
     Private Sub panel_new_icon_PreviewKeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.PreviewKeyDownEventArgs) Handles panel_new_icon.PreviewKeyDown
         If Panel3D2.Visible Then Exit Sub
         Dim p As String = "", i As Integer
-        ' Only the last character of the active control's name is read, so icon numbers are a
-        ' single digit.
-        i = Val(VB.Right(Me.ActiveControl.Name, 1))
+        ' The icon number is read from the active control's name, after the "Icone" prefix.
+        i = Val(VB.Mid(Me.ActiveControl.Name, 6))
         Select Case e.KeyCode
             Case Keys.Left
 
