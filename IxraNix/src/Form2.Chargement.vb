@@ -120,7 +120,6 @@ Partial Friend Class Form2
         End If
 
         If Declaration.modeHAS Then
-            If g_SEGUR Then Listcol3.SelectedIndex = 5
         Else 'pas HAS
         End If
         compAuteurPhysio = Nothing
@@ -201,6 +200,7 @@ Partial Friend Class Form2
             Listcol3.Items.Add(
                 My.Forms.FlashScreen.ChargerRessource(404, String.Empty, String.Empty, String.Empty,
                                                               String.Empty, String.Empty))
+            If Declaration.modeHAS Then Listcol3.SelectedIndex = 5
         End If
 
 
@@ -225,7 +225,7 @@ Partial Friend Class Form2
         ans = DeclareCS32.GetPrivateProfileInt("option", "Rnomassu", "0",
                                            structures_publiques_generales.Filenameini)
         If ans = 1 Then
-            Listcol1.SetItemChecked(1, True)
+            Listcol1.SetItemChecked(2, True)
         End If
 
         If DeclareCS32.GetPrivateProfileInt("dossier", "listecolor", CInt(0),
@@ -799,10 +799,11 @@ Partial Friend Class Form2
         If g_SEGUR Then
             ListViewVirtualMode.Columns(4).Width = 0
             Dim largeur = ListViewVirtualMode.ClientSize.Width
-            ' The shares are 30, 30, 18 and 22 percent of the client width. Example: a width of
-            ' 800 gives 240, about 240, 144 and 176. Column 4 is hidden.
+            ' The shares are 30, 30, 18 and 22 percent of the client width, column 1 less the
+            ' width of column 5. Example: a width of 800 gives 240, 240 less column 5, 144 and
+            ' 176. Column 4 is hidden.
             ListViewVirtualMode.Columns(0).Width = largeur * 30 / 100
-            ListViewVirtualMode.Columns(1).Width = (largeur * 30 - ListViewVirtualMode.Columns(5).Width) / 100
+            ListViewVirtualMode.Columns(1).Width = largeur * 30 / 100 - ListViewVirtualMode.Columns(5).Width
             ListViewVirtualMode.Columns(2).Width = largeur * 18 / 100
             ListViewVirtualMode.Columns(3).Width = largeur * 22 / 100
             ' Column 5 is displayed in the third position, after the first name.
