@@ -452,7 +452,7 @@ erreur:
         Select Case KeyCode
             ' 46 is the Delete key. The focused row is removed, then change() is called.
             Case 46
-                If ListView1.Items.Count > 0 Then
+                If ListView1.Items.Count > 0 AndAlso ListView1.FocusedItem IsNot Nothing Then
                     ListView1.Items.RemoveAt(ListView1.FocusedItem.Index)
                     change()
                 End If
