@@ -455,15 +455,16 @@ ERR_Timer1_Tick:
         For i = 0 To Listcol3.Items.Count - 1
             ''Turbo
             If sender.SelectedIndex = i Then
+                Dim vindex As Long = i
 
 
                 If g_SEGUR = True Then
                     ' Listcol3 loses its first item under g_SEGUR (see Button2), so adding 1 maps
                     ' the shown index back to the item numbering used by the cases below.
-                    i = i + 1
+                    vindex = i + 1
                 End If
 
-                Select Case i
+                Select Case vindex
                     Case 1
                         varlistecol3 = FlashScreen.ChargerRessource(343, "", "", "", "", "")
 
