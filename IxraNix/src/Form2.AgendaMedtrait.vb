@@ -245,16 +245,17 @@ affichefic_err:
 	End Sub
 
     Private Sub ContextMenuStrip_medtrait_ItemClicked(ByVal sender As System.Object, ByVal e As System.Windows.Forms.ToolStripItemClickedEventArgs) Handles ContextMenuStrip_medtrait.ItemClicked
-        ' Leave when the list is empty, because the branches below index through FocusedItem.
-        If ListView1.Items.Count = 0 Then Exit Sub
+        ' Leave when the list is empty or has no focused item, because the branches below index through FocusedItem.
+        If ListView1.Items.Count = 0 OrElse ListView1.FocusedItem Is Nothing Then Exit Sub
         Select Case e.ClickedItem.Text
             Case "Modifier"
                 ListView1_DoubleClick("", EventArgs.Empty)
             Case "Supprimer"
                 ListView1.Items.RemoveAt(ListView1.FocusedItem.Index)
             Case "Couleur..."
-                MDIForm1.CMDialog1Color.ShowDialog()
-                ListView1.Items.Item(ListView1.FocusedItem.Index).ForeColor = MDIForm1.CMDialog1Color.Color
+                If MDIForm1.CMDialog1Color.ShowDialog() = System.Windows.Forms.DialogResult.OK Then
+                    ListView1.Items.Item(ListView1.FocusedItem.Index).ForeColor = MDIForm1.CMDialog1Color.Color
+                End If
 
 
             Case "Médecin traitant"
@@ -405,7 +406,7 @@ affichefic_err:
 
     Private Sub _textinf1_1_LostFocus(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _textinf1_1.LostFocus
 
-        If _textinf1_1.Text = "" Then Exit Sub
+        If _textinf1_1.Text = "" OrElse Not IsNumeric(Replace(_textinf1_1.Text, ".", ",")) Then Exit Sub
 
         ' IndexOf returns -1 when there is no comma and 0 when the comma is the first character,
         ' so both cases are treated as having no usable comma.
@@ -434,7 +435,7 @@ affichefic_err:
 
         Dim tmp As String = _textinf1_1.Text
 		
-		If IsNumeric(Val(_textinf1_1.Text)) Then
+		If IsNumeric(_textinf1_1.Text) Then
 			Label_IMC.Text = IMC(_textinf1_0.Text, tmp)
             Label_Lorentz.Text = LORENTZ(tmp, masculin.Checked)
         Else
