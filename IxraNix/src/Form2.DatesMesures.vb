@@ -22,9 +22,9 @@ Partial Friend Class Form2
             End Select
         End If
         'interdit la saisie de la 2eme virgule (inversion)
-        If _textinf1_1.Text.IndexOf(",") <= 0 And Len(_textinf1_1.Text) >= 3 Then
-            ' Reached when the text already holds three or more characters and has no comma after
-            ' its first character; the key is then cancelled, whatever it was.
+        If _textinf1_1.Text.IndexOf(",") >= 0 And KeyAscii = 44 Then
+            ' Reached when the text already holds a comma and the key gives another one; that
+            ' key is then cancelled.
             KeyAscii = 0
             e.KeyChar = Chr(KeyAscii)
         End If
