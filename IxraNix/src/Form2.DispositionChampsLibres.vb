@@ -42,6 +42,7 @@ Partial Friend Class Form2
             ' gives 42, and text with no leading digits gives 0.
             nombre.Text = Val(SSlabelEtatListe.Text)
             LVVM_Affiche_Fiche("0")
+            griseobjet()
         End If
 
 
@@ -83,7 +84,7 @@ Partial Friend Class Form2
         ' validation condition avec parenthese (ajout ou suppression de -(- ) )
         Dim result As String = ""
         Dim row As Integer = 0
-        If Grid2.Items.Count > 0 Then
+        If Grid2.Items.Count > 0 AndAlso Grid2.FocusedItem IsNot Nothing Then
             row = Grid2.FocusedItem.Index
         Else
             Exit Sub
@@ -119,7 +120,7 @@ Partial Friend Class Form2
     Private Sub _Command_P_1_MouseUp(sender As Object, e As MouseEventArgs) Handles _Command_P_1.MouseUp
         Dim result As String = ""
         Dim row As Integer = 0
-        If Grid2.Items.Count > 0 Then
+        If Grid2.Items.Count > 0 AndAlso Grid2.FocusedItem IsNot Nothing Then
             row = Grid2.FocusedItem.Index
         Else
             Exit Sub
@@ -426,7 +427,7 @@ Partial Friend Class Form2
                     End If
 
                 Case 6
-                    If r4 Then
+                    If r5 Then
                         Rowlist.Width = 30
                     Else
                         Rowlist.Width = 0
@@ -765,7 +766,7 @@ Partial Friend Class Form2
     End Sub
 
     Private Sub Form2_Shown(sender As Object, e As EventArgs) Handles Me.Shown
-        If Str(MDIForm1.mdiform_instance.Tag) = "EXIT" Then Exit Sub
+        If CStr(MDIForm1.mdiform_instance.Tag) = "EXIT" Then Exit Sub
         ' The list loading runs only when varnouveau is 0.
         If varnouveau = 0 Then
             l_controlobjet()
