@@ -36,9 +36,9 @@ Partial Friend Class Form2
             Exit Sub
         End If
         System.Windows.Forms.Cursor.Current = Windows.Forms.Cursors.WaitCursor
-        _Bt_suite_0.Enabled = False
+        _Bt_suite_1.Enabled = False
         Call load_btsuite_ecran(1)
-        _Bt_suite_0.Enabled = True
+        _Bt_suite_1.Enabled = True
         System.Windows.Forms.Cursor.Current = Windows.Forms.Cursors.Default
     End Sub
     Private Sub TLP0_Resize(sender As Object, e As EventArgs) Handles TLP0.Resize
@@ -77,7 +77,7 @@ Partial Friend Class Form2
         If Panel_identite.Visible Then
             Panel_identite.Visible = False
         End If
-        TLP0.Tag = CType(TLP0.Height, String) & "," & CType(TLP0.Width, String)
+        TLP0.Tag = CType(Me.ClientSize.Height, String) & "," & CType(Me.ClientSize.Width, String)
         ' Layout is suspended so the font and column changes of all child controls are laid out
         ' once, at ResumeLayout, instead of after each change.
         Me.TLP0.SuspendLayout()
@@ -158,7 +158,7 @@ Partial Friend Class Form2
         datesitu.Text = ""
         notesitu.Text = ""
         datesitu.Text = ""
-        notesitu.Visible = False
+        notesitu.Visible = True
         datesitu.Visible = False
         Ldatesitu.Visible = False
     End Sub
