@@ -68,7 +68,7 @@ Partial Friend Class Form2
             End If
         End Try
 
-        g_id = CLng(l_id)
+        g_id = CLng(Val(l_id))
 
         RVICPT = 0
         RVISel = 0
@@ -349,9 +349,8 @@ Suite:
             ' as any free field has text.
             SSCommandplus.ForeColor = ColorTranslator.FromOle(0)
 
-            texte4 = ""
-
             For i = 0 To 3
+                texte4 = ""
                 Select Case i
                     Case 0
                         If Not IsDBNull(rst.Fields("free0").Value) Then texte4 = rst.Fields("free0").Value
@@ -379,7 +378,7 @@ Suite:
 
             If Not IsDBNull(rst.Fields("dnaiss").Value) Then
                 If IsDateValid(rst.Fields("dnaiss").Value) Then
-                    dnaiss.ForeColor = ColorTranslator.FromOle(rst.Fields("fcdnaiss").Value)
+                    If Not IsDBNull(rst.Fields("fcdnaiss").Value) Then dnaiss.ForeColor = ColorTranslator.FromOle(rst.Fields("fcdnaiss").Value)
                     dnaiss.Text = Format(rst.Fields("dnaiss").Value, "dd/MM/yyyy")
                 End If
 
@@ -716,7 +715,7 @@ Suite:
             End If
 
             If Not IsDBNull(rst.Fields("secu").Value) Then
-                secu.ForeColor = ColorTranslator.FromOle(rst.Fields("fcsecu").Value)
+                If Not IsDBNull(rst.Fields("fcsecu").Value) Then secu.ForeColor = ColorTranslator.FromOle(rst.Fields("fcsecu").Value)
                 secu.Text = Trim(rst.Fields("secu").Value)
             Else
                 secu.Text = ""
@@ -897,6 +896,8 @@ Suite:
                 _textinf1_7.Text = ""
             End If
 
+            _textinf2_7.Text = ""
+
             If Not IsDBNull(rst.Fields("dateDFG").Value) Then
                 If IsDateValid(rst.Fields("dateDFG").Value) Then
                     _textinf2_7.Text = rst.Fields("dateDFG").Value
@@ -922,7 +923,7 @@ Suite:
                             _textinf2_8.Text = rst.Fields("dateAllait").Value
                         End If
                     End If
-                Case ""
+                Case Else
                     SSCheckAllait.Checked = False
                     _textinf2_8.Text = ""
             End Select
@@ -1166,7 +1167,7 @@ Suite:
             End If
             ' This flag combines with the envoiDMPSansAutorisation ini setting at 1196 to enable
             ' the DMP send menus.
-            autorisationEnvoiDMP = CBool(rst.Fields("auto_trans").Value)
+            autorisationEnvoiDMP = IsDBNull(rst.Fields("auto_trans").Value) OrElse CBool(rst.Fields("auto_trans").Value)
 
             text2.Text = ""
             text1.Text = ""
