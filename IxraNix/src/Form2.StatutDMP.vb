@@ -90,9 +90,11 @@ Partial Friend Class Form2
             If doc.codeTypeDeDocument = "SYNTH" Then
                 Dim rs As DAO.Recordset = Teleservices.structures_publiques_generalesVB.teleservices_dossier_patient.getRecordsetPatient(Declaration.identgene)
 
-                If rs.Fields("dateMAJ_VSM") IsNot Nothing AndAlso IsDate(rs.Fields("dateMAJ_VSM").Value) AndAlso DateDiff(DateInterval.Day, rs.Fields("dateMAJ_VSM").Value, doc.dateCreation) > 0 Then
+                If rs.Fields("dateMAJ_VSM") IsNot Nothing AndAlso IsDate(rs.Fields("dateMAJ_VSM").Value) AndAlso DateDiff(DateInterval.Day, rs.Fields("dateMAJ_VSM").Value, doc.dateCreation) <= 0 Then
+                    rs.Close()
                     Continue For
                 End If
+                rs.Close()
                 ret = True
                 Exit For
             End If
