@@ -288,34 +288,34 @@ Partial Friend Class Form2
             If ibv = 1 Or Listcol1.GetItemChecked(0) Then strnomjeunefille = " Or nomjf Like """ & Trim(n) & "*"""
 
             ibv = GetPrivateProfileInt("Option", "RprenomUtil", "0", Filenameini)
-            If ibv = 1 Or Listcol1.GetItemChecked(0) Then strnomjeunefille = " Or nomjf Like """ & Trim(n) & "*"""
+            If ibv = 1 Then strprenomUtilise = " Or prenomUtilise Like """ & Trim(n) & "*"""
 
             ibv = GetPrivateProfileInt("Option", "Rnomassu", "0", Filenameini)
-            If ibv = 1 Or Listcol1.GetItemChecked(1) Then strnomassu = "  Or nomassu Like """ & Trim(n) & "*"""
+            If ibv = 1 Or Listcol1.GetItemChecked(2) Then strnomassu = "  Or nomassu Like """ & Trim(n) & "*"""
 
             If (Listcol1.CheckedItems.Contains("Avec INS")) Then
                 idPatINS = DMP.dmp.getArrayIdPatient()
                 stry = " And identifiant IN (" & String.Join(",", idPatINS.ToArray) & ")"
             End If
 
-            STRre = "( nom Like """ & Trim(n) & "*""" & strnomjeunefille & strnomassu & ")"
+            STRre = "( nom Like """ & Trim(n) & "*""" & strnomjeunefille & strprenomUtilise & strnomassu & ")"
 
             If Avecfcnom Then
-                Select Case Listcol1.GetItemChecked(2)
-                    Case True
-                        z = "patient.fcnom Like -2147483640 "
-                End Select
                 Select Case Listcol1.GetItemChecked(3)
                     Case True
-                        If z <> "" Then z = z & " Or "
-                        z = z & "patient.fcnom Like 255 "
+                        z = "patient.fcnom Like -2147483640 "
                 End Select
                 Select Case Listcol1.GetItemChecked(4)
                     Case True
                         If z <> "" Then z = z & " Or "
-                        z = z & "patient.fcnom Like 32768 "
+                        z = z & "patient.fcnom Like 255 "
                 End Select
                 Select Case Listcol1.GetItemChecked(5)
+                    Case True
+                        If z <> "" Then z = z & " Or "
+                        z = z & "patient.fcnom Like 32768 "
+                End Select
+                Select Case Listcol1.GetItemChecked(6)
                     Case True
                         If z <> "" Then z = z & " Or "
                         z = z & "patient.fcnom Like 12582912 "
@@ -351,7 +351,7 @@ Partial Friend Class Form2
                     Else
                         If g_ordre_coche Then
                             g_SQL_string = "select * from patient " &
-                                            "where (" & STRre & ")" &
+                                            "where ((" & STRre & ")" & sTxtparSQL & ")" &
                                             " and  coche='" & Trim(Labelacoch.Text) & "'" &
                                             " and  archivage=" & bool2string(varchive) & stry &
                                             " order by patient.datecoche, patient.nom, patient.prenom "
@@ -378,6 +378,8 @@ Recordset_Ouvert:
                 i0 = 0
             Else
                 If Not (mydynalist.EOF And mydynalist.BOF) Then
+                    mydynalist.MoveLast()
+                    mydynalist.MoveFirst()
                     If mydynalist.RecordCount = 1 Then
                         i0 = 0
                     Else
@@ -697,7 +699,9 @@ Recordset_Ouvert:
                             End If
                             numdossiervar = Trim(mydynalist.Fields("Identifiant").Value)
                             ' avec bonne couleur dans fiche patient / branchement de couleur list de patient
-                            stringcouleur = Trim(mydynalist.Fields("fcnom").Value) & "," & Trim(mydynalist.Fields("fcprenom").Value) & ","
+                            If Not IsDBNull(mydynalist.Fields("fcnom").Value) And Not IsDBNull(mydynalist.Fields("fcprenom").Value) Then
+                                stringcouleur = Trim(mydynalist.Fields("fcnom").Value) & "," & Trim(mydynalist.Fields("fcprenom").Value) & ","
+                            End If
 
                         Case Else
                             ''-------  nom prenom
@@ -808,6 +812,10 @@ Recordset_Ouvert:
         Catch ex As Exception
             g_en_recherche = False
             identunique = ""
+            Try
+                If mydynalist IsNot Nothing Then mydynalist.Close()
+            Catch
+            End Try
 
             MsgBox(ex.Message & vbCrLf & ex.StackTrace)
         End Try
