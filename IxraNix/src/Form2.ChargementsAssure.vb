@@ -142,8 +142,8 @@ Partial Friend Class Form2
 			' the built-in resource image is used.
 			If Dir(vio) = "" Then vio = "hh.exe"
 			If My.Computer.FileSystem.FileExists(vio) Then
-				liste_ico_new(cpt).extract_icone = ExtractIcon(0, vio, 0)
-				Icon_Name(cpt).Image = System.Drawing.Bitmap.FromHicon(New System.IntPtr(ExtractIcon(0, vio, 0)))
+				liste_ico_new(cpt - 1).extract_icone = ExtractIcon(0, vio, 0)
+				Icon_Name(cpt).Image = System.Drawing.Bitmap.FromHicon(New System.IntPtr(liste_ico_new(cpt - 1).extract_icone))
 			Else
 				Icon_Name(cpt).Image = My.Resources._28
 			End If
@@ -284,7 +284,6 @@ suite:
 		c = GetPrivateProfileString(appnameini, "av3", "1", varnom, 250, Filenameini)
 		If Not Strings.Left(varnom, c) = "0" Then
 			_PA_3.Visible = True
-			antecedent.Visible = True
 			varshow = True
 			antefa.Visible = True
 			varnom = Space(255)
