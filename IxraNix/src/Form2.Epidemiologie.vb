@@ -51,6 +51,7 @@ Partial Friend Class Form2
         Dim varvaleurcomparateur As String = ""
         Dim varkeywordgendate As Short
         Dim keywordprescriptiondc As Boolean
+        Dim conditionatc As String = ""
         Dim dateformatdebutperiode As String = "#01/01/1990#"
         Dim dateformatfinperiode As String = "#31/12/3999#"
         varkeywordmedtrt1 = -1
@@ -508,7 +509,7 @@ Partial Friend Class Form2
                             datelimite2 = Microsoft.VisualBasic.Left(Now.ToString("MM/dd/yyyy"), 5) & "/" & Val(CStr(CDbl(Microsoft.VisualBasic.Right(Now.ToString("MM/dd/yyyy"), 4)) - (Val(varvaleurcomparateur) + 1)))
                             datelimite = Microsoft.VisualBasic.Left(Now.ToString("MM/dd/yyyy"), 5) & "/" & Val(CStr(CDbl(Microsoft.VisualBasic.Right(Now.ToString("MM/dd/yyyy"), 4)) - Val(varvaleurcomparateur)))
                             varcomparant = varcondi
-                            varcondi = varcomparant & " < #" & Trim(datelimite) & "# And " & varcomparant & " > #" & Trim(datelimite2) & "#"
+                            varcondi = varcomparant & " < #" & Trim(datelimite) & "# And " & condd & " > #" & Trim(datelimite2) & "#"
                         ElseIf libcritere = "N° de dossier" And varnumdossier = 0 Then
                             varcondi &= " like"
                             varcondi = varcondi & " ""*" & Trim(varvaleurcomparateur) & "*"""
@@ -556,27 +557,35 @@ Partial Friend Class Form2
                                     Case "Oui"
                                         varcondi &= " = ""1"""
                                     Case "Non"
-                                        varcondi = varcondi & " = """" Or " & condd & " Is Null"
+                                        varcondi = varcondi & " = """" Or " & condd & " Is Null)"
+                                        condd = " (" & condd
                                 End Select
                             Case "Ald", "Convention", "Allaitement"
                                 Select Case Trim(varvaleurcomparateur)
                                     Case "Oui"
                                         varcondi &= " <> """""
                                     Case "Non"
-                                        varcondi = varcondi & " = """" Or " & condd & " Is Null"
+                                        varcondi = varcondi & " = """" Or " & condd & " Is Null)"
+                                        condd = " (" & condd
                                 End Select
                             Case "Age"
                                 datelimite2 = Microsoft.VisualBasic.Left(Now.ToString("MM/dd/yyyy"), 5) & "/" & Val(CStr(CDbl(Microsoft.VisualBasic.Right(Now.ToString("MM/dd/yyyy"), 4)) - (Val(varvaleurcomparateur) + 1)))
                                 datelimite = Microsoft.VisualBasic.Left(Now.ToString("MM/dd/yyyy"), 5) & "/" & Val(CStr(CDbl(Microsoft.VisualBasic.Right(Now.ToString("MM/dd/yyyy"), 4)) - Val(varvaleurcomparateur)))
                                 varcomparant = varcondi
-                                varcondi = varcomparant & " < #" & Trim(datelimite) & "# And " & varcomparant & " > #" & Trim(datelimite2) & "#"
+                                varcondi = varcomparant & " < #" & Trim(datelimite) & "# And " & condd & " > #" & Trim(datelimite2) & "#"
                             Case "Correspondance (type)"
                                 varcondi = varcondi & " = " & ValeurNumeriqueSql(varvaleurcomparateur)
-                                If CDbl(varvaleurcomparateur) = 0 Then varcondi = varcondi & "Or" & champ2 & " Not Like ""*"""
+                                If CDbl(varvaleurcomparateur) = 0 Then
+                                    varcondi = varcondi & " Or" & champ2 & " Is Null)"
+                                    condd = " (" & condd
+                                End If
                             Case "Date de traitement début", "Date de traitement fin"
+                                If Microsoft.VisualBasic.Right(conditionsfinales, 4) = "And " Then conditionsfinales = Microsoft.VisualBasic.Left(conditionsfinales, Len(conditionsfinales) - 4)
                             Case "Prescription classes ATC"
                             Case "Prescription pathologie (par Libellé)"
+                                varcondi = varcondi & " = """ & varvaleurcomparateur & """"
                             Case "Prescription pathologie (par Code)"
+                                varcondi = varcondi & " = """ & varvaleurcomparateur & """"
                             Case "Statut VSM"
                                 Dim frequencevsm As Integer = DeclareCS32.GetPrivateProfileInt("options", "freqMajAutoVSM", 0, structures_publiques_generales.tcecini)
                                 Dim datelimitevsm As Date = DateAdd(DateInterval.Day, 0 - frequencevsm, DateTime.Now)
@@ -650,10 +659,12 @@ Partial Friend Class Form2
                             Case "Date de modification"
                                 varcondi = varcondi & " " & comparateur & " #" & Convert.ToDateTime(varvaleurcomparateur).ToString("MM/dd/yyyy") & "# And " & condd & " <> #00:00:00#"
                             Case "Date de traitement début", "Date de traitement fin"
-                                If Microsoft.VisualBasic.Right(conditionsfinales, 3) = "And" Then conditionsfinales = Microsoft.VisualBasic.Left(conditionsfinales, Len(conditionsfinales) - 3)
+                                If Microsoft.VisualBasic.Right(conditionsfinales, 4) = "And " Then conditionsfinales = Microsoft.VisualBasic.Left(conditionsfinales, Len(conditionsfinales) - 4)
                             Case "Prescription classes ATC"
                             Case "Prescription pathologie (par Libellé)"
+                                varcondi = varcondi & " " & comparateur & " """ & varvaleurcomparateur & """"
                             Case "Prescription pathologie (par Code)"
+                                varcondi = varcondi & " " & comparateur & " """ & varvaleurcomparateur & """"
                             Case Else
                                 varcondi = varcondi & " " & comparateur
                                 If estdate = 1 Then
@@ -702,6 +713,7 @@ Partial Friend Class Form2
                 condd &= conditiontexte2
                 conditiontexte2 = ""
             End If
+            If libcritere = "Prescription classes ATC" Then conditionatc = " S_Dictionnaire.libelle" & varcondi
             Condition_and_or = Trim(Grid2.Items(ligne).SubItems(3).Text)
             condd = parenthese & condd
             Do While Microsoft.VisualBasic.Left(Trim(Condition_and_or), 3) = "-)-"
@@ -891,6 +903,7 @@ Partial Friend Class Form2
                 Else
                     condd = " S_ligneordo.code IN ('') "
                 End If
+                condd = Replace(conditionsfinales, conditionatc, condd)
             End If
             If varkeywordlien <> 0 Then
                 querry = "(" & querry & " LEFT JOIN famille_lien ON patient.identifiant = famille_lien.ident_o)"
@@ -919,7 +932,7 @@ Partial Friend Class Form2
             If varkeywordcrimer <> 0 Then
                 querry = "(" & querry & " LEFT JOIN cro ON patient.identifiant = cro.identifiant)"
             End If
-            If varkeywordrech <> 0 Then
+            If varkeywordrech <> 0 And varkeywordcmt = 0 Then
                 querry = "(" & querry & " LEFT JOIN correspondance ON patient.identifiant = correspondance.identifiant)"
             End If
             If varkeywordobjt <> 0 Then
