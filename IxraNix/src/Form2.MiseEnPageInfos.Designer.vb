@@ -915,7 +915,7 @@ Partial Class Form2
 		Me.TLPInfosSup.Controls.Add(Me.Label9, 0, 0)
 		Me.TLPInfosSup.Controls.Add(Me.Label68, 0, 2)
 		Me.TLPInfosSup.Controls.Add(Me.Label69, 0, 4)
-		Me.TLPInfosSup.Controls.Add(Me.dgvStatutFonctionel, 5, 1)
+		Me.TLPInfosSup.Controls.Add(Me.dgvStatutFonctionel, 0, 1)
 		Me.TLPInfosSup.Controls.Add(Me.dgvDirectivesAnticipees, 0, 3)
 		Me.TLPInfosSup.Dock = System.Windows.Forms.DockStyle.Fill
 		Me.TLPInfosSup.Location = New System.Drawing.Point(3, 3)
