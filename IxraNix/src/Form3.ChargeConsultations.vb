@@ -35,6 +35,7 @@ Partial Friend Class Form3
         Dim ico_small As System.Drawing.Icon
         Dim nomico_trac As System.Drawing.Image
         Dim getat As Object = Nothing
+        On Error GoTo suite
         clear_liste_icones(panel_liste)
 
         panel_liste.Visible = True
@@ -174,6 +175,8 @@ Partial Friend Class Form3
             End If
             ' Label reads shown/total. For example, a limit of 10 with 25 consultations gives
             ' "10/25 ...", and no limit gives "25/25".
+            Rsconsult.MoveLast()
+            Rsconsult.MoveFirst()
             If g_nbs_consult > 0 And Rsconsult.RecordCount > g_nbs_consult Then
                 SSLabel_nbrC.Text = g_nbs_consult & "/" & Rsconsult.RecordCount & " ..."
             Else
@@ -200,8 +203,8 @@ Partial Friend Class Form3
                 e_entete_deconsult = ""
                 texttampon = ""
                 If formatsep <> "" Then
-                    e_entete_deconsult = replaceword(formatsep, Trim(varconsults), "jj/mm/aaaa")
                     e_entete_deconsult = replaceword(formatsep, Trim(varconsults), "jj/MM/aaaa")
+                    If InStr(e_entete_deconsult, "jj/mm/aaaa") > 0 Then e_entete_deconsult = replaceword(e_entete_deconsult, Trim(varconsults), "jj/mm/aaaa")
                 End If
                 If Entete_page_globale <> "" Then
                     texttampon = replaceword(Entete_page_globale, Trim(varconsults), "jj/mm/aaaa")
