@@ -50,7 +50,7 @@ Partial Friend Class Form3
                 ' string literal.
                 varotherconsultant = " and consultation.motif = """ & Replace(CStr(ComboChoixMotif.Tag), """", """""") & """"
             Else
-                varotherconsultant = " and (consultation.motif Not Like '*'or consultation.motif="""")"
+                varotherconsultant = " and (consultation.motif Is Null or consultation.motif="""")"
             End If
         End If
         ' queconsultant = 0 shows every practitioner's consultations. Otherwise only
@@ -63,7 +63,7 @@ Partial Friend Class Form3
             If GetPrivateProfileInt("consultation", "sansconsultant", 0, Filenameini) = 0 Then
                 Msg = "select * from consultation where consultation.identifiant = " & identgene & varotherconsultant & " and consultation.consultant = """ & Replace(varconsultant, """", """""") & """ order by consultation.date desc,consultation.identconsultation DESC  "
             Else
-                Msg = "select * from consultation where consultation.identifiant = " & identgene & varotherconsultant & " and ( consultation.consultant = """ & Replace(varconsultant, """", """""") & """ or consultation.consultant Not Like '*' or consultation.consultant =""""" & ") order by consultation.date desc,consultation.identconsultation DESC  "
+                Msg = "select * from consultation where consultation.identifiant = " & identgene & varotherconsultant & " and ( consultation.consultant = """ & Replace(varconsultant, """", """""") & """ or consultation.consultant Is Null or consultation.consultant =""""" & ") order by consultation.date desc,consultation.identconsultation DESC  "
             End If
         End If
 
@@ -77,7 +77,7 @@ Partial Friend Class Form3
             If GetPrivateProfileInt("consultation", "sansconsultant", 0, Filenameini) = 0 Then
                 Msg = "select * from ordonnance where ordonnance.identifiant = " & identgene & " and ordonnance.consultant = """ & Replace(varconsultant, """", """""") & """ order by ordonnance.date desc,ordonnance.identordonnance DESC  "
             Else
-                Msg = "select * from ordonnance where ordonnance.identifiant = " & identgene & " and (ordonnance.consultant = """ & Replace(varconsultant, """", """""") & """ or ordonnance.consultant Not Like '*' or ordonnance.consultant =""""" & ") order by ordonnance.date desc,ordonnance.identordonnance DESC  "
+                Msg = "select * from ordonnance where ordonnance.identifiant = " & identgene & " and (ordonnance.consultant = """ & Replace(varconsultant, """", """""") & """ or ordonnance.consultant Is Null or ordonnance.consultant =""""" & ") order by ordonnance.date desc,ordonnance.identordonnance DESC  "
             End If
         End If
 

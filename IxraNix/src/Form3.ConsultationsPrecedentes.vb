@@ -41,7 +41,7 @@ Partial Friend Class Form3
                     ' "-/-" is the placeholder that the lists below show for a blank or null
                     ' motif. This clause pairs with that placeholder rather than comparing with
                     ' the literal text "-/-".
-                    vard = " and (consultation.motif Not Like '*' or consultation.motif=" & Chr(34) & Chr(34) & ")"
+                    vard = " and (consultation.motif Is Null or consultation.motif=" & Chr(34) & Chr(34) & ")"
                     _SSPanel3_3.BackColor = System.Drawing.Color.Red
                 Case Else
                     vard = " and consultation.motif = " & Chr(34) & DoublerGuillemets(CStr(ComboChoixMotif.Tag)) & Chr(34)
@@ -66,8 +66,8 @@ Partial Friend Class Form3
 
                 Msgsupp = "select  distinct consultation.motif  from consultation where consultation.identifiant = " & identgene & vard & " and consultation.consultant = " & Chr(34) & DoublerGuillemets(varconsultant) & Chr(34)
             Else
-                Msg = "select * from consultation where consultation.identifiant = " & identgene & vard & " and (consultation.consultant = " & Chr(34) & DoublerGuillemets(varconsultant) & Chr(34) & " or consultation.consultant Not Like '*'or consultation.consultant=" & Chr(34) & Chr(34) & ") order by consultation.date  DESC,consultation.identconsultation DESC  "
-                Msgsupp = "select  distinct consultation.motif  from consultation where consultation.identifiant = " & identgene & vard & " and (consultation.consultant = " & Chr(34) & DoublerGuillemets(varconsultant) & Chr(34) & " or consultation.consultant Not Like '*'or consultation.consultant=" & Chr(34) & Chr(34) & ")   "
+                Msg = "select * from consultation where consultation.identifiant = " & identgene & vard & " and (consultation.consultant = " & Chr(34) & DoublerGuillemets(varconsultant) & Chr(34) & " or consultation.consultant Is Null or consultation.consultant=" & Chr(34) & Chr(34) & ") order by consultation.date  DESC,consultation.identconsultation DESC  "
+                Msgsupp = "select  distinct consultation.motif  from consultation where consultation.identifiant = " & identgene & vard & " and (consultation.consultant = " & Chr(34) & DoublerGuillemets(varconsultant) & Chr(34) & " or consultation.consultant Is Null or consultation.consultant=" & Chr(34) & Chr(34) & ")   "
             End If
         End If
 
@@ -329,6 +329,7 @@ Partial Friend Class Form3
             rs = mydb.OpenRecordset(Msg, DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
             If rs.BOF And rs.EOF Then
                 System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+                rs.Close()
                 Exit Sub
             Else
                 g_MSG_titre = FlashScreen.ChargerRessource(141)
@@ -338,6 +339,7 @@ Partial Friend Class Form3
                 Response = CStr(MsgBox(g_MSG1, CType(DgDef, MsgBoxStyle), g_MSG_titre))
                 If CDbl(Response) = 2 Then
                     System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
+                    rs.Close()
                     Exit Sub
                 End If
 
@@ -357,6 +359,7 @@ Partial Friend Class Form3
                     End If
                 Loop
             End If
+            mycomboconsultation.Close()
             ' When the sub-text is the heading's only row, that row is kept with soustexte blanked
             ' so the heading survives. Otherwise every matching row is deleted.
             If i_F = 1 Then
@@ -373,6 +376,7 @@ Partial Friend Class Form3
                     rs.MoveNext()
                 Loop
             End If
+            rs.Close()
             majsousliste()
 
 
@@ -429,10 +433,12 @@ Partial Friend Class Form3
                 ' erreur: la transaction existe deja
                 System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
                 Combosoustexte.SelectedIndex = -1
+                rs.Close()
                 Exit Sub
             End If
             ' sinon la créer
             Combosoustexte.Items.Add(Combosoustexte.Text)
+            rs.Close()
 
             Msg = "SELECT  DISTINCTROW * from " & vtb_comboconsult & " where  texte like " & Chr(34) & DoublerGuillemets(Trim(Comboconsultation.Text)) & Chr(34)
             rs = mydb.OpenRecordset(Msg, DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
@@ -443,6 +449,7 @@ Partial Friend Class Form3
                     Teleservices.UpgradeSupport.DAODBEngine_definst.CommitTrans()
                 End If
             End If
+            rs.Close()
             rs = mydb.OpenRecordset(vtb_comboconsult, DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
             If Not (rs.BOF And rs.EOF) Then
                 rs.MoveLast()
@@ -479,7 +486,6 @@ combosoustexte_KeyUp_Error:
 
 combosoustexte_KeyUp_Error_I:
 
-        Teleservices.UpgradeSupport.DAODBEngine_definst.BeginTrans()
         Teleservices.UpgradeSupport.DAODBEngine_definst.Rollback()
 
         g_MSG_titre = FlashScreen.ChargerRessource(103, Err.Number)
