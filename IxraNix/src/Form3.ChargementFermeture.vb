@@ -279,7 +279,6 @@ LABEL1:
                 Select Case Response
                     Case 6
                         Cancel = saveconsultation()
-                        Cancel = False
                     Case 7
                         BtAnnuler_Click(Btannuler, New System.EventArgs())
                         ' A Tag of "true" left by the cancel handler keeps the form open. The tag
@@ -385,7 +384,7 @@ LABEL1:
             mycomboconsultation.MoveFirst()
             Do While Not mycomboconsultation.EOF
                 ' A Tag of "2" stops filling the list partway.
-                If Me.Tag = "2" Then Exit Sub
+                If Me.Tag = "2" Then Exit Do
                 If Not IsDBNull(mycomboconsultation.Fields("Texte").Value) Then
                     LC = Trim(mycomboconsultation.Fields("Texte").Value)
                 Else
@@ -431,6 +430,7 @@ LABEL1:
         Else
             Combosoustexte.EndUpdate()
         End If
+        Rs.Close()
     End Sub
 #Disable Warning BC42105 ' Une fonction qui ne retourne pas de valeur n'est pas valide dans une expression
 #Disable Warning BC42105 ' Une fonction qui ne retourne pas de valeur n'est pas valide dans une expression
@@ -589,6 +589,7 @@ LABEL1:
 #Enable Warning BC42105 ' Une fonction qui ne retourne pas de valeur n'est pas valide dans une expression
     Private Sub PA_MouseUpEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles PA.MouseUp
         Dim Index As Short = PA.GetIndex(CType(eventSender, Panel))
+        vmove = 0
         ' Releases near the side edges end without applying a resize.
         If eventArgs.X < 3.3 Or PA.Item(Index).Width - eventArgs.X < 3.3 Then
             Exit Sub

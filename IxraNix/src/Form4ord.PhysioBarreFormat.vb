@@ -349,6 +349,7 @@ Partial Friend Class Form4ord
         Dim Y As Single = eventArgs.Y / 15
 
         Dim topold As Integer
+        vmove = 0
         If eventArgs.X < 50 Or (15 * PA(Index).Width) - eventArgs.X < 50 Then
             Exit Sub
         End If
