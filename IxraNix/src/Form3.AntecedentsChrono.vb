@@ -373,6 +373,7 @@ Partial Friend Class Form3
                     temprs.Update()
                     Teleservices.UpgradeSupport.DAODBEngine_definst.CommitTrans()
                 End If
+                temprs.Close()
                 ' This runs even when no patient row was found. It reads the same CAv keys, so the
                 ' patient card shows the same fields that were written.
                 If GetPrivateProfileInt(appnameini, "CAv" & Trim(0), 1, Filenameini) = 1 Then
