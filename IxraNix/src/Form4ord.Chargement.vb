@@ -504,11 +504,11 @@ L1:
 		l_top = l_haut
 		For i = 0 To 6
 			If PA(i).Visible = True Then
-				PA(i).Top = 15 * l_top
+				PA(i).Top = CInt(l_top / 15)
 				If i = vi Then
-					PA(i).Height = 15 * hauttot
+					PA(i).Height = CInt(hauttot / 15)
 				Else
-					PA(i).Height = 15 * hautpa
+					PA(i).Height = CInt(hautpa / 15)
 				End If
 				l_top = (15 * PA(i).Top) + (15 * PA(i).Height) + l_haut
 			End If
