@@ -73,7 +73,7 @@ Partial Friend Class Form4ord
                     If ff.Height - mod_ligne / ligne_visible > double_row Then
                         ff.Height = CSng(ff.Height - mod_ligne / ligne_visible)
                     Else
-                        mod_ligne = CInt(mod_ligne + mod_ligne / ligne_visible + ligne_visible + (double_row - ff.Height))
+                        mod_ligne = CInt(mod_ligne + (mod_ligne / ligne_visible - (ff.Height - double_row)))
                         ff.Height = double_row
                     End If
                 End If
