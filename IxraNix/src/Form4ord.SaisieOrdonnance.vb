@@ -78,8 +78,8 @@ Partial Friend Class Form4ord
 						' saved.
 						If Os.Visible Then Call RecupererOrdoStruct()
 						Call ctlcipordo()
-						Cancel = SaveDel.saveordonnance()
 						Cancel = False
+						Cancel = SaveDel.saveordonnance()
 					Case MsgBoxResult.No
 						Btannuler.Tag = ""
 						BtAnnuler_Click(Btannuler, New System.EventArgs())
@@ -242,7 +242,7 @@ quitter2:
 			If Not IsDBNull(mycomboordonnance.Fields("Texte").Value) Then comboposologie.Items.Add(Trim(CStr(mycomboordonnance.Fields("Texte").Value)))
 			mycomboordonnance.MoveNext()
 		End While
-		comboposologie.SelectedIndex = 0
+		If comboposologie.Items.Count > 0 Then comboposologie.SelectedIndex = 0
 		
 quitter: 
 		' EndUpdate sits after the label so that BeginUpdate is balanced on the empty-table path
@@ -806,13 +806,13 @@ quitter:
 			Os_BarreResize.Text = "3"
 			' The bar toggles between the left edge and a position derived from Imagetab(3). Os is
 			' then placed just right of the bar and sized to fill the rest of the client width.
-			Os_BarreResize.Left = 15 * (15 * Imagetab(3).Left + 380)
+			Os_BarreResize.Left = (15 * Imagetab(3).Left + 380) / 15
 		Else
 			Os_BarreResize.Text = "4"
 			Os_BarreResize.Left = 0
 		End If
-		Os.Left = 15 * (15 * Os_BarreResize.Left + 15 * Os_BarreResize.Width)
-		Os.Width = 15 * (15 * Me.ClientRectangle.Width - 15 * Os.Left)
+		Os.Left = (15 * Os_BarreResize.Left + 15 * Os_BarreResize.Width) / 15
+		Os.Width = (15 * Me.ClientRectangle.Width - 15 * Os.Left) / 15
 		
 		' Os is brought forward first and the bar second, so the bar stays visible on top of Os.
 		Os.BringToFront()
