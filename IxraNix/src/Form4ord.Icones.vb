@@ -34,6 +34,7 @@ Partial Friend Class Form4ord
 				Form2._textinf2_1.Text = Format((Now()), "dd/MM/yyyy")
 			End If
 		End If
+		rdometre_requete.Close()
 		Call loadphysio(False)
 
 
@@ -187,7 +188,11 @@ gestion_erreur:
 		If liste_ico_old(CInt(panel_icone(Index).Tag)).extract_icone <> 0 Then
 			' The icon is redrawn at 1,1 after the border reset. An extract_icone of 0 means there
 			' is no icon to draw.
-			result = DrawIcon(panel_icone(Index).CreateGraphics().GetHdc().ToInt32(), 1, 1, liste_ico_old(CInt(panel_icone(Index).Tag)).extract_icone)
+			Dim g_lost As System.Drawing.Graphics = panel_icone(Index).CreateGraphics()
+			Dim hdc_lost As IntPtr = g_lost.GetHdc()
+			result = DrawIcon(hdc_lost.ToInt32(), 1, 1, liste_ico_old(CInt(panel_icone(Index).Tag)).extract_icone)
+			g_lost.ReleaseHdc(hdc_lost)
+			g_lost.Dispose()
 		End If
 	End Sub
 
@@ -231,7 +236,11 @@ gestion_erreur:
 		If Label1.Text = FlashScreen.ChargerRessource(191, "", "", "", "", "") Then Exit Sub
 		If panel_icone(Index).Tag = "" Then Exit Sub
 		If liste_ico_old(CInt(panel_icone(Index).Tag)).extract_icone <> 0 Then
-			result = DrawIcon(panel_icone(Index).CreateGraphics().GetHdc().ToInt32(), 1, 1, liste_ico_old(CInt(panel_icone(Index).Tag)).extract_icone)
+			Dim g_paint As System.Drawing.Graphics = panel_icone(Index).CreateGraphics()
+			Dim hdc_paint As IntPtr = g_paint.GetHdc()
+			result = DrawIcon(hdc_paint.ToInt32(), 1, 1, liste_ico_old(CInt(panel_icone(Index).Tag)).extract_icone)
+			g_paint.ReleaseHdc(hdc_paint)
+			g_paint.Dispose()
 		End If
 	End Sub
 
@@ -313,7 +322,11 @@ gestion_erreur:
 		panel_new_icone(Index).BackColor = panel_new_icone(0).BackColor
 		panel_new_icone(Index).BorderStyle = BorderStyle.None
 		If liste_ico_new(CInt(panel_new_icone(Index).Tag)).extract_icone <> 0 Then
-			result = DrawIcon(panel_new_icone(Index).CreateGraphics().GetHdc().ToInt32(), 1, 1, liste_ico_new(CInt(panel_new_icone(Index).Tag)).extract_icone)
+			Dim g_lost As System.Drawing.Graphics = panel_new_icone(Index).CreateGraphics()
+			Dim hdc_lost As IntPtr = g_lost.GetHdc()
+			result = DrawIcon(hdc_lost.ToInt32(), 1, 1, liste_ico_new(CInt(panel_new_icone(Index).Tag)).extract_icone)
+			g_lost.ReleaseHdc(hdc_lost)
+			g_lost.Dispose()
 		End If
 	End Sub
 
@@ -337,7 +350,11 @@ gestion_erreur:
 		Dim Index As Short = panel_new_icone.GetIndex(eventSender)
 		If panel_new_icone(Index).Tag = "" Then Exit Sub
 		If liste_ico_new(CInt(panel_new_icone(Index).Tag)).extract_icone <> 0 Then
-			result = DrawIcon(panel_new_icone(Index).CreateGraphics().GetHdc().ToInt32(), 1, 1, liste_ico_new(CInt(panel_new_icone(Index).Tag)).extract_icone)
+			Dim g_paint As System.Drawing.Graphics = panel_new_icone(Index).CreateGraphics()
+			Dim hdc_paint As IntPtr = g_paint.GetHdc()
+			result = DrawIcon(hdc_paint.ToInt32(), 1, 1, liste_ico_new(CInt(panel_new_icone(Index).Tag)).extract_icone)
+			g_paint.ReleaseHdc(hdc_paint)
+			g_paint.Dispose()
 		End If
 	End Sub
 
