@@ -277,6 +277,8 @@ Partial Friend Class Form4ord
                 MrsaldTemp.Update(1)
                 UpgradeSupport.DAODBEngine_definst.CommitTrans(0)
             End If
+            MrsaldTemp.Close()
+            MrsaldTemp = Nothing
             ' Form2 is updated even when no patient row was found.
             If SSRibbonALD.Checked = True Then
                 Form2.CheckALD.CheckState = System.Windows.Forms.CheckState.Checked
@@ -472,9 +474,9 @@ L0:
             End If
             vio = liste_ico(i - 1).fichier_icone
             If My.Computer.FileSystem.FileExists(vio) Then
-                liste_ico(i).extract_icone = ExtractIcon(0, (vio), 0)
+                liste_ico(i - 1).extract_icone = ExtractIcon(0, (vio), 0)
 
-                _panel_new_icone_0(i).Image = System.Drawing.Bitmap.FromHicon(New System.IntPtr(ExtractIcon(0, (vio), 0)))
+                _panel_new_icone_0(i).Image = System.Drawing.Bitmap.FromHicon(New System.IntPtr(liste_ico(i - 1).extract_icone))
             Else
                 ' A missing icon file shows the built-in _28 image instead.
                 _panel_new_icone_0(i).Image = My.Resources._28
