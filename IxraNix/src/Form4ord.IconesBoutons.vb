@@ -41,9 +41,9 @@ Partial Friend Class Form4ord
         Dim vact As Integer
         Dim item As Control
 
-        ' The position comes from the last character of the active control's name, so Icone3 gives
-        ' 3.
-        vact = Val(Strings.Right(Me.ActiveControl.Name, 1))
+        ' The position comes from the digits after "Icone" in the active control's name, so
+        ' Icone12 gives 12.
+        vact = Val(Replace(Me.ActiveControl.Name, "Icone", ""))
 
         'LONGEUR DU NOM DE L'OBJET
         Select Case e.KeyCode
@@ -221,7 +221,7 @@ Form4ord_dbl_click_err:
         Dim vact As Integer
         Dim item As Control
 
-        vact = Val(Strings.Right(Me.ActiveControl.Name, 1))
+        vact = Val(Replace(Me.ActiveControl.Name, "Icone", ""))
 
         'LONGEUR DU NOM DE L'OBJET
         Select Case e.KeyCode
@@ -509,7 +509,7 @@ Form4ord_dbl_click_err:
         ' returns at once.
         If _textinf1_1.Text = _textinf1_1.Tag Then Exit Sub
         Dim TailleOK As String = _textinf1_1.Text
-        If IsNumeric(Val(_textinf1_1.Text)) Then
+        If IsNumeric(_textinf1_1.Text) Then
             Label_IMC.Text = IMC(_textinf1_0.Text, TailleOK)
             Label_Lorentz.Text = LORENTZ(TailleOK, Form2.masculin.Checked)
         Else
