@@ -377,7 +377,7 @@ Partial Friend Class Form4ord
         End If
         Form2.updateCompAuteurPhysio("ameno")
     End Sub
-    Private Sub _textinf2_8_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _textinf2_6.TextChanged
+    Private Sub _textinf2_8_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles _textinf2_8.TextChanged
         If _textinf2_8.Text = "00:00:00" Then
             _textinf2_8.Text = ""
         End If
