@@ -431,10 +431,10 @@ Partial Friend Class Form3
                 formatRTF(11, consultation, False)
             Case "Copier"
                 Clipboard.Clear()
-                Clipboard.SetText(consultation.SelectedText)
+                If consultation.SelectedText <> "" Then Clipboard.SetText(consultation.SelectedText)
             Case "Couper"
                 Clipboard.Clear()
-                Clipboard.SetText(consultation.SelectedText)
+                If consultation.SelectedText <> "" Then Clipboard.SetText(consultation.SelectedText)
                 consultation.SelectedText = ""
             Case "Coller"
                 ' GetText returns only plain text, so formatting on the clipboard is not pasted.
@@ -485,7 +485,7 @@ Partial Friend Class Form3
         Select Case e.ClickedItem.Text
             Case "Copier"
                 Clipboard.Clear()
-                Clipboard.SetText(Text3.SelectedText)
+                If Text3.SelectedText <> "" Then Clipboard.SetText(Text3.SelectedText)
         End Select
     End Sub
 

@@ -172,11 +172,11 @@ Partial Class Form4ord
             Case "Copier"
                 Clipboard.Clear()
                 ' copie directe
-                Clipboard.SetText(vordo.SelectedText)
+                If vordo.SelectedText <> "" Then Clipboard.SetText(vordo.SelectedText)
             Case "Couper"
                 Clipboard.Clear()
                 ' copie directe
-                Clipboard.SetText(vordo.SelectedText)
+                If vordo.SelectedText <> "" Then Clipboard.SetText(vordo.SelectedText)
                 vordo.SelectedText = ""
             Case "Coller"
                 Dim myTextInfo As String
@@ -292,7 +292,7 @@ Partial Class Form4ord
                 Select Case j
                     ' Only the sixth row style of _TLP3_ordo follows the separator.
                     Case 6
-                        l = vbarre + e.Y
+                        l = e.Y - vbarre
                         ' A move of one pixel or less is ignored.
                         If Math.Abs(l) > 1 Then
 
@@ -588,6 +588,7 @@ Partial Class Form4ord
 
             If Not vPack Is Nothing Then
                 vn = vPack.ProductId
+                vPack.Dispose()
 
                 ' Each pack found grows the three arrays by one and fills the slot before the
                 ' last, so entries keep the order of cips. Example: with two packs found, vn_list
@@ -673,6 +674,7 @@ Partial Class Form4ord
                             If lc <> 0 Then
 
                                 ' The first match in any drug stops the whole search.
+                                lisco.Dispose()
                                 Return True
                             End If
                         End If
