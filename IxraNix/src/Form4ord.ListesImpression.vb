@@ -556,13 +556,13 @@ Partial Friend Class Form4ord
 		Bt_PDF.Enabled = False
 		
 		' The flag is set before the print click and cleared afterwards even if the click throws,
-		' because the Try swallows the error. The button stays disabled for the duration.
+		' because the Try catches the error. The button stays disabled for the duration.
 		g_PDFprint = True
 		
 		Try
 			Btdirectprint.PerformClick()
 		Catch ex As Exception
-			
+			MsgBox(ex.Message, MsgBoxStyle.Critical)
 		End Try
 		
 		Bt_PDF.Enabled = True
@@ -664,10 +664,10 @@ Partial Friend Class Form4ord
 
 	Private Sub imprimer_Eprescription_interne(ByVal l_consent As Boolean)
 
-		' With ImpressionDirecte = 1 the job runs on a thread-pool task and this method returns at
+		' With ImpressionDirecte = 1 the job is queued on the form's message loop and this method returns at
 		' once, without waiting for it.
 		If GetPrivateProfileInt("ordonnance", "ImpressionDirecte", 0, Filenameini) = 1 Then
-			Task.Run(Sub() imprimer_Eprescription(l_consent))
+			Me.BeginInvoke(New System.Windows.Forms.MethodInvoker(Sub() imprimer_Eprescription(l_consent)))
 			Exit Sub
 		End If
 		imprimer_Eprescription(l_consent)
