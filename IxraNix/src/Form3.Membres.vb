@@ -93,8 +93,9 @@ Partial Friend Class Form3
 
     ''' <summary>A click outside the structured-history pop-ups closes them.</summary>
     Private Sub GlobalMouseDown(sender As Object, e As MouseEventArgs)
+        Dim pnt As Point = AnteStruct1.PointToClient(CType(sender, Control).PointToScreen(e.Location))
         If AnteStruct1.f.Visible Then
-            If Not AnteStruct1.f.Bounds.Contains(e.Location) Then
+            If Not AnteStruct1.f.Bounds.Contains(pnt) Then
                 If sender.parent.name = AnteStruct1.Name Then
                     If AnteStruct1.disablenextnodeSelect = False Then AnteStruct1.f.Hide()
                 Else
@@ -103,7 +104,7 @@ Partial Friend Class Form3
             End If
         End If
         If AnteStruct1.editMnu.Visible Then
-            If Not AnteStruct1.editMnu.Bounds.Contains(e.Location) Then AnteStruct1.editMnu.Hide()
+            If Not AnteStruct1.editMnu.Bounds.Contains(pnt) Then AnteStruct1.editMnu.Hide()
         End If
     End Sub
 

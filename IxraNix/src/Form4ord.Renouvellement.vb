@@ -47,7 +47,9 @@ Partial Friend Class Form4ord
                 MsgBox("Cette ordonnance a été générée en mode structurée, " & vbCrLf & "le mode structurée n'étant pas actif sur ce poste" & vbCrLf & _
                        "vous ne pouvez pas renouveler cette ordonnance.", vbInformation)
             End If
+            myresultset.Close()
         Else
+            myresultset.Close()
 
             ' Response starts at 7 (No) and only becomes 6 (Yes) through the question below. So
             ' the old prescription is removed only when the user has the right, vsupordoold is 0
@@ -268,10 +270,10 @@ sortie:         myresultset.Close()
 
     Private Sub GlobalMouseDown(sender As Object, e As MouseEventArgs)
         Dim pnt As Point = CType(sender, Control).PointToScreen(e.Location)
-        pnt = Me.PointToClient(pnt)
+        pnt = AnteStruct1.PointToClient(pnt)
 
         If AnteStruct1.f.Visible Then
-            If Not AnteStruct1.f.Bounds.Contains(e.Location) Then
+            If Not AnteStruct1.f.Bounds.Contains(pnt) Then
                 ' A click on a control inside AnteStruct1 hides the pop-up only when
                 ' disablenextnodeSelect is False. Any other click outside it hides it.
                 If sender.parent.name = AnteStruct1.Name Then
@@ -286,7 +288,7 @@ sortie:         myresultset.Close()
         End If
 
         If AnteStruct1.editMnu.Visible Then
-            If Not AnteStruct1.editMnu.Bounds.Contains(e.Location) Then
+            If Not AnteStruct1.editMnu.Bounds.Contains(pnt) Then
                 AnteStruct1.editMnu.Hide()
             End If
         End If
