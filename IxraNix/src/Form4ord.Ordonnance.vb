@@ -382,10 +382,10 @@ Partial Friend Class Form4ord
                 If l_chaine_remplace <> "" Then
                     l_ordo_temp = ordonnance.Text
                     ' Only the first occurrence is cut, and the match is case-sensitive. When the
-                    ' separator appears anywhere in the text, the separator in front of the label
-                    ' is removed along with it.
+                    ' separator directly precedes the label in the text, the separator in front of
+                    ' the label is removed along with it.
                     If InStr(l_ordo_temp, l_chaine_remplace, CompareMethod.Binary) Then
-                        If InStr(l_ordo_temp, l_str_sep, CompareMethod.Binary) = 0 Then
+                        If InStr(l_ordo_temp, l_str_sep + l_chaine_remplace, CompareMethod.Binary) = 0 Then
                             ' InStr is 1-based, so subtracting 1 gives the count of characters
                             ' kept before the match. For text "xxDOLIyy" and label "DOLI": InStr
                             ' is 3, l_icmax 2, l_icmin 6, and Left 2 plus Right 2 gives "xxyy".
@@ -402,7 +402,7 @@ Partial Friend Class Form4ord
                         ' unformatted.
                         l_ordo_temp = ordo2.Rtf 'pour les rtf
                         If InStr(l_ordo_temp, l_chaine_remplace, CompareMethod.Binary) Then
-                            If InStr(l_ordo_temp, l_str_sep, CompareMethod.Binary) = 0 Then
+                            If InStr(l_ordo_temp, l_str_sep + l_chaine_remplace, CompareMethod.Binary) = 0 Then
                                 l_icmax = InStr(l_ordo_temp, l_chaine_remplace, CompareMethod.Binary) - 1
                                 l_icmin = l_icmax + Len(l_chaine_remplace)
                             Else
@@ -448,10 +448,10 @@ Partial Friend Class Form4ord
             myarrayinter(0, vidxinter) = VB.Trim(myarrayimport(0, i))
             myarrayinter(1, vidxinter) = VB.Trim(myarrayimport(1, i))
             vidxinter = vidxinter + 1
-            If vidxinter < 1 Then
-                btinter.Enabled = False
-            End If
         Next
+        If vidxinter < 1 Then
+            btinter.Enabled = False
+        End If
         btinter.BackColor = System.Drawing.Color.Blue
         btinter.ForeColor = System.Drawing.Color.White
 
