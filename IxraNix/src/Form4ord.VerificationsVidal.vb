@@ -313,7 +313,7 @@ saut:
         l_line = 0
         If g_sautposo = -1 Then
             l_line = 1
-        ElseIf Asc(Mid(l_control_RTF.Text, l_control_RTF.SelectionStart, 1)) = 32 Or Asc(Mid(l_control_RTF.Text, l_control_RTF.SelectionStart, 1)) = 10 Then
+        ElseIf l_control_RTF.SelectionStart = 0 OrElse Asc(Mid(l_control_RTF.Text, l_control_RTF.SelectionStart, 1)) = 32 OrElse Asc(Mid(l_control_RTF.Text, l_control_RTF.SelectionStart, 1)) = 10 Then
         Else
             ' Text inserted after a non-blank character gets a separating space. l_poso is ByRef,
             ' so the caller sees the changed value.
@@ -458,7 +458,7 @@ saut:
 saut:
             Return ctlcip_VidalAPI
         Catch e As Exception
-
+            MsgBox(e.Message, MsgBoxStyle.Critical, FlashScreen.ChargerRessource(103))
         End Try
         Return False
 
