@@ -59,6 +59,7 @@ Partial Friend Class Form4ord
                 ' copies below are still updated.
                 If Not (rs.BOF And rs.EOF) Then
                     DAODBEngine_definst.BeginTrans()
+                    Try
 
                     rs.Edit()
                     ' Each CAvN key (default 1) decides whether box N is saved. Box N maps to a
@@ -92,6 +93,11 @@ Partial Friend Class Form4ord
                     rs.Update(DAO.UpdateTypeEnum.dbUpdateRegular, False)
 
                     DAODBEngine_definst.CommitTrans(0)
+                    Catch
+                        DAODBEngine_definst.Rollback()
+                        rs.Close()
+                        Throw
+                    End Try
                 End If
                 rs.Close()
                 rs = Nothing
@@ -314,6 +320,9 @@ Partial Friend Class Form4ord
                 g_inter_replace = True
 
             Catch ex As Exception
+                btinter.ForeColor = System.Drawing.Color.White
+                btinter.BackColor = System.Drawing.Color.Blue
+                MsgBox(ex.Message, vbExclamation, FlashScreen.ChargerRessource(103))
             End Try
 
         End If
@@ -477,6 +486,8 @@ Partial Friend Class Form4ord
                     BTtalc.ForeColor = System.Drawing.ColorTranslator.FromOle(vbRed)
                 End If
             End If
+        Else
+            BTtalc.Tag = ""
         End If
         rs.Close()
 
@@ -508,9 +519,9 @@ Partial Friend Class Form4ord
 
             If myarrayinter(1, index) <> "" Then
                 If InStr(s, myarrayinter(1, index)) <> 0 Then
-                    index1 = InStr(s, myarrayinter(1, index)) - 1
-                    j = index1 + Len(myarrayinter(1, index))
                     While InStr(s, myarrayinter(1, index)) <> 0
+                        index1 = InStr(s, myarrayinter(1, index)) - 1
+                        j = index1 + Len(myarrayinter(1, index))
                         s = Microsoft.VisualBasic.Left(s, index1) & Microsoft.VisualBasic.Right(s, Len(s) - j)
                     End While
                     nbcontrole = nbcontrole + 1
