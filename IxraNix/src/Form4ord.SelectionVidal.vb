@@ -127,6 +127,7 @@ Partial Friend Class Form4ord
                             arraynewobjetordo(i) = -1
                         Next i
                         ReDim arraynewobjetordo(0)
+                        max_ico_new = 0
                         clear_liste_icones(panel_new_liste)
                     Else
                         max_ico_new = 0
