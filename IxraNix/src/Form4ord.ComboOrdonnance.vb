@@ -97,6 +97,7 @@ Partial Friend Class Form4ord
             ' With no matching row, the line has already been added, but no rmo flag or drug code
             ' is recorded.
             If rs.BOF And rs.EOF Then
+                rs.Close()
                 Cursor.Current = System.Windows.Forms.Cursors.Default
                 Exit Sub
             End If
@@ -212,7 +213,7 @@ Partial Friend Class Form4ord
                 " order by ordonnance.date desc,ordonnance.identordonnance DESC  "
             Else
                 Msg = "select * from ordonnance where ordonnance.identifiant = " & identgene & _
-                                  " and (ordonnance.consultant = """ & Replace(varconsultant, """", """""") & """" & " or ordonnance.consultant Not Like '*'or ordonnance.consultant=""""" & ")" & _
+                                  " and (ordonnance.consultant = """ & Replace(varconsultant, """", """""") & """" & " or ordonnance.consultant Is Null or ordonnance.consultant=""""" & ")" & _
                 "  order by ordonnance.date desc,ordonnance.identordonnance DESC  "
 
             End If
@@ -229,6 +230,7 @@ Partial Friend Class Form4ord
             Me.command3d2.Enabled = False
             Me.command3d20.Enabled = False
             Commandsup.Enabled = False
+            rs.Close()
             Cursor.Current = System.Windows.Forms.Cursors.Default
             Exit Sub
         Else
