@@ -80,6 +80,7 @@ Select Case KeyCode
             Teleservices.UpgradeSupport.DAODBEngine_definst.CommitTrans()
             ' The list is rebuilt from the table, so it matches what is stored after the delete.
             comboposologie.Items.Clear()
+            mycomboordonnance.Close()
             mycomboordonnance = mydb.OpenRecordset(vtb_comboposo, RecordsetTypeEnum.dbOpenDynaset, dbOptions)
             ' If the table is now empty, the list stays cleared.
             If (mycomboordonnance.BOF And mycomboordonnance.EOF) Then
@@ -146,12 +147,13 @@ fin_saut:
                 add_richtextbox(vordo, x, myStr, False, nsaut, 1)
                 If Trim(comboposologie.Text) <> "" Then
 
-                    Msg = "SELECT  DISTINCTROW * from " & vtb_comboposo & " where texte = """ & Replace(Trim(comboposologie.Text), """", """""") & """"
+                    Msg = "SELECT  DISTINCTROW * from " & vtb_comboposo & " where texte = """ & Replace(Trim(Microsoft.VisualBasic.Left(comboposologie.Text, 100)), """", """""") & """"
                     mycomboordonnance = mydb.OpenRecordset(Msg, RecordsetTypeEnum.dbOpenDynaset, dbOptions)
                     ' The text is saved only when no row has it already, so Enter never stores a
                     ' duplicate.
                     If (mycomboordonnance.BOF And mycomboordonnance.EOF) Then
                         comboposologie.Items.Add((comboposologie.Text))
+                        mycomboordonnance.Close()
                         mycomboordonnance = mydb.OpenRecordset(vtb_comboposo, RecordsetTypeEnum.dbOpenDynaset, dbOptions)
 
                         If Not (mycomboordonnance.BOF And mycomboordonnance.EOF) Then
@@ -171,6 +173,7 @@ fin_saut:
 
                         ' Reopened because the recordset above was moved to its last row to read
                         ' the id.
+                        mycomboordonnance.Close()
                         mycomboordonnance = mydb.OpenRecordset(vtb_comboposo, RecordsetTypeEnum.dbOpenDynaset, dbOptions)
                         Teleservices.UpgradeSupport.DAODBEngine_definst.BeginTrans()
                         mycomboordonnance.AddNew()
