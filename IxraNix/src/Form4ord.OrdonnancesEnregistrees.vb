@@ -18,6 +18,7 @@ Partial Friend Class Form4ord
 		Dim y As Single = 15 * eventArgs.Y
 		command3d20.PerformClick()
 		Dim recordset2 As vdao.Recordset
+		If Combodateordo.SelectedIndex = -1 Then Exit Sub
 		
         ' A saved prescription that has a linked S_Ordo record is renewed through the structured
         ' editor, and this handler returns without offering deletion.
@@ -34,8 +35,10 @@ Partial Friend Class Form4ord
             Else
                 MsgBox("Cette ordonnance a été générée en mode structurée, " & vbCrLf & "le mode structurée n'étant pas actif sur ce poste" & vbCrLf & "vous ne pouvez pas renouveler cette ordonnance.", vbInformation)
             End If
+            recordset2.Close()
             Exit Sub
         End If
+        recordset2.Close()
 
         '  'verifie les droits de suppression
         'si suppression d'un droit autorise
@@ -306,7 +309,9 @@ Partial Friend Class Form4ord
             Else
                 MsgBox("Cette ordonnance a été générée en mode structurée, " & vbCrLf & "le mode structurée n'étant pas actif sur ce poste" & vbCrLf & "vous ne pouvez pas modifier cette ordonnance.", vbInformation)
             End If
+            rs.Close()
         Else
+            rs.Close()
             'appele la requete pour charger la formcorrection.
             rs = mydb.OpenRecordset("select * from ordonnance " & "where ordonnance.identordonnance = " & Val(Formcorrection.panelformat.Tag), vdao.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
             Formcorrection.motif.Visible = False
@@ -354,7 +359,7 @@ Partial Friend Class Form4ord
                         mg = ""
                     End If
                     Call add_richtextbox(Formcorrection.Text2, mg, text, True, 0, 0)
-                    Formcorrection.Text2.Tag = Formcorrection.text1.Rtf
+                    Formcorrection.Text2.Tag = Formcorrection.Text2.Rtf
                     mg = ""
                     text = ""
                     If Not IsDBNull(rs.Fields("rtf2").Value) Then
@@ -373,6 +378,7 @@ Partial Friend Class Form4ord
 
 
             End If
+            rs.Close()
             'Charge le titre correspondant à "Modification de l'"
             Formcorrection.Text = FlashScreen.ChargerRessource(192) & Combodateordo.Text
 
@@ -399,7 +405,9 @@ Partial Friend Class Form4ord
 
 	Private Sub Command3D3_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Command3d3.MouseUp
 		' At the first entry this sets -1, which clears the selection.
-		Combodateordo.SelectedIndex = Combodateordo.SelectedIndex - 1
+		If Combodateordo.SelectedIndex > -1 Then
+			Combodateordo.SelectedIndex = Combodateordo.SelectedIndex - 1
+		End If
 	End Sub
 	Private Sub Command3D4_MouseUp(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Command3d4.MouseUp
 		Try
