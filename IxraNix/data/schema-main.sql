@@ -352,7 +352,7 @@ CREATE TABLE objet (
   Chemin TEXT(255) COLLATE NOCASE,
   datemaj DATETIME,
   dateobjet DATETIME,
-  etatobjet INTEGER,
+  etatobjet TEXT(255) COLLATE NOCASE,
   identattach INTEGER,
   identifiant INTEGER,
   identpatient INTEGER,

@@ -60,10 +60,13 @@ Partial Friend Class Form4ord
                         S_SupprimerOrdonnance(mydb, r_fic.Fields("id").Value, varconsultant, "P")
                     Else
                         MsgBox("Cette ordonnance a été générée en mode structurée, " & vbCrLf & "le mode structurée n'étant pas actif sur ce poste" & vbCrLf & "vous ne pouvez pas supprimer cette ordonnance.", MsgBoxStyle.Information)
+                        r_fic.Close()
+                        r_enr1.Close()
                         Cursor.Current = Cursors.Default
                         Exit Sub
                     End If
                 End If
+                r_enr1.Close()
                 Msg = "select * from objet where identpatient = " & identgene & "  and identattach= " & arrayidentordo(Combodateordo.SelectedIndex) & " and attachobjet=""ordonnance"""
                 r_enr1 = mydb.OpenRecordset(Msg, DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
 
@@ -73,7 +76,7 @@ Partial Friend Class Form4ord
                 If Not (r_enr1.BOF And r_enr1.EOF) Then
                     r_enr1.MoveFirst()
                     Do While Not r_enr1.EOF
-                        If r_enr1.Fields("NomFichier").Value <> "" Then
+                        If fonctionsCommunes.videsinull(r_enr1.Fields("NomFichier")) <> "" Then
                             vcheminfic = r_enr1.Fields("Chemin").Value & r_enr1.Fields("NomFichier").Value
                             If Dir(vcheminfic) <> "" Then Kill(vcheminfic)
                         Else
@@ -94,6 +97,7 @@ Partial Friend Class Form4ord
 
                 End If
                 ' The prescription row goes last, after everything attached to it.
+                r_fic.Close()
                 Msg = "select * from ordonnance where ordonnance.identordonnance = " & arrayidentordo(Combodateordo.SelectedIndex)
                 r_fic = mydb.OpenRecordset(Msg, DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
                 If Not (r_fic.BOF And r_fic.EOF) Then
@@ -109,11 +113,19 @@ Partial Friend Class Form4ord
                 load_liste_icone()
                 comboordoprecedente()
             Case MsgBoxResult.No
+                r_enr1.Close()
         End Select
         Cursor.Current = Cursors.Default
         Exit Sub
 DgErr1:
-        Resume Next
+        MsgBox(Err.Description, MsgBoxStyle.Critical)
+        Resume DgFin1
+DgFin1:
+        On Error Resume Next
+        DAODBEngine_definst.Rollback()
+        r_enr1.Close()
+        r_fic.Close()
+        Cursor.Current = Cursors.Default
 
     End Sub
 	
