@@ -229,6 +229,13 @@ error1:
             Me.ContextMenuStrip2.Items.Add(Me.ModifierStatutDocumentDmp)
             ModifierStatutDocumentDmp.Visible = False
         End If
+        If g_MAIL And g_MsSante = False Then
+            Me.EnvoyerDocumentMAIL.Image = My.Resources.Resources.MAIL
+            Me.EnvoyerDocumentMAIL.Name = "EnvoyerDocumentMAIL"
+            Me.EnvoyerDocumentMAIL.Size = New System.Drawing.Size(133, 22)
+            Me.EnvoyerDocumentMAIL.Text = "Envoyer par Mail"
+            Me.ContextMenuStrip2.Items.Add(Me.EnvoyerDocumentMAIL)
+        End If
         If g_MAIL And g_MsSante Then
             Me.EnvoyerDocumentMSSANTE.Image = My.Resources.Resources.MAIL
             Me.EnvoyerDocumentMSSANTE.Name = "EnvoyerDocumentMSSANTE"
@@ -397,7 +404,7 @@ L1:
                 End If
                 Select Case ListView2.Items(tempView).SubItems(2).Text()
                     Case ""
-                        sqll = sqll & " and ( correspondance.type = 0 or correspondance.type not like  ""*"")"
+                        sqll = sqll & " and ( correspondance.type = 0 or correspondance.type Is Null)"
                     Case "*"
                     Case Else
                         sqll = sqll & " and correspondance.type = " & ListView2.Items(tempView).SubItems(2).Text
@@ -446,8 +453,10 @@ L1:
         Else
             BTsupprimer.Enabled = False
         End If
+        RecordsetCorrespondance.Close()
         Exit Sub
 err_sub:
+        If RecordsetCorrespondance Is Nothing Then Exit Sub
         Resume Next
 
     End Sub
