@@ -112,8 +112,8 @@ Partial Friend Class Form7cou
                 End If
 
 
-                mymynewarray.Close()
             End If
+            mymynewarray.Close()
         Next myinc
 
         Load_struct_desti = i_desti
@@ -267,6 +267,7 @@ Partial Friend Class Form7cou
             rs1.MoveNext()
 
         End While
+        rs1.Close()
 
 
         combomedtrait.Visible = True
