@@ -187,6 +187,7 @@ gesterr:
         Me.Combocourrier.BeginUpdate()
 
         Do While Not mydynacourrier.EOF
+            dident = ""
             mydate = ""
             mynom = ""
             MyTitre = ""
@@ -237,7 +238,7 @@ gesterr:
                 Item.SubItems.Add(gettypedoc)
                 If (etatDocumentDmp = structures_publiques_dmp.etat_dmp.suppression_en_attente) Then
                     Item.SubItems.Add("3") ' a supprimer dans le dmp
-                ElseIf ((mydynacourrier.Fields("identcourrier").Value = identLastCour)) Then
+                ElseIf ((mydynacourrier.Fields("ident" & Me.l_formname).Value = identLastCour)) Then
                     Item.SubItems.Add("0")
                 ElseIf (DMP.dmp.etatDmp = structures_publiques_dmp.etat_dmp.en_attente_lecture) Then
                     Item.SubItems.Add("2")
@@ -296,6 +297,12 @@ jmp:
 
         Me.Combotextcourrier.Items.Clear()
 
+        If mycombotextcourrier IsNot Nothing Then
+            Try
+                mycombotextcourrier.Close()
+            Catch exClose As Exception
+            End Try
+        End If
         mycombotextcourrier = mydb.OpenRecordset(vtb_combocourrier, DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
         If mycombotextcourrier.BOF And mycombotextcourrier.EOF Then Exit Sub
         mycombotextcourrier.MoveFirst()
@@ -401,7 +408,7 @@ jmp:
                 End If
             Case 2
                 Dim I As Integer
-                If Grid2.Visible Then
+                If Grid2.Visible AndAlso Grid2.FocusedItem IsNot Nothing Then
                     I = Grid2.FocusedItem.Index
 
                     titre = Trim(Grid2.Items.Item(I).SubItems(1).Text)
