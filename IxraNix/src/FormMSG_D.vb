@@ -43,11 +43,13 @@ Friend Class FormMSG_D
 			text_date.ForeColor = System.Drawing.ColorTranslator.FromOle(0)
 			Cmd_Ok.Enabled = True
 		Else
-			If Len(text_date.Text) = 4 And dtdate.CustomFormat = "yyyy" Then
+			If Len(text_date.Text) = 4 And dtdate.CustomFormat = "yyyy" AndAlso IsDate("01/01/" & text_date.Text) Then
 				' A bare year is not a date, so today's day and month are prefixed: typed on
 				' 14/11, "2020" becomes 14/11/2020.
-				If CDate(Now.ToString("dd/MM/") & text_date.Text) >= dtdate.MinDate And CDate(Now.ToString("dd/MM/") & text_date.Text) <= dtdate.MaxDate Then
-					dtdate.Value = CDate(Now.ToString("dd/MM/") & text_date.Text)
+				Dim prefixe As String = Now.ToString("dd/MM/")
+				If Not IsDate(prefixe & text_date.Text) Then prefixe = "28/02/"
+				If CDate(prefixe & text_date.Text) >= dtdate.MinDate And CDate(prefixe & text_date.Text) <= dtdate.MaxDate Then
+					dtdate.Value = CDate(prefixe & text_date.Text)
 				Else
 					dtdate.Value = Now
 				End If
