@@ -24,6 +24,7 @@ Friend Class FormMajTable
 					m_da.Update(m_dt)
 				Catch x As Exception
 					MsgBox(x.Message, MsgBoxStyle.Critical)
+					e.Cancel = True
 					For i As Integer = 0 To m_dt.Rows.Count - 1
 						Me.dgvTable.UpdateRowErrorText(i)
 					Next
