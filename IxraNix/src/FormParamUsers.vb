@@ -29,6 +29,7 @@ Partial Friend Class FormParamUsers
         Text_user.ReadOnly = TF
         Text_ident.ReadOnly = TF
         Text_AM.ReadOnly = TF
+        Text_spe.ReadOnly = TF
 
 
         Text_RPPS.ReadOnly = TF
@@ -310,8 +311,8 @@ Partial Friend Class FormParamUsers
 
             'pour maj bug sur icone
             If tbdroit(2) = "Administrateur" And tbdroit(3) = "Utilisateur" And tbdroit(4) <> 12 Then
-                TreeView1.Nodes(1).SelectedImageIndex = 17
-                TreeView1.Nodes(1).ImageIndex = 17
+                tbdroit(5) = "17"
+                tbdroit(4) = "17"
             End If
 
             If tbdroit(0) = "1" Then
