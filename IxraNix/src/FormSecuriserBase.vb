@@ -37,10 +37,13 @@ Public Class FormSecuriserBase
         ' NewPassword needs the database opened exclusively, so the second argument is True; the
         ' third, False, keeps it writable.
         myDB = g_WS.OpenDatabase(cheminBase & "2.mdb", True, False)
+        Dim ptrMdp As IntPtr = Marshal.SecureStringToGlobalAllocAnsi(MODUL_MP.mDeLaBase)
         Try
             ' Old password first, then an empty new one, which clears the password.
-            myDB.NewPassword(Marshal.PtrToStringAnsi(Marshal.SecureStringToGlobalAllocAnsi(MODUL_MP.mDeLaBase)), "")
+            myDB.NewPassword(Marshal.PtrToStringAnsi(ptrMdp), "")
         Catch ex As Exception
+        Finally
+            Marshal.ZeroFreeGlobalAllocAnsi(ptrMdp)
         End Try
         myDB.Close()
     End Sub
@@ -55,9 +58,14 @@ Public Class FormSecuriserBase
 
         myDB = g_WS.OpenDatabase(cheminBase & "2.mdb", True, False)
 
+        Dim ptrMdp As IntPtr = Marshal.SecureStringToGlobalAllocAnsi(MODUL_MP.mDeLaBase)
         Try
-            myDB.NewPassword("", Marshal.PtrToStringAnsi(Marshal.SecureStringToGlobalAllocAnsi(MODUL_MP.mDeLaBase)))
+            myDB.NewPassword("", Marshal.PtrToStringAnsi(ptrMdp))
         Catch ex As Exception
+            myDB.Close()
+            Throw
+        Finally
+            Marshal.ZeroFreeGlobalAllocAnsi(ptrMdp)
         End Try
         myDB.Close()
     End Sub
@@ -68,6 +76,7 @@ Public Class FormSecuriserBase
 
     Private Sub btLancer_Click(sender As Object, e As EventArgs) Handles btLancer.Click
         'lancement du cryptage
+        Dim rs2 As DAO.Recordset = Nothing
         Try
 
 
@@ -89,9 +98,10 @@ Public Class FormSecuriserBase
             WritePrivateProfileString(appnameini, "securise", IIf(Me.tbCryptage.Visible, 1, 0), Filenameini)
 
             ouvrir_les_bases_de_données()
-            Dim rs2 As DAO.Recordset
 
             rs2 = mydb.OpenRecordset("Select * from courrier")
+            Dim ptrMdp As IntPtr = Marshal.SecureStringToGlobalAllocAnsi(MODUL_MP.mDeLaBase)
+            Try
             While rs2.EOF = False
                 ' A letter that fails skips only that record; the loop goes on.
                 Try
@@ -104,7 +114,7 @@ Public Class FormSecuriserBase
                     fr_s.Close()
 
 
-                    Dim lResultat As Byte() = CryptoUtil.EncryptDataFromPassword_Aes(p_data_decrypter, Marshal.PtrToStringAnsi(Marshal.SecureStringToGlobalAllocAnsi(MODUL_MP.mDeLaBase)))
+                    Dim lResultat As Byte() = CryptoUtil.EncryptDataFromPassword_Aes(p_data_decrypter, Marshal.PtrToStringAnsi(ptrMdp))
 
                     ' Runs in both modes; the source file stays in place beside its ".cry" copy.
                     StreamUtil.ExporterDataDansFichier(lResultat, rs2.Fields("nomfichier").Value & ".cry")
@@ -113,10 +123,14 @@ Public Class FormSecuriserBase
                 End Try
                 rs2.MoveNext()
             End While
+            Finally
+                Marshal.ZeroFreeGlobalAllocAnsi(ptrMdp)
+            End Try
             rs2.Close()
 
         Catch ex2 As Exception
-
+            If rs2 IsNot Nothing Then rs2.Close()
+            MessageBox.Show(ex2.Message)
         End Try
 
     End Sub
