@@ -73,6 +73,8 @@ Partial Friend Class Formconf
 					
 					If Response = vbNo Then
 						Beep()
+						mycombomedtrait.Close()
+						mylistmedtrait.Close()
 						Cursor.Current = Cursors.Default
 						Exit Sub
 					End If
@@ -87,6 +89,7 @@ Partial Friend Class Formconf
 					
 					
 				End If
+				mycombomedtrait.Close()
 				
 			End If
 			
@@ -325,9 +328,15 @@ trapErr:
 					g_MSG1 = FlashScreen.ChargerRessource(130)
 			End Select
 			g_MSG_titre = FlashScreen.ChargerRessource(110, Err.Description)
+			Try
+				myspe.Close()
+			Catch
+			End Try
 			DgDef = vbExclamation + vbRetryCancel
 			Response = MsgBox(g_MSG1 & vbCrLf & ex.StackTrace, DgDef, g_MSG_titre)
 			Select Case Response
+				Case vbRetry
+					Loadcombospe()
 				Case vbCancel
 					Exit Sub
 			End Select
