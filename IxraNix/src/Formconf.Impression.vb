@@ -29,6 +29,8 @@ Partial Friend Class Formconf
         Dim critere As String = ""
         Dim listing As String = ""
         Dim endlistmedtrait As String = ""
+        Dim rsouvert As Boolean = False
+        Dim modouvert As Boolean = False
 
         On Error GoTo err_Renamed
 
@@ -84,8 +86,9 @@ Partial Friend Class Formconf
 
                 End Select
                 mylistmedtrait = mydb.OpenRecordset(Msg, DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
+                rsouvert = True
                 ' An empty result exits without writing or opening any file.
-                If mylistmedtrait.BOF And mylistmedtrait.EOF Then Exit Sub
+                If mylistmedtrait.BOF And mylistmedtrait.EOF Then mylistmedtrait.Close() : Exit Sub
             Case 2, 4
                 ' Doubling each double quote keeps the text inside the Jet string literal. The
                 ' trailing * makes every field a prefix match.
@@ -147,7 +150,8 @@ Partial Friend Class Formconf
                 End Select
 
                 mylistmedtrait = mydb.OpenRecordset(Msg, DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
-                If mylistmedtrait.BOF And mylistmedtrait.EOF Then Exit Sub
+                rsouvert = True
+                If mylistmedtrait.BOF And mylistmedtrait.EOF Then mylistmedtrait.Close() : Exit Sub
         End Select
         ' Choices 3 and 4 become -1 (True) and 1 and 2 become 0. The listing tests "Not
         ' IsDBNull(...) And vMSG" bitwise, so this reset is required. Without it, 1 And -1 = 1 and
@@ -162,6 +166,7 @@ Partial Friend Class Formconf
 
         Cursor.Current = Cursors.WaitCursor
         FileOpen(1, listing, OpenMode.Input, , , 255)
+        modouvert = True
         FileOpen(2, endlistmedtrait, OpenMode.Output)
         ' From here on, any error, including reading past the end of the template while a
         ' placeholder is being scanned, still flushes the buffer, closes both files and opens the
@@ -276,7 +281,7 @@ Partial Friend Class Formconf
                                         phrase = phrase & "\par  fax: " & mylistmedtrait.Fields("fax").Value
                                     End If
                                     If Not IsDBNull(mylistmedtrait.Fields("autres").Value) And vMSG Then
-                                        phrase = phrase & "\par  fax: " & mylistmedtrait.Fields("autres").Value
+                                        phrase = phrase & "\par  autres: " & mylistmedtrait.Fields("autres").Value
                                     End If
 
                                     mylistmedtrait.MoveNext()
@@ -327,6 +332,8 @@ err_Renamed:
             Case Else
                 MsgBox(" Erreur n° " & CStr(Err.Number) & ". Erreur d'impression !", MsgBoxStyle.Critical, "Attention")
         End Select
+        If modouvert Then FileClose(1)
+        If rsouvert Then mylistmedtrait.Close()
         g_echec = True
 
         Exit Sub
