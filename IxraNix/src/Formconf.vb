@@ -72,9 +72,9 @@ Partial Friend Class Formconf
 				Try 
 					x = ListView1.FocusedItem.Index
 				Catch ex As Exception
-					' When no row has focus, index 1 (the second row) is used, so this fallback
-					' needs at least two rows in the list.
-					x = 1
+					' When no row has focus, index 0 (the first row) is used; the list holds at
+					' least one row here.
+					x = 0
 				End Try
 			End If
 			' In search mode, Form2's criteria box receives the id of the shown row.
@@ -98,6 +98,7 @@ Partial Friend Class Formconf
 			If mycombomedtrait.BOF And mycombomedtrait.EOF = True Then
 				Cursor.Current = Cursors.Default
 				BTenregistrexam.Enabled = False
+				mycombomedtrait.Close()
 			Else
 				
 				'UPGRADE_WARNING: Impossible de résoudre la propriété par défaut de l'objet Label_ID. Cliquez pour plus d'informations :'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
@@ -211,6 +212,7 @@ Partial Friend Class Formconf
 							Combo1.Text = ""
 						End If
 					End If
+					myspe.Close()
 				Else
 					'UPGRADE_WARNING: Impossible de résoudre la propriété par défaut de l'objet Combo1.Text. Cliquez pour plus d'informations :'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 					Combo1.Text = ""
