@@ -38,10 +38,11 @@ Partial Friend Class Formexam
             ' origins.
             If tableorigine = "comboexamen" Or tableorigine = "frmOrdoStructAjout" Then
                 SSCheck_ald_tld.Checked = False
+                text6.Text = ""
                 If Not IsDBNull(l_rs.Fields("texte2").Value) Then
                     If l_rs.Fields("texte2").Value <> "" Then
                         ' A non-empty texte2 is what ticks SSCheck_ald_tld. An empty or null
-                        ' texte2 leaves text6 untouched here.
+                        ' texte2 leaves text6 empty.
                         SSCheck_ald_tld.Checked = True
                         If Not IsDBNull(l_rs.Fields("texte2").Value) Then
                             L_rtf = ""
@@ -67,6 +68,7 @@ Partial Friend Class Formexam
             End If
 
         End If
+        l_rs.Close()
 
         Text_search.Focus()
         ' What is shown now matches the stored record, so nothing counts as unsaved.
@@ -116,10 +118,11 @@ Partial Friend Class Formexam
 
             Else
                 If Check_text.Checked = True Then
-                    Msg = Msg & " Where texte Like " & Chr(34) & "*" & l_search & "*" & Chr(34)
+                    Msg = Msg & " Where (texte Like " & Chr(34) & "*" & l_search & "*" & Chr(34)
                     If tableorigine = "comboexamen" Then
                         Msg = Msg & " Or texte2 Like " & Chr(34) & "*" & l_search & "*" & Chr(34)
                     End If
+                    Msg = Msg & ")"
                 End If
                 If Check_titre.Checked = True Then
                     Msg = Msg & " Where titre Like " & Chr(34) & "*" & l_search & "*" & Chr(34)
@@ -129,7 +132,11 @@ Partial Friend Class Formexam
                 Select Case ComboTypeSearch.Text
                     Case ""
                     Case Else
-                        Msg = Msg & " and typeprescription = " & Chr(34) & l_typesearch & Chr(34)
+                        If Check_text.Checked Or Check_titre.Checked Then
+                            Msg = Msg & " and typeprescription = " & Chr(34) & l_typesearch & Chr(34)
+                        Else
+                            Msg = Msg & " Where typeprescription = " & Chr(34) & l_typesearch & Chr(34)
+                        End If
                 End Select
             End If
             ' When searching, tld is sorted by identifiant. The unfiltered listing always sorts by
@@ -228,17 +235,19 @@ Partial Friend Class Formexam
         ' Text3 holds "N" when the listing was empty, which means insert rather than edit.
         If Text3.Text = "N" Then
             rs1 = mydb.OpenRecordset(vtb_tableorigine, RecordsetTypeEnum.dbOpenDynaset, dbOptions)
-            If Not (rs1.BOF And rs1.EOF) Then
-                rs1.MoveLast(0)
-                ' The new ident is the last record's Ident plus one, in the table's own order. Str
-                ' keeps a leading space for positive numbers, so a last ident of 41 gives " 42".
-                l_ident = Str(rs1.Fields("Ident").Value + 1)
+            Dim rsmax As Recordset = mydb.OpenRecordset("select max(ident) as maxident from " & vtb_tableorigine, RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
+            If Not IsDBNull(rsmax.Fields("maxident").Value) Then
+                ' The new ident is the highest Ident plus one. Str
+                ' keeps a leading space for positive numbers, so a highest ident of 41 gives " 42".
+                l_ident = Str(rsmax.Fields("maxident").Value + 1)
             Else
                 l_ident = Str(1)
             End If
+            rsmax.Close()
             ' The commit only follows a completed Update, so the AddNew and its field values are
             ' stored together.
             DAODBEngine_definst.BeginTrans()
+            Try
             rs1.AddNew()
             rs1.Fields("Ident").Value = l_ident
             rs1.Fields("separateur").Value = Text4.Text
@@ -256,11 +265,16 @@ Partial Friend Class Formexam
             End If
 
             rs1.Update(1, 0)
+            Catch
+                DAODBEngine_definst.Rollback()
+                Throw
+            End Try
             DAODBEngine_definst.CommitTrans()
         Else
             rs1 = mydb.OpenRecordset("select * from " & vtb_tableorigine & " Where ident = " & Trim(Text3.Text), RecordsetTypeEnum.dbOpenDynaset, dbOptions)
             If Not (rs1.BOF And rs1.EOF) Then
                 DAODBEngine_definst.BeginTrans()
+                Try
                 rs1.Edit()
 
                 rs1.Fields("separateur").Value = Text4.Text
@@ -275,9 +289,14 @@ Partial Friend Class Formexam
                     rs1.Fields("typeprescription").Value = ComboTypepresc.Text
                 End If
                 rs1.Update(1, 0)
+                Catch
+                    DAODBEngine_definst.Rollback()
+                    Throw
+                End Try
                 DAODBEngine_definst.CommitTrans()
             End If
         End If
+        rs1.Close()
         ' Reloading reselects the first item, which reloads the editors and resets varsauve and
         ' the buttons.
         loadlists()
