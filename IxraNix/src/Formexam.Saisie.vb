@@ -549,11 +549,11 @@ Partial Friend Class Formexam
 
             Case "Copier"
                 System.Windows.Forms.Clipboard.Clear()
-                System.Windows.Forms.Clipboard.SetText(l_tld.SelectedText)
+                If l_tld.SelectedText <> "" Then System.Windows.Forms.Clipboard.SetText(l_tld.SelectedText)
 
             Case "Couper"
                 System.Windows.Forms.Clipboard.Clear()
-                System.Windows.Forms.Clipboard.SetText(l_tld.SelectedText)
+                If l_tld.SelectedText <> "" Then System.Windows.Forms.Clipboard.SetText(l_tld.SelectedText)
                 l_tld.SelectedText = ""
 
             Case "Coller"
