@@ -324,7 +324,7 @@ erreur:
             Me.SendToBack()
             g_MSG_titre = FlashScreen.ChargerRessource(273)
             g_MSG1 = FlashScreen.ChargerRessource(263)
-            DgDef = CStr(52)
+            DgDef = CStr(51)
             Response = CStr(MsgBox(g_MSG1, CDbl(DgDef), g_MSG_titre))
             Select Case Response
 
@@ -404,7 +404,12 @@ erreur:
     Private Sub RichTextBox_Leave(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles RichTextBox.Leave
 
         Dim Index As Short = RichTextBox.GetIndex(eventSender)
-        RichTextBox.Item(Index).Text = Trim(RichTextBox.Item(Index).Text)
+        With RichTextBox.Item(Index)
+            .Select(Len(RTrim(.Text)), Len(.Text) - Len(RTrim(.Text)))
+            If .SelectionLength > 0 Then .SelectedText = ""
+            .Select(0, Len(.Text) - Len(LTrim(.Text)))
+            If .SelectionLength > 0 Then .SelectedText = ""
+        End With
     End Sub
 
     Private Sub RichTextBoxsep_TextChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles RichTextBoxsep.TextChanged
@@ -502,7 +507,7 @@ erreur:
         ' modified flag.
         SSPanel8.Tag = ColorTranslator.ToOle(SSPanel8.BackColor)
 
-        MDIForm1.CMDialog1Color.ShowDialog()
+        If MDIForm1.CMDialog1Color.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         SSPanel8.BackColor = MDIForm1.CMDialog1Color.Color
         temp1 = SSPanel8.Tag
         If temp1 <> ColorTranslator.ToOle(SSPanel8.BackColor).ToString Then

@@ -41,8 +41,8 @@ Partial Friend Class formparamordo
         If btOK.Tag Then
             g_MSG_titre = My.Forms.FlashScreen.ChargerRessource(273, "", "", "", "", "")
             g_MSG1 = My.Forms.FlashScreen.ChargerRessource(263, "", "", "", "", "")
-            ' 52 is Yes/No buttons (4) plus the exclamation icon (48).
-            DgDef = CStr(52)
+            ' 51 is Yes/No/Cancel buttons (3) plus the exclamation icon (48).
+            DgDef = CStr(51)
             ' The answer is kept as a string, so the cases compare "6", "2" and "7" rather than
             ' numbers.
             Response = CStr(MsgBox(g_MSG1, DgDef, g_MSG_titre))
@@ -247,7 +247,7 @@ Partial Friend Class formparamordo
         ' The colour from before the dialog is saved as an OLE integer, for example white as
         ' 16777215.
         SSPanel7.Tag = System.Drawing.ColorTranslator.ToOle(SSPanel7.BackColor)
-        MDIForm1.CMDialog1Color.ShowDialog()
+        If MDIForm1.CMDialog1Color.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         SSPanel7.BackColor = MDIForm1.CMDialog1Color.Color
 
         ' The stored number is compared with the new colour's text, so a change is only flagged
