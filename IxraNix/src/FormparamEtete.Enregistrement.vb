@@ -385,7 +385,7 @@ Partial Friend Class FormparamEtete
         Try
             stringrtf &= "\" & l_RTF.SelectionFont.Name
         Catch ex As Exception
-            stringrtf &= "\\fArial"
+            stringrtf &= "\fArial"
         End Try
         Try
             ' RTF \fs counts half-points, so 10 pt is written as \fs20. SelectionFont is Nothing
@@ -414,7 +414,7 @@ Partial Friend Class FormparamEtete
 
         ' LE TEXTE
         Dim tmp As String
-        tmp = l_RTF.Text
+        tmp = l_RTF.Text.Replace("\", "\\").Replace("{", "\{").Replace("}", "\}")
         ' A space ends the preceding control word and is consumed by the RTF reader. When the text
         ' already starts with a space, that space is used as the delimiter.
         If Strings.Left(tmp, 1) = " " Then
