@@ -205,11 +205,13 @@ Partial Friend Class FormparamEtete
         l_RTB.BackColor = System.Drawing.ColorTranslator.FromOle(&HC0FFFF)
         ' Selecting the whole text makes SelectionColor and SelectionFont describe the entire box,
         ' which the colour button, size combo and font label then mirror.
+        Dim l_caret As Integer = l_RTB.SelectionStart
+        l_RTB.SelectionStart = 0
         l_RTB.SelectionLength = Len(l_RTB.Text)
         Try
             BtColor.ForeColor = l_RTB.SelectionColor
             ' SelectionFont is Nothing when the selection mixes fonts. The resulting exception
-            ' lands in the Catch, and every later step here is skipped, including clearing the
+            ' lands in the Catch, and every later step here is skipped; the Catch still clears the
             ' selection.
             Combo5.Text = CStr(l_RTB.SelectionFont.SizeInPoints)
             Label40.Text = l_RTB.SelectionFont.Name
@@ -220,10 +222,10 @@ Partial Friend Class FormparamEtete
             End If
 
             SSCommand5.Font = New System.Drawing.Font(SSCommand5.Font, If(l_RTB.SelectionFont.Italic, System.Drawing.FontStyle.Italic, System.Drawing.FontStyle.Regular))
-            ' Collapses the selection again so that typing does not replace the whole text.
-            l_RTB.SelectionLength = 0
+            ' Collapses the selection again at the caret so that typing does not replace the whole text.
+            l_RTB.Select(l_caret, 0)
         Catch ex As Exception
-
+            l_RTB.Select(l_caret, 0)
         End Try
     End Sub
     Private Sub RichTextBox1_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
