@@ -509,7 +509,7 @@ Partial Friend Class FormparamEtete
 
             g_MSG1 = FlashScreen.ChargerRessource(263, "", "", "", "", "")
 
-            DgDef = MsgBoxStyle.YesNo + MsgBoxStyle.Exclamation
+            DgDef = MsgBoxStyle.YesNoCancel + MsgBoxStyle.Exclamation
 
             Response = CStr(MsgBox(g_MSG1, CType(DgDef, MsgBoxStyle), g_MSG_titre))
 
