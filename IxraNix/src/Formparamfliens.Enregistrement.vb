@@ -431,6 +431,7 @@ Partial Friend Class Formparamfliens
 					End While
 				End If
 suite:
+				dy.Close()
 			End If
 			If rub <> "trouvé" Then
 
@@ -445,6 +446,7 @@ suite:
 					dy.Fields("mswin").Value = 2
 					dy.Fields("delirien").Value = 1
 					dy.Update()
+					dy.Close()
 					l_message = "Pour terminer le paramétrage du lien," & Chr(10) & Chr(13) & "lancer une réindexation des tables dans Ag2035." & Chr(10) & Chr(13)
 				Else
 					dy.Close()
@@ -597,9 +599,9 @@ erro:
 			.Description = "Sélectionner le dossier de la BCB. (C:\BCB)"
 			.SelectedPath = "C:\BCB"
 			.RootFolder = Environment.SpecialFolder.MyComputer
-			.ShowDialog()
-			' SelectedPath is read whichever button closed the dialog, and it starts as "C:\BCB".
-			vpath = .SelectedPath
+			vpath = ""
+			' SelectedPath is read only when OK closed the dialog, and it starts as "C:\BCB".
+			If .ShowDialog() = Windows.Forms.DialogResult.OK Then vpath = .SelectedPath
 		End With
 		If Len(vpath) = 0 Then
 			Exit Sub
