@@ -6,7 +6,7 @@ Partial Class Formparamprop
     Public Sub loadapparence(ByRef fileIniFth As String)
         On Error GoTo syncpas_Err
         Dim Ty As Short, valeur As String, ll As Integer, imm As String, section As String
-        imm = Space(11)
+        imm = Space(16)
         valeur = ""
         ' Both arrays keep one entry per List3 row, and row Ty uses the section picked below;
         ' Preserve keeps entries already stored.
@@ -110,7 +110,6 @@ Partial Class Formparamprop
         Exit Sub
 syncpas_Err:
         MsgBox(Err.Description, MsgBoxStyle.Exclamation, "Erreur :" & Err.Number)
-        Resume
         Resume Next
     End Sub
 
