@@ -77,7 +77,7 @@ Partial Friend Class Formparamprop
         End Select
 
         LpStr1 = Space(255)
-        erreur = GetPrivateProfileString(appnameini, "couleur_barre", "#FFFFFFFF", LpStr1, 250, Filenameini)
+        erreur = GetPrivateProfileString(appnameini, "couleur_barre", "16777215", LpStr1, 250, Filenameini)
         ' The API returns the number of characters copied, so Left cuts the 255-space buffer down
         ' to the value itself, e.g. "yes" returns 3 and gives "yes"; without this cut every "yes"
         ' comparison below would fail on the trailing padding.

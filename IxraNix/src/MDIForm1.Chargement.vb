@@ -384,7 +384,7 @@ Partial Friend Class MDIForm1
       Case 1
 
         lirebalisegen = Space(255)
-        m = GetPrivateProfileString(appnameini, "couleur_barre", "#FFFFFFFF", lirebalisegen, 250, Filenameini)
+        m = GetPrivateProfileString(appnameini, "couleur_barre", "16777215", lirebalisegen, 250, Filenameini)
         lirebalisegen = Strings.Left(lirebalisegen, m)
         ' The colour is a decimal OLE colour number read with Val; "16777215" gives white.
         Me.MainMenu1.BackColor = System.Drawing.ColorTranslator.FromOle(Val(lirebalisegen))
