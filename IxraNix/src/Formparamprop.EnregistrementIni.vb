@@ -87,9 +87,9 @@ Partial Friend Class Formparamprop
                 ' when it does. Each Image.FromFile call opens its own image and keeps the file
                 ' locked while that image lives.
                 If My.Computer.FileSystem.FileExists(Text_Image_Barre.Text) Then
-                    MDIForm1.MainMenu1.BackgroundImage = Image.FromFile(Text_Image_Barre.Text)
-                    MDIForm1.ToolStrip1.BackgroundImage = Image.FromFile(Text_Image_Barre.Text)
-                    MDIForm1.Statusbar1.BackgroundImage = Image.FromFile(Text_Image_Barre.Text)
+                    RemplacerImageBarre(MDIForm1.MainMenu1, Text_Image_Barre.Text)
+                    RemplacerImageBarre(MDIForm1.ToolStrip1, Text_Image_Barre.Text)
+                    RemplacerImageBarre(MDIForm1.Statusbar1, Text_Image_Barre.Text)
                 End If
             End If
             If (ChoixCouleurBarreEActif.Checked = True) Then
@@ -100,10 +100,10 @@ Partial Friend Class Formparamprop
                 ' Mode 3 stores the button colour but paints the bars with the active form's back
                 ' colour, and only when there is an active MDI child. The background images are
                 ' cleared either way.
-                If ActiveMdiChild IsNot Nothing Then
-                    MDIForm1.MainMenu1.BackColor = Form.ActiveForm.BackColor
-                    MDIForm1.ToolStrip1.BackColor = Form.ActiveForm.BackColor
-                    MDIForm1.Statusbar1.BackColor = Form.ActiveForm.BackColor
+                If MDIForm1.ActiveMdiChild IsNot Nothing Then
+                    MDIForm1.MainMenu1.BackColor = MDIForm1.ActiveMdiChild.BackColor
+                    MDIForm1.ToolStrip1.BackColor = MDIForm1.ActiveMdiChild.BackColor
+                    MDIForm1.Statusbar1.BackColor = MDIForm1.ActiveMdiChild.BackColor
                 End If
                 MDIForm1.MainMenu1.BackgroundImage = Nothing
                 MDIForm1.ToolStrip1.BackgroundImage = Nothing
@@ -593,6 +593,12 @@ Err_Renamed:
         TopMost = True
 
 
+    End Sub
+
+    Private Sub RemplacerImageBarre(ByVal ctrl As Control, ByVal chemin As String)
+        Dim ancienneImage As Image = ctrl.BackgroundImage
+        ctrl.BackgroundImage = Image.FromFile(chemin)
+        If ancienneImage IsNot Nothing Then ancienneImage.Dispose()
     End Sub
 
     Private Sub btOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btOK.Click
