@@ -52,7 +52,7 @@ Err_Readfile:
         Resume Exit_Renamed
 Fin:
 Err_Renamed:
-        Resume Fin
+        Resume Exit_Renamed
     End Sub
     Private Sub bttheme_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
         ' The button index comes from the name after the 9-character "_bttheme_" prefix, so
@@ -263,7 +263,9 @@ Err_Renamed:
             Exit Sub
         End If
         If System.IO.File.Exists(CStr(arrayprop(List3.SelectedIndex).pathimage)) Then
+            Dim oldImage As System.Drawing.Image = Picture_degrade.BackgroundImage
             Picture_degrade.BackgroundImage = System.Drawing.Image.FromFile(arrayprop(List3.SelectedIndex).pathimage)
+            If oldImage IsNot Nothing Then oldImage.Dispose()
         Else
             Picture_degrade.BackgroundImage = Nothing
             Picture_degrade.Refresh()
