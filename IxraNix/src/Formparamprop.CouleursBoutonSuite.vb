@@ -206,7 +206,11 @@ erreur:
 	Private Sub VScrollBar1_ValueChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles VScrollBar1.ValueChanged
 		' The scroll value is also the icon's resource key: value 12 loads key "12", drawn at 16
 		' by 16. Tag keeps the chosen number.
-		Image2.Image = New System.Drawing.Icon(Get_resouces_ico(CStr(VScrollBar1.Value)), 16, 16).ToBitmap
+		Dim ancienneImage As System.Drawing.Image = Image2.Image
+		Using icoTemp As New System.Drawing.Icon(Get_resouces_ico(CStr(VScrollBar1.Value)), 16, 16)
+			Image2.Image = icoTemp.ToBitmap
+		End Using
+		If ancienneImage IsNot Nothing Then ancienneImage.Dispose()
 		VScrollBar1.Tag = VScrollBar1.Value
 	End Sub
 	Private Sub Formparamprop_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
@@ -240,7 +244,7 @@ erreur:
 		btOK.Tag = True
 		On Error GoTo erreur
 		MDIForm1.CMDialog1Color.FullOpen = True
-		MDIForm1.CMDialog1Color.Color = Combo1.BackColor
+		MDIForm1.CMDialog1Color.Color = Button_Color_Barre.BackColor
 		MDIForm1.CMDialog1Color.ShowDialog()
 		Button_Color_Barre.BackColor = MDIForm1.CMDialog1Color.Color
 fin:
