@@ -68,7 +68,7 @@ Public Sub EnregistrerFormulaire(ByRef fcefile As String)
         resultat = Trim(Champ(i).Libelle) & separateur & Trim(Champ(i).valeur) & separateur & IIf(Champ(i).carparcar, "1", "0") & separateur & Val(Champ(i).longueurchamp)
         j = WritePrivateProfileString("formulaire", "champ" & i, resultat, fcefile)
     Next
-    resultat = "END" & "//" & "Le libellé du dernier champ doit être END"
+    resultat = "END" & separateur & "Le libellé du dernier champ doit être END"
     j = WritePrivateProfileString("formulaire", "champ" & i, resultat, fcefile)
 End Sub
 End Module
