@@ -134,7 +134,12 @@ Partial Module Function_Renamed
             Dim R3 As DAO.Recordset
             Dim R4 As DAO.Recordset
             R3 = mydb.OpenRecordset("select * from patient", DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
-            R4 = mydb.OpenRecordset("select * from utilisateurs", DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
+            Try
+                R4 = mydb.OpenRecordset("select * from utilisateurs", DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
+            Catch
+                R3.Close()
+                Throw
+            End Try
             R4.Close()
             R3.Close()
 
@@ -284,12 +289,12 @@ Partial Module Function_Renamed
 
     Public Function ajout_chaine(str1 As String, str2 As String, sepa As String) As String
 
-        ' With str1 empty, str2 is dropped. ("a", "b", ";") gives "a;b", but ("", "b", ";") gives
-        ' "".
+        ' With str1 empty, str2 is returned alone. ("a", "b", ";") gives "a;b", and ("", "b", ";") gives
+        ' "b".
         If str1 <> "" Then
             Return (str1 & sepa & str2)
         Else
-            Return (str1)
+            Return (str2)
         End If
 
     End Function
