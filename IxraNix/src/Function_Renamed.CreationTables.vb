@@ -280,6 +280,7 @@ Partial Module Function_Renamed
     ''' a single message, and the exception detail is not kept.
     ''' </summary>
     Private Sub CreerTableDocumentsInvisibles()
+        Dim l_transactionOuverte As Boolean = False
         Try
 
             Dim l_db As DAO.Database
@@ -291,6 +292,7 @@ Partial Module Function_Renamed
             ' Only the table definition sits in the transaction. It is committed before the index
             ' step so the table already exists when the index is built on either engine.
             Teleservices.UpgradeSupport.DAODBEngine_definst.BeginTrans()
+            l_transactionOuverte = True
             l_db = mydb
 
             ' Création de la structure de la table
@@ -308,10 +310,11 @@ Partial Module Function_Renamed
             l_db.TableDefs.Append(l_tableDef)
 
             Teleservices.UpgradeSupport.DAODBEngine_definst.CommitTrans()
+            l_transactionOuverte = False
 
             If structures_publiques_generales.g_SQL Then
 
-                Dim connection = New SqlConnection(getSqlBaseConnectionString())
+                Using connection As New SqlConnection(getSqlBaseConnectionString())
                 ' The embedded "], [" closes the first bracket, so the statement reads
                 ' ([id_table], [index_dans_table] ASC), which is a two-column index.
                 Dim FieldName = "id_table], [index_dans_table"
@@ -320,10 +323,12 @@ Partial Module Function_Renamed
                 Dim IndexName = "idx_composite"
                 Dim TableName = "DocumentsInvisibles"
                 Dim strSQL = "CREATE NONCLUSTERED INDEX [" & IndexName & "] ON " & TableName & " ([" & FieldName & "] ASC) WITH (PAD_INDEX  = OFF, STATISTICS_NORECOMPUTE  = OFF, SORT_IN_TEMPDB = OFF, IGNORE_DUP_KEY = OFF, DROP_EXISTING = OFF, ONLINE = OFF, ALLOW_ROW_LOCKS  = ON, ALLOW_PAGE_LOCKS  = ON) ON [PRIMARY]"
-                Dim cmd As SqlCommand = New SqlCommand(strSQL, connection)
+                Using cmd As SqlCommand = New SqlCommand(strSQL, connection)
 
                 connection.Open()
                 cmd.ExecuteNonQuery()
+                End Using
+                End Using
             Else
 
                 ' In the desktop database the two columns form the primary key, so each pair must
@@ -341,6 +346,7 @@ Partial Module Function_Renamed
 
         Catch ex As Exception
 
+            If l_transactionOuverte Then Teleservices.UpgradeSupport.DAODBEngine_definst.Rollback()
             MsgBox("Impossible de créer table DocumentsInvisibles.")
 
         End Try
@@ -349,6 +355,7 @@ Partial Module Function_Renamed
 
 
     Private Sub CreerTableTypeProtocole()
+        Dim l_transactionOuverte As Boolean = False
         Try
 
             Dim l_db As DAO.Database
@@ -358,6 +365,7 @@ Partial Module Function_Renamed
             l_fieldDef = New DAO.Field
 
             Teleservices.UpgradeSupport.DAODBEngine_definst.BeginTrans()
+            l_transactionOuverte = True
             l_db = mydb
 
             ' Création de la structure de la table
@@ -372,20 +380,23 @@ Partial Module Function_Renamed
             l_db.TableDefs.Append(l_tableDef)
 
             Teleservices.UpgradeSupport.DAODBEngine_definst.CommitTrans()
+            l_transactionOuverte = False
 
             If structures_publiques_generales.g_SQL Then
 
                 ' Unlike the desktop branch, this index is not unique, so duplicate names are
                 ' accepted on SQL Server.
-                Dim connection = New SqlConnection(getSqlBaseConnectionString())
+                Using connection As New SqlConnection(getSqlBaseConnectionString())
                 Dim FieldName = "nom"
                 Dim IndexName = "idx_composite"
                 Dim TableName = "TypeProtocole"
                 Dim strSQL = "CREATE NONCLUSTERED INDEX [" & IndexName & "] ON " & TableName & " ([" & FieldName & "] ASC) WITH (PAD_INDEX  = OFF, STATISTICS_NORECOMPUTE  = OFF, SORT_IN_TEMPDB = OFF, IGNORE_DUP_KEY = OFF, DROP_EXISTING = OFF, ONLINE = OFF, ALLOW_ROW_LOCKS  = ON, ALLOW_PAGE_LOCKS  = ON) ON [PRIMARY]"
-                Dim cmd As SqlCommand = New SqlCommand(strSQL, connection)
+                Using cmd As SqlCommand = New SqlCommand(strSQL, connection)
 
                 connection.Open()
                 cmd.ExecuteNonQuery()
+                End Using
+                End Using
 
             Else
 
@@ -402,6 +413,7 @@ Partial Module Function_Renamed
 
         Catch ex As Exception
 
+            If l_transactionOuverte Then Teleservices.UpgradeSupport.DAODBEngine_definst.Rollback()
             MsgBox("Impossible de créer table TypeProtocole.")
 
         End Try
@@ -409,6 +421,7 @@ Partial Module Function_Renamed
     End Sub
 
     Private Sub CreerTableProtocoles()
+        Dim l_transactionOuverte As Boolean = False
         Try
 
             Dim l_db As DAO.Database
@@ -418,6 +431,7 @@ Partial Module Function_Renamed
             l_fieldDef = New DAO.Field
 
             Teleservices.UpgradeSupport.DAODBEngine_definst.BeginTrans()
+            l_transactionOuverte = True
             l_db = mydb
 
             ' Création de la structure de la table
@@ -442,20 +456,23 @@ Partial Module Function_Renamed
             l_db.TableDefs.Append(l_tableDef)
 
             Teleservices.UpgradeSupport.DAODBEngine_definst.CommitTrans()
+            l_transactionOuverte = False
 
             If structures_publiques_generales.g_SQL Then
 
-                Dim connection = New SqlConnection(getSqlBaseConnectionString())
+                Using connection As New SqlConnection(getSqlBaseConnectionString())
                 ' Only id is indexed on SQL Server. The NomProtocole and identifiant indexes exist
                 ' only in the desktop branch.
                 Dim FieldName = "id"
                 Dim IndexName = "idx_composite"
                 Dim TableName = "Protocoles"
                 Dim strSQL = "CREATE NONCLUSTERED INDEX [" & IndexName & "] ON " & TableName & " ([" & FieldName & "] ASC) WITH (PAD_INDEX  = OFF, STATISTICS_NORECOMPUTE  = OFF, SORT_IN_TEMPDB = OFF, IGNORE_DUP_KEY = OFF, DROP_EXISTING = OFF, ONLINE = OFF, ALLOW_ROW_LOCKS  = ON, ALLOW_PAGE_LOCKS  = ON) ON [PRIMARY]"
-                Dim cmd As SqlCommand = New SqlCommand(strSQL, connection)
+                Using cmd As SqlCommand = New SqlCommand(strSQL, connection)
 
                 connection.Open()
                 cmd.ExecuteNonQuery()
+                End Using
+                End Using
 
             Else
 
@@ -478,6 +495,7 @@ Partial Module Function_Renamed
 
         Catch ex As Exception
 
+            If l_transactionOuverte Then Teleservices.UpgradeSupport.DAODBEngine_definst.Rollback()
             MsgBox("Impossible de créer table Protocoles.")
 
         End Try
