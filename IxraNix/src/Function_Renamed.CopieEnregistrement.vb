@@ -108,6 +108,8 @@ Partial Module Function_Renamed
 				' Chr(92) is the backslash root query, which asks for the fixed version block.
 				Retval = Declaration.VerQueryValue(InfoBuf(0), "" & Chr(92) & "", ValuePointer, Buffer)
 
+				If Retval <> 0 Then tVer = CType(System.Runtime.InteropServices.Marshal.PtrToStructure(New IntPtr(ValuePointer), GetType(Declaration.VERINFO)), Declaration.VERINFO)
+
 				If Retval <> 0 Then _
 				VersionInfop = CStr(tVer.FileVerPart1) & "." & CStr(tVer.FileVerPart2) & "." & CStr(tVer.FileVerPart4)
 
@@ -254,6 +256,8 @@ Partial Module Function_Renamed
 
                 Loop
 
+                rs3.Close()
+
             End If
 
             On Error GoTo 0
@@ -316,10 +320,15 @@ L3:
 
         LogSynchro("ERREUR dans traitement " & Table & ". " & Err.Number & " - " & Err.Description)
 
-        Resume Next
+        Resume L5
 
 L5:
 
+        On Error Resume Next
+        rs3.Close()
+        Rs.CancelUpdate()
+        Rs.Close()
+        rs2.Close()
         CopieEnregistrement = 0
 
     End Function
@@ -435,6 +444,10 @@ L5:
                 rs4.MoveNext()
 
             Loop
+
+            rs4.Close()
+
+            rs3.Close()
 
             Rs.Update()
 

@@ -523,6 +523,13 @@ Namespace DAO
             _mode = EditModeEnum.dbEditInProgress
         End Sub
 
+        ''' <summary>Drops the record being added or edited; without AddNew or Edit it is error 3020, as in DAO.</summary>
+        Public Sub CancelUpdate()
+            Verifier()
+            If _mode = EditModeEnum.dbEditNone Then Lever(3020)
+            Annuler()
+        End Sub
+
         ''' <summary>Writes the record being added or edited.</summary>
         Public Sub Update(Optional UpdateType As Integer = UpdateTypeEnum.dbUpdateRegular, Optional Force As Boolean = False)
             SyncLock Verrou
