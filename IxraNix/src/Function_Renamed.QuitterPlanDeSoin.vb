@@ -96,15 +96,15 @@ Partial Module Function_Renamed
         End If
 
         ' Tidy Up Data
-        If KeyValType <> 3 Then ' REG_BINARY
+        If KeyValType <> 3 And KeyValType <> 4 Then ' REG_BINARY, REG_DWORD
             tmpVal = Left(tmpVal, InStr(tmpVal, Chr(0)) - 1)
         End If
         If KeyValType = 1 Or KeyValType = 2 Then ' REG_SZ, REG_EXPAND_SZ
             retval_String = tmpVal
         ElseIf KeyValType = 4 Then ' REG_DWORD
-            hDepth = Len(tmpVal)
+            hDepth = KeyValSize
             For i = hDepth To 1 Step -1
-                retval_String = retval_String + Hex(Asc(Mid(tmpVal, i, 1)))
+                retval_String = retval_String + Right("0" & Hex(Asc(Mid(tmpVal, i, 1))), 2)
             Next i
             retval_String = "&h" & retval_String
         ElseIf KeyValType = 3 Then ' REG_BINARY
@@ -194,7 +194,7 @@ erraje:
         If Form2.Grid2.Items.Count = 0 Then Exit Function
         l_txt = ""
         l_txtfin = ""
-        l_index = Form2.Grid2.FocusedItem.Index
+        If Form2.Grid2.FocusedItem IsNot Nothing Then l_index = Form2.Grid2.FocusedItem.Index
         For l_rang = 0 To Form2.Grid2.Items.Count - 1
             'selection de la ligne a charger
             l_txt = Trim(Form2.Grid2.Items.Item(l_rang).SubItems(0).Text)
@@ -345,11 +345,12 @@ erraje:
                 mydb.TableDefs.Refresh()
             End If
         Catch myEx As Exception
-
+            Log("creerChampsBaseUser Erreur : " & vbNewLine & myEx.Message)
         End Try
 
     End Sub
     Private Sub CreerTablePlanDeSoin()
+        Dim l_enTrans As Boolean = False
         Try
 
             Dim oTbl As New TableDef
@@ -366,6 +367,7 @@ erraje:
             Dim db As Database
 
             Teleservices.UpgradeSupport.DAODBEngine_definst.BeginTrans()
+            l_enTrans = True
 
             db = mydb
             oTbl = db.CreateTableDef("planDeSoin")
@@ -380,19 +382,22 @@ erraje:
 
             db.TableDefs.Append(oTbl)
             Teleservices.UpgradeSupport.DAODBEngine_definst.CommitTrans()
+            l_enTrans = False
 
             '--- ajout des indexs à la table
             oTbl = db.TableDefs("planDeSoin")
 
             If g_SQL Then
-                Dim SqlConn As New SqlClient.SqlConnection(getSqlBaseConnectionString())
+                Using SqlConn As New SqlClient.SqlConnection(getSqlBaseConnectionString())
                 Dim nomInde As String = "identifiant"
                 Dim nomTable As String = "planDeSoin"
                 Dim req As String
                 req = "CREATE NONCLUSTERED INDEX [" & nomInde & "] ON " & nomTable & " ([" & nomInde & "] ASC) WITH (PAD_INDEX  = OFF, STATISTICS_NORECOMPUTE  = OFF, SORT_IN_TEMPDB = OFF, IGNORE_DUP_KEY = OFF, DROP_EXISTING = OFF, ONLINE = OFF, ALLOW_ROW_LOCKS  = ON, ALLOW_PAGE_LOCKS  = ON) ON [PRIMARY]"
-                Dim SqlcMd As New SqlClient.SqlCommand(req, SqlConn)
+                Using SqlcMd As New SqlClient.SqlCommand(req, SqlConn)
                 SqlConn.Open()
                 SqlcMd.ExecuteNonQuery()
+                End Using
+                End Using
             Else
                 oIdx1 = oTbl.CreateIndex("identifiant")
                 oIdx1.Primary = True
@@ -415,6 +420,7 @@ erraje:
             db = Nothing
 
         Catch myEx As Exception
+            If l_enTrans Then Teleservices.UpgradeSupport.DAODBEngine_definst.Rollback()
             MsgBox("Impossible de créer table planDeSoin.")
         End Try
     End Sub
