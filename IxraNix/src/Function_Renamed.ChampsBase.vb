@@ -135,13 +135,17 @@ Partial Module Function_Renamed
                 End If
             End If
             If mydbBioloInterne IsNot Nothing Then
-                CheckChamp(mydbBioloInterne, "historique", "id", DAO.DataTypeEnum.dbText, 64)
-                CheckChamp(mydbBioloInterne, "historique", "criticite", DAO.DataTypeEnum.dbByte, 255)
-                CheckChamp(mydbBioloInterne, "historique", "type", DAO.DataTypeEnum.dbText, 64)
-                CheckChamp(mydbBioloInterne, "historique", "commentaires", DAO.DataTypeEnum.dbMemo, 255)
-                CheckChamp(mydbBioloInterne, "historique", "uuid", DAO.DataTypeEnum.dbText, 128)
-                CheckChamp(mydbBioloInterne, "historique", "date_maj", DAO.DataTypeEnum.dbDate, 255)
-                CheckChamp(mydbBioloInterne, "historique", "contenu", DAO.DataTypeEnum.dbMemo, 255)
+                Try
+                    CheckChamp(mydbBioloInterne, "historique", "id", DAO.DataTypeEnum.dbText, 64)
+                    CheckChamp(mydbBioloInterne, "historique", "criticite", DAO.DataTypeEnum.dbByte, 255)
+                    CheckChamp(mydbBioloInterne, "historique", "type", DAO.DataTypeEnum.dbText, 64)
+                    CheckChamp(mydbBioloInterne, "historique", "commentaires", DAO.DataTypeEnum.dbMemo, 255)
+                    CheckChamp(mydbBioloInterne, "historique", "uuid", DAO.DataTypeEnum.dbText, 128)
+                    CheckChamp(mydbBioloInterne, "historique", "date_maj", DAO.DataTypeEnum.dbDate, 255)
+                    CheckChamp(mydbBioloInterne, "historique", "contenu", DAO.DataTypeEnum.dbMemo, 255)
+                Finally
+                    mydbBioloInterne.Close()
+                End Try
             End If
 
             CheckChamp(Declaration.mydb, "courrierType", "typeDoc", DAO.DataTypeEnum.dbText, 20)
