@@ -237,9 +237,10 @@ Partial Module Function_Renamed
                         UpgradeSupport.DAODBEngine_definst.CommitTrans()
                     End If
                     rcRecord.Close()
+                    rcRecord = Nothing
                 End If
 
-                rcRecord.Close()
+                If rcRecord IsNot Nothing Then rcRecord.Close()
             End If
 
 
@@ -285,8 +286,8 @@ Partial Module Function_Renamed
             End If
             If g_lienagenda Then
 
-                ' Open errors are swallowed here, so they never reach stage 4. Only a Nothing
-                ' result reports the problem and unlinks the calendar.
+                ' Open errors are handled here, so they never reach stage 4. An open error or a
+                ' Nothing result reports the problem and unlinks the calendar.
                 Try
                     If g_SQL Then
                         mydbag = g_WS.OpenDatabase(g_bdag, False, False)
@@ -298,6 +299,8 @@ Partial Module Function_Renamed
                         g_lienagenda = False : g_lienag = 0
                     End If
                 Catch
+                    MsgBox("Erreur de Chargement de la base Agenda : " & g_bdag)
+                    g_lienagenda = False : g_lienag = 0
                 End Try
             End If
 
@@ -367,6 +370,7 @@ Partial Module Function_Renamed
 
                     ' db7 is opened for any .mdb calendar base, whether or not liendde is yes.
                     If Right(UCase(g_banque), 3) = "MDB" Then
+                        If db7 IsNot Nothing AndAlso db7.State <> 0 Then db7.Close()
                         db7 = New ADODB.Connection
                         db7 = OuvrirBaseAg7(g_banque)
                     End If
