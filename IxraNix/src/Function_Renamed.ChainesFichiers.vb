@@ -75,10 +75,15 @@ Partial Module Function_Renamed
         str = l_str0
         pos_point = ""
         ' Loops until no occurrence of l_str1 is left, so text inserted by l_str2 is searched
-        ' again.
-        While (InStr(str, l_str1) <> 0)
-            pos_point = InStr(str, l_str1)
+        ' again, unless l_str2 itself contains l_str1.
+        If l_str1 = "" Then
+            Return (str)
+        End If
+        Dim debut As Integer = 1
+        While (InStr(debut, str, l_str1) <> 0)
+            pos_point = InStr(debut, str, l_str1)
             str = Left(str, pos_point - 1) + l_str2 + Right(str, Len(str) - (pos_point + (Len(l_str1) - 1)))
+            If InStr(l_str2, l_str1) <> 0 Then debut = CInt(pos_point) + Len(l_str2)
         End While
 
         Return (str)
@@ -271,7 +276,7 @@ erreur:
 
         On Error Resume Next
 
-        SetWindowLong(Fenêtre.Handle.ToInt32, -20, GetWindowLong(Fenêtre.Handle.ToInt32, -20) - &H80000)
+        SetWindowLong(Fenêtre.Handle.ToInt32, -20, GetWindowLong(Fenêtre.Handle.ToInt32, -20) And Not &H80000)
 
     End Sub
     Public Sub ChangeTransparence(ByRef Fenêtre As Form, ByVal Alpha As Byte)
@@ -346,10 +351,10 @@ erreur:
         Dim r As Object, finish As String = ""
         g_directprint = False
         If l_tt <> "" Then
-            executefichier(l_tt, " /p " & l_file, Val(MDIForm1.Handle.ToInt32))
+            executefichier(l_tt, " /p """ & l_file & """", Val(MDIForm1.Handle.ToInt32))
         Else
             If g_PDFprint Then
-                Dim fst As IO.FileStream = System.IO.File.Open(l_file, IO.FileMode.Open)
+                Dim fst As IO.FileStream = System.IO.File.Open(l_file, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
                 Dim doc As String = StreamUtil.GetStandardStringFromStream(fst, False)
                 fst.Close()
 
@@ -443,7 +448,7 @@ erreur:
         If txt = "" Then
             Return ("")
         End If
-        For j = 1 To Len(Trim(txt))
+        For j = 1 To Len(txt)
             If Mid(txt, j, 1) <> lt Then
                 dst_txt = dst_txt + Mid(txt, j, 1)
             Else
@@ -555,7 +560,7 @@ erreur:
 
         On Error GoTo erreur
 
-        If Dir(K, FileAttribute.Normal) <> "" Then
+        If Dir(K, FileAttribute.Directory) <> "" Then
             isdir = K
         Else
             isdir = ""
@@ -578,7 +583,7 @@ erreur:
             Return ("")
         End If
 
-        For j = 1 To Len(Trim(txt))
+        For j = 1 To Len(txt)
             If Mid(txt, j, 1) <> lt Then
                 dst_txt = dst_txt + Mid(txt, j, 1)
             Else
