@@ -39,14 +39,14 @@ Partial Module Function_Renamed
                     ' With no executable the document itself is started through its shell
                     ' association (UseShellExecute defaults to True on .NET Framework).
                     .StartInfo.FileName = vdoc_
-                    .StartInfo.arguments = "\r"
+                    .StartInfo.arguments = ""
                     .StartInfo.WorkingDirectory = vpath_U
                     .EnableRaisingEvents = False
                     .SynchronizingObject = syncObj
                     ' suite
                 End With
 				Else
-				If vdoc_ = "" Then
+				If File.Exists(vdoc_) = True And InStr(vdoc_, " ") > 0 Then
 					vdoc_ = """" + vdoc_ + """"
 				End If
 				If File.Exists(vexe_) = True And InStr(vexe_, " ") > 0 Then
@@ -137,9 +137,9 @@ Partial Module Function_Renamed
             If vexe = "" Then
                 ' With no executable, a Nothing verb runs the document's default associated
                 ' action. 1 shows the window normally.
-                vtypeerreur = ShellExecute(vhwnd, Nothing, vdoc_, "\r", vpath_U, 1)
+                vtypeerreur = ShellExecute(vhwnd, Nothing, vdoc_, "", vpath_U, 1)
             Else
-                If vdoc_ = "" Then
+                If File.Exists(vdoc_) = True And InStr(vdoc_, " ") > 0 Then
                     vdoc_ = """" + vdoc_ + """"
                 End If
                 If File.Exists(vexe_) = True And InStr(vexe_, " ") > 0 Then
@@ -314,7 +314,7 @@ erropen:
         'majfirst : paramètre en sortie 
         Dim arg As String
         Dim l2, i As Integer
-        If Trim(vartext) = "" Then vartext = ""
+        vartext = Trim(vartext)
         majfirst = vartext
 
         If vartext = "" Then
