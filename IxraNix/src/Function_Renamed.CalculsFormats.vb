@@ -35,7 +35,7 @@ Partial Module Function_Renamed
             l_alpha = -0.329
             l_sx = 1.018
         End If
-        l_gfr = 141 * (Math.Min(l_creat / l_kappa, 1)) ^ l_alpha * (Math.Max(l_creat / l_kappa, 1)) ^ -1.209 * Math.Pow(0.993, (l_DA)) * l_sx
+        l_gfr = 141 * (Math.Min(CDbl(formanum(l_creat)) / l_kappa, 1)) ^ l_alpha * (Math.Max(CDbl(formanum(l_creat)) / l_kappa, 1)) ^ -1.209 * Math.Pow(0.993, (l_DA)) * l_sx
         ' Always rounded up to the next whole number.
         l_gfr = Math.Ceiling(l_gfr)
         DFG = l_gfr
@@ -106,7 +106,7 @@ Partial Module Function_Renamed
         replacefirstcaractère = ""
         L_strout = ""
         l_first = True
-        nbcar = Len(Trim(n))
+        nbcar = Len(RTrim(n))
         For i = 1 To nbcar
             If Mid(n, i, 1) = cn And l_first Then
                 L_strout = L_strout & cc
@@ -312,8 +312,31 @@ fin:
         End If
 
 fin:
+        FermerAg7(Rs, ldb_ag7)
         Return lcompteparDefaut
 
+    End Function
+
+    Private Sub FermerAg7(ByVal Rs As ADODB.Recordset, ByVal db As ADODB.Connection)
+        Try
+            If Rs IsNot Nothing AndAlso Rs.State <> 0 Then Rs.Close()
+        Catch
+        End Try
+        Try
+            If db IsNot Nothing AndAlso db.State <> 0 Then db.Close()
+        Catch
+        End Try
+    End Sub
+
+    <DllImport("user32.dll", EntryPoint:="DestroyIcon")>
+    Private Function LibererIcone(ByVal hIcon As IntPtr) As Boolean
+    End Function
+
+    Private Function IconeCopiee(ByVal hIcon As IntPtr) As Icon
+        Using ico As Icon = Icon.FromHandle(hIcon)
+            IconeCopiee = CType(ico.Clone(), Icon)
+        End Using
+        LibererIcone(hIcon)
     End Function
 
 
@@ -386,11 +409,11 @@ fin:
             ' &H100 asks the shell for the file's large icon. Doubled backslashes are collapsed
             ' first.
             hImgLarge = ShGetFileInfo(nomfichierini, 0, SHFI, Marshal.SizeOf(SHFI), &H100)
-            GetLargeIcon = Icon.FromHandle(SHFI.HIcon)
+            GetLargeIcon = IconeCopiee(SHFI.HIcon)
         Catch ex As Exception
             nomfichierini = Filenameini
             hImgLarge = ShGetFileInfo(nomfichierini, 0, SHFI, Marshal.SizeOf(SHFI), &H100)
-            GetLargeIcon = Icon.FromHandle(SHFI.HIcon)
+            GetLargeIcon = IconeCopiee(SHFI.HIcon)
         End Try
     End Function
 
@@ -423,14 +446,23 @@ fin:
     Public Sub chargeImageAsync(ByVal FilePath As String, ByVal bt As Button)
         Task.Run(Sub()
                      If FilePath.Length > 0 Then
-                         bt.Image = GetLargeIcon(FilePath).ToBitmap()
+                         Try
+                             Dim img As Image = GetLargeIcon(FilePath).ToBitmap()
+                             bt.Invoke(New MethodInvoker(Sub() bt.Image = img))
+                         Catch ex As Exception
+                             ' Log reads MDIForm1, so it runs on the button's thread.
+                             Try
+                                 bt.BeginInvoke(New MethodInvoker(Sub() Log(ex.Message)))
+                             Catch
+                             End Try
+                         End Try
                      End If
                  End Sub)
     End Sub
 
     ''' <summary>
-    ''' Returns Nothing when the file is missing or no icon is found. Icon.FromHandle does not take
-    ''' ownership of the shell handle.
+    ''' Returns Nothing when the file is missing or no icon is found. The icon returned is a copy;
+    ''' the shell handle is destroyed.
     ''' </summary>
     Function GetSmallIcon(FilePath As String) As Icon
         Dim SHFI As New Declaration.SHFILEINFO()
@@ -452,10 +484,10 @@ fin:
                 nomfichierini = replace_chaine(nomfichierini, "\\", "\")
                 hImgLarge = ShGetFileInfo(nomfichierini, 0, SHFI, Marshal.SizeOf(SHFI), &H101)
                 If Not SHFI.HIcon = 0 Then
-                    retour = Icon.FromHandle(SHFI.HIcon)
+                    retour = IconeCopiee(SHFI.HIcon)
                 End If
             Else
-                retour = Icon.FromHandle(SHFI.HIcon)
+                retour = IconeCopiee(SHFI.HIcon)
             End If
 
         Catch ex As Exception
@@ -463,7 +495,7 @@ fin:
                 nomfichierini = Filenameini
                 nomfichierini = replace_chaine(nomfichierini, "\\", "\")
                 hImgLarge = ShGetFileInfo(nomfichierini, 0, SHFI, Marshal.SizeOf(SHFI), &H101)
-                retour = Icon.FromHandle(SHFI.HIcon)
+                retour = IconeCopiee(SHFI.HIcon)
             Catch ex2 As Exception
 
                 retour = Nothing

@@ -109,6 +109,13 @@ Namespace ADODB
             Interne.Close()
             _rs = Nothing
         End Sub
+
+        ''' <summary>0 closed (adStateClosed), 1 open (adStateOpen).</summary>
+        Public ReadOnly Property State As Integer
+            Get
+                Return If(_rs Is Nothing, 0, 1)
+            End Get
+        End Property
     End Class
 
     Public Class Fields
