@@ -62,10 +62,10 @@ Partial Friend Class MDIForm1
                     TextBox_size.SelectedText = ""
                     ' Copy and cut need a non-empty selection, because Clipboard.SetText raises an
                     ' exception for an empty string.
-                    My.Computer.Clipboard.SetText(ctl.SelectedText) 'presse_papier
+                    If ctl.SelectedText <> "" Then My.Computer.Clipboard.SetText(ctl.SelectedText) 'presse_papier
                 Case 1 ' cut
                     ctl.Focus()
-                    My.Computer.Clipboard.SetText(ctl.SelectedText) 'presse_papier
+                    If ctl.SelectedText <> "" Then My.Computer.Clipboard.SetText(ctl.SelectedText) 'presse_papier
                     ctl.SelectedText = ""
                 Case 2 ' Paste
                     ctl.Focus()
@@ -81,10 +81,10 @@ Partial Friend Class MDIForm1
                 Case 0 ' copy
                     ctl.Focus()
                     TextBox_size.SelectedText = ""
-                    My.Computer.Clipboard.SetText(ctl.SelectedText) 'presse_papier
+                    If ctl.SelectedText <> "" Then My.Computer.Clipboard.SetText(ctl.SelectedText) 'presse_papier
                 Case 1 ' cut
                     ctl.Focus()
-                    My.Computer.Clipboard.SetText(ctl.SelectedText) 'presse_papier
+                    If ctl.SelectedText <> "" Then My.Computer.Clipboard.SetText(ctl.SelectedText) 'presse_papier
                     ctl.SelectedText = ""
                 Case 2 ' Paste
                     ctl.Focus()
@@ -98,10 +98,10 @@ Partial Friend Class MDIForm1
                 Case 0 ' copy
                     ctl.Focus()
                     TextBox_size.SelectedText = ""
-                    My.Computer.Clipboard.SetText(ctl.SelectedText) 'presse_papier
+                    If ctl.SelectedText <> "" Then My.Computer.Clipboard.SetText(ctl.SelectedText) 'presse_papier
                 Case 1 ' cut
                     ctl.Focus()
-                    My.Computer.Clipboard.SetText(ctl.SelectedText) 'presse_papier
+                    If ctl.SelectedText <> "" Then My.Computer.Clipboard.SetText(ctl.SelectedText) 'presse_papier
                     ctl.SelectedText = ""
                 Case 2 ' Paste
                     ctl.Focus()
