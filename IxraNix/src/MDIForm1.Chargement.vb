@@ -1725,6 +1725,7 @@ Partial Friend Class MDIForm1
                 Else
                   ' No critical record: the same count of unread records is shown with a 4-second
                   ' timeout, and nothing is asked when there are none.
+                  rsHist.Close()
                   rsHist = mydbHist.OpenRecordset("Select * FROM historique WHERE lu = False")
                   If Not rsHist.EOF Then
                     rsHist.MoveLast()
@@ -1734,12 +1735,15 @@ Partial Friend Class MDIForm1
                       Dim ls As New Teleservices.frmListeDeTravail()
                       ls.ShowDialog()
                     End If
+                  Else
+                    rsHist.Close()
                   End If
                 End If
               End If
             End If
           End If
           rs1.Close()
+          mydbHist.Close()
         End If
       End If
     End If
