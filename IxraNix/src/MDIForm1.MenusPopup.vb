@@ -73,9 +73,8 @@ Partial Friend Class MDIForm1
                 colhdr1 = ""
                 colhdr1 = Trim(Form2.ListViewVirtualMode.Columns.Item(i).Text)
                 ' Each header is padded to its column width so the header line lines up with the
-                ' data. Math.Abs keeps Space from getting a negative count when a header is longer
-                ' than its column.
-                colhdr2 = colhdr2 & colhdr1 & Space(Math.Abs(PrintStructureListView.PrintColumnWidth - Len(colhdr1)))
+                ' data. A header longer than its column is cut to the column width.
+                colhdr2 = colhdr2 & Microsoft.VisualBasic.Strings.Left(colhdr1, PrintStructureListView.PrintColumnWidth) & Space(Math.Max(0, PrintStructureListView.PrintColumnWidth - Len(colhdr1)))
             Else
                 PrintStructureListView = New CPrintReportString.PrintStructureListView()
                 PrintStructureListView.Column = i
@@ -270,10 +269,9 @@ Err_sauvegarde:
                             End If
                         Case 14 ' cliquer bouton couleur
 
-                            ' Color is read whichever button closed the dialog. After Cancel it
-                            ' still holds the previous choice. The field must hold a ColorDialog
-                            ' before index 14 arrives.
-                            CMDialog1Color.ShowDialog()
+                            ' Color is applied only when the dialog closes with OK. The field must
+                            ' hold a ColorDialog before index 14 arrives.
+                            If CMDialog1Color.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
 
                             ' On met à jour les propriétés forecolor et backcolor
                             charf.crBackColor = System.Drawing.ColorTranslator.ToOle(CMDialog1Color.Color)
@@ -359,8 +357,9 @@ Err_sauvegarde:
 
                         Valeur = TVS_Form5.ListView1.SelectedIndices(0).ToString
                         cip = TVS_Form5.ListView1.Items(Valeur).Text
-                        idx = VDL_GetCIPGenGroup(cip)
+                        idx = VDL_cip(cip)
                         Caractere = TVS_Module1.fnszChaineOVP2(idx)
+                        Call TVS_Module1.load_structure_cip(Caractere)
 
                         If TVS_Form5.ListView1.Items(Valeur).SubItems.Count > 1 Then
                             TVS_Form5.ListView1.Items(Valeur).SubItems(1).Text = TVS_Module1.fiche_cip.description
@@ -454,13 +453,13 @@ Err_sauvegarde:
                     If (rst.EOF = False) Then
                         ' Index 0 to 6 picks the field. Any other index leaves Caractere empty,
                         ' and nothing is added.
-                        If index = 0 Then Caractere = rst.Fields("antecedent").Value
-                        If index = 1 Then Caractere = rst.Fields("antechi").Value
-                        If index = 2 Then Caractere = rst.Fields("anteob").Value
-                        If index = 3 Then Caractere = rst.Fields("antefa").Value
-                        If index = 4 Then Caractere = rst.Fields("antetrans").Value
-                        If index = 5 Then Caractere = rst.Fields("allergie").Value
-                        If index = 6 Then Caractere = rst.Fields("ante5").Value
+                        If index = 0 Then Caractere = rst.Fields("antecedent").Value & ""
+                        If index = 1 Then Caractere = rst.Fields("antechi").Value & ""
+                        If index = 2 Then Caractere = rst.Fields("anteob").Value & ""
+                        If index = 3 Then Caractere = rst.Fields("antefa").Value & ""
+                        If index = 4 Then Caractere = rst.Fields("antetrans").Value & ""
+                        If index = 5 Then Caractere = rst.Fields("allergie").Value & ""
+                        If index = 6 Then Caractere = rst.Fields("ante5").Value & ""
 
                         If Caractere <> "" Then
                             idx = GetPrivateProfileInt("option", "AnteStruct", 0, Filenameini)
@@ -471,6 +470,7 @@ Err_sauvegarde:
                             End If
                         End If
                     End If
+                    rst.Close()
 
 
                 End If
