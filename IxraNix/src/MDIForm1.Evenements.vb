@@ -51,14 +51,15 @@ Partial Friend Class MDIForm1
             ' With g_date_coche on, the user must type a date and time. An empty answer leaves the
             ' stored mark unchanged, and an invalid one is refused.
             If g_date_coche <> False Then
+                l_heuredevisu = Now.ToString("HH:mm:ss dd/MM/yyyy")
                 If Form2.ListViewVirtualMode.Columns(2).Text = "R.D.V" Then
                     l_index = Form2.ListViewVirtualMode.FocusedItem.Index
                     If IsDate(Form2.ListViewVirtualMode.Items(l_index).SubItems(2).Text) Then
-                        l_heuredevisu = Convert.ToDateTime(Form2.ListViewVirtualMode.Items(l_index).SubItems(2).Text).ToString("HH:mm:ss  dd/mm/yyyy ")
+                        l_heuredevisu = Convert.ToDateTime(Form2.ListViewVirtualMode.Items(l_index).SubItems(2).Text).ToString("HH:mm:ss dd/MM/yyyy")
                     End If
                 End If
                 Msg = "Entrez la date et l'heure du rendez-vous dans le format suivant :  hh:mm:ss  dd/mm/yyyy "
-                inputMSG_C(Msg, Now.ToString("HH:mm:ss dd/MM/yyyy"), "", False, "Gestion de salle d'attente", "", Nothing)
+                inputMSG_C(Msg, l_heuredevisu, "", False, "Gestion de salle d'attente", "", Nothing)
                 l_heuredevisu = v_type_MSG_C.MSG_C_name
                 If l_heuredevisu = "" Then
                     Exit Sub
@@ -81,8 +82,13 @@ Partial Friend Class MDIForm1
         sqlstr = sqlstr & """ where identifiant=" & Trim(identgene)
         ' The update runs in its own DAO transaction and is committed at once.
         DAODBEngine_definst.BeginTrans()
-        mydb.Execute(sqlstr, dbOptions)
-        DAODBEngine_definst.CommitTrans()
+        Try
+            mydb.Execute(sqlstr, dbOptions)
+            DAODBEngine_definst.CommitTrans()
+        Catch
+            DAODBEngine_definst.Rollback()
+            Throw
+        End Try
         If Trim(e.ClickedItem.Text) <> "" Then
             Form2.Labelcoche.Visible = True
             Form2.Labelcoche.Text = Trim(e.ClickedItem.Text)
@@ -107,6 +113,8 @@ Partial Friend Class MDIForm1
 
         Select Case e.ClickedItem.Text
             Case "*"
+                ' The header that R.D.V replaced, kept in the Tag, comes back with its column.
+                If varlistecol3 = "R.D.V" AndAlso CStr(Form2.ListViewVirtualMode.Columns(3).Tag) <> "" Then varlistecol3 = CStr(Form2.ListViewVirtualMode.Columns(3).Tag)
                 Form2.ListViewVirtualMode.Columns(3).Text = varlistecol3
                 Form2.Picture1.Visible = False
                 Form2.Labelacoch.Text = ""
@@ -122,7 +130,7 @@ Partial Friend Class MDIForm1
                 If g_date_coche <> False Then
                     Form2.ListViewVirtualMode.Columns(3).Text = "R.D.V"
                 End If
-                ' varlistecol3 is what "*" writes back into the header later.
+                ' varlistecol3 picks what the list loads for column 3 (R.D.V: the marking dates).
                 varlistecol3 = Form2.ListViewVirtualMode.Columns(3).Text
                 Form2.Picture1.Visible = True
                 Form2.Labelacoch.Text = Trim(e.ClickedItem.Text)
@@ -170,6 +178,7 @@ Partial Friend Class MDIForm1
                                     Boutonc.DropDownItems.Add(ItemS)
                                 End If
                             Next
+                            RemoveHandler Boutonc.DropDownItemClicked, AddressOf btn_DropDownItemClicked_cocher
                             AddHandler Boutonc.DropDownItemClicked, AddressOf btn_DropDownItemClicked_cocher
                             item = Boutonc
                         Case "fichec"
@@ -183,6 +192,7 @@ Partial Friend Class MDIForm1
                                     Boutonc.DropDownItems.Add(ItemS)
                                 End If
                             Next
+                            RemoveHandler Boutonc.DropDownItemClicked, AddressOf btn_DropDownItemClicked_fichec
                             AddHandler Boutonc.DropDownItemClicked, AddressOf btn_DropDownItemClicked_fichec
                             item = Boutonc
                     End Select
@@ -454,17 +464,29 @@ Partial Friend Class MDIForm1
             If e.ClickedItem.Tag = 1 Then
                 'maj de la barre de menu
                 DAODBEngine_definst.BeginTrans()
-                rsrecordset.Edit()
-                rsrecordset.Fields.Item("tjs").Value = 0
-                rsrecordset.Update()
-                DAODBEngine_definst.CommitTrans()
+                Try
+                    rsrecordset.Edit()
+                    rsrecordset.Fields.Item("tjs").Value = 0
+                    rsrecordset.Update()
+                    DAODBEngine_definst.CommitTrans()
+                Catch
+                    DAODBEngine_definst.Rollback()
+                    rsrecordset.Close()
+                    Throw
+                End Try
             Else
 
                 DAODBEngine_definst.BeginTrans()
-                rsrecordset.Edit()
-                rsrecordset.Fields.Item("tjs").Value = 1
-                rsrecordset.Update()
-                DAODBEngine_definst.CommitTrans()
+                Try
+                    rsrecordset.Edit()
+                    rsrecordset.Fields.Item("tjs").Value = 1
+                    rsrecordset.Update()
+                    DAODBEngine_definst.CommitTrans()
+                Catch
+                    DAODBEngine_definst.Rollback()
+                    rsrecordset.Close()
+                    Throw
+                End Try
             End If
             ' The menu is rebuilt and the screen's objects are redrawn so the change shows at
             ' once.
