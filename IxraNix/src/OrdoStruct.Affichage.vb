@@ -167,6 +167,7 @@ Partial Friend Class OrdoStruct
             cmbPresc.Items.Add(Rs.Fields("nom").Value & " " & Rs.Fields("prenom").Value)
             Rs.MoveNext()
         Loop
+        Rs.Close()
         cmbPresc.SelectedIndex = 0
     End Sub
     ''' -------------------------------------------------------------------------------------------------------------------------------------------
