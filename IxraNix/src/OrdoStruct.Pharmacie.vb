@@ -145,6 +145,7 @@ Partial Class OrdoStruct
         Dim dest As DMPLibrary.Tools.CDAReader.annuaireSante = callform.pharmacieHabilitee
         ' Cancelling the dialog returns Nothing and clears the stored pharmacy.
         If dest Is Nothing Then
+            pharmacieHabilitee = ""
             OrdoStruct_Renamed.pharmacie = ""
         Else
             pharmacieHabilitee = dest.raisonSociale
