@@ -58,6 +58,7 @@ Partial Friend Class OrdoStruct
             ' verification steps.
             If rs.EOF Then
                 MsgBox("Numéro de l'ordonnance à charger invalide dans ChargerOrdonnance", vbCritical)
+                rs.Close()
                 Exit Function
             End If
 
@@ -67,10 +68,10 @@ Partial Friend Class OrdoStruct
                 S_General.OrdoStruct_Renamed.TypeOrdo = "TYPE"
                 S_General.OrdoStruct_Renamed.ControleBDM = ""
                 S_General.OrdoStruct_Renamed.ControleOK = ""
-                S_General.OrdoStruct_Renamed.DateControle = FormatDateTime("", DateFormat.GeneralDate)
+                S_General.OrdoStruct_Renamed.DateControle = Date.FromOADate(0)
                 S_General.OrdoStruct_Renamed.Supprime = False
                 S_General.OrdoStruct_Renamed.SupprimePar = ""
-                S_General.OrdoStruct_Renamed.DateSuppression = FormatDateTime("", DateFormat.GeneralDate)
+                S_General.OrdoStruct_Renamed.DateSuppression = Date.FromOADate(0)
                 ChargerDonneesPatientEnCours(IdPatient)
 
             Else
@@ -117,6 +118,7 @@ Partial Friend Class OrdoStruct
             ' Read in both modes, so g_OrdoTypeEncours keeps the stored typeordo even when
             ' TypeOrdo was set to "TYPE" above.
             Declaration.g_OrdoTypeEncours = fonctionsCommunes.videsinull(rs("typeordo"))
+            rs.Close()
             'constitution de l'objet BCB_Ordonnance
             S_BCB.S_BCB_ChargerOrdonnance(db, S_General.OrdoStruct_Renamed.id, S_BCB.BCB_Ordonnance)
             ' Line id 0 selects the pathologies of the whole prescription; each line's own ones
@@ -167,6 +169,7 @@ Partial Friend Class OrdoStruct
                     .duree = fonctionsCommunes.zerosinull(rt("Duree")) 'valeur numerique
                     .Duree_En = fonctionsCommunes.videsinull(rt("Duree_En")) 'chaine
                     .NbRenouv = fonctionsCommunes.videsinull(rt("NbRenouv"))
+                    .TLC = rt("TLC").Value
                     .DateFin = CalculerDateFin(.DateDebut, .duree, .Duree_En, .TLC, .NbRenouv, "")
                     .Renouvelle = False
                     .RenouvellePar = ""
@@ -179,7 +182,7 @@ Partial Friend Class OrdoStruct
                     .DateDebut = fonctionsCommunes.videsinulldate(rt("DateDebut"))
 
                     .duree = fonctionsCommunes.zerosinull(rt("Duree")) 'valeur numerique
-                    If .duree > "0" And .TypeCode = "" Then .Location = True
+                    If .duree > "0" And fonctionsCommunes.videsinull(rt("TypeCode")) = "" Then .Location = True
                     .Duree_En = fonctionsCommunes.videsinull(rt("Duree_En")) 'chaine
                     .NbRenouv = fonctionsCommunes.videsinull(rt("NbRenouv"))
                     .DateFin = fonctionsCommunes.videsinulldate(rt("DateFin"))
@@ -254,6 +257,7 @@ Partial Friend Class OrdoStruct
                 rt.MoveNext()
             End With
         End While
+        rt.Close()
         ' The total price is shown once, after all lines are read.
         If AvecPrix Then AfficherPrixGlobal()
     End Sub
