@@ -26,7 +26,7 @@ Partial Friend Class OrdoStruct
         Dim sauv_idordobcb As Integer
         Dim sauv_ordotype As String = ""
         ' Template mode saves under the template id with type "TYPE"; the current ids and type are
-        ' put back at the end. An exception rethrown from the Try leaves before that restore.
+        ' put back at the end, or before an exception from the header save is rethrown.
         If ModeOrdoType Then
             ' Holds the prescription id, not a patient id.
             sauv_idpatient = IdOrdoStruct
@@ -37,16 +37,13 @@ Partial Friend Class OrdoStruct
             OrdoStruct_Renamed.TypeOrdo = "TYPE"
         End If
         Try
-            ' Zero means a new prescription. The id is the last row's id plus one, e.g. last id 41
+            ' Zero means a new prescription. The id is the highest id plus one, e.g. highest id 41
             ' gives 42; an empty table gives 1.
             If IdOrdoStruct = 0 Then
+                rs = db.OpenRecordset("select max(id) as maxid from S_Ordo", DAO.RecordsetTypeEnum.dbOpenDynaset, Declaration.dbOptions)
+                Idnew = Str(zerosinull(rs.Fields("maxid")) + 1)
+                rs.Close()
                 rs = db.OpenRecordset("S_Ordo", DAO.RecordsetTypeEnum.dbOpenDynaset, Declaration.dbOptions)
-                If Not rs.EOF Then
-                    rs.MoveLast()
-                    Idnew = Str(zerosinull(rs.Fields("id")) + 1)
-                Else
-                    Idnew = 1
-                End If
                 rs.AddNew()
                 Log("update 0 idnew = " & Idnew)
             Else
@@ -98,11 +95,18 @@ Partial Friend Class OrdoStruct
                 End If
 
                 rs.Update()
+                rs.Close()
             End With
         Catch ex As Exception
             Dim msg As String = ex.Message
             If ex.InnerException IsNot Nothing Then msg += vbCrLf + ex.InnerException.Message
             Log(msg)
+            If ModeOrdoType Then
+                IdOrdoStruct = sauv_idpatient
+                OrdoStruct_Renamed.id = sauv_id
+                BCB_Ordonnance.IdOrdo = sauv_idordobcb
+                OrdoStruct_Renamed.TypeOrdo = sauv_ordotype
+            End If
             Throw ex
         End Try
         Log("update 1")
@@ -134,13 +138,11 @@ Partial Friend Class OrdoStruct
                 ' every line.
                 rs = db.OpenRecordset("select * from S_LigneOrdo where id = " & .idLigneOrdo & " and idordo = " & OrdoStruct_Renamed.id, DAO.RecordsetTypeEnum.dbOpenDynaset, Declaration.dbOptions)
                 If rs.EOF Then
+                    rs.Close()
+                    rs = db.OpenRecordset("select max(id) as maxid from S_LigneOrdo", DAO.RecordsetTypeEnum.dbOpenDynaset, Declaration.dbOptions)
+                    Idnew = Str(zerosinull(rs.Fields("maxid")) + 1)
+                    rs.Close()
                     rs = db.OpenRecordset("S_LigneOrdo", DAO.RecordsetTypeEnum.dbOpenDynaset, Declaration.dbOptions)
-                    If Not rs.EOF Then
-                        rs.MoveLast()
-                        Idnew = Str(zerosinull(rs.Fields("id")) + 1)
-                    Else
-                        Idnew = 1
-                    End If
                     rs.AddNew()
                     Log("update 3")
                 Else
@@ -210,6 +212,7 @@ Partial Friend Class OrdoStruct
                 End If
                 Log("update 5")
                 rs.Update()
+                rs.Close()
                 Log("update 6")
 
                 ' In SQL mode the new id is read back by patient, prescription and line number;
@@ -227,11 +230,12 @@ Partial Friend Class OrdoStruct
                         Next
                     End If
                     .idLigneOrdo = rs.Fields("id").Value
+                    rs.Close()
                 End If
 
                 ' Permet de recopier les pathologies associées à la ligne
                 If UBound(.Pathologies) = 0 And .Libelle <> "" Then
-                    .Pathologies = OrdoStruct_Renamed.Pathologies
+                    .Pathologies = CType(OrdoStruct_Renamed.Pathologies.Clone(), T_DonneeStruct())
                     For z = 1 To UBound(.Pathologies)
                         .Pathologies(z).Ajoute = True
                     Next
@@ -281,6 +285,7 @@ Partial Friend Class OrdoStruct
                         rs.Fields("supprimepar").Value = ""
                         rs.Fields("datesuppression").Value = DBNull.Value
                         rs.Update()
+                        rs.Close()
                     End If
                 End With
             Next
@@ -315,6 +320,7 @@ Partial Friend Class OrdoStruct
                             rs.Fields("supprimepar").Value = ""
                             rs.Fields("datesuppression").Value = DBNull.Value
                             rs.Update()
+                            rs.Close()
                         Else
                             ' Existing entries are relinked to the current line id, which changes
                             ' whenever the line is inserted again.
@@ -387,6 +393,7 @@ Partial Friend Class OrdoStruct
 
             rs.MoveNext()
         Loop
+        rs.Close()
     End Sub
     Private Sub ChargerDonneesPatientEnCours(ByRef id As Integer)
         Dim rs As DAO.Recordset

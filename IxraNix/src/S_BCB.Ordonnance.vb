@@ -74,18 +74,19 @@ Partial Module S_BCB
         newId2 = -1
 
 
-        rs = baseordo.OpenRecordset("BCB_Type_Posologie", DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
+        rs = baseordo.OpenRecordset("select max(id) as id from BCB_Type_Posologie", DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
         If Not rs.EOF Then
             rs.MoveLast()
-            ' The next id is the id of the last record plus one, so a last id of 41 gives 42. An
-            ' empty table starts at 1.
+            ' The next id is the highest id plus one, so a highest id of 41 gives 42. An empty
+            ' table starts at 1.
             newId = CInt(Str(zerosinull(rs.Fields("id")) + 1))
         Else
             newId = 1
         End If
 
+        rs.Close()
         rs = baseordo.OpenRecordset("BCB_Type_Posologie", DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
-        rs2 = baseordo.OpenRecordset("BCB_Type_PosoDec", DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
+        rs2 = baseordo.OpenRecordset("select max(id) as id from BCB_Type_PosoDec", DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
         If Not rs2.EOF Then
             rs2.MoveLast()
             newId2 = CInt(Str(zerosinull(rs2.Fields("id")) + 1))
@@ -93,7 +94,7 @@ Partial Module S_BCB
             newId2 = 1
         End If
 
-
+        rs2.Close()
         rs2 = baseordo.OpenRecordset("BCB_Type_PosoDec", DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
 
         ' Clearing runs after the next ids have been read and before any row of this prescription
