@@ -211,6 +211,7 @@ Partial Friend Class OrdoStruct
         End If
         rs = db.OpenRecordset(sql, DAO.RecordsetTypeEnum.dbOpenSnapshot, Declaration.dbOptions)
         Dim IdOrdoType As Integer
+        Try
         If Not rs.EOF Then
             msg = msg & "Cette ordonnance type existe déjà, voulez-vous ?" & vbCrLf & vbCrLf
             msg = msg & " OUI - Modifier l'ordonnance type en cours." & vbCrLf & vbCrLf
@@ -236,6 +237,9 @@ Partial Friend Class OrdoStruct
             If tbOrdoType.Text = "" Then Exit Sub
             IdOrdoType = 0
         End If
+        Finally
+            rs.Close()
+        End Try
         EnregistrerOrdonnance(True, IdOrdoType)
         ChargerOrdonnancesType()
         If IdOrdoType = 0 Then
