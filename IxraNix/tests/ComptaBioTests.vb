@@ -390,6 +390,10 @@ Public Class ComptaBioTests
                 appeler(b.FisiPresc, "OnDoubleClick")
                 Assert.True(p.fait)
             End Using
+            ' All the lines offered, asked twice: each once.
+            cliquer(b.CmdAll)
+            cliquer(b.CmdAll)
+            Assert.Equal({"Hémoglobine", "Plaquettes"}, b.FisiPresent.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
             b.TxtLibEx.Text = "NFS"
             b.TxtComGen.Text = "A jeun"
             cliquer(b.BTenregistrer)
@@ -444,6 +448,12 @@ Public Class ComptaBioTests
             b.Show()
             appeler(b, "OnActivated")
             b.TxtComGenOld.Text = "Contrôle"
+            ' Cancel to the question keeps the screen open with the change.
+            t.reponse = DialogResult.Cancel
+            cliquer(b.BTfermer)
+            Application.DoEvents()
+            Assert.True(b.Visible AndAlso b.TxtComGenOld.Text = "Contrôle")
+            t.reponse = DialogResult.Yes
             cliquer(b.BTfermer)
             Application.DoEvents()
             Assert.Contains("Enregistrer avant de quitter ?", t.textes)
@@ -465,6 +475,54 @@ Public Class ComptaBioTests
             cliquer(b.BTfermer)
             Application.DoEvents()
             Assert.Empty(t.textes)
+        Finally
+            t.Dispose()
+            fermerTout(True)
+        End Try
+    End Sub
+
+    ' An accounting base of an older version, without ACTES.RANG: the opening adds the column and goes on to the
+    ' biology base.
+    <Fact>
+    Public Sub Base_comptable_sans_rang_ouverte_jusqu_a_la_biologie()
+        Dim run As String = ouvrirSession()
+        Using cn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & Path.Combine(run, "ixranixc.mdb"))
+            cn.Open()
+            Using cmd = cn.CreateCommand()
+                ' (its acts list filled: the opening's numbering walks 100 acts)
+                cmd.CommandText = "ALTER TABLE ACTES DROP COLUMN RANG; WITH RECURSIVE n(x) AS (SELECT 1 UNION ALL SELECT x + 1 FROM n WHERE x < 100) INSERT INTO ACTES (nomacte) SELECT 'Acte ' || x FROM n"
+                cmd.ExecuteNonQuery()
+            End Using
+        End Using
+        g_mdb_open = False
+        Using t As Repondeur = repondeur()
+            ouvrir_les_bases_de_données()
+            Assert.Empty(t.textes)
+        End Using
+        Assert.True(g_mdb_open)
+    End Sub
+
+    ' A line set up by an earlier version, with no family nor exam type recorded (null), shown in the exam settings.
+    <Fact>
+    Public Sub Ligne_sans_famille_affichee_dans_les_parametres_d_examens()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
+        ouvrirSession()
+        Dim t As Repondeur = repondeur()
+        Try
+            mydb.Execute("INSERT INTO BioLigneExamenType (libelle_lign_ex_type, unite_lign_ex_type) VALUES ('Ferritine', 'µg/l')")
+            Dim b As Bio_Form = biologie("PETIT", "Anne")
+            ' A settings screen of its own (one closed by an earlier test stays loaded).
+            IxraNix.My.MyProject.Forms.Bio_options.Dispose()
+            Using p As New Pilote(Of Bio_options)(
+                Sub(o)
+                    ' Shown in full: the line in its fields, the screen left in browse mode (Annuler off).
+                    Assert.Equal({"Ferritine", "µg/l"}, {o.TxtLibelle.Text, o.TxtUnite.Text})
+                    Assert.False(o.CmdAnnuler.Enabled)
+                    o.CmdQuit.PerformClick()
+                End Sub)
+                cliquer(b.SSCmdConfigEx)
+                Assert.True(p.fait)
+            End Using
         Finally
             t.Dispose()
             fermerTout(True)
