@@ -155,6 +155,70 @@ Public Class ConsultationCourrierTests
         End Using
     End Sub
 
+    ' Shown to its practitioner with the visits of none ([consultation] queconsultant, sansconsultant), all in one
+    ' text (ttesconsult): a visit saved without a practitioner is listed and shown.
+    <Fact>
+    Public Sub Consultation_sans_praticien_listee_et_montree()
+        Using r As New Repondeur(DialogResult.Yes)
+            Try
+                Dim id As Integer = session()
+                Dim rs As DAO.Recordset = mydb.OpenRecordset("select * from consultation", DAO.RecordsetTypeEnum.dbOpenDynaset)
+                rs.AddNew()
+                rs.Fields("identifiant").Value = id
+                rs.Fields("Date").Value = Today
+                rs.Fields("Texte").Value = "Angine"
+                rs.Update()
+                rs.Close()
+                WritePrivateProfileString("consultation", "queconsultant", "1", Filenameini)
+                WritePrivateProfileString("consultation", "sansconsultant", "1", Filenameini)
+                g_ttes_consult = True
+                Dim f As Form3 = Fm.Form3
+                f.Show()
+                Application.DoEvents()
+                Assert.Equal(1, f.Combodate.Items.Count)
+                Assert.Contains("Angine", f.Text3.Text)
+            Finally
+                g_ttes_consult = False
+                WritePrivateProfileString("consultation", "queconsultant", "0", Filenameini)
+                WritePrivateProfileString("consultation", "sansconsultant", "0", Filenameini)
+                fermerTout(True)
+            End Try
+        End Using
+    End Sub
+
+    ' All visits in one text under the separator of the settings ([consultation] formatsep): its date field, written
+    ' jj/mm/aaaa or not, gets each visit's date; a separator without it keeps its own text.
+    <Fact>
+    Public Sub Consultations_sous_le_separateur_des_reglages()
+        Using r As New Repondeur(DialogResult.Yes)
+            Try
+                Dim id As Integer = session()
+                Dim rs As DAO.Recordset = mydb.OpenRecordset("select * from consultation", DAO.RecordsetTypeEnum.dbOpenDynaset)
+                rs.AddNew()
+                rs.Fields("identifiant").Value = id
+                rs.Fields("Date").Value = Today.AddDays(-3)
+                rs.Fields("Texte").Value = "Otite"
+                rs.Update()
+                rs.Close()
+                WritePrivateProfileString("consultation", "Checkformatsep", "1", Filenameini)
+                WritePrivateProfileString("consultation", "formatsep", "{\rtf1\ansi Vu le jj/mm/aaaa FORMATSEP\par}", Filenameini)
+                g_ttes_consult = True
+                Dim f As Form3 = Fm.Form3
+                f.Show()
+                Application.DoEvents()
+                Dim jour As String = Today.AddDays(-3).ToString("dd/MM/yyyy")
+                Assert.Contains("Vu le " & jour & " " & Fm.FlashScreen.ChargerRessource(288) & jour, f.Text3.Text)
+                WritePrivateProfileString("consultation", "formatsep", "{\rtf1\ansi Vu FORMATSEP\par}", Filenameini)
+                f.loadallconsult()
+                Assert.Contains("Vu " & Fm.FlashScreen.ChargerRessource(288) & jour, f.Text3.Text)
+            Finally
+                g_ttes_consult = False
+                WritePrivateProfileString("consultation", "Checkformatsep", "0", Filenameini)
+                fermerTout(True)
+            End Try
+        End Using
+    End Sub
+
     ' A certificate from a model dropped on the models list: filed in the record, filled in as a letter.
     <Fact>
     Public Sub Certificat_fait_d_un_modele_avec_le_nom_du_patient()
@@ -280,8 +344,13 @@ Public Class ConsultationCourrierTests
                 Dim source As String = Path.Combine(Environment.CurrentDirectory, "radio thorax.pdf")
                 File.WriteAllText(source, "%PDF-1.4")
                 Dim f As Form6cor = Fm.Form6cor
+                ' Mail on without MSSanté: the documents' menu offers sending by mail.
+                Dim mail As Boolean = g_MAIL, msSante As Integer = g_MsSante
+                g_MAIL = True : g_MsSante = 0
                 f.Show()
                 Application.DoEvents()
+                g_MAIL = mail : g_MsSante = msSante
+                Assert.Contains("Envoyer par Mail", f.ContextMenuStrip2.Items.Cast(Of ToolStripItem)().Select(Function(i) i.Text))
                 appeler(f.ListView1, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, New String() {source}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
                 Assert.Equal("radio thorax", f.ListView1.Items(0).Text)
                 Assert.True(File.Exists(f.ListView1.Items(0).SubItems(1).Text))
@@ -296,6 +365,32 @@ Public Class ConsultationCourrierTests
                 f.BTsupprimer.PerformClick()
                 Assert.Null(lire("select * from correspondance where identifiant = " & id, "nom"))
                 Assert.False(r.titres.Any(Function(t) t.Contains("a été générée par")), String.Join(" | ", r.titres))
+            Finally
+                fermerTout(True)
+            End Try
+        End Using
+    End Sub
+
+    ' A consultation type added from the consultation screen, the table's last row not holding its
+    ' highest number, takes the number after the highest, not one that is already used.
+    <Fact>
+    Public Sub Consultation_type_ajoutee_prend_un_numero_libre()
+        Using New Repondeur(DialogResult.Yes)
+            Try
+                session()
+                mydb.Execute("insert into " & vtb_comboconsultype & " (Ident, titre, Texte) values (2, 'Suivi', 'b')")
+                mydb.Execute("insert into " & vtb_comboconsultype & " (Ident, titre, Texte) values (1, 'Bilan', 'a')")
+                Fm.Form3.Show()
+                Using New Pilote(Of Formexam)(Sub(x)
+                                                  cliquer(x.BTnouvelexam)
+                                                  x.Text1.Text = "Controle"
+                                                  x.text2.Text = "c"
+                                                  cliquer(x.BTenregistrexam)
+                                                  x.Close()
+                                              End Sub)
+                    cliquer(Fm.Form3.BTconsultype)
+                End Using
+                Assert.Equal(3, CInt(lire("select * from " & vtb_comboconsultype & " where titre = 'Controle'", "Ident")))
             Finally
                 fermerTout(True)
             End Try
@@ -318,6 +413,16 @@ Public Class ConsultationCourrierTests
             commentIMC("", l)
             Assert.Equal("", l.Text)
         End Using
+    End Sub
+
+    ' The kidney function (DFG) the consultation shows, from a creatinine typed with a dot or with its unit.
+    <Fact>
+    Public Sub Fonction_renale_d_une_creatinine_avec_point_ou_unite()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
+        Dim naissance As String = Format(Today.AddYears(-50).AddDays(-10), "dd/MM/yyyy")
+        Assert.Equal("100", DFG("79,6", "70", True, naissance))
+        Assert.Equal("100", DFG("79.6", "70", True, naissance))
+        Assert.Equal("100", DFG("79,6 µmol/l", "70", True, naissance))
     End Sub
 
 End Class
