@@ -296,6 +296,44 @@ Public Class DossierPatientTests
         End Using
     End Sub
 
+    ' A record shown after another does not keep the other's DFG date.
+    <Fact>
+    Public Sub Dossier_affiche_sans_la_date_DFG_du_precedent()
+        Using r As New Repondeur
+            session()
+            nouveauDossier("VIDAL", "Anne", "01/01/1990")
+            nouveauDossier("VIGNE", "Rose", "01/01/1991")
+            Dim rs As DAO.Recordset = mydb.OpenRecordset("select * from patient where nom = 'VIDAL'", DAO.RecordsetTypeEnum.dbOpenDynaset)
+            rs.Edit()
+            rs.Fields("dateDFG").Value = Today.AddDays(-5)
+            rs.Update()
+            rs.Close()
+            choisir("VIDAL")
+            Assert.NotEqual("", F2._textinf2_7.Text)
+            choisir("VIGNE")
+            Assert.Equal("", F2._textinf2_7.Text)
+        End Using
+    End Sub
+
+    ' The list's "insured's name" option, ticked, finds a record by the name of its insured.
+    <Fact>
+    Public Sub Recherche_par_le_nom_de_l_assure_cochee_dans_la_liste()
+        Using r As New Repondeur
+            session()
+            nouveauDossier("GARNIER", "Léa", "02/02/2002")
+            mydb.Execute("update patient set nomassu = 'TISSERAND' where nom = 'GARNIER'")
+            Dim i As Integer = F2.Listcol1.Items.IndexOf("Nom de l'assuré")
+            F2.Listcol1.SetItemChecked(i, True)
+            Try
+                chercher("TISSERAND")
+                Assert.Equal(1, F2.ListViewVirtualMode.VirtualListSize)
+                Assert.Equal("GARNIER", F2.ListViewVirtualMode.Items(0).Text.Trim())
+            Finally
+                F2.Listcol1.SetItemChecked(i, False)
+            End Try
+        End Using
+    End Sub
+
     ' A new record needs a name and a first name; one of the same name and first name is pointed out.
     <Fact>
     Public Sub Nom_et_prenom_exiges_doublon_signale()
@@ -384,6 +422,22 @@ Public Class DossierPatientTests
                 rs.Close()
                 Utilisateurs.relire_droits()
             End Try
+        End Using
+    End Sub
+
+    ' The free-text antecedents (AnteStruct) as the menu adds a text to one section and the record's save writes them:
+    ' the text in that section's column, a section left empty saved empty.
+    <Fact>
+    Public Sub Antecedent_libre_ajoute_puis_enregistre_dans_sa_colonne()
+        Using r As New Repondeur
+            session()
+            Dim id As Integer = patientCourant("FAURE", "Lea")
+            Dim a As New AnteStruct With {.FMBase = mydb, .FMFileNameIni = Filenameini}
+            a.FMIdPatient = id
+            a.FMAddIdxItemNS = "5pollen"
+            a.FMSaveAnteNS = True
+            Assert.Equal("pollen", lire("select * from patient where identifiant = " & id, "allergie"))
+            Assert.Equal("", lire("select * from patient where identifiant = " & id, "antecedent"))
         End Using
     End Sub
 
