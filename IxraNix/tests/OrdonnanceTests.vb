@@ -78,6 +78,9 @@ Public Class OrdonnanceTests
                 Assert.DoesNotContain("PARACETAMOL", CStr(lire(sql, "Texte")))
                 Assert.Contains("2 gélules si douleur", CStr(lire(sql, "texte2")))
                 Assert.NotNull(lire(sql, "date"))
+                ' Copier of the text's menu with nothing selected: nothing to copy, and no error.
+                vordo.Select(0, 0)
+                appeler(f.ContextMenuStrip1, "OnItemClicked", New ToolStripItemClickedEventArgs(f.TSMI_Copier))
 
                 ' Printed on the default printer (the PDF printer that start.sh and .ci/run set up), its print
                 ' dialog (Mono's DialogForm) answered OK: the page lands as a PDF file in ~/PDF holding the prescription's text,
@@ -120,6 +123,10 @@ Public Class OrdonnanceTests
                 f.Combodateordo.SelectedIndex = 0
                 r.reponse = DialogResult.Yes
                 Using p As New Pilote(Of Formcorrection)(Sub(c)
+                                                             ' Annuler gives the first zone back as it was loaded.
+                                                             c.Text2.AppendText("corrigée")
+                                                             c.BTannulexam.PerformClick()
+                                                             Assert.Contains("AMOXICILLINE 1 g", c.Text2.Text)
                                                              c.Text2.AppendText("corrigée")
                                                              c.BTfermer.PerformClick()
                                                          End Sub)
@@ -283,6 +290,63 @@ Public Class OrdonnanceTests
                 If f.BTenregistrer.Enabled Then f.BTenregistrer.PerformClick()
                 Assert.Null(lire("select * from S_LigneOrdo where IdPatient = " & autre, "id"))
                 Assert.Null(lire("select * from ordonnance where identifiant = " & autre, "identordonnance"))
+            Finally
+                f.Dispose()
+                fermerTout(True)
+                Environment.CurrentDirectory = ici
+            End Try
+        End Using
+    End Sub
+
+    ' Only the doctor's own prescriptions listed, with those that name no doctor (sansconsultant): an older
+    ' prescription saved without one is listed.
+    <Fact>
+    Public Sub Ordonnance_sans_consultant_listee_avec_celles_du_medecin()
+        Dim ici As String = Environment.CurrentDirectory
+        Using r As New Repondeur(DialogResult.OK)
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
+            ouvrirSession()
+            IxraNix.My.MyProject.Forms.MDIForm1.Timer2.Enabled = False
+            Dim id As Integer = patientCourant()
+            WritePrivateProfileString("ordonnance", "queconsultant", "1", Filenameini)
+            WritePrivateProfileString("ordonnance", "sansconsultant", "1", Filenameini)
+            mydb.Execute("INSERT INTO ordonnance (identifiant, date, Texte) VALUES (" & id & ", #12/01/2026#, 'AMOXICILLINE 1 g')")
+            Dim f As Form4ord = IxraNix.My.MyProject.Forms.Form4ord
+            Try
+                f.Show()
+                Application.DoEvents()
+                Assert.Equal(1, f.Combodateordo.Items.Count)
+            Finally
+                f.Dispose()
+                fermerTout(True)
+                Environment.CurrentDirectory = ici
+            End Try
+        End Using
+    End Sub
+
+    ' A structured type prescription chosen in its list: its long-term (TLC) line ends the day it starts.
+    <Fact>
+    Public Sub Ordonnance_type_structuree_choisie_avec_sa_ligne_au_long_cours()
+        Dim ici As String = Environment.CurrentDirectory
+        Using r As New Repondeur(DialogResult.Yes)
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
+            ouvrirSession()
+            IxraNix.My.MyProject.Forms.MDIForm1.Timer2.Enabled = False
+            patientCourant()
+            WritePrivateProfileString("ordo_struct", "ordo_struct", "1", Filenameini)
+            mydb.Execute("INSERT INTO S_Ordo (typeordo, libelle, supprime) VALUES ('TYPE', 'Fond', 0)")
+            Dim idType As Integer = CInt(lire("select max(id) as id from S_Ordo", "id"))
+            mydb.Execute("INSERT INTO S_LigneOrdo (IdOrdo, Numero, Libelle, Duree, Duree_En, NbRenouv, TLC, ALD, Prix, Supprime) VALUES (" & idType & ", 1, 'KARDEGIC 75 mg', '6', 'J', '0', True, False, 0, 0)")
+            Dim f As Form4ord = IxraNix.My.MyProject.Forms.Form4ord
+            Try
+                f.Show()
+                Application.DoEvents()
+                Dim c As ComboBox = f.Os.cmbOrdoType
+                c.SelectedIndex = c.Items.Cast(Of Object)().ToList().FindIndex(Function(o) o.ToString() = "Fond")
+                Dim l As S_General.T_LigneOrdoStruct = S_General.OrdoStruct_Renamed.Lignes(UBound(S_General.OrdoStruct_Renamed.Lignes))
+                Assert.Equal("KARDEGIC 75 mg", l.Libelle)
+                Assert.True(l.TLC)
+                Assert.Equal(l.DateDebut, l.DateFin)
             Finally
                 f.Dispose()
                 fermerTout(True)
