@@ -35,6 +35,7 @@ Partial Friend Class Form3
         Dim ico_small As System.Drawing.Icon
         Dim nomico_trac As System.Drawing.Image
         Dim getat As Object = Nothing
+        On Error GoTo suite
         clear_liste_icones(panel_liste)
 
         panel_liste.Visible = True
@@ -49,7 +50,7 @@ Partial Friend Class Form3
                 ' string literal.
                 varotherconsultant = " and consultation.motif = """ & Replace(CStr(ComboChoixMotif.Tag), """", """""") & """"
             Else
-                varotherconsultant = " and (consultation.motif Not Like '*'or consultation.motif="""")"
+                varotherconsultant = " and (consultation.motif Is Null or consultation.motif="""")"
             End If
         End If
         ' queconsultant = 0 shows every practitioner's consultations. Otherwise only
@@ -62,7 +63,7 @@ Partial Friend Class Form3
             If GetPrivateProfileInt("consultation", "sansconsultant", 0, Filenameini) = 0 Then
                 Msg = "select * from consultation where consultation.identifiant = " & identgene & varotherconsultant & " and consultation.consultant = """ & Replace(varconsultant, """", """""") & """ order by consultation.date desc,consultation.identconsultation DESC  "
             Else
-                Msg = "select * from consultation where consultation.identifiant = " & identgene & varotherconsultant & " and ( consultation.consultant = """ & Replace(varconsultant, """", """""") & """ or consultation.consultant Not Like '*' or consultation.consultant =""""" & ") order by consultation.date desc,consultation.identconsultation DESC  "
+                Msg = "select * from consultation where consultation.identifiant = " & identgene & varotherconsultant & " and ( consultation.consultant = """ & Replace(varconsultant, """", """""") & """ or consultation.consultant Is Null or consultation.consultant =""""" & ") order by consultation.date desc,consultation.identconsultation DESC  "
             End If
         End If
 
@@ -76,7 +77,7 @@ Partial Friend Class Form3
             If GetPrivateProfileInt("consultation", "sansconsultant", 0, Filenameini) = 0 Then
                 Msg = "select * from ordonnance where ordonnance.identifiant = " & identgene & " and ordonnance.consultant = """ & Replace(varconsultant, """", """""") & """ order by ordonnance.date desc,ordonnance.identordonnance DESC  "
             Else
-                Msg = "select * from ordonnance where ordonnance.identifiant = " & identgene & " and (ordonnance.consultant = """ & Replace(varconsultant, """", """""") & """ or ordonnance.consultant Not Like '*' or ordonnance.consultant =""""" & ") order by ordonnance.date desc,ordonnance.identordonnance DESC  "
+                Msg = "select * from ordonnance where ordonnance.identifiant = " & identgene & " and (ordonnance.consultant = """ & Replace(varconsultant, """", """""") & """ or ordonnance.consultant Is Null or ordonnance.consultant =""""" & ") order by ordonnance.date desc,ordonnance.identordonnance DESC  "
             End If
         End If
 
@@ -174,6 +175,8 @@ Partial Friend Class Form3
             End If
             ' Label reads shown/total. For example, a limit of 10 with 25 consultations gives
             ' "10/25 ...", and no limit gives "25/25".
+            Rsconsult.MoveLast()
+            Rsconsult.MoveFirst()
             If g_nbs_consult > 0 And Rsconsult.RecordCount > g_nbs_consult Then
                 SSLabel_nbrC.Text = g_nbs_consult & "/" & Rsconsult.RecordCount & " ..."
             Else
@@ -200,8 +203,8 @@ Partial Friend Class Form3
                 e_entete_deconsult = ""
                 texttampon = ""
                 If formatsep <> "" Then
-                    e_entete_deconsult = replaceword(formatsep, Trim(varconsults), "jj/mm/aaaa")
                     e_entete_deconsult = replaceword(formatsep, Trim(varconsults), "jj/MM/aaaa")
+                    If InStr(e_entete_deconsult, "jj/mm/aaaa") > 0 Then e_entete_deconsult = replaceword(e_entete_deconsult, Trim(varconsults), "jj/mm/aaaa")
                 End If
                 If Entete_page_globale <> "" Then
                     texttampon = replaceword(Entete_page_globale, Trim(varconsults), "jj/mm/aaaa")
