@@ -182,17 +182,22 @@ gestion_erreur:
 		End Select
 	End Sub
 
+	''' <summary>Draws the icon at 1,1 on the panel, and gives the panel's device context back.</summary>
+	Private Function dessinerIcone(ByVal l_panel As Control, ByVal l_icone As Integer) As Integer
+		Using g As System.Drawing.Graphics = l_panel.CreateGraphics()
+			Dim hdc As IntPtr = g.GetHdc()
+			dessinerIcone = DrawIcon(hdc.ToInt32(), 1, 1, l_icone)
+			g.ReleaseHdc(hdc)
+		End Using
+	End Function
+
 	Private Sub panel_icone_LostFocus(ByRef Index As Short)
 		panel_icone(Index).BackColor = panel_icone(0).BackColor
 		panel_icone(Index).BorderStyle = BorderStyle.None
 		If liste_ico_old(CInt(panel_icone(Index).Tag)).extract_icone <> 0 Then
 			' The icon is redrawn at 1,1 after the border reset. An extract_icone of 0 means there
 			' is no icon to draw.
-			Dim g_lost As System.Drawing.Graphics = panel_icone(Index).CreateGraphics()
-			Dim hdc_lost As IntPtr = g_lost.GetHdc()
-			result = DrawIcon(hdc_lost.ToInt32(), 1, 1, liste_ico_old(CInt(panel_icone(Index).Tag)).extract_icone)
-			g_lost.ReleaseHdc(hdc_lost)
-			g_lost.Dispose()
+			result = dessinerIcone(panel_icone(Index), liste_ico_old(CInt(panel_icone(Index).Tag)).extract_icone)
 		End If
 	End Sub
 
@@ -236,11 +241,7 @@ gestion_erreur:
 		If Label1.Text = FlashScreen.ChargerRessource(191, "", "", "", "", "") Then Exit Sub
 		If panel_icone(Index).Tag = "" Then Exit Sub
 		If liste_ico_old(CInt(panel_icone(Index).Tag)).extract_icone <> 0 Then
-			Dim g_paint As System.Drawing.Graphics = panel_icone(Index).CreateGraphics()
-			Dim hdc_paint As IntPtr = g_paint.GetHdc()
-			result = DrawIcon(hdc_paint.ToInt32(), 1, 1, liste_ico_old(CInt(panel_icone(Index).Tag)).extract_icone)
-			g_paint.ReleaseHdc(hdc_paint)
-			g_paint.Dispose()
+			result = dessinerIcone(panel_icone(Index), liste_ico_old(CInt(panel_icone(Index).Tag)).extract_icone)
 		End If
 	End Sub
 
@@ -322,11 +323,7 @@ gestion_erreur:
 		panel_new_icone(Index).BackColor = panel_new_icone(0).BackColor
 		panel_new_icone(Index).BorderStyle = BorderStyle.None
 		If liste_ico_new(CInt(panel_new_icone(Index).Tag)).extract_icone <> 0 Then
-			Dim g_lost As System.Drawing.Graphics = panel_new_icone(Index).CreateGraphics()
-			Dim hdc_lost As IntPtr = g_lost.GetHdc()
-			result = DrawIcon(hdc_lost.ToInt32(), 1, 1, liste_ico_new(CInt(panel_new_icone(Index).Tag)).extract_icone)
-			g_lost.ReleaseHdc(hdc_lost)
-			g_lost.Dispose()
+			result = dessinerIcone(panel_new_icone(Index), liste_ico_new(CInt(panel_new_icone(Index).Tag)).extract_icone)
 		End If
 	End Sub
 
@@ -350,11 +347,7 @@ gestion_erreur:
 		Dim Index As Short = panel_new_icone.GetIndex(eventSender)
 		If panel_new_icone(Index).Tag = "" Then Exit Sub
 		If liste_ico_new(CInt(panel_new_icone(Index).Tag)).extract_icone <> 0 Then
-			Dim g_paint As System.Drawing.Graphics = panel_new_icone(Index).CreateGraphics()
-			Dim hdc_paint As IntPtr = g_paint.GetHdc()
-			result = DrawIcon(hdc_paint.ToInt32(), 1, 1, liste_ico_new(CInt(panel_new_icone(Index).Tag)).extract_icone)
-			g_paint.ReleaseHdc(hdc_paint)
-			g_paint.Dispose()
+			result = dessinerIcone(panel_new_icone(Index), liste_ico_new(CInt(panel_new_icone(Index).Tag)).extract_icone)
 		End If
 	End Sub
 
