@@ -78,7 +78,6 @@ Partial Friend Class Form4ord
 						' saved.
 						If Os.Visible Then Call RecupererOrdoStruct()
 						Call ctlcipordo()
-						Cancel = False
 						Cancel = SaveDel.saveordonnance()
 					Case MsgBoxResult.No
 						Btannuler.Tag = ""
