@@ -461,33 +461,19 @@ Partial Friend Class MDIForm1
 
         rsrecordset = mydb.OpenRecordset(Msg, DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
         If Not (rsrecordset.BOF And rsrecordset.EOF) Then
-            If e.ClickedItem.Tag = 1 Then
-                'maj de la barre de menu
-                DAODBEngine_definst.BeginTrans()
-                Try
-                    rsrecordset.Edit()
-                    rsrecordset.Fields.Item("tjs").Value = 0
-                    rsrecordset.Update()
-                    DAODBEngine_definst.CommitTrans()
-                Catch
-                    DAODBEngine_definst.Rollback()
-                    rsrecordset.Close()
-                    Throw
-                End Try
-            Else
-
-                DAODBEngine_definst.BeginTrans()
-                Try
-                    rsrecordset.Edit()
-                    rsrecordset.Fields.Item("tjs").Value = 1
-                    rsrecordset.Update()
-                    DAODBEngine_definst.CommitTrans()
-                Catch
-                    DAODBEngine_definst.Rollback()
-                    rsrecordset.Close()
-                    Throw
-                End Try
-            End If
+            'maj de la barre de menu
+            DAODBEngine_definst.BeginTrans()
+            Try
+                rsrecordset.Edit()
+                ' An item tagged 1 sets tjs to 0; any other sets it to 1.
+                rsrecordset.Fields.Item("tjs").Value = If(e.ClickedItem.Tag = 1, 0, 1)
+                rsrecordset.Update()
+                DAODBEngine_definst.CommitTrans()
+            Catch
+                DAODBEngine_definst.Rollback()
+                rsrecordset.Close()
+                Throw
+            End Try
             ' The menu is rebuilt and the screen's objects are redrawn so the change shows at
             ' once.
             initmenuobjet()
