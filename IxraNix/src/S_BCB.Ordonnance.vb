@@ -74,26 +74,14 @@ Partial Module S_BCB
         newId2 = -1
 
 
+        ' The next id is the highest id plus one, so a highest id of 41 gives 42. An empty table
+        ' (max is Null) starts at 1.
         rs = baseordo.OpenRecordset("select max(id) as id from BCB_Type_Posologie", DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
-        If Not rs.EOF Then
-            rs.MoveLast()
-            ' The next id is the highest id plus one, so a highest id of 41 gives 42. An empty
-            ' table starts at 1.
-            newId = CInt(Str(zerosinull(rs.Fields("id")) + 1))
-        Else
-            newId = 1
-        End If
-
+        newId = CInt(Str(zerosinull(rs.Fields("id")) + 1))
         rs.Close()
         rs = baseordo.OpenRecordset("BCB_Type_Posologie", DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
         rs2 = baseordo.OpenRecordset("select max(id) as id from BCB_Type_PosoDec", DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
-        If Not rs2.EOF Then
-            rs2.MoveLast()
-            newId2 = CInt(Str(zerosinull(rs2.Fields("id")) + 1))
-        Else
-            newId2 = 1
-        End If
-
+        newId2 = CInt(Str(zerosinull(rs2.Fields("id")) + 1))
         rs2.Close()
         rs2 = baseordo.OpenRecordset("BCB_Type_PosoDec", DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
 
