@@ -35,7 +35,7 @@ Public Class ProblemeSauvegardeForm
                 ' drives. It holds the bare drive name, without the volume label shown in the
                 ' list.
                 drives(drives.Length - 1) = drive_candidate_string
-                If drive.VolumeLabel.Length > 0 Then
+                If drive.IsReady AndAlso drive.VolumeLabel.Length > 0 Then
                     drive_candidate_string = drive_candidate_string & " " & "(" & drive.VolumeLabel & ")"
                 End If
                 SupportsSauvegardeCb.Items.Add(drive_candidate_string)
@@ -113,7 +113,7 @@ Public Class ProblemeSauvegardeForm
 
     Private Sub LecteursLocauxCb_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles LecteursLocauxCb.CheckedChanged
         If LecteursLocauxCb.Checked Then
-            MessageBox.Show("", "attention, il est déconseillé d'effectuer une sauvegarde sur un dossier local")
+            MessageBox.Show("attention, il est déconseillé d'effectuer une sauvegarde sur un dossier local", "")
         End If
         maj_lecteurs()
     End Sub
