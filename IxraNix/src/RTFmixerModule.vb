@@ -202,10 +202,10 @@ Module RTFmixerModule
         lCaractereIndentation = vbTab
 
         FileOpen(1, pFichierModele, OpenMode.Binary)
+        On Error Resume Next
 
         If Dir(pFichierResultat) <> "" Then Kill(pFichierResultat)
         FileOpen(2, pFichierResultat, OpenMode.Output)
-        On Error Resume Next
         ' The depth starts at -1, so the outermost "{" is written without a preceding line break.
         lAncienIndent = -1
 
@@ -680,7 +680,7 @@ Module RTFmixerModule
                     lTexteGauche = lTexteGauche & pValeurMC
                     lTexteGauche = lTexteGauche & Microsoft.VisualBasic.Right(pRTF, Microsoft.VisualBasic.Len(pRTF) - i - Microsoft.VisualBasic.Len(pMotCle) + 1)
                     pRTF = lTexteGauche
-                    i = i + Microsoft.VisualBasic.Len(pMotCle)
+                    i = i + Microsoft.VisualBasic.Len(pValeurMC) - 1
                 End If
             End If
             i = i + 1
