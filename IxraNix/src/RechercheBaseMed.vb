@@ -160,6 +160,7 @@ Partial Public Class RechercheBaseMed
                     m_AvecPathologies = InStr(r.Fields("peutcontenir").Value, "PATHOLOGIE") <> 0
                     m_AvecSubstances = InStr(r.Fields("peutcontenir").Value, "SUBSTANCE") <> 0
                 End If
+                r.Close()
             Case modeDictionnaire.Ordonnance
                 m_AvecPathologies = True
                 m_AvecSubstances = False
@@ -219,7 +220,7 @@ Partial Public Class RechercheBaseMed
         With ListeRecherche
             col = .Columns.Add("")
             col.text = "Libelle"
-            col.width = (.Width - 1470) - 90
+            col.width = (.Width - 140) - 90
             col = .Columns.Add("")
             col.text = "Base"
             col.width = 70
@@ -390,6 +391,7 @@ Partial Public Class RechercheBaseMed
 
                 r.MoveNext()
             End While
+            r.Close()
         Else
             ' Source arrays are copied from index 1, skipping their placeholder at 0.
             If Mode = modeDictionnaire.Ordonnance Then
@@ -746,7 +748,7 @@ Partial Public Class RechercheBaseMed
                                             ClasseDico = "CISP"
                                     End Select
 
-                                    If Not IsNothing(TotMotAMM(i).Code_Mot) Then Code = TotMotAMM(i).Code_Mot
+                                    If Not IsNothing(TotMotAMM(i).Code_Mot) Then Code = TotMotAMM(i).Code_Mot Else Code = ""
                                     Type = "PATHOLOGIE"
                                     BdM = "BCB"
                                     BdmOr = ""
@@ -800,7 +802,7 @@ Partial Public Class RechercheBaseMed
 
                                 Libelle = TotMotAMM(i).Libelle_Mot
                                 ClasseDico = "AMM"
-                                If Not IsNothing(TotMotAMM(i).Code_Mot) Then Code = TotMotAMM(i).Code_Mot
+                                If Not IsNothing(TotMotAMM(i).Code_Mot) Then Code = TotMotAMM(i).Code_Mot Else Code = ""
                                 Type = "SUBSTANCE"
                                 BdM = "BCB"
                                 BdmOr = ""
@@ -842,7 +844,7 @@ Partial Public Class RechercheBaseMed
 
                                 Libelle = TotMotTableau(i).Libelle
                                 ClasseDico = "BCB"
-                                If Not IsNothing(TotMotTableau(i).Code) Then Code = TotMotTableau(i).Code
+                                If Not IsNothing(TotMotTableau(i).Code) Then Code = TotMotTableau(i).Code Else Code = ""
                                 Type = "SUBSTANCE"
                                 BdM = "BCB"
                                 BdmOr = ""
@@ -1307,6 +1309,7 @@ Partial Public Class RechercheBaseMed
             r.MoveNext()
 
         End While
+        r.Close()
 
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 
@@ -1382,6 +1385,7 @@ Partial Public Class RechercheBaseMed
             r.MoveNext()
 
         End While
+        r.Close()
 
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 
@@ -1498,6 +1502,7 @@ Partial Public Class RechercheBaseMed
                 Else
                     .IdDico = r.Fields("id").Value
                 End If
+                r.Close()
 
             End With
 
@@ -1618,6 +1623,7 @@ Partial Public Class RechercheBaseMed
         scode = ListeRecherche.Items(index_sel).SubItems.Item(2).Text
         stype = ListeRecherche.Items(index_sel).SubItems.Item(3).Text
         sBDM = ListeRecherche.Items(index_sel).SubItems.Item(4).Text
+        If sclassification = "CIM10" Then scode = Replace(scode, ".", "")
 
         'VERIFIE QU'ON 'EXISTE PAS DEJA'
         For i = 1 To UBound(m_Donnees)
