@@ -16,10 +16,10 @@ Module SMTPUtil
         If enableSSL Then System.Net.ServicePointManager.ServerCertificateValidationCallback = New System.Net.Security.RemoteCertificateValidationCallback(AddressOf ValidateServerCertificate)
         client = New System.Net.Mail.SmtpClient(smtpServeur, smtpPort)
         adresseExpediteur = adrExpediteur
+        client.EnableSsl = enableSSL
         If identificationSMTP IsNot Nothing Then
             client.UseDefaultCredentials = False
             client.Credentials = identificationSMTP
-            client.EnableSsl = enableSSL
         End If
 
     End Sub
@@ -85,7 +85,7 @@ Module SMTPUtil
         If sslPolicyErrors = System.Net.Security.SslPolicyErrors.RemoteCertificateNameMismatch Then
 
             Divers.Log("RemoteCertificateNameMismatch " + certificate.Subject)
-            Return True
+            Return False
         End If
 
         If sslPolicyErrors = System.Net.Security.SslPolicyErrors.RemoteCertificateChainErrors Then

@@ -202,11 +202,11 @@ Public Module SMTPUtil
         End If
         client = New SmtpClient(smtpServeur, smtpPort)
         adresseExpediteur = adrExpediteur
+        client.EnableSsl = enableSSL
 
         If identificationSMTP IsNot Nothing Then
             client.UseDefaultCredentials = False
             client.Credentials = identificationSMTP
-            client.EnableSsl = enableSSL
         End If
 
         'Ajout du certificat client pour MSSante
@@ -310,7 +310,7 @@ Public Module SMTPUtil
         End If
         If sslPolicyErrors = SslPolicyErrors.RemoteCertificateNameMismatch Then
             Log("RemoteCertificateNameMismatch " + certificate.Subject)
-            Return True
+            Return False
         End If
         ' The host of the client in use (under Mono the sender is its SslStream, which has no host).
         If client.Host.Contains("mssante.fr") Then
