@@ -34,11 +34,18 @@ Friend Class S_AnStrucCategorie
 			QuelSQL = "select * from s_Categorie order by s_Categorie.numero asc"
             rc = db.OpenRecordset(QuelSQL, DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
 			
+			Dim NumeroInsert As Integer = 0
+			If (IdCategorie <> 0) Then
+				Dim rp As DAO.Recordset = db.OpenRecordset("select * from s_Categorie where s_Categorie.id = " & IdCategorie, DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
+				If Not rp.EOF Then NumeroInsert = rp.Fields("Numero").Value
+				rp.Close()
+			End If
+			
 			' ON INCREMENTE LE NUMERO D'ORDRE
 			If (IdCategorie <> 0) And Not rc.EOF Then
 				
 				Do While Not rc.EOF
-                    If rc.Fields("id").Value >= IdCategorie Then
+                    If NumeroInsert <> 0 AndAlso rc.Fields("Numero").Value >= NumeroInsert Then
                         DAODBEngine_definst.BeginTrans()
                         rc.Edit()
                         rc.Fields("Numero").Value = rc.Fields("Numero").Value + 1
@@ -49,7 +56,7 @@ Friend Class S_AnStrucCategorie
 				Loop 
 			End If
 			
-			rc.MoveLast()
+			If Not (rc.BOF And rc.EOF) Then rc.MoveLast()
 			
 			If rc.EOF Then
 				Numero = "1"
@@ -61,8 +68,9 @@ Friend Class S_AnStrucCategorie
                 QuelSQL = "select * from s_Categorie where s_Categorie.id = " & IdCategorie
                 Dim rr As DAO.Recordset = db.OpenRecordset(QuelSQL, DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
                 If Not rr.EOF Then
-                    Numero = rr.Fields("Numero").Value
+                    Numero = NumeroInsert
                 End If
+                rr.Close()
             End If
 			
 			' enregistrement de la nouvelle catégorie
@@ -94,7 +102,7 @@ Friend Class S_AnStrucCategorie
 
             rc = db.OpenRecordset(QuelSQL, DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
 
-            If rc.EOF Then Exit Sub
+            If rc.EOF Then rc.Close() : Exit Sub
 
             DAODBEngine_definst.BeginTrans()
             rc.Edit()
@@ -116,6 +124,7 @@ Friend Class S_AnStrucCategorie
             rc.Update(DAO.UpdateTypeEnum.dbUpdateRegular, False)
             DAODBEngine_definst.CommitTrans()
         End If
+        rc.Close()
 		
 	End Sub
 	
@@ -163,11 +172,12 @@ Friend Class S_AnStrucCategorie
 		Else ' mode modification
             QuelSQL = "select * from s_Categorie where s_Categorie.id = " & IdCategorie
             Dim rc As DAO.Recordset = db.OpenRecordset(QuelSQL, DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
-            If rc.EOF Then Exit Sub
+            If rc.EOF Then rc.Close() : Exit Sub
             Text1.Text = rc.Fields("Libelle").Value
             If InStr(rc.Fields("peutcontenir").Value, "PATHOLOGIE") > 0 Then Check1(0).CheckState = System.Windows.Forms.CheckState.Checked
             If InStr(rc.Fields("peutcontenir").Value, "SUBSTANCE") > 0 Then Check1(1).CheckState = System.Windows.Forms.CheckState.Checked
             QuelSQL = "select * from s_DonneePatient where idcategorie= " & IdCategorie
+            rc.Close()
 
             rc = db.OpenRecordset(QuelSQL, DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
             If rc.EOF Then
@@ -175,6 +185,7 @@ Friend Class S_AnStrucCategorie
                 Check1(0).Enabled = False
                 Check1(1).Enabled = False
             End If
+            rc.Close()
             ' donne existantes
         End If
 		btOk.Enabled = False
@@ -197,7 +208,7 @@ Friend Class S_AnStrucCategorie
 
         'sauf ce champ
 
-        Text1.BackColor = S_forecolorZS
+        Text1.BackColor = S_backcolorZS
         Text1.ForeColor = S_forecolorZS
 
     End Sub
