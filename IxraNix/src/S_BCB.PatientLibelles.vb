@@ -68,6 +68,8 @@ Partial Module S_BCB
                 S_BCB_ChargerPatient = False
                 RSordo.Close()
                 RSordo = Nothing
+                rspatient.Close()
+                rspatient = Nothing
                 Exit Function
             End If
             dnaiss = RSordo.Fields(("dnaiss"))
@@ -369,6 +371,7 @@ Partial Module S_BCB
                                 End If
                             End If
                         Else
+                            ret = bcb.IdentifiantProduit_Bcb(CStr(Code), resType_Identifiant)
                             If ret > 0 Then S_BCB_resultattotypeidentifiant(resType_Identifiant)
                             S_BCB_LireLibelle = resType_Identifiant.Libelle
                         End If
