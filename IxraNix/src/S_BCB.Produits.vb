@@ -45,7 +45,7 @@ Partial Module S_BCB
         ReDim BCB_Patient.allergies(0)
 
         If IsDBNull(datedonnees) Then
-            sSql = "SELECT * FROM S_DonneePatient LEFT JOIN S_Dictionnaire ON S_DonneePatient.iddictionnaire = S_Dictionnaire.id WHERE S_DonneePatient.dateajout<#" & CDate(datedonnees).ToString("dd/MM/yyyy HH:mm:ss") & "# AND (S_DonneePatient.datesuppression Is Null Or S_DonneePatient.datesuppression>#" & CDate(datedonnees).ToString("dd/MM/yyyy HH:mm:ss") & "#) AND S_DonneePatient.idpatient=" & nopatient
+            sSql = "SELECT * FROM S_DonneePatient LEFT JOIN S_Dictionnaire ON S_DonneePatient.iddictionnaire = S_Dictionnaire.id WHERE S_DonneePatient.dateajout<#" & CDate(datedonnees).ToString("MM/dd/yyyy HH:mm:ss") & "# AND (S_DonneePatient.datesuppression Is Null Or S_DonneePatient.datesuppression>#" & CDate(datedonnees).ToString("MM/dd/yyyy HH:mm:ss") & "#) AND S_DonneePatient.idpatient=" & nopatient
         Else
             sSql = "SELECT * FROM S_DonneePatient LEFT JOIN S_Dictionnaire ON S_DonneePatient.iddictionnaire = S_Dictionnaire.id WHERE S_DonneePatient.idpatient= " & nopatient & " AND S_DonneePatient.supprime=False"
         End If
@@ -84,6 +84,7 @@ Partial Module S_BCB
             End Select
             rs.MoveNext()
         Loop
+        rs.Close()
 
     End Function
     '''<summary>
@@ -261,7 +262,8 @@ Partial Module S_BCB
 
         If noordostruct <> 0 Then
             rs = basePatient.OpenRecordset("select dateordo from s_ordo where id = " & noordostruct, DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
-            If Not rs.EOF Then ladate = Now.ToString("MM/dd/yyyy")
+            If Not rs.EOF Then ladate = CDate(rs.Fields("dateordo").Value).ToString("MM/dd/yyyy")
+            rs.Close()
         End If
 
         ' Both queries differ only in the datedebut < ladate filter. Jet reads #...# literals
@@ -314,6 +316,7 @@ Partial Module S_BCB
             End If
             rs.MoveNext()
         Loop
+        rs.Close()
 
     End Function
 
@@ -393,9 +396,9 @@ Partial Module S_BCB
 
         Next
 
-        ' This is the UBound of the last line's fields, not the line count. For example, three
-        ' lines of four fields return 3.
-        S_BCB_resultattotableautypeproduitindication = UBound(ltp)
+        ' This is the UBound of the lines, as in the other parsers. For example, three
+        ' lines return 2.
+        S_BCB_resultattotableautypeproduitindication = UBound(ltaux)
 
     End Function
 
