@@ -25,8 +25,8 @@ Partial Friend Class S_RechercheDictionnaire
     End Sub
 
     Private Sub AfficherLibelleRecherche()
-        m_NePasRechercher = True
         If SSTabCateg.SelectedIndex < 0 Then Exit Sub
+        m_NePasRechercher = True
         If SSTabCateg.TabPages.Item(SSTabCateg.SelectedIndex).Tag = 0 Then
             lblRech.Text = "Recherche d'une pathologie"
             lblRech.Enabled = True
@@ -151,6 +151,7 @@ Partial Friend Class S_RechercheDictionnaire
                 End With
                 rs.MoveNext()
             Loop
+            rs.Close()
 
             'Donnees de l'ordonnance
         ElseIf Mode = 2 Then
@@ -228,6 +229,8 @@ Partial Friend Class S_RechercheDictionnaire
                                 iimg = 0
                             Case "VIDAL"
                                 iimg = 1
+                            Case Else
+                                iimg = -1
                         End Select
                 End Select
                 Select Case m_Donnees(i).Type
