@@ -86,6 +86,7 @@ Partial Friend Class S_RechercheDictionnaire
 			
 			rst.MoveNext()
 		Loop 
+		rst.Close()
 		
 		System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 		
@@ -165,6 +166,8 @@ Partial Friend Class S_RechercheDictionnaire
 			
 			rst.MoveNext()
 		Loop 
+		rst.Close()
+		If Not qdf Is Nothing Then qdf.Close()
 		
 		System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 		
@@ -243,7 +246,7 @@ Partial Friend Class S_RechercheDictionnaire
 		
 		Dim c As Integer
 		
-		For c = 1 To Liste.Nodes.Count
+		For c = 0 To Liste.Nodes.Count - 1
 			If Liste.Nodes.Item(c).Name = Code Then
 				Liste.SelectedNode = Liste.Nodes.Item(c)
 				Liste.Focus()
@@ -373,6 +376,8 @@ Partial Friend Class S_RechercheDictionnaire
 				Else
 					.IdDico = rst.Fields.Item("id").Value
 				End If
+				rst.Close()
+				qdf.Close()
 			End With
 		Next 
 		
@@ -403,7 +408,7 @@ Partial Friend Class S_RechercheDictionnaire
 			AfficherZonesRecherche()
 			AfficherResultatRecherche()
 			
-			If SSTabRech.TabIndex = 0 Or SSTabRech.TabIndex = 1 Or SSTabRech.TabIndex = 2 Then
+			If PageRecherche() = 0 Or PageRecherche() = 1 Or PageRecherche() = 2 Then
 				
 				tbRech.SelectionStart = 0
 				tbRech.SelectionLength = Len(tbRech.Text)
@@ -424,6 +429,7 @@ Partial Friend Class S_RechercheDictionnaire
 		Dim Cancel As Boolean = e.CancelEdit
 		
 		Cancel = True
+		e.CancelEdit = Cancel
 	End Sub
 	
 	Private Sub Liste_KeyDown1(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles Liste.KeyDown
@@ -469,6 +475,7 @@ Partial Friend Class S_RechercheDictionnaire
 			Exit Sub
 		End If
 		
+		If ListeRecherche.FocusedItem Is Nothing Then Exit Sub
 		l_Ind = ListeRecherche.FocusedItem.Index
 		
 		l_Libelle = ListeRecherche.Items.Item(l_Ind).Text
@@ -483,7 +490,7 @@ Partial Friend Class S_RechercheDictionnaire
 			With m_Donnees(c)
 				' Deleted entries are ignored here, so a removed item can be added again as a new
 				' entry.
-				If .Type = l_Type And .Classification = l_Classification And .Code = l_Code And Not .Supprime Then
+				If .Type = l_Type And .Classification = l_Classification And .Code = IIf(l_Classification = "CIM10", Replace(l_Code, ".", ""), l_Code) And Not .Supprime Then
 					MsgBox("Cet élément a déjà été ajouté.", MsgBoxStyle.Information)
 					Exit Sub
 				End If
@@ -540,7 +547,7 @@ Partial Friend Class S_RechercheDictionnaire
 			End If
 		End If
 		
-		Liste.SelectedNode = Liste.Nodes.Item(0).Nodes.Item(l_index)
+		If l_index > 0 Then Liste.SelectedNode = Liste.Nodes.Item(0).Nodes.Item(l_index)
 		Liste.Focus()
 		btnEnregistrer.Enabled = True
 	End Sub
@@ -557,7 +564,7 @@ Partial Friend Class S_RechercheDictionnaire
 		
 		l_Select = Liste.SelectedNode
 		
-		l_Ind = Liste.SelectedNode.Index
+		If Not l_Select Is Nothing Then l_Ind = l_Select.Index
 		
 		If Not l_Select Is Nothing Then
 			If Not l_Select.PrevNode Is Nothing Then
@@ -571,7 +578,7 @@ Partial Friend Class S_RechercheDictionnaire
 			End If
 		End If
 		
-		Liste.SelectedNode = Liste.Nodes.Item(0).Nodes.Item(l_index - 2)
+		If l_index > 0 Then Liste.SelectedNode = Liste.Nodes.Item(0).Nodes.Item(l_index - 2)
 		Liste.Focus()
 		
 		ActiverBoutons()
