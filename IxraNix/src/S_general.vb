@@ -598,7 +598,7 @@ GestionErr:    'Gestion des erreurs
                 Else
                     ' DateFin is compared with the current time, not today's date. Example:
                     ' DateFin 10/03 00:00 checked at 10/03 09:00 already shows "Terminé le 10/03".
-                    If DateFin < Now Then
+                    If DateFin <> System.DateTime.FromOADate(0) And DateFin < Now Then
                         outLibelle = "Terminé le " & System.Convert.ToDateTime(DateFin).ToString("dd/MM/yyyy")
                     Else
                         outLibelle = "En cours"
@@ -643,6 +643,7 @@ GestionErr:    'Gestion des erreurs
             rs.MoveNext()
         Loop
 
+        rs.Close()
         S_LibellePathologies = buffer
     End Function
 
@@ -672,6 +673,7 @@ GestionErr:    'Gestion des erreurs
                         rs2.MoveNext()
                     End While
 
+                    rs2.Close()
                     rs2 = db.OpenRecordset("select * from BCB_Type_Posologie where idordo = " & noordo, DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
                     While Not rs2.EOF
                         UpgradeSupport.DAODBEngine_definst.BeginTrans()
@@ -680,6 +682,7 @@ GestionErr:    'Gestion des erreurs
                         rs2.MoveNext()
                     End While
 
+                    rs2.Close()
                     rs2 = db.OpenRecordset("select * from S_DonneeOrdo where idordo = " & noordo, DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
                     While Not rs2.EOF
                         UpgradeSupport.DAODBEngine_definst.BeginTrans()
@@ -688,6 +691,7 @@ GestionErr:    'Gestion des erreurs
                         rs2.MoveNext()
                     End While
 
+                    rs2.Close()
                     rs2 = db.OpenRecordset("select * from S_LigneOrdo where idordo = " & noordo, DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
                     While Not rs2.EOF
                         UpgradeSupport.DAODBEngine_definst.BeginTrans()
@@ -696,6 +700,7 @@ GestionErr:    'Gestion des erreurs
                         rs2.MoveNext()
                     End While
 
+                    rs2.Close()
                     rs2 = db.OpenRecordset("select * from S_Ordo where id = " & noordo, DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
                     While Not rs2.EOF
                         UpgradeSupport.DAODBEngine_definst.BeginTrans()
@@ -703,6 +708,7 @@ GestionErr:    'Gestion des erreurs
                         UpgradeSupport.DAODBEngine_definst.CommitTrans()
                         rs2.MoveNext()
                     End While
+                    rs2.Close()
 
                 End If
             ' Logical deletion keeps every row. It flags the prescription and each of its lines
@@ -728,6 +734,8 @@ GestionErr:    'Gestion des erreurs
                     rs2.Update(DAO.UpdateTypeEnum.dbUpdateRegular, False)
                     rs2.MoveNext()
                 End While
+                rs.Close()
+                rs2.Close()
 
 
             ' Any mode other than P or L shows the message, and End then terminates the whole
