@@ -15,6 +15,7 @@ Partial Module SaveDel
         ' end.
         If MDIForm1.MdiChildren.Length = 0 Then
             Log("Errreur Pas d'enfants pour la mdi")
+            Cursor.Current = Cursors.Default
             Exit Sub
         End If
 
