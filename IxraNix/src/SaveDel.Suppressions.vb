@@ -83,6 +83,7 @@ Partial Module SaveDel
         Dim RS As DAO.Recordset = mydb.OpenRecordset(Msg, DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
         ' There is no row for this patient yet, so the whole table is reopened to add one.
         If RS.BOF = True And RS.EOF = True Then
+            RS.Close()
             Msg = "select * from tld "
             RS = mydb.OpenRecordset(Msg, DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
             DAODBEngine_definst.BeginTrans()
@@ -157,9 +158,8 @@ Partial Module SaveDel
             NomFichierdel = findexename(NomFichier)
             ' The file on disk is kept when findexename gives 2 or 3, but the record is deleted
             ' either way.
-            If Val(NomFichierdel) <> 2 And Val(NomFichierdel) <> 3 Then  'valeur 2 et 3 pour parade bug
-                ' If the file is missing, Kill raises an error, and this row and all later ones
-                ' stay in the table.
+            If Val(NomFichierdel) <> 2 And Val(NomFichierdel) <> 3 And Global.System.IO.File.Exists(NomFichier) Then  'valeur 2 et 3 pour parade bug
+                ' A file that is already missing is skipped, and the row is still deleted.
                 Kill(NomFichier)
             End If
             DAODBEngine_definst.BeginTrans()
@@ -188,7 +188,7 @@ Partial Module SaveDel
             NomFichier = Trim(RScro.Fields("NomFichier").Value)
             NomFichierdel = findexename(NomFichier)
             ' Same rule as in delcourrier: values 2 and 3 keep the file on disk.
-            If Val(NomFichierdel) <> 2 And Val(NomFichierdel) <> 3 Then  'valeur 2 et 3 pour parade bug
+            If Val(NomFichierdel) <> 2 And Val(NomFichierdel) <> 3 And Global.System.IO.File.Exists(NomFichier) Then  'valeur 2 et 3 pour parade bug
                 Kill(NomFichier)
             End If
             DAODBEngine_definst.BeginTrans()
