@@ -26,7 +26,7 @@ Partial Module SaveDel
             Response = MsgBox(Msg, DgDef, Title)
             'savegeneral valable pour tout les cas de figure
             If Response = vbCancel Then Exit Sub
-        Else
+        End If
             ' Val turns a non-numeric identifier into 0, which should match no row, so nothing is
             ' deleted.
             Msg = "select * from ordonnance where identifiant = " & Val(identgene)
@@ -53,6 +53,7 @@ Partial Module SaveDel
                     If Not rs.EOF Then
                         S_SupprimerOrdonnance(mydb, rs.Fields("id").Value, varconsultant, "P")
                     End If
+                    rs.Close()
 
                     ' After Delete the current record is no longer valid, so MoveNext is needed to
                     ' reach the next row or EOF.
@@ -64,7 +65,6 @@ Partial Module SaveDel
                 DBEngine.CommitTrans()
                 l_rsmaj.Close()
             End If
-        End If
 
     End Sub
     ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
@@ -98,6 +98,7 @@ Partial Module SaveDel
 
     Public Sub gere_archive(l_index As Integer, Optional l_ident As Integer = 0, Optional l_message As Boolean = True)
         Dim l_vsqlstr As String = ""
+        Dim l_trans As Boolean = False
         Select Case l_index
             Case 0
                 sqlstr = "update distinctrow patient set patient.archivage =true"
@@ -128,11 +129,13 @@ Partial Module SaveDel
 
         On Error GoTo error_save
         DBEngine.BeginTrans()
+        l_trans = True
         mydb.Execute(sqlstr, dbOptions)
         DBEngine.CommitTrans()
+        l_trans = False
         Application.DoEvents()
         If l_message = False Then
-            majdategene(l_index)
+            majdategene(If(l_ident = 0, identgene, CStr(l_ident)))
         Else
             majdategene(identgene)
             ' From here on, display refresh errors are skipped, so the committed update stays in
@@ -158,8 +161,7 @@ Partial Module SaveDel
 
         Exit Sub
 error_save:
-        DBEngine.BeginTrans()
-        DBEngine.Rollback()
+        If l_trans Then DBEngine.Rollback()
         MsgBox("Une erreur est intervenue:" & vbCrLf & "'" & Err.Description & " N° " & Err.Number & "'" & vbCrLf & "Opération annulé.", vbCritical, "Attention")
         Exit Sub
 suite:
