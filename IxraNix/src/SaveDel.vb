@@ -54,9 +54,11 @@ Partial Module SaveDel
                             ' stays "" and can never equal a non-empty entry.
                             If s = typeobjet And typeobjet <> "S" Then
                                 retour = False
+                                rsmax.Close()
                                 Exit Function
                             End If
                         End If
+                        rsmax.Close()
                     Next i
                     ' Always True here, because a match has already left the function.
                     If retour = True Then
@@ -109,9 +111,11 @@ Partial Module SaveDel
                             End If
                             If s = typeobjet And typeobjet <> "S" Then
                                 retour = False
+                                rsmax.Close()
                                 Exit Function
                             End If
                         End If
+                        rsmax.Close()
                     Next i
                     If retour Then
                         g_MSG_titre = FlashScreen.ChargerRessource(103, "", "", "", "", "")
@@ -128,7 +132,7 @@ Partial Module SaveDel
     Public Sub SaveIniUti()
         ' The entry is written only when fisim32.ini already exists. This sub never creates the
         ' file.
-        If File.Exists("fisim32.ini") Then
+        If File.Exists(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Windows), "fisim32.ini")) Then
             Dim retour = WritePrivateProfileString("path", "iniuti", Filenameini, "fisim32.ini")
         End If
     End Sub
