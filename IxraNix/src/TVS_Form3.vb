@@ -179,7 +179,11 @@ Friend Class TVS_Form3
         cip_sel = Me.ListView1.Items(i).SubItems(1).Text
 
         j = TVS_Form5.ListView1.FocusedItem.Index
-        cip_drug = TVS_Form5.ListView1.Items(j).SubItems(1).Text
+        If TVS_Form5.ListView1.Items(j).SubItems.Count > 1 Then
+            cip_drug = TVS_Form5.ListView1.Items(j).SubItems(1).Text
+        Else
+            cip_drug = TVS_Form5.ListView1.Items(j).Text
+        End If
 
         '--------------------------
         Title = "Remplacement par un générique ou référent"
@@ -346,7 +350,7 @@ Friend Class TVS_Form3
     End Sub
     Private Sub ListView1_DoubleClick(eventSender As Object, eventArgs As System.EventArgs) Handles ListView1.DoubleClick
         ' A double-click replaces only when the button is enabled, going through the same warning.
-        If Bt_remplacer.Enabled Then
+        If Bt_remplacer.Visible AndAlso Bt_remplacer.Enabled Then
             Bt_remplacer_Click(Bt_remplacer, New System.EventArgs())
         End If
 
