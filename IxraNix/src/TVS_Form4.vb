@@ -93,7 +93,10 @@ Partial Friend Class TVS_Form4
                 End If
 
             Next
+            products.Dispose()
         End If
+        Dim substanceDisposable As IDisposable = TryCast(substance, IDisposable)
+        If substanceDisposable IsNot Nothing Then substanceDisposable.Dispose()
         ' Both counters rise together until the first checkpoint, so they stay equal only when no
         ' checkpoint was reached; otherwise the total product count is shown too.
         If l_idx = l_idx2 Then ' Affichage du nombre d'items de la ListView
@@ -145,6 +148,7 @@ Partial Friend Class TVS_Form4
                         yyy = TreeView2.Nodes("c000000").Nodes.Add("C" & Trim(idMolecule), szname, i)
                         yyy.Tag = Str(i)
                         yyy.Expand()
+                        products.Dispose()
                         Exit For
                     End If
                     products.Dispose()
@@ -173,7 +177,7 @@ Partial Friend Class TVS_Form4
         Dim nodex As System.Windows.Forms.TreeNode = Nothing
         Dim lc_key As String
 
-        ligne = True
+        ligne = ""
         type_comp = True
         desc_classe = True
         idclass = True
