@@ -123,7 +123,7 @@ Partial Module TVS_Module1
                 borne = InStr(l_chaine, Chr(10))
                 code = Left(l_chaine, borne - 1)
 
-                tmp_chaine = Right(s_chaine, Len(s_chaine) - borne)
+                tmp_chaine = Right(l_chaine, Len(l_chaine) - borne)
                 If tmp_chaine <> "" Then
                 End If
             End If
