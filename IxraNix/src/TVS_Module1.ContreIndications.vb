@@ -81,6 +81,8 @@ Partial Module TVS_Module1
         ' When profilcid is 0 in the ini file, the patient values used below are whatever was
         ' loaded last.
         If GetPrivateProfileInt("vidal", "profilcid", 1, Filenameini) = 1 Then nv_load_struct_codes_contreindic()
+        choix_alla = nvcibf
+        choix_sexe = nvciSexe
 
         If GetPrivateProfileInt("vidal", "antecid", 1, Filenameini) = 1 Then
             vantecedent = nv_load_string_antecedent()
@@ -185,6 +187,7 @@ Partial Module TVS_Module1
 
         ' With no patient row, the module's patient fields keep the values from the previous load.
         If rs.BOF And rs.EOF Then
+            rs.Close()
             Exit Sub
         Else
             ' Any value other than "H" is treated as female, and j = True is what CLAIRANCE
@@ -252,6 +255,7 @@ Partial Module TVS_Module1
         Rs = mydb.OpenRecordset("select * from patient where identifiant = " & identgene, 4, dbOptions)
 
         If Rs.BOF And Rs.EOF Then
+            Rs.Close()
         Else
 
 
@@ -320,13 +324,13 @@ Partial Module TVS_Module1
                     ct.SubItems.Add(vlibelle)
                     ct.subitems.Add("")
                     ct.SubItems.Add(fiche_cip.prix)
+                    pk.Dispose()
                 End If
             Next
 
             TVS_Form5.Bt_IAM.Enabled = True
             TVS_Form5.Bt_IAM.Tag = "IAM_auto"
             TVS_Form5.Bt_IAM.Focus()
-            pk.Dispose()
         Catch ex As Exception
 
         End Try
@@ -354,11 +358,12 @@ Partial Module TVS_Module1
                     chemin = doclist(i).UrlAsString
 
                     ' Turns a file URL into a local path. Only %20 is decoded. For example,
-                    ' "file:/C:/A%20B/m.htm" with typmono "X" becomes "C:\A B\m.htm#pubX".
+                    ' "file:/C:/A%20B/m.htm" becomes "C:\A B\m.htm". Only an http address gets
+                    ' "#pub" & typmono appended; the local copy gets typmono alone (e.g. "#contr").
                     chemin = Replace(chemin, "file:/", "")
                     chemin = Replace(chemin, "/", "\")
                     chemin = Replace(chemin, "%20", " ")
-                    chemin = chemin & "#pub" & typmono
+                    If Left(chemin, 5) = "http:" Then chemin = chemin & "#pub" & typmono
 
                     ' The http branch navigates directly, with no local copy.
                     If Left(chemin, 5) = "http:" Then
@@ -437,7 +442,7 @@ Partial Module TVS_Module1
                         chemin = Replace(chemin, "file:/", "")
                         chemin = Replace(chemin, "/", "\")
                         chemin = Replace(chemin, "%20", " ")
-                        chemin = chemin & "#pub" & typmono
+                        If Left(chemin, 5) = "http:" Then chemin = chemin & "#pub" & typmono
 
                         If Left(chemin, 5) = "http:" Then
                             wb.Navigate(chemin)
