@@ -33,6 +33,7 @@ Partial Module TVS_Module1
             For i = 1 To Len(Trim(l_chaine))
                 If Mid(l_chaine, i, 1) <> vbTab Then
                     l_cip = l_cip & Mid(l_chaine, i, 1)
+                    If i = Len(Trim(l_chaine)) Then l_chaine = ""
                 Else
                     ' Keeps what follows the first i+1 characters, that is the code, the tab and
                     ' one more character.
@@ -126,7 +127,7 @@ Partial Module TVS_Module1
         Try
             ' The loop starts at 1, so the item text in subitem 0 keeps its colours. Only the
             ' column at index l_id is set white on dark red.
-            For l_cpt = 1 To l_LVI.SubItems.Count
+            For l_cpt = 1 To l_LVI.SubItems.Count - 1
                 Select Case l_cpt
                     Case l_id
                         l_LVI.SubItems(l_cpt).ForeColor = Color.White
@@ -333,7 +334,7 @@ Partial Module TVS_Module1
             l_item = TVS_Form2.ListView1.Items.Add("")
             ' Icons and numeric text are set only for codes 1 to 8; code 3 shows 9.
             If Val(fiche_cip.code_produit) <> 0 And Val(fiche_cip.code_produit) <= 8 Then
-                l_item.SmallIcon = 6
+                l_item.ImageIndex = 6
                 l_item.Text = Val(fiche_cip.code_produit) + 6
             End If
             l_item.SubItems(1) = fiche_cip.Code_CIP
@@ -417,7 +418,7 @@ Partial Module TVS_Module1
         l_codegroupe = fiche_DCI.codegroupe
         ' On this tab the icon and the second column are replaced by the excipient or
         ' active-ingredient label, and the group id is not shown.
-        If (TVS_Form2.TabStrip1.TabIndex = 4) Then
+        If (TVS_Form2.TabStrip1.SelectedIndex = 4) Then
             If (TVS_Form2._Option1_1.Checked) Then
                 l_idx = 16
 
