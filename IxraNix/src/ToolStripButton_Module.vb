@@ -190,6 +190,12 @@ Module ToolStripButton_Module
                 End If
         End Select
         ' vide le toolstrip
+        For i = my_toolstrip.Items.Count - 1 To 0 Step -1
+            Dim oldItem As ToolStripItem = my_toolstrip.Items(CInt(i))
+            Dim oldImage As Image = oldItem.Image
+            oldItem.Dispose()
+            If oldImage IsNot Nothing Then oldImage.Dispose()
+        Next
         my_toolstrip.Items.Clear()
         ' charge l'image de la toolbar
         x = GetPrivateProfileInt("toolbar", "ImageSize", 16, lpReturnedString)
@@ -306,9 +312,11 @@ Module ToolStripButton_Module
                     lpTempo = Space(255)
                     x = GetPrivateProfileString("strip" & l_name, "items", "", lpTempo, 250, lpReturnedString)
                     ' Sub-item texts are comma-separated, matching how save_toolbar joins them.
-                    For Each v As Object In Split(Left(lpTempo, x), ",")
-                        itemSubB.DropDownItems.Add(v)
-                    Next
+                    If x > 0 Then
+                        For Each v As Object In Split(Left(lpTempo, x), ",")
+                            itemSubB.DropDownItems.Add(v)
+                        Next
+                    End If
                     my_toolstrip.Items.Add(itemSubB)
                 Case "Button"
                     Dim item1 As New ToolStripButton
