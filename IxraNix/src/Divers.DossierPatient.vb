@@ -47,6 +47,7 @@ Partial Module Divers
             If mycombomedtrait.BOF And mycombomedtrait.EOF Then
                 System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
                 mycombomedtrait.Close()
+                .Combomedtrait.EndUpdate()
                 Exit Sub
             End If
             myarraymedtrait = Nothing
