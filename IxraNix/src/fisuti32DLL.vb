@@ -16,7 +16,7 @@ Module fisuti32DLL
 	Public fu32_TabTaskList() As fu32_TypeTaskList
 
 	Public Function fu32_TaskList() As Integer
-		Dim Pos1, Pos2 As Short
+		Dim Pos1, Pos2 As Integer
 		Dim fu32_Buffer As String = Space(65000)
 
 		Dim fu32_Retour As Integer = Teleservices.mOutils.fisuti32_ListeFenetres(fu32_Buffer, 65000, -1, -1)
