@@ -194,9 +194,9 @@ Public Class Form_param_typesDMP
         btOK.Tag = True
 
         If Me.Tag = "inload" Then Exit Sub
-        ' Clicking the E1762 row sets every other row opposite to its current check and skips the
+        ' Clicking the E1762 row's box sets every other row opposite to its current check and skips the
         ' count below.
-        If ListView1.Items(ListView1.FocusedItem.Index).Text = "E1762" Then
+        If ListView1.Items(ListView1.FocusedItem.Index).Text = "E1762" AndAlso ListView1.HitTest(e.Location).Location = ListViewHitTestLocations.StateImage Then
             If ListView1.Items(ListView1.FocusedItem.Index).Checked Then
                 For Each posttyp As ListViewItem In ListView1.Items
 
@@ -220,9 +220,11 @@ Public Class Form_param_typesDMP
         End If
 
         Dim trouve As Integer = 0
-        ' The clicked row's check is taken as about to flip, hence plus or minus one; with 10
-        ' rows, 9 checked and this one unchecked, 9+1=10 gives Checked.
-        If ListView1.Items(ListView1.FocusedItem.Index).Checked = False Then
+        ' The clicked row's check is taken as about to flip only when the click lands on its box,
+        ' hence plus or minus one; with 10 rows, 9 checked and this one unchecked, 9+1=10 gives Checked.
+        If ListView1.HitTest(e.Location).Location <> ListViewHitTestLocations.StateImage Then
+            trouve = 0
+        ElseIf ListView1.Items(ListView1.FocusedItem.Index).Checked = False Then
             trouve = 1
 
         Else
