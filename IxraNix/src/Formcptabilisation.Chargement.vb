@@ -124,7 +124,7 @@ Partial Class Formcptabilisation
         strsize = Microsoft.VisualBasic.Left(strsize, intsize)
         ' If the euro column was hidden, the franc setting is forced to "1" so the franc column
         ' stays visible. This keeps at least one amount column on screen.
-        If varoption1 = "0" Then
+        If Val(varoption1) = 0 Then
             strsize = "1"
         End If
         If Val(strsize) = 0 Then
