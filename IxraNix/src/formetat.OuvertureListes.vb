@@ -151,6 +151,7 @@ Partial Friend Class formetat
             Loop
             Comboorganisme.SelectedIndex = 0
             Comboorga.SelectedIndex = 0
+            rs.Close()
         Else
             rs.Close()
         End If
@@ -183,6 +184,7 @@ Partial Friend Class formetat
             ' The first ledger account is preselected. A deposit can only be saved when this text
             ' is purely numeric.
             Combo1.SelectedIndex = 0
+            rs.Close()
         Else
             rs.Close()
         End If
@@ -343,6 +345,7 @@ Partial Friend Class formetat
                 rs.MoveNext()
             Loop
         End If
+        rs.Close()
     End Sub
     Private Sub ListView1_ColumnClick(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.ColumnClickEventArgs) Handles ListView1.ColumnClick
         Dim clickedCol As System.Windows.Forms.ColumnHeader = ListView1.Columns.Item(eventArgs.Column)
