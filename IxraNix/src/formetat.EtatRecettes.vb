@@ -444,16 +444,16 @@ Partial Friend Class formetat
             add_ligne("", lignetcol1, lignetcol1, lignetcol1, lignetcol1, lignetcol1, lignetcol1, lignetcol1, lignetcol1, lignetcol1)
 
             ' A total of zero leaves its cell blank.
-            If Val(CStr(l_espece)) <> 0 Then
+            If l_espece <> 0 Then
                 lignetcol7 = Format(l_espece, "fixed")
             End If
-            If Val(CStr(l_cheque)) <> 0 Then
+            If l_cheque <> 0 Then
                 lignetcol8 = Format(l_cheque, "fixed")
             End If
-            If Val(CStr(l_cb)) <> 0 Then
+            If l_cb <> 0 Then
                 lignetcol9 = Format(l_cb, "fixed")
             End If
-            If Val(CStr(l_autres)) <> 0 Then
+            If l_autres <> 0 Then
                 lignetcol10 = Format(l_autres, "fixed")
             End If
 
@@ -477,14 +477,14 @@ Partial Friend Class formetat
             add_ligne("", lignetcol1, lignetcol1, lignetcol1, lignetcol1, lignetcol1, lignetcol1, lignetcol1, lignetcol1, lignetcol1)
 
             lignetcol5 = "TOTAUX :"
-            If Val(CStr(l_tindict)) <> 0 Then
+            If l_tindict <> 0 Then
                 lignetcol6 = Format(l_tindict, "fixed")
             Else
                 lignetcol6 = ""
             End If
             ' The grand total paid is the sum of the four method totals and goes in the last
             ' column.
-            If Val(CStr(l_espece + l_cheque + l_autres + l_cb)) <> 0 Then
+            If (l_espece + l_cheque + l_autres + l_cb) <> 0 Then
                 lignetcol10 = Format(l_espece + l_cheque + l_autres + l_cb, "fixed")
             Else
                 lignetcol10 = ""
@@ -496,8 +496,9 @@ Partial Friend Class formetat
         r.Close()
         Exit Sub
 ErrorEtatrecette2:
-        MsgBox("Impossible de trouver le fichier  ou bien vérifiez si votre imprimante est bien connectée. ", MsgBoxStyle.Critical, "Attention")
+        MsgBox("Erreur lors de la préparation de l'état : " & Err.Description, MsgBoxStyle.Critical, "Attention")
+        If Not r Is Nothing Then r.Close()
         Cursor.Current = System.Windows.Forms.Cursors.Default
-        Resume Next
+        Exit Sub
     End Sub
 End Class
