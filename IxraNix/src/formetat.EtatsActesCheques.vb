@@ -148,6 +148,7 @@ Partial Friend Class formetat
 		'--------------------------------------------------------
 		
 		If myrs.EOF And myrs.BOF Then
+			myrs.Close()
 			Exit Sub
 		End If
 		
@@ -320,16 +321,20 @@ Partial Friend Class formetat
 		
 		If Checkaffichenom.Checked Then
 			l_libacte_tmp = "                                          Totaux :"
+			l_nomacte = ""
 		Else
+			l_libacte_tmp = ""
 			l_nomacte = "Totaux :"
 		End If
+		l_montanttotal = ""
 		If s_paiement <> "tous" Then l_montanttotal = Format(mntacte, "Fixed")
 		l_montantpaye = nb_acte
 		nb_acte = 0
 		mntacte = 0
 		
-		add_ligne("", "", l_libacte_tmp, l_montanttotal, l_montantpaye, "", "", "", "", "")
+		add_ligne("", l_nomacte, l_libacte_tmp, l_montanttotal, l_montantpaye, "", "", "", "", "")
 		add_ligne("", l_chrsepa, l_chrsepa, l_chrsepa, l_chrsepa, l_chrsepa, l_chrsepa, l_chrsepa, l_chrsepa, l_chrsepa)
+		myrs.Close()
 		
 		Exit Sub
 gestion_err: 
@@ -435,9 +440,9 @@ gestion_err:
 		
 		
 		s_requete = "SELECT * From PAIEMENT WHERE CODEPAIEMENT=""C"" AND crystal=""X"""
-		' When subtotals are on, codebanque is added to the sort order after PAYEUR.
+		' When subtotals are on, rows are sorted by BANQUEPAYEUR before PAYEUR.
 		If Check1.Checked Then
-			s_requete = s_requete & " ORDER BY PAIEMENT.PAYEUR,PAIEMENT.codebanque"
+			s_requete = s_requete & " ORDER BY PAIEMENT.BANQUEPAYEUR,PAIEMENT.PAYEUR"
 		Else
 			s_requete = s_requete & " ORDER BY PAIEMENT.PAYEUR"
 		End If
@@ -517,14 +522,16 @@ gestion_err:
 			add_ligne("", l_numbanque, s_nom_tmp, s_nom_tmp2, "", "", "", "", "", "")
 		End If
 		
-		' This is also reached after errors that were resumed past, since the handler continues at
-		' the next statement.
+		myrs.Close()
+		' This is reached only when the slip was built without a runtime error.
 		varsaveremise = 1
 		Exit Sub
 gestion_err: 
-		MsgBox("Vérifiez si votre imprimante est bien connectée. ", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Attention")
+		Msg = "L'erreur N°:" & Str(Err.Number) & " a été générée par " & Err.Source & Chr(13) & Err.Description
+		MsgBox(Msg, MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Attention")
+		If Not myrs Is Nothing Then myrs.Close()
 		System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 		
-		Resume Next
+		Exit Sub
 	End Sub
 End Class
