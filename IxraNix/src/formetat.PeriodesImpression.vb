@@ -38,7 +38,12 @@ Partial Friend Class formetat
         l_dbc.Open()
         l_dbadp = New OleDb.OleDbDataAdapter(DBGrid1.Tag, l_dbc)
         l_dt = New DataTable
-        l_dbadp.Fill(l_dt)
+        Try
+            l_dbadp.Fill(l_dt)
+        Finally
+            l_dbadp.Dispose()
+            l_dbc.Dispose()
+        End Try
 
         DBGrid1.DataSource = l_dt
 
