@@ -53,7 +53,7 @@ Partial Friend Class formparamConsult
             Me.btspaceplus.Tag = Val(Me.btspaceplus.Tag) - 1
             Dim aft As String
             aft = VB.Left(Me.RichTextBoxsep.Text, VB.Len(Me.RichTextBoxsep.Text) - 1)
-            aft = VB.Right(Me.RichTextBoxsep.Text, VB.Len(Me.RichTextBoxsep.Text) - 1)
+            aft = VB.Right(aft, VB.Len(aft) - 1)
             ' The edit is made on the RTF source so the formatting around the text is kept.
             ' Replace changes every occurrence of the plain text inside the RTF, so it only works
             ' when that text appears word for word there.
@@ -72,6 +72,7 @@ Partial Friend Class formparamConsult
         bef = Me.RichTextBoxsep.Text
         aft = " " & Me.RichTextBoxsep.Text & " "
         Me.RichTextBoxsep.Rtf = Me.RichTextBoxsep.Rtf.Replace(bef, aft)
+        Me.btspaceplus.Tag = Val(Me.btspaceplus.Tag) + 1
         Me.btOK.Tag = True
 
     End Sub

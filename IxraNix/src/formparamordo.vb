@@ -152,6 +152,7 @@ bb:
         ' Adds one space on each side. For example, "*" becomes " * ".
         varChaine = " " & RichTextBoxsep.Item(l_rtf_index).Text & " "
         RichTextBoxsep.Item(l_rtf_index).Rtf = RichTextBoxsep.Item(l_rtf_index).Rtf.Replace(currstatedebutloc, varChaine)
+        btspaceplus.Tag = Val(btspaceplus.Tag) + 1
         btOK.Tag = True
 
     End Sub
