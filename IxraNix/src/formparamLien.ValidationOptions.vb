@@ -129,7 +129,8 @@ Partial Friend Class formparamLien
         ' Only Cancel stops here; the update below runs only after the warning is accepted.
         If MsgBox("Attention si vous continuez, vous pourrez envoyer des documents à tous les patients par défaut.", MsgBoxStyle.OkCancel, "Attention") = MsgBoxResult.Cancel Then Exit Sub
         Me.Cursor = Cursors.WaitCursor
-        Dim rs As DAO.Recordset
+        Dim rs As DAO.Recordset = Nothing
+        Try
         rs = Declaration.mydb.OpenRecordset("SELECT * FROM patient")
 
         ' Every row of patient gets all three sending flags, with no filter. Each row is saved by
@@ -144,7 +145,10 @@ Partial Friend Class formparamLien
             rs.MoveNext()
         End While
 
-        Me.Cursor = Cursors.Arrow
+        Finally
+            If rs IsNot Nothing Then rs.Close()
+            Me.Cursor = Cursors.Arrow
+        End Try
     End Sub
     Private Sub cbRofim2_CheckedChanged()
         btOK.Tag = True
