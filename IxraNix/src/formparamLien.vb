@@ -568,8 +568,8 @@ loadinildgs_Err:
 		' prompt.
 		If (btOK.Tag) Then
 			'UPGRADE_WARNING: Text a une nouvelle définition dans Visual Basic .NET. Cliquez pour plus d'informations.
-			If Text30.Text <> "" And Text30.Text <> "\\_\_" Then
-                ' This is shown for any path other than empty or the placeholder. Yes saves, keeps
+			If Text30.Text <> "" And Text30.Text <> "\\_\_" And Not System.IO.Directory.Exists(Text30.Text) Then
+                ' This is shown for a path, other than empty or the placeholder, that does not exist. Yes saves, keeps
                 ' the form open and returns to the first tab. No continues to the save prompt.
                 g_MSG_titre = "Attention"
                 g_MSG1 = "Le chemin : '" & Text30.Text & "' est incorrect ou inexistant!" & vbLf & vbCr & "Voulez-vous le corriger maintenant ?"
@@ -678,8 +678,9 @@ loadinildgs_Err:
 	End Sub
 	
 	Private Sub _Command_des_2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
-		If GetNetworkFolders(MDIForm1.CMDialog1FolderBrowser) <> "" Then
-			Text30.Text = GetNetworkFolders(MDIForm1.CMDialog1FolderBrowser)
+		Dim chemin As String = GetNetworkFolders(MDIForm1.CMDialog1FolderBrowser)
+		If chemin <> "" Then
+			Text30.Text = chemin
 		End If
 	End Sub
 
