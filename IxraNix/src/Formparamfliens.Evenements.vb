@@ -226,9 +226,14 @@ Partial Friend Class Formparamfliens
         ' Checking switches to the "save2" configuration and reloads it. Unchecking reloads the
         ' plain save configuration.
         If (Checkz1.CheckState = System.Windows.Forms.CheckState.Checked) Then
-            g_vtypelien = g_vtypelien & "2"
+            If Microsoft.VisualBasic.Right(g_vtypelien, 1) <> "2" Then
+                g_vtypelien = g_vtypelien & "2"
+            End If
             loadconfsave2()
         Else
+            If Microsoft.VisualBasic.Right(g_vtypelien, 1) = "2" Then
+                g_vtypelien = Microsoft.VisualBasic.Left(g_vtypelien, Len(g_vtypelien) - 1)
+            End If
             loadconfsave()
             cmdApply.Enabled = False
         End If
@@ -347,7 +352,9 @@ Partial Friend Class Formparamfliens
         With MDIForm1.CMDialog1FolderBrowser
             .Description = "Dossier à sauvegarder"
             .RootFolder = Environment.SpecialFolder.MyComputer
-            .ShowDialog()
+            If .ShowDialog() <> System.Windows.Forms.DialogResult.OK Then
+                Exit Sub
+            End If
             If Len(.SelectedPath) = 0 Then
                 Exit Sub
             End If
@@ -486,7 +493,9 @@ Partial Friend Class Formparamfliens
 
             .Description = "Sélectionner un dossier à exclure"
             .RootFolder = Environment.SpecialFolder.MyComputer
-            .ShowDialog()
+            If .ShowDialog() <> System.Windows.Forms.DialogResult.OK Then
+                Exit Sub
+            End If
             If Len(.SelectedPath) = 0 Then
                 Exit Sub
             End If
@@ -628,6 +637,7 @@ Partial Friend Class Formparamfliens
                         ' configuration.
                         g_vtypelien = g_vtypelien & "2"
                         loadconfsave2()
+                        cmdApply.Enabled = False
                     Else
                         Checkz1.Visible = True
                         appnameini = "Options"
@@ -637,9 +647,9 @@ Partial Friend Class Formparamfliens
                             loadconfsave()
                             cmdApply.Enabled = False
                         Else
+                            ' Checking Checkz1 runs its handler, which switches to save2 and loads it.
                             Checkz1.Checked = True
-                            g_vtypelien = g_vtypelien & "2"
-                            loadconfsave2()
+                            cmdApply.Enabled = False
                         End If
                     End If
                 Else
