@@ -473,12 +473,11 @@ Err_Renamed:
             If annuaire.mailMsSante.Length > 0 Then
                 Dim str As String
                 Dim r As Integer
-                ' The buffer holds 5000 spaces but only 255 is passed as its size, so at most 254
-                ' characters of the emails key are read. Left then trims the buffer to the count
-                ' returned.
+                ' The whole buffer of 5000 spaces is passed as its size. Left then trims the buffer
+                ' to the count returned.
                 str = Space(5000)
                 Dim ConfigIniMsSante As String = teleservices_dossier_patient.getConfigIniMsSante()
-                r = GetPrivateProfileString("MsSante", "emails", "", str, 255, ConfigIniMsSante)
+                r = GetPrivateProfileString("MsSante", "emails", "", str, str.Length, ConfigIniMsSante)
                 str = Strings.Left(str, r)
                 ' Contains is a case-sensitive substring test on the raw key. When the address is
                 ' not found, the whole key is replaced by this one address followed by ":1", and

@@ -234,7 +234,7 @@ Partial Friend Class formparamLien
 		With MDIForm1.CMDialog1FolderBrowser
 			.Description = "Dossier de MsOrdo"
 			.RootFolder = System.Environment.SpecialFolder.MyComputer
-			.ShowDialog()
+			If .ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
 			If Len(.SelectedPath) = 0 Then Exit Sub
 			TextBox_msordo.Text = .SelectedPath
 		End With
@@ -251,7 +251,7 @@ Partial Friend Class formparamLien
 		With MDIForm1.CMDialog1FolderBrowser
 			.Description = "Ligne de commande de la Messagerie Santé"
 			.RootFolder = System.Environment.SpecialFolder.MyComputer
-			.ShowDialog()
+			If .ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
 			If Len(.SelectedPath) = 0 Then Exit Sub
 			TextBox_exemsordo.Text = .SelectedPath
 		End With
@@ -268,7 +268,8 @@ Partial Friend Class formparamLien
         Dim configIni As String = teleservices_dossier_patient.getConfigIniMsSante
         accesMSSante.initialiserService(configIni, Nothing, Nothing, Nothing)
         Dim mails As String = Space(5000)
-        Dim ll As Integer = GetPrivateProfileString("MsSante", "emails", "", mails, 255, configIni)
+        Dim ll As Integer = GetPrivateProfileString("MsSante", "emails", "", mails, mails.Length, configIni)
+        mails = Microsoft.VisualBasic.Left(mails, ll)
 
         ListView1.Clear()
         ListView1.Font = New Font("Arial", 12, FontStyle.Regular)
@@ -293,7 +294,10 @@ Partial Friend Class formparamLien
         For Each recup In ret 'celui en cours
             Dim item As New ListViewItem
             item.SubItems.Add(recup.mailMsSante)
-            If oldMailsStr.Contains(recup.mailMsSante) Then item.Checked = True
+            For Each entree In oldMailsStr.Split(",")
+                Dim tblOld() As String = Trim(entree).Split(":")
+                If tblOld(0) = recup.mailMsSante AndAlso (tblOld.Length < 2 OrElse tblOld(1) = "1") Then item.Checked = True
+            Next
             item.SubItems.Add(G_IdentUser)
             ListView1.Items.Add(item)
         Next
@@ -358,7 +362,7 @@ Partial Friend Class formparamLien
         Dim l As Integer
         l = GetPrivateProfileInt("MsSante", "active", 0, configIni)
         Dim mails As String = Space(5000)
-        l = GetPrivateProfileString("MsSante", "emails", "", mails, 255, configIni)
+        l = GetPrivateProfileString("MsSante", "emails", "", mails, mails.Length, configIni)
         mails = Microsoft.VisualBasic.Left(mails, l)
         Dim D_mails As Boolean = False
         Dim tbl_mail() As String = mails.Split(",")
@@ -391,7 +395,7 @@ Partial Friend Class formparamLien
         Dim configIniHP As String = teleservices_dossier_patient.getConfigIniHPrim
 
         Dim Emetteurs As String = Space(255)
-        l = GetPrivateProfileString("general", "emetteursDeConfiance", "", Emetteurs, 255, configIniHP)
+        l = GetPrivateProfileString("general", "emetteursDeConfiance", "", Emetteurs, 255, configIni)
         tbEmetteurs.Text = Microsoft.VisualBasic.Left(Emetteurs, l)
 
         Dim chaine As String = Space(255)

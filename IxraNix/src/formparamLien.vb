@@ -337,7 +337,7 @@ Partial Friend Class formparamLien
             tbAdresseRetourMsSante.Text = Strings.Left(Value, Length)
         Else
             Dim listeAdresseStr As String = Space(5000)
-            Length = GetPrivateProfileString("MsSante", "emails", "", listeAdresseStr, 255, iniTls)
+            Length = GetPrivateProfileString("MsSante", "emails", "", listeAdresseStr, listeAdresseStr.Length, iniTls)
             listeAdresseStr = Strings.Left(listeAdresseStr, Length)
             Dim listeAdresse = listeAdresseStr.Split(",")
             For i As Integer = 0 To listeAdresse.Length - 1
