@@ -39,7 +39,7 @@ Partial Friend Class frmBCB
             Call S_BCB_Erreur(retour, True, False)
             ' Only a positive result fills ControleAllergies and writes the HTML report.
             If retour > 0 Then
-                retour = S_BCB.S_BCB_resultattotableautypecontroleallergie(BCB_Ordonnance.ControleAllergies)
+                Call S_BCB.S_BCB_resultattotableautypecontroleallergie(BCB_Ordonnance.ControleAllergies)
                 Call G_EffacerHTMLTMP(BCB_Params.HTMLTMP_allergies)
                 LesInputs = ""
                 If UBound(allergies) = 0 And allergies(0) = "" Then
@@ -68,7 +68,7 @@ Partial Friend Class frmBCB
                     LesInputs = LesInputs & vbNewLine
                 End If
                 LesInputs = LesInputs & Join(cip, "@")
-                retour = SetString_Bcb(LesInputs)
+                Call SetString_Bcb(LesInputs)
                 Call ControleAllergiesHtml_Bcb(Nothing, Nothing, Nothing, Nothing, BCB_Params.HTMLTMP_allergies, BCB_Params.CSS_monographie)
             End If
         Else
