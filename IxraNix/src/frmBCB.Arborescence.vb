@@ -621,9 +621,9 @@ Partial Friend Class frmBCB
             RbtnAjout.Enabled = False
             RbtnAjoutQuit.Enabled = RbtnAjout.Enabled
             Try
-                ' The label takes element 1 of the array. If there is no element 1, the
-                ' exception is swallowed and the label keeps its current text.
-                RlblProduit.Text = BCB_Ordonnance.BCB_LigneOrdonnance(1).Libelle
+                ' The label takes the element of the array at O_LigneOrdoEC. If there is no
+                ' such element, the exception is swallowed and the label keeps its current text.
+                RlblProduit.Text = BCB_Ordonnance.BCB_LigneOrdonnance(O_LigneOrdoEC).Libelle
                 RlblProduit.Visible = True
             Catch ex As Exception
 
