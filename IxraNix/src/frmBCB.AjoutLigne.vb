@@ -46,6 +46,10 @@ Partial Friend Class frmBCB
 
         Dim Resultat As Integer
 
+        Dim flgTSO As Boolean
+        Dim flgPharmaciePossible As Boolean
+        Dim flgMEX As Boolean
+
         If ((R_CurrentPoso.Code_CIP = Nothing)) Then
             If RcmbTypeRech.SelectedIndex = 11 Or RcmbTypeRech.SelectedIndex = 12 Or RcmbTypeRech.SelectedIndex = 8 Or RcmbTypeRech.SelectedIndex = 0 Then
                 If BCB_Params.AfficherBoitage = False Then
@@ -142,6 +146,7 @@ Partial Friend Class frmBCB
                 Return True
             Else
                 MsgBox("Code CIP a ajouter vide")
+                Exit Function
             End If
         End If
         '***************************************Recherche des classes ATC et TSO***********************************
@@ -157,9 +162,9 @@ Partial Friend Class frmBCB
             ' ATC codes are matched by prefix, 5 or 7 characters. Each class sets at most one flag
             ' because of the ElseIf. Flags are only ever set to True here, never reset.
             If Microsoft.VisualBasic.Left(elmtClasse.Classe, 5) = "N07BC" Or Microsoft.VisualBasic.Left(elmtClasse.Classe, 7) = "N06BA04" Then
-                BCB_Ordonnance.BCB_LigneOrdonnance(ligneOrdo).FlgTSO = True
+                flgTSO = True
             ElseIf Microsoft.VisualBasic.Left(elmtClasse.Classe, 7) = "N02AA01" Or Microsoft.VisualBasic.Left(elmtClasse.Classe, 7) = "N02AB03" Then
-                BCB_Ordonnance.BCB_LigneOrdonnance(ligneOrdo).FlgPharmaciePossible = True
+                flgPharmaciePossible = True
             End If
 
             libelleClasse = libelleClasse & elmtClasse.Libelle & vbCrLf
@@ -290,34 +295,21 @@ Partial Friend Class frmBCB
         '-----------------------------------------------------------------------------------------------------------
 
 
-        If RbtnAjout.Text = "Modi&fier" Then
-        Else
-            ' PR is refreshed from column 9 only in add mode. In modification (button text
-            ' "Modi&fier") the stored value is kept.
-            If (RListe.Rows(RListe.SelectedRows(0).Index).Cells(9).Value Is Nothing) Then
-                BCB_Ordonnance.BCB_LigneOrdonnance(ligneOrdo).PR = False
-            Else
-                BCB_Ordonnance.BCB_LigneOrdonnance(ligneOrdo).PR = True
-            End If
-        End If
-
         '***************************testn si Medicament d'exception/Non substituable*************************
         Statut2 = Nothing
         Resultat = Statut2_Bcb(R_CurrentPoso.Code_CIP, Statut2)
         If Resultat > 0 Then
             Resultat = S_BCB_resultattotypestatut2(Statut2)
             If Statut2.MedicamentException <> 0 Then
-                BCB_Ordonnance.BCB_LigneOrdonnance(ligneOrdo).MEX = True
-                BCB_Ordonnance.BCB_LigneOrdonnance(ligneOrdo).NbRenouv = ""
-                ' R_NbRenouv is cleared too, because it is written back to NbRenouv further down.
-                ' Clearing only the line field would not last.
+                flgMEX = True
+                ' R_NbRenouv is cleared, because it is written back to NbRenouv further down.
                 R_NbRenouv = ""
             End If
         End If
 
         If CheckedListBox.GetItemChecked(2) = True Then
             ' The checkbox can only set MEX. It never clears a flag set from the exception status.
-            BCB_Ordonnance.BCB_LigneOrdonnance(ligneOrdo).MEX = CheckedListBox.GetItemChecked(2)
+            flgMEX = True
         End If
 
 
@@ -367,28 +359,6 @@ Partial Friend Class frmBCB
             Call AffichageMessagesSAM(R_CurrentPoso.Code_CIP, Me.RlblProduit.Text)
         End If
 
-        BCB_Ordonnance.BCB_LigneOrdonnance(ligneOrdo).AAC = CheckedListBox.GetItemChecked(4)
-        BCB_Ordonnance.BCB_LigneOrdonnance(ligneOrdo).BIO = CheckedListBox.GetItemChecked(5)
-        BCB_Ordonnance.BCB_LigneOrdonnance(ligneOrdo).PRO = CheckedListBox.GetItemChecked(6)
-        BCB_Ordonnance.BCB_LigneOrdonnance(ligneOrdo).AAP = CheckedListBox.GetItemChecked(7)
-        BCB_Ordonnance.BCB_LigneOrdonnance(ligneOrdo).ABS = CheckedListBox.GetItemChecked(8)
-
-        If (RbtnAjout.Text = "Modi&fier") Then
-        Else
-            If (RListe.Rows(RListe.SelectedRows(0).Index).Cells(9).Value Is Nothing) Then
-                BCB_Ordonnance.BCB_LigneOrdonnance(ligneOrdo).PR = False
-            Else
-                BCB_Ordonnance.BCB_LigneOrdonnance(ligneOrdo).PR = True
-            End If
-        End If
-
-        If Not PosoManu Then
-            ' Without manual posology, the quantities come from the decoded posology before being
-            ' stored.
-            R_SaisiePoso.Quantite1 = R_SaisiePosoDec.Qte1UP1
-            R_SaisiePoso.Quantite2 = R_SaisiePosoDec.Qte2UP1
-        End If
-
         ' The slot is chosen the same way as in the direct path. Creation mode, or O_LigneOrdoEC =
         ' -1, means a new line: slot 0 is reused while its PosoReference.Code_CIP is "", otherwise
         ' the array grows by one and the new line gets idLigneOrdo = -index (the fourth slot,
@@ -404,6 +374,34 @@ Partial Friend Class frmBCB
             End If
         Else
             ligneOrdo = O_LigneOrdoEC
+        End If
+
+        If flgTSO Then BCB_Ordonnance.BCB_LigneOrdonnance(ligneOrdo).FlgTSO = True
+        If flgPharmaciePossible Then BCB_Ordonnance.BCB_LigneOrdonnance(ligneOrdo).FlgPharmaciePossible = True
+        If flgMEX Then BCB_Ordonnance.BCB_LigneOrdonnance(ligneOrdo).MEX = True
+
+        BCB_Ordonnance.BCB_LigneOrdonnance(ligneOrdo).AAC = CheckedListBox.GetItemChecked(4)
+        BCB_Ordonnance.BCB_LigneOrdonnance(ligneOrdo).BIO = CheckedListBox.GetItemChecked(5)
+        BCB_Ordonnance.BCB_LigneOrdonnance(ligneOrdo).PRO = CheckedListBox.GetItemChecked(6)
+        BCB_Ordonnance.BCB_LigneOrdonnance(ligneOrdo).AAP = CheckedListBox.GetItemChecked(7)
+        BCB_Ordonnance.BCB_LigneOrdonnance(ligneOrdo).ABS = CheckedListBox.GetItemChecked(8)
+
+        If (RbtnAjout.Text = "Modi&fier") Then
+        Else
+            ' PR is refreshed from column 9 only in add mode. In modification (button text
+            ' "Modi&fier") the stored value is kept.
+            If (RListe.Rows(RListe.SelectedRows(0).Index).Cells(9).Value Is Nothing) Then
+                BCB_Ordonnance.BCB_LigneOrdonnance(ligneOrdo).PR = False
+            Else
+                BCB_Ordonnance.BCB_LigneOrdonnance(ligneOrdo).PR = True
+            End If
+        End If
+
+        If Not PosoManu Then
+            ' Without manual posology, the quantities come from the decoded posology before being
+            ' stored.
+            R_SaisiePoso.Quantite1 = R_SaisiePosoDec.Qte1UP1
+            R_SaisiePoso.Quantite2 = R_SaisiePosoDec.Qte2UP1
         End If
 
         BCB_Ordonnance.BCB_LigneOrdonnance(ligneOrdo).PosoReference = R_CurrentPoso
