@@ -32,7 +32,7 @@ Partial Friend Class frmBCB
 
                 'récupére le tableau de lien BCB
                 R_Erreur = bcb.ListeLien_Bcb(R_Tab_Pdt(Rliste.SelectedRows.Item(0).Index).cip, R_Tab_Lien)
-                S_BCB.S_BCB_Erreur(R_Erreur, True, False)
+                If R_Erreur >= 0 Then S_BCB.S_BCB_Erreur(R_Erreur, True, False)
 
                 ' A negative result means failure; zero or more continues.
                 If R_Erreur >= 0 Then
@@ -201,17 +201,17 @@ Partial Friend Class frmBCB
                     Onglet(i).BackColor = RbtnFermer.BackColor
                     Onglet(i).ForeColor = System.Drawing.Color.White
                 Else
-                    Onglet(i).ForeColor = System.Drawing.Color.White
-                    Onglet(i).BackColor = RbtnFermer.BackColor
+                    Onglet(i).ForeColor = RbtnFermer.BackColor
+                    Onglet(i).BackColor = Me.BackColor
                 End If
             Next i
         Else
 
             ' Records the frame that is visible now, before the visibility changes below. This is
-            ' the frame that -1 later returns to. If neither frame is visible, cs keeps its
-            ' previous value.
+            ' the frame that -1 later returns to. If neither frame is visible, or the browser is
+            ' shown, cs keeps its previous value.
             For i = 2 To 3
-                If Frame.Item(i).Visible = True Then
+                If Frame.Item(i).Visible = True AndAlso Not IWebBrowser.Visible Then
                     cs = i
                     Exit For
                 End If
