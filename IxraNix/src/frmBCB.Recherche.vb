@@ -263,7 +263,8 @@ Partial Friend Class frmBCB
         ' An empty label in the first entry is treated as no result, and the grid stays empty.
         If R_Tab_Pdt(0).Libelle = "" Then GoTo FinListe
         ' k counts only rows actually added. It falls behind i once a hospital product is skipped
-        ' in a DC search with RcbAvecHosp unchecked.
+        ' in a DC search with RcbAvecHosp unchecked, so each product shown is moved down to slot k
+        ' and the array is cut to the rows shown: a grid row index stays its R_Tab_Pdt index.
         k = -1
         For i = 0 To UBound(R_Tab_Pdt)
             If R_TypeRecherche = eTypeRecherche.DC Then
@@ -272,6 +273,7 @@ Partial Friend Class frmBCB
                 End If
             End If
             k = k + 1
+            R_Tab_Pdt(k) = R_Tab_Pdt(i)
             Rliste.Rows.Add() 'image
             If ProduitHospitalier_Bcb(R_Tab_Pdt(i).cip) Then
                 ' Image 0 is used as the blank icon in every image column.
@@ -382,6 +384,7 @@ Partial Friend Class frmBCB
 
 suivp:
         Next
+        If k >= 0 Then ReDim Preserve R_Tab_Pdt(k)
 
 FinListe:
         Rliste.Visible = True
