@@ -79,9 +79,11 @@ Partial Friend Class frmBCB
                 Else
                     ibcb = RechercheClasseLexico_Bcb(Trim(RtbRech.Text), tClasse, "")
                     S_BCB_Erreur(ibcb, True, False)
+                    If ibcb > 0 Then
+                        S_BCB_resultattotableautypeclasse(tClasse)
+                    End If
                 End If
                 If ibcb <= 0 Then Exit Sub
-                S_BCB_resultattotableautypeclasse(tClasse)
                 For i = 0 To UBound(tClasse)
                     ' The label of the top-level class is looked up from the first character of
                     ' the code.
@@ -212,7 +214,7 @@ Partial Friend Class frmBCB
         End Try
 
         If Not listeCIM.ContainsKey(codeCim10Patho) Then
-            codeCim10Patho = Microsoft.VisualBasic.Left(codeCim10Patho, codeCim10Patho.Length - 1)
+            codeCim10Patho = Microsoft.VisualBasic.Left(codeCim10Patho, Math.Max(codeCim10Patho.Length - 1, 0))
             If listeCIM.ContainsKey(codeCim10Patho) Then
                 Return listeCIM(codeCim10Patho)
             End If
@@ -300,6 +302,7 @@ Partial Friend Class frmBCB
             Next
         End If
 
+        _rstMonoTld.Close()
         rs.Close()
         rs = Nothing
 
@@ -397,6 +400,7 @@ Partial Friend Class frmBCB
             Next
         Next
 
+        _rstMonoTld.Close()
         rs.Close()
         rs = Nothing
 
@@ -414,7 +418,7 @@ Partial Friend Class frmBCB
             Dim result As Integer
 
             'vérifie que le produit sélectionné est du même type que celui utilisée dans le grid posologique
-            If BCB_Ordonnance.BCB_LigneOrdonnance.Count > Rliste.SelectedRows(0).Index + 1 Then
+            If BCB_Ordonnance.BCB_LigneOrdonnance.Count > Rliste.SelectedRows(0).Index Then
                 If BCB_Ordonnance.BCB_LigneOrdonnance(Rliste.SelectedRows(0).Index).TypeCode = "LPP" Then
                     RcmbTypeRech.SelectedIndex = 12
                 End If
