@@ -412,10 +412,10 @@ Partial Friend Class frmBCB
                         Patho(UBound(Patho)) = S_BCB.BCB_Patient.Pathologies(i).Code
                     End If
 
-                    ' Unlike Patho, PathoOrigine starts at index 0: a slot that still holds 0 is
-                    ' reused. Origins are coded 1 for AMM, 2 for CISP and 3 for CIM10.
-                    If PathoOrigine(UBound(PathoOrigine)) <> 0 Then
-                        ReDim Preserve PathoOrigine(UBound(PathoOrigine) + 1)
+                    ' Unlike Patho, PathoOrigine starts at index 0: each code gets one slot, left
+                    ' at 0 for an unknown origin. Origins are coded 1 for AMM, 2 for CISP and 3 for CIM10.
+                    If UBound(PathoOrigine) < UBound(Patho) - 1 Then
+                        ReDim Preserve PathoOrigine(UBound(Patho) - 1)
                     End If
                     Select Case S_BCB.BCB_Patient.Pathologies(i).Origine
                         Case "AMM"
