@@ -96,8 +96,8 @@ Partial Friend Class frmBCB
                 Me.ResumeLayout()
             End If
         End If
-        RCBDCI.Font = New Font(RCBDCI.Name, RcbTriParPrix.Font.Size)
-        OlblPrix.Font = New Font(OlblPrix.Name, ObtnMono.Font.Size)
+        RCBDCI.Font = New Font(RCBDCI.Font.FontFamily, RcbTriParPrix.Font.Size)
+        OlblPrix.Font = New Font(OlblPrix.Font.FontFamily, ObtnMono.Font.Size)
         ' The price label is kept at one and a half times the button height, for example 24
         ' becomes 36.
         OlblPrix.Height = 1.5 * ObtnMono.Height
@@ -106,6 +106,7 @@ Partial Friend Class frmBCB
     Private Sub Rarbo_BeforeLabelEdit(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.NodeLabelEditEventArgs) Handles Rarbo.BeforeLabelEdit
         Dim Cancel As Boolean = eventArgs.CancelEdit
         Cancel = True
+        eventArgs.CancelEdit = Cancel
     End Sub
 
     Private Sub Rarbo_AfterExpand(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.TreeViewEventArgs) Handles Rarbo.AfterExpand
@@ -211,6 +212,7 @@ Partial Friend Class frmBCB
     Private Sub Rarbo2_BeforeLabelEdit(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.NodeLabelEditEventArgs) Handles Rarbo2.BeforeLabelEdit
         Dim Cancel As Boolean = eventArgs.CancelEdit
         Cancel = True
+        eventArgs.CancelEdit = Cancel
     End Sub
 
     Private Sub Rarbo2_AfterExpand(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.TreeViewEventArgs) Handles Rarbo2.AfterExpand
