@@ -133,6 +133,7 @@ Partial Friend Class frmOrdoStructAjout
 
             RSaux.MoveNext()
 		Loop 
+		RSaux.Close()
 	End Sub
 	
 	Private Sub load_liste_posologie_manuelle()
@@ -144,6 +145,7 @@ Partial Friend Class frmOrdoStructAjout
 			comboposologie.Items.Add(RSaux.Fields("Texte").Value)
 			RSaux.MoveNext()
 		Loop 
+		RSaux.Close()
 	End Sub
 	
 	
@@ -174,6 +176,7 @@ Partial Friend Class frmOrdoStructAjout
 
             RSaux.MoveNext()
         Loop
+        RSaux.Close()
 	End Sub
 	
 	Private Sub btnInfosHIS_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btnInfosHIS.Click
@@ -274,22 +277,26 @@ Partial Friend Class frmOrdoStructAjout
 					Do 
 						Do 
 							dateinterr = VB.InputBox("Si vous le souhaitez, vous pouvez indiquer la date de l'interruption", "", dateinterr)
-							If dateinterr = "" Then Exit Sub
+							If dateinterr = "" Then RSaux.Close() : Exit Sub
 						Loop While dateinterr = ""
 					Loop While IsDate(dateinterr) = False
 				Loop While Not (CDate(dateinterr) > RSaux.Fields("datedebut").Value Or RSaux.Fields("tlc").Value = True)
                 ' Only an existing line is marked stopped. The row is kept and flagged with who
                 ' stopped it and when.
                 If Not RSaux.EOF Then
+                    Err.Clear()
                     RSaux.Edit()
                     RSaux.Fields("Information").Value = infointerr
                     RSaux.Fields("Supprime").Value = True
                     RSaux.Fields("SupprimePar").Value = consultant
                     RSaux.Fields("DateSuppression").Value = CDate(dateinterr)
                     RSaux.Update()
-                    Enregistrement = True
-                    HIS_Afficher(True)
+                    If Err.Number = 0 Then
+                        Enregistrement = True
+                        HIS_Afficher(True)
+                    End If
                 End If
+                RSaux.Close()
 			End If
 		End If
 	End Sub
