@@ -54,7 +54,6 @@ Partial Class frmOrdoStructAjout
           nirP = res(j).PATIENT.NumNIR
         Else
           nirP = res(j).PATIENT.NumNIROD
-          nirP = nirP & fonctionsCommunes.getCleNir(nirP)
         End If
         nirP = nirP & fonctionsCommunes.getCleNir(nirP)
         ' Dashes are stripped, so "1980-05-12" becomes "19800512".
@@ -70,7 +69,9 @@ Partial Class frmOrdoStructAjout
 
         If Not rs.EOF Then
           datePresc = rs.Fields("date").Value
-          rs = mydb.OpenRecordset("select * from patient where identifiant = " & rs.Fields("identifiant").Value, RecordsetTypeEnum.dbOpenDynaset, dbOptions)
+          Dim identOrdoPatient As Object = rs.Fields("identifiant").Value
+          rs.Close()
+          rs = mydb.OpenRecordset("select * from patient where identifiant = " & identOrdoPatient, RecordsetTypeEnum.dbOpenDynaset, dbOptions)
           If Not rs.EOF Then
             identPatient = rs.Fields("identifiant").Value
             nom = rs.Fields("nom").Value
@@ -87,6 +88,7 @@ Partial Class frmOrdoStructAjout
             End If
           End If
         Else
+          rs.Close()
           rs = mydb.OpenRecordset("select * from patient  where secuassu like '" & Replace(VB.Left(res(j).PATIENT.NumNIR, 15), "'", "''") & "'", RecordsetTypeEnum.dbOpenDynaset, dbOptions)
           If Not rs.EOF Then
             identPatient = rs.Fields("identifiant").Value
@@ -163,18 +165,21 @@ Partial Class frmOrdoStructAjout
       Dim requeteString As String = "SELECT  DISTINCTROW * from patient where identifiant  like """ + identgene + """"
       rs = mydb.OpenRecordset(requeteString, RecordsetTypeEnum.dbOpenDynaset, dbOptions)
       If Not rs.EOF Then
-        If rs.Fields("secuassu").Value IsNot Nothing Then
+        If rs.Fields("secuassu").Value IsNot Nothing AndAlso Not IsDBNull(rs.Fields("secuassu").Value) Then
           ServiceCommon.NIR_Assure = rs.Fields("secuassu").Value
           choixIsNir = False
+        Else
+          ServiceCommon.NIR_Assure = ""
         End If
         If Len(ServiceCommon.NIR_Assure) > 13 Then
-        Else
           ServiceCommon.NIR_Assure = VB.Left(ServiceCommon.NIR_Assure, 13)
 
         End If
-        If rs.Fields("secu").Value IsNot Nothing Then
+        If rs.Fields("secu").Value IsNot Nothing AndAlso Not IsDBNull(rs.Fields("secu").Value) Then
           ServiceCommon.NIR_Beneficiaire = rs.Fields("secu").Value
           choixIsNir = False
+        Else
+          ServiceCommon.NIR_Beneficiaire = ""
         End If
 
         ' The beneficiary NIR is kept to at most 13 characters.
@@ -300,7 +305,7 @@ Partial Class frmOrdoStructAjout
 
   ''' <summary>
   ''' Reopens the local ordonnance linked to the id in tbEpresc. It closes this form when the
-  ''' patient is found and shows it again modally otherwise. An empty id does nothing.
+  ''' patient is found and shows it again modally otherwise when it is hidden. An empty id does nothing.
   ''' </summary>
   Public Sub rechargerEPrescription()
     If tbEpresc.Text = "" Then
@@ -332,7 +337,7 @@ Partial Class frmOrdoStructAjout
     rs.Close()
     If trouve = True Then
       Me.Close()
-    Else
+    ElseIf Not Me.Visible Then
       Me.ShowDialog()
     End If
   End Sub
