@@ -7,6 +7,7 @@ Public Class frmProtocoles
     Dim ident As Double
     Dim _mydb As DAO.Database
     Dim dtp As New DateTimePicker
+    Private _sauvegardeReussie As Boolean
 
     Public Const KEY_DELETE As Integer = 46
 
@@ -36,6 +37,7 @@ Public Class frmProtocoles
             combo.Items.Add(rs.Fields("nom").Value & " " & rs.Fields("prenom").Value)
             rs.MoveNext()
         End While
+        rs.Close()
     End Sub
     Sub chargerTypesProtocoles()
         Dim combo As DataGridViewComboBoxColumn = CType(DataGridView1.Columns.Item(1), DataGridViewComboBoxColumn)
@@ -45,13 +47,18 @@ Public Class frmProtocoles
             combo.Items.Add(rs.Fields("nom").Value)
             rs.MoveNext()
         End While
+        rs.Close()
     End Sub
     Private Sub dtp_TextChange(sender As Object, e As EventArgs)
-        DataGridView1.CurrentCell.Value = Me.dtp.Text
+        If DataGridView1.CurrentCell IsNot Nothing AndAlso DataGridView1.CurrentCell.ColumnIndex = 0 Then
+            DataGridView1.CurrentCell.Value = Me.dtp.Text
+        End If
     End Sub
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         sauvegardeGrille()
-        Me.Close()
+        If _sauvegardeReussie Then
+            Me.Close()
+        End If
     End Sub
 
     Private Sub rafraichirListe()
@@ -67,6 +74,7 @@ Public Class frmProtocoles
             End With
             rs.MoveNext()
         End While
+        rs.Close()
         Me.Refresh()
     End Sub
     Private Sub ListeDerniersPatientsDMP_Load(sender As Object, e As EventArgs) Handles Me.Load
@@ -91,11 +99,13 @@ Public Class frmProtocoles
             rs.Fields("Coordinateur").Value = row.Cells(2).Value
             rs.Fields("identifiant").Value = ident
             rs.Update()
+            rs.Close()
         Else
             empty = empty
         End If
     End Sub
     Sub sauvegardeGrille()
+        _sauvegardeReussie = False
         DAODBEngine_definst.BeginTrans()
         Try
             _mydb.Execute("delete * from Protocoles where identifiant=" & ident)
@@ -108,6 +118,7 @@ Public Class frmProtocoles
             Exit Sub
         End Try
         DAODBEngine_definst.CommitTrans()
+        _sauvegardeReussie = True
     End Sub
     Private Sub DataGridView1_Scroll(ByVal sender As Object, ByVal e As ScrollEventArgs) Handles DataGridView1.Scroll
         dtp.Visible = False
@@ -135,6 +146,7 @@ Public Class frmProtocoles
             Dim combo As ComboBox = TryCast(e.Control, ComboBox)
             If Not combo Is Nothing Then
                 combo.DropDownStyle = CInt(IIf(combo.SelectedIndex <= 0, ComboBoxStyle.DropDown, ComboBoxStyle.DropDownList))
+                RemoveHandler combo.SelectedIndexChanged, AddressOf Cb_SelectedIndexChanged
                 AddHandler combo.SelectedIndexChanged, AddressOf Cb_SelectedIndexChanged
             End If
         End If
