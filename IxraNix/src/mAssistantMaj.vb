@@ -154,7 +154,7 @@ Public Module mAssistantMaj
         Dim bufferMax As Integer = 0
         Dim buffer(16384) As Byte
         Dim totalBytesRead As Long = 0
-        Dim tauxAugemntation As Long = 1
+        Dim tauxAugemntation As Double = 1
         bytesRead = input.Read(buffer, 0, buffer.Length)
         While bytesRead > 0
             Dim deb As DateTime = DateTime.Now
@@ -178,14 +178,14 @@ Public Module mAssistantMaj
             End If
             bytesRead = input.Read(buffer, 0, buffer.Length)
             Dim temps = (DateTime.Now - deb)
-            If temps.Milliseconds > 1 Then
-                tauxAugemntation = 500 / temps.Milliseconds
+            If temps.TotalMilliseconds > 1 Then
+                tauxAugemntation = 500 / temps.TotalMilliseconds
             Else
                 tauxAugemntation = 1
             End If
             If tauxAugemntation > 5 Then tauxAugemntation = 5
-            If tauxAugemntation < 0.2 Then tauxAugemntation = 0
-            etatMajTot = etatMajTot + bytesRead
+            If tauxAugemntation < 0.2 Then tauxAugemntation = 0.2
+            Interlocked.Add(etatMajTot, bytesRead)
             Dim avancement As Long = ((etatMajTot * 100) / tailleMajTot)
             If progressFct IsNot Nothing Then
                 Try
@@ -197,7 +197,7 @@ Public Module mAssistantMaj
         End While
         If progressFct IsNot Nothing Then
             Try
-                frmMajSynchronizingObject.Invoke(progressFct, {bytesRead, desc.titre, True})
+                frmMajSynchronizingObject.Invoke(progressFct, {bytesRead, desc, True})
             Catch ex As Exception
 
             End Try
@@ -209,19 +209,21 @@ Public Module mAssistantMaj
 
     '''<summary>Cette methode charge le fichier de configuration de la mise à jour dans la variable globale listeDescription</summary>
     Private Function chargerFichierMaj() As Boolean
+        Dim response As HttpWebResponse = Nothing
+        Dim mem As MemoryStream = Nothing
         Try
             listeDescription = New List(Of descriptionMaj)
             Dim urlFichierMaj As String = "https://www.editeur.example/Maj/_mainMajIxraNix.xml"
             System.Net.ServicePointManager.SecurityProtocol = SecurityProtocolType.Ssl3 Or SecurityProtocolType.Tls Or SecurityProtocolType.Tls11 Or SecurityProtocolType.Tls12
             Dim request As HttpWebRequest = System.Net.HttpWebRequest.Create(urlFichierMaj)
-            Dim response As HttpWebResponse = request.GetResponse()
+            response = request.GetResponse()
             Dim stream As Stream = response.GetResponseStream()
 
             Dim listeFichier As New List(Of descriptionMaj)
             Dim listeCD As New List(Of descriptionMaj)
             Dim listeLogiciel As New List(Of descriptionMaj)
 
-            Dim mem As New MemoryStream()
+            mem = New MemoryStream()
             CopyTo(stream, mem) 'mem est un stream qui contient la fiche de MAJ
 
             mem.Position = 0 'retour au début du fichier
@@ -288,6 +290,8 @@ Public Module mAssistantMaj
             Return True
         Catch ex As Exception
             Log("Erreur mise a jour : " & ex.Message & vbCrLf & ex.StackTrace)
+            If mem IsNot Nothing Then mem.Close()
+            If response IsNot Nothing Then response.Close()
             Return False
         End Try
     End Function
@@ -298,8 +302,10 @@ Public Module mAssistantMaj
         Dim cpt As Integer
         Dim tabVersion() As String = version.Split(New Char() {Convert.ToChar(".")})
         For cpt = 0 To tabVersion.Count - 1
-            If cpt <= 2 And tabVersion.Count > 1 Then
+            If cpt <= 1 And tabVersion.Count > 1 Then
                 versionLong = versionLong & tabVersion(cpt).PadLeft(2, "0")
+            ElseIf cpt = 2 Then
+                versionLong = versionLong & tabVersion(cpt).PadLeft(5, "0")
             Else
                 versionLong = versionLong & tabVersion(cpt)
             End If
@@ -315,7 +321,7 @@ Public Module mAssistantMaj
         Dim idPoste As String = Space(50)
         Dim ret As Integer = Flic32c_GetSerialNumber(idPoste)
         idPoste = Trim(idPoste)
-        idPoste = Left(idPoste, idPoste.Length - 1)
+        If idPoste.Length > 0 Then idPoste = Left(idPoste, idPoste.Length - 1)
         Dim Numfield As Int16 = mydb.TableDefs("HistoriqueMAJ").Fields.Count - 1
         Dim Compteur As Int16
         For Compteur = 0 To Numfield
@@ -325,7 +331,7 @@ Public Module mAssistantMaj
         Next Compteur
         If Compteur < mydb.TableDefs("HistoriqueMAJ").Fields.Count Then
             champExistant = True
-            strsql = "select * from HistoriqueMAJ WHERE idPoste=null OR idPoste ='" & Replace(idPoste, "'", "''") & "'"
+            strsql = "select * from HistoriqueMAJ WHERE idPoste Is Null OR idPoste ='" & Replace(idPoste, "'", "''") & "'"
         Else
             strsql = "select * from HistoriqueMAJ"
         End If
@@ -368,6 +374,7 @@ Public Module mAssistantMaj
                             rs.MoveNext()
                         End While
                     End If
+                    rs.Close()
                     Return True
                 End If
             End If
@@ -407,6 +414,7 @@ Public Module mAssistantMaj
         'chargement du fichier de description de la mise à jour
         If chargerFichierMaj() = False Then
             synchroniser(False)
+            Return
         End If
         If maCorrespondance IsNot Nothing Then
             Try
@@ -451,15 +459,21 @@ Public Module mAssistantMaj
     End Sub
 
     Private Sub chargerFichierThread(ByVal urlFichier As String, ByVal destination As String, ByVal cheminFichier As String, descChargerFichierLoc As descriptionMaj)
-        Dim request As HttpWebRequest = System.Net.HttpWebRequest.Create(urlFichier)
-        Dim response As HttpWebResponse = request.GetResponse()
-        Dim stream As Stream = response.GetResponseStream()
-        Dim mem = New MemoryStream
-        mem.SetLength(descChargerFichierLoc.taille)
-        CopyToMaj(stream, mem, descChargerFichierLoc, True)
-        If retourMethodeMajFichiers IsNot Nothing Then retourMethodeMajFichiers(mem, destination, cheminFichier, descChargerFichierLoc)
-        response.Close()
-        assistantMajFichierThreads.Remove(Thread.CurrentThread)
+        Try
+            Dim request As HttpWebRequest = System.Net.HttpWebRequest.Create(urlFichier)
+            Dim response As HttpWebResponse = request.GetResponse()
+            Dim stream As Stream = response.GetResponseStream()
+            Dim mem = New MemoryStream
+            mem.SetLength(descChargerFichierLoc.taille)
+            CopyToMaj(stream, mem, descChargerFichierLoc, True)
+            If retourMethodeMajFichiers IsNot Nothing Then retourMethodeMajFichiers(mem, destination, cheminFichier, descChargerFichierLoc)
+            response.Close()
+        Catch ex As Exception
+            Log(ex.Message)
+        End Try
+        SyncLock assistantMajFichierThreads
+            assistantMajFichierThreads.Remove(Thread.CurrentThread)
+        End SyncLock
     End Sub
 
     Private Sub lancerMajFichier(ByVal destination As String, ByVal cheminFichier As String, ByVal descChargerFichierLoc As descriptionMaj)
@@ -582,6 +596,23 @@ Public Module mAssistantMaj
         End If
         Return cheminInstall
     End Function
+    Private Sub extraireZip(ByVal cheminZip As String, ByVal dossier As String)
+        Dim racine As String = Path.GetFullPath(dossier).TrimEnd(Path.DirectorySeparatorChar) & Path.DirectorySeparatorChar
+        Using archive As ZipArchive = ZipFile.OpenRead(cheminZip)
+            For Each entree As ZipArchiveEntry In archive.Entries
+                Dim cible As String = Path.GetFullPath(Path.Combine(racine, entree.FullName))
+                If Not cible.StartsWith(racine, StringComparison.OrdinalIgnoreCase) Then
+                    Throw New IOException("Entrée hors du dossier d'extraction : " & entree.FullName)
+                End If
+                If entree.Name = "" Then
+                    Directory.CreateDirectory(cible)
+                Else
+                    Directory.CreateDirectory(Path.GetDirectoryName(cible))
+                    entree.ExtractToFile(cible, True)
+                End If
+            Next
+        End Using
+    End Sub
     Private Sub retourChargerFichier(ByRef mem As MemoryStream, ByVal destination As String, ByVal cheminFichier As String, ByVal desc As descriptionMaj)
         Try
             mem.Position = 0
@@ -594,7 +625,7 @@ Public Module mAssistantMaj
             f.Close()
             mem.Close()
             If System.IO.Path.GetExtension(cheminFichier) = ".zip" Then
-                ZipFile.ExtractToDirectory(installPath & "\" & cheminFichier, installPath)
+                extraireZip(installPath & "\" & cheminFichier, installPath)
             ElseIf Strings.Right(cheminFichier, 7) = ".7z.exe" Then
                 Dim prg As New Process
                 prg.StartInfo.FileName = installPath & "\" & cheminFichier
@@ -645,8 +676,10 @@ Public Module mAssistantMaj
                 lancerMajFichier(path, cheminFichier, desc)
             Else
                 Try
-                    Dim threadIns As New Thread(New ThreadStart(Sub() chargerFichierThread(chargerFichierUrl, chargerFichierDestination, chargerFichierCheminFichier, descChargerFichierLoc)))
-                    assistantMajFichierThreads.Add(threadIns)
+                    Dim threadIns As New Thread(New ThreadStart(Sub() chargerFichierThread(urlfichier, path, listeparamChemin(listeparamChemin.Length - 1), descChargerFichierLoc)))
+                    SyncLock assistantMajFichierThreads
+                        assistantMajFichierThreads.Add(threadIns)
+                    End SyncLock
                     threadIns.IsBackground = True
                     threadIns.Start()
                 Catch ex As Exception
@@ -697,7 +730,7 @@ Public Module mAssistantMaj
                 Dim idPoste As String = Space(50)
                 Dim ret As Integer = Flic32c_GetSerialNumber(idPoste)
                 idPoste = Trim(idPoste)
-                idPoste = Left(idPoste, idPoste.Length - 1)
+                If idPoste.Length > 0 Then idPoste = Left(idPoste, idPoste.Length - 1)
                 If ret = 0 Then
                     rs.Fields("idPoste").Value = idPoste
                 Else
