@@ -187,6 +187,7 @@ Module mCommunication
                     flux.Position = 0
                     iosImage = iText.IO.Image.ImageDataFactory.Create(flux.ToArray)
                 End Using
+                bmp.Dispose()
             End If
         End If
         ' Open the source PDF file
@@ -226,7 +227,7 @@ Module mCommunication
                             ' 2 ≈ 567.9 points.
                             Dim x As Single = 525 + largeur + 2
                             Dim y As Single = page.GetPageSize().GetTop() - 30
-                            doc.ShowTextAligned(paragraphe, x, y, pageNum, TextAlignment.LEFT, VerticalAlignment.TOP, 90)
+                            doc.ShowTextAligned(paragraphe, x, y, pageNum, TextAlignment.LEFT, VerticalAlignment.TOP, Math.PI / 2)
                         End If
                     Next
 
