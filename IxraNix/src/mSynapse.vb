@@ -1,6 +1,8 @@
 Imports System.Text
+Imports System.Net
 Imports System.Net.Http
 Imports System.Net.Http.Headers
+Imports System.Text.Json
 Imports DMPLibrary
 Imports Teleservices
 
@@ -14,6 +16,7 @@ Module mSynapse
     Dim uuid As String = Guid.NewGuid().ToString()
     Dim baseUrl As String = "https://api.eu.synapse-medicine.com"
     Private audioFileContent As Byte()
+    Private ReadOnly sharedClient As New HttpClient()
 
     ' Définir une fonction sync pour appeler callSynapseFunction
     Public Function callSynapseFunctionSync(url As String, method As HttpMethod, Optional additionalHeaders As Dictionary(Of String, String) = Nothing, Optional additionalParameters As Dictionary(Of String, String) = Nothing, Optional Multipart As Boolean = False) As String
@@ -43,7 +46,7 @@ Module mSynapse
     End Sub
 
     Public Function generate(summary As String) As String
-        ' Authenticates only when no token is held yet; a token once set is reused as it is.
+        ' Authenticates only when no token is held yet; a token once set is reused until a rejected request clears it.
         If accessToken.Length = 0 Then
             authenticate()
         End If
@@ -80,12 +83,19 @@ Module mSynapse
 
         Dim message As String = callSynapseFunctionSync(baseUrl + "/speech-processor/v0/summarize", HttpMethod.Post, Nothing, additionalParameters)
         If message.Contains("summary") Then
-            ' Keeps the text between the first colon and the last character, e.g.
-            ' {"summary":"abc"} (17 chars) gives start 11, length 5, so "abc" with its quotes.
-            Dim debut As Integer = message.IndexOf(":") + 1
-            Dim longueur As Integer = message.Length - debut - 1
-            Dim transcript As String = message.Substring(debut, longueur)
-            Return transcript
+            ' Decodes the reply and keeps the value of the "summary" field: the text of a string,
+            ' the JSON of an object (AjoutcontenuSynapse and generate take the object as it is).
+            Try
+                Using ReponseJSON As JsonDocument = JsonDocument.Parse(message)
+                    Dim valeur As JsonElement
+                    If ReponseJSON.RootElement.ValueKind = JsonValueKind.Object AndAlso ReponseJSON.RootElement.TryGetProperty("summary", valeur) Then
+                        If valeur.ValueKind = JsonValueKind.String Then Return valeur.GetString()
+                        Return valeur.GetRawText()
+                    End If
+                End Using
+            Catch ex As JsonException
+            End Try
+            Return message
         Else
             Return message
         End If
@@ -124,8 +134,11 @@ Module mSynapse
         Dim message As String = callSynapseFunctionSync(baseUrl + "/speech-processor/v0/transcribe", HttpMethod.Post, Nothing, additionalParameters, True)
         If message.Contains("transcript") Then
             Dim ReponseJSON As Dictionary(Of String, String) = mJsonUtil.decodeJSON(message)
-            Dim transcript As String = ReponseJSON("transcript")
-            Return transcript
+            Dim transcript As String = Nothing
+            If ReponseJSON.TryGetValue("transcript", transcript) Then
+                Return transcript
+            End If
+            Return message
         Else
             Return message
         End If
@@ -135,7 +148,7 @@ Module mSynapse
     ' Fonction asynchrone qui appelle la fonction de l'api
     Public Async Function callSynapseFunction(url As String, method As HttpMethod, Optional additionalHeaders As Dictionary(Of String, String) = Nothing, Optional additionalParameters As Dictionary(Of String, String) = Nothing, Optional Multipart As Boolean = False) As Task(Of String)
         Try
-            Dim client As HttpClient = New HttpClient()
+            Dim client As HttpClient = sharedClient
             Dim request As New HttpRequestMessage(method, New Uri(url))
             ' Add headers to the request
             request.Headers.Add("Authorization", "Bearer " & accessToken)
@@ -200,6 +213,11 @@ Module mSynapse
             ' The body is returned whatever the HTTP status, so callers receive error payloads as
             ' ordinary text.
             Dim responseBody As String = Await Response.Content.ReadAsStringAsync
+            If Response.StatusCode = HttpStatusCode.Unauthorized Then
+                accessToken = ""
+            End If
+            Response.Dispose()
+            request.Dispose()
             Return responseBody
 
         Catch ex As Exception
