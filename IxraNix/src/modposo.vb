@@ -38,7 +38,7 @@ erreur:
         ChoisirPosologie = resultat
     End Function
 
-    Public Sub nouvellequantité(ByVal valeurposo As Single, ByVal unité As String)
+    Public Sub nouvellequantité(ByRef valeurposo As Single, ByRef unité As String)
         posoquantité = valeurposo
         posounit = unité
         posovaleur.ShowDialog()
