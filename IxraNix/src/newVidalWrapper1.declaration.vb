@@ -138,7 +138,7 @@ Partial Module newvidalModule1_declaration
     ''' ndocumentTypeList gives the number of document types in documentTypeList. The pair must
     ''' describe the same set.
     ''' </summary>
-    Private Declare Function DocumentService_getDocumentsByDocumentTypesForProductId_XXX Lib "vidalapi.dll" Alias "DocumentService_getDocumentsByDocumentTypesForProductId" (ByVal vapi As Integer, ByVal documentTypeList As Object, ByVal ndocumentTypeList As Integer, ByVal productId As Integer) As Integer
+    Private Declare Function DocumentService_getDocumentsByDocumentTypesForProductId_XXX Lib "vidalapi.dll" Alias "DocumentService_getDocumentsByDocumentTypesForProductId" (ByVal vapi As Integer, ByVal documentTypeList() As DocumentType, ByVal ndocumentTypeList As Integer, ByVal productId As Integer) As Integer
     Private Declare Function DocumentList_getItem_XXX Lib "vidalapi.dll" Alias "DocumentList_getItem" (ByVal list As Integer, ByVal Index As Integer) As Integer
     Private Declare Function DocumentList_getCount_XXX Lib "vidalapi.dll" Alias "DocumentList_getCount" (ByVal list As Integer) As Integer
     Private Declare Sub DocumentList_release_XXX Lib "vidalapi.dll" Alias "DocumentList_release" (ByVal list As Integer)
@@ -157,7 +157,7 @@ Partial Module newvidalModule1_declaration
     ''' nproductIds gives the number of entries in productIds. severity is passed to the native
     ''' search as an InteractionSeverityType value.
     ''' </summary>
-    Private Declare Function InteractionService_getInteractionCouplesForOneProductId_XXX Lib "vidalapi.dll" Alias "InteractionService_getInteractionCouplesForOneProductId" (ByVal vapi As Integer, ByVal productId As Integer, ByVal productIds As Object, ByVal nproductIds As Integer, ByVal severity As InteractionSeverityType) As Integer
+    Private Declare Function InteractionService_getInteractionCouplesForOneProductId_XXX Lib "vidalapi.dll" Alias "InteractionService_getInteractionCouplesForOneProductId" (ByVal vapi As Integer, ByVal productId As Integer, ByVal productIds() As Integer, ByVal nproductIds As Integer, ByVal severity As InteractionSeverityType) As Integer
     Private Declare Function CommonNameGroup_getName_XXX Lib "vidalapi.dll" Alias "CommonNameGroup_getName" (ByVal instance As Integer) As Integer
     Private Declare Function InteractionCouple_getPrecautionComment_XXX Lib "vidalapi.dll" Alias "InteractionCouple_getPrecautionComment" (ByVal instance As Integer) As Integer
     Private Declare Function InteractionCouple_getProductA_XXX Lib "vidalapi.dll" Alias "InteractionCouple_getProductA" (ByVal instance As Integer) As Integer
@@ -183,7 +183,7 @@ Partial Module newvidalModule1_declaration
     ''' Same argument layout as InteractionService_getInteractionCouplesForOneProductId above: one
     ''' product id, a list of other ids with their count, and a severity.
     ''' </summary>
-    Private Declare Function InteractionService_searchInteractionCouplesForProductId_XXX Lib "vidalapi.dll" Alias "InteractionService_searchInteractionCouplesForProductId" (ByVal vapi As Integer, ByVal productId As Integer, ByVal productIds As Object, ByVal nproductIds As Integer, ByVal severity As InteractionSeverityType) As Integer
+    Private Declare Function InteractionService_searchInteractionCouplesForProductId_XXX Lib "vidalapi.dll" Alias "InteractionService_searchInteractionCouplesForProductId" (ByVal vapi As Integer, ByVal productId As Integer, ByVal productIds() As Integer, ByVal nproductIds As Integer, ByVal severity As InteractionSeverityType) As Integer
     Private Declare Function DrugInteractionClassService_searchByProductId_XXX Lib "vidalapi.dll" Alias "DrugInteractionClassService_searchByProductId" (ByVal vapi As Integer, ByVal productId As Integer) As Integer
     Private Declare Function DrugInteractionClass_getName_XXX Lib "vidalapi.dll" Alias "DrugInteractionClass_getName" (ByVal instance As Integer) As Integer
     Private Declare Function DrugInteractionClass_getId_XXX Lib "vidalapi.dll" Alias "DrugInteractionClass_getId" (ByVal instance As Integer) As Integer
@@ -376,13 +376,13 @@ Partial Module newvidalModule1_declaration
     Private Declare Function VidalList_getItem_XXX Lib "vidalapi.dll" Alias "VidalList_getItem" (ByVal list As Integer, ByVal Index As Integer) As Integer
     Private Declare Function VidalList_getCount_XXX Lib "vidalapi.dll" Alias "VidalList_getCount" (ByVal list As Integer) As Integer
     Private Declare Sub VidalList_release_XXX Lib "vidalapi.dll" Alias "VidalList_release" (ByVal list As Integer)
-    Private Declare Function ProductService_searchByVidalIds_XXX Lib "vidalapi.dll" Alias "ProductService_searchByVidalIds" (ByVal vapi As Integer, ByVal vidalIds As Object, ByVal nvidalIds As Integer) As Integer
+    Private Declare Function ProductService_searchByVidalIds_XXX Lib "vidalapi.dll" Alias "ProductService_searchByVidalIds" (ByVal vapi As Integer, ByVal vidalIds() As Integer, ByVal nvidalIds As Integer) As Integer
     Private Declare Function IndicationService_searchByProductId_XXX Lib "vidalapi.dll" Alias "IndicationService_searchByProductId" (ByVal vapi As Integer, ByVal productId As Integer) As Integer
     ''' <summary>
     ''' The count nproductIds goes with productIds. severity is the InteractionSeverityType value
     ''' passed to the native search.
     ''' </summary>
-    Private Declare Function InteractionService_searchInteractionCouplesForProductIds_XXX Lib "vidalapi.dll" Alias "InteractionService_searchInteractionCouplesForProductIds" (ByVal vapi As Integer, ByVal productIds As Object, ByVal nproductIds As Integer, ByVal severity As InteractionSeverityType) As Integer
+    Private Declare Function InteractionService_searchInteractionCouplesForProductIds_XXX Lib "vidalapi.dll" Alias "InteractionService_searchInteractionCouplesForProductIds" (ByVal vapi As Integer, ByVal productIds() As Integer, ByVal nproductIds As Integer, ByVal severity As InteractionSeverityType) As Integer
     Private Declare Function Saumon_getCode_XXX Lib "vidalapi.dll" Alias "Saumon_getCode" (ByVal instance As Integer) As Integer
     Private Declare Function Saumon_getId_XXX Lib "vidalapi.dll" Alias "Saumon_getId" (ByVal instance As Integer) As Integer
     Private Declare Function Saumon_getName_XXX Lib "vidalapi.dll" Alias "Saumon_getName" _
@@ -535,7 +535,7 @@ Partial Module newvidalModule1_declaration
     ''' <summary>
     ''' ntypes gives the number of entries in types, which filter the name search.
     ''' </summary>
-    Private Declare Function ProductService_searchByNameWithTypes_XXX Lib "vidalapi.dll" Alias "ProductService_searchByNameWithTypes" (ByVal vapi As Integer, ByVal name As String, ByVal types As Object, ByVal ntypes As Integer) As Integer
+    Private Declare Function ProductService_searchByNameWithTypes_XXX Lib "vidalapi.dll" Alias "ProductService_searchByNameWithTypes" (ByVal vapi As Integer, ByVal name As String, ByVal types() As ProductType, ByVal ntypes As Integer) As Integer
     Private Declare Function Semp_getCode_XXX Lib "vidalapi.dll" Alias "Semp_getCode" (ByVal instance As Integer) As Integer
     Private Declare Function Semp_getId_XXX Lib "vidalapi.dll" Alias "Semp_getId" (ByVal instance As Integer) As Integer
     Private Declare Function Semp_getName_XXX Lib "vidalapi.dll" Alias "Semp_getName" (ByVal instance As Integer) As Integer

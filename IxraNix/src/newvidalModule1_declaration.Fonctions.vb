@@ -497,16 +497,14 @@ Partial Module newvidalModule1_declaration
     End Function
 
     ''' <summary>
-    ''' vidalIds is taken ByRef but never reassigned. Only its first element and its upper bound are
-    ''' passed on.
+    ''' vidalIds is taken ByRef but never reassigned. The array and its upper bound are passed on.
     ''' </summary>
     Function ProductService_searchByVidalIds(vapi As Integer, ByRef vidalIds() As Integer) As ProductList
 
         Dim productList As ProductList = Nothing
         ' The second argument is UBound, which is the last index and not the element count. A
-        ' three-element array gives 2. An empty array throws IndexOutOfRangeException on
-        ' vidalIds(0) before any native call is made, and Nothing throws NullReferenceException.
-        productList.internal = ProductService_searchByVidalIds_XXX(vapi, vidalIds(0), UBound(vidalIds))
+        ' three-element array gives 2.
+        productList.internal = ProductService_searchByVidalIds_XXX(vapi, vidalIds, UBound(vidalIds))
         Return productList
 
 

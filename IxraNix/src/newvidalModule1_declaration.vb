@@ -88,10 +88,8 @@ Partial Module newvidalModule1_declaration
 
     Public Function ProductService_searchByNameWithTypes(vapi As Integer, name As String, ByRef types() As ProductType) As ProductList
         Dim result As Integer
-        ' types must hold at least one element, because types(0) throws on an empty array and on
-        ' Nothing. UBound is the last index, one less than the element count, so three types pass
-        ' 2.
-        result = ProductService_searchByNameWithTypes_XXX(vapi, name, types(0), UBound(types))
+        ' UBound is the last index, one less than the element count, so three types pass 2.
+        result = ProductService_searchByNameWithTypes_XXX(vapi, name, types, UBound(types))
         ProductService_searchByNameWithTypes = New ProductList() With {.internal = result}
     End Function
 
@@ -323,9 +321,9 @@ Partial Module newvidalModule1_declaration
     Public Function DocumentService_getDocumentsByDocumentTypesForProductId(vapi As Integer, ByRef documentTypeList() As DocumentType, productId As Integer) As DocumentList
         Dim result As Integer
 
-        ' Same array rule as ProductService_searchByNameWithTypes: at least one element, and
-        ' UBound passes the last index (count minus one).
-        result = DocumentService_getDocumentsByDocumentTypesForProductId_XXX(vapi, documentTypeList(0), UBound(documentTypeList), productId)
+        ' Same array rule as ProductService_searchByNameWithTypes: UBound passes the last index
+        ' (count minus one).
+        result = DocumentService_getDocumentsByDocumentTypesForProductId_XXX(vapi, documentTypeList, UBound(documentTypeList), productId)
         DocumentService_getDocumentsByDocumentTypesForProductId = New DocumentList() With {.internal = result}
     End Function
 
@@ -507,9 +505,8 @@ Partial Module newvidalModule1_declaration
     Public Function InteractionService_getInteractionCouplesForOneProductId(vapi As Integer, productId As Integer, ByRef productIds() As Integer, severity As InteractionSeverityType) As InteractionResult
         Dim result As Integer
 
-        ' productIds must hold at least one element for productIds(0) to succeed. UBound passes
-        ' the last index, so two ids pass 1.
-        result = InteractionService_getInteractionCouplesForOneProductId_XXX(vapi, productId, productIds(0), UBound(productIds), severity)
+        ' UBound passes the last index, so two ids pass 1.
+        result = InteractionService_getInteractionCouplesForOneProductId_XXX(vapi, productId, productIds, UBound(productIds), severity)
         InteractionService_getInteractionCouplesForOneProductId = New InteractionResult() With {.internal = result}
     End Function
 
@@ -634,9 +631,9 @@ Partial Module newvidalModule1_declaration
     Public Function InteractionService_searchInteractionCouplesForProductId(vapi As Integer, productId As Integer, ByRef productIds() As Integer, severity As InteractionSeverityType) As InteractionResult
         Dim result As Integer
 
-        ' Same array rule as InteractionService_getInteractionCouplesForOneProductId: at least one
-        ' element, and UBound passes count minus one.
-        result = InteractionService_searchInteractionCouplesForProductId_XXX(vapi, productId, productIds(0), UBound(productIds), severity)
+        ' Same array rule as InteractionService_getInteractionCouplesForOneProductId: UBound
+        ' passes count minus one.
+        result = InteractionService_searchInteractionCouplesForProductId_XXX(vapi, productId, productIds, UBound(productIds), severity)
         InteractionService_searchInteractionCouplesForProductId = New InteractionResult() With {.internal = result}
     End Function
 #End Region
