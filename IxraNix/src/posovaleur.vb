@@ -20,8 +20,8 @@ Friend Class posovaleur
 	End Sub
 
 	Private Sub OKButton_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles OKButton.Click
-		' Compared as text, not as a number, so an empty quantity is rejected.
-		If txt_quantité.Text < "0" Or txt_quantité.Text > "9" Then
+		' Checked as a number, so an empty or non-numeric quantity is rejected.
+		If Not IsNumeric(txt_quantité.Text) OrElse CDbl(txt_quantité.Text) < 0 Then
 			' On rejection the dialog stays open with the previous quantity restored.
 			txt_quantité.Text = posoquantité
 		Else
