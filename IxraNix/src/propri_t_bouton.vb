@@ -28,7 +28,7 @@ Friend Class propriétébouton
         If posoecran = "ecran" & CStr(i) Then
             unitébouton.Visible = True
             e = "unité" & CStr(posoindex)
-            retour = Space(50)
+            retour = Space(250)
             TailleRetour = GetPrivateProfileString(posoecran, e, "", retour, 250, posoFileName)
             ' The buffer is padded with spaces, so it is cut to the length the call returns.
             unitébouton.Text = VB.Left(retour, CInt(TailleRetour))
@@ -38,13 +38,13 @@ Friend Class propriétébouton
         End If
 
         'determine le nom de l'ecran
-        retour = Space(50)
+        retour = Space(250)
         TailleRetour = GetPrivateProfileString(posoecran, "nom", "", retour, 250, posoFileName)
         ecran.Text = VB.Left(retour, CInt(TailleRetour))
 
         'nom du bouton
         e = "nombouton" & CStr(posoindex)
-        retour = Space(50)
+        retour = Space(250)
         TailleRetour = GetPrivateProfileString(posoecran, e, "", retour, 250, posoFileName)
         nombouton.Text = VB.Left(retour, CInt(TailleRetour))
 
@@ -53,7 +53,7 @@ Friend Class propriétébouton
         ' hides the button fields.
         If nombouton.Text <> ">>" Then
             e = "valeur" & CStr(posoindex)
-            retour = Space(50)
+            retour = Space(250)
             TailleRetour = GetPrivateProfileString(posoecran, e, "", retour, 250, posoFileName)
             valeurbouton.Text = VB.Left(retour, CInt(TailleRetour))
             Me.Text = "Propriété du bouton - Posologie"
@@ -86,7 +86,7 @@ Friend Class propriétébouton
         ' name are not listed.
         For d = 0 To f
             e = "ecran" & CStr(d)
-            retour = Space(50)
+            retour = Space(250)
             TailleRetour = GetPrivateProfileString(e, "nom", "", retour, 250, posoFileName)
             If VB.Left(retour, CInt(TailleRetour)) <> "" Then versecran.Items.Add(New Declaration.ValueDescriptionPair(CObj(d), VB.Left(retour, CInt(TailleRetour))))
         Next d
@@ -94,7 +94,11 @@ Friend Class propriétébouton
         e = "ecran" & CStr(celui)
         TailleRetour = GetPrivateProfileInt(e, "nbrbouton", 0, posoFileName)
         ' A target is preselected only when that screen has a nonzero button count.
-        If TailleRetour <> 0 Then versecran.SelectedIndex = celui  'ecran vers lequel pointe le bouton
+        If TailleRetour <> 0 Then
+            For i = 0 To versecran.Items.Count - 1
+                If CInt(CType(versecran.Items(i), Declaration.ValueDescriptionPair).Value) = celui Then versecran.SelectedIndex = i 'ecran vers lequel pointe le bouton
+            Next i
+        End If
 
     End Sub
 
