@@ -182,11 +182,11 @@ Partial Friend Class frmBCB
     End Sub
 
     Private Sub G_PositionnerArbo(ByRef tv As TreeView, ByRef key As String)
-        ' Errors are ignored. Only root nodes are scanned, and if no root matches nothing is
+        ' Errors are ignored. Nodes at every level are searched, and if none matches nothing is
         ' selected.
         On Error Resume Next
         Dim nd As TreeNode
-        For Each nd In tv.Nodes
+        For Each nd In tv.Nodes.Find(key, True)
             If nd.Name = key Then
                 nd.EnsureVisible()
                 tv.SelectedNode = nd

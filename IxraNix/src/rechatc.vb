@@ -24,11 +24,11 @@ Friend Class rechatc
 		On Error Resume Next
 		Dim nod As Object
 		
-		' Only the root collection is scanned, so only a top-level key can match.
-		For	Each nod In tv.Nodes
-			If CObj(nod.key) = key Then
+		' Nodes at every level are searched, so a key in a sub-branch can match.
+		For	Each nod In tv.Nodes.Find(key, True)
+			If CObj(nod.Name) = key Then
 				nod.EnsureVisible()
-				nod.Selected = True
+				tv.SelectedNode = nod
 				tv.Focus()
 				Exit For
 			End If
