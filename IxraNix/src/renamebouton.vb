@@ -95,9 +95,9 @@ Friend Class renamebouton
 			snombouton = sdebut & " x " & sfin
 		End If
 		
-		' If both parts are empty, nothing is written and the dialog stays open. Simple mode
-		' writes an empty afffin, so the next load picks simple mode.
-		If sdebut <> "" Or sfin <> "" Then
+		' If both parts are empty, or the second composite part is empty, nothing is written and
+		' the dialog stays open. Simple mode writes an empty afffin, so the next load picks simple mode.
+		If debut.Text <> "" Or sfin <> "" Then
 			ss1 = "affdebut" & CStr(posoindex)
 			WritePrivateProfileString(posoecran, ss1, sdebut, posoFileName)
 
