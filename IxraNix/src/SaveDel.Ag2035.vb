@@ -10,7 +10,7 @@ Partial Module SaveDel
 		Dim quantite As String = ""
 		Dim retour, ligneCcam, i, nbActes As Short
 		Dim montantTmp As String = ""
-		Dim tailleFichier As Short
+		Dim tailleFichier As Long
 		Dim typeReglement As String = ""
 		Dim typeLigne As String = ""
 		Dim typeEcriture As String = ""
@@ -51,7 +51,7 @@ L0:
 		On Error GoTo L13
 		If Dir(Declaration.g_export, FileAttribute.Normal) <> "" Then
 			FileOpen(1, Declaration.g_export, OpenMode.Binary, OpenAccess.Default, OpenShare.Default, 1)
-			tailleFichier = CShort(LOF(1))
+			tailleFichier = LOF(1)
 			' Reads the last byte of the exchange file. In binary mode FileGet's position is
 			' 1-based, so position LOF is the final byte. A value of 26 (Ctrl-Z) marks a file that
 			' already holds an export result. An empty file gives position 0, which raises error
@@ -640,7 +640,7 @@ L0:
 				End If
 			End If
 			FileOpen(1, Declaration.g_export, OpenMode.Append, OpenAccess.Default, OpenShare.Shared)
-			PrintLine(1, """" & Left(dateEcriture, 8) & """,""" & Left(codeJournal, 2) & """,""" & Left(typeReglement, 1) & """," & Left(montantTotal, 10) & "," & Left(tauxRecette, 3) & ",""" & Left(libelle, 36) & """,""" & Left(reference, 8) & """,""" & Left(typeLigne, 1) & """,""" & Left(codeActe, 8) & """," & Left(montantTva, 10) & ",""" & Left(compte, 4) & """,""" & Left(codeTiers, 8) & """," & Left(coefficient, 8) & ",""" & Left(zoneV, 1) & """,""" & Left(codeBanque, 8) & """,""" & Left(typeEcriture, 1) & """,""" & Left(zoneT, 1) & """,""" & Left(dateEncaissement, 8) & """,""" & Left(typeMontant, 1) & """")
+			PrintLine(1, """" & Left(dateEcriture, 8) & """,""" & Left(codeJournal, 2) & """,""" & Left(typeReglement, 1) & """," & Left(montantTotal, 10) & "," & Left(tauxRecette, 3) & ",""" & Left(libelle, 36) & """,""" & Left(reference, 8) & """,""" & Left(typeLigne, 1) & """,""" & Left(codeActe, 8) & """," & Left(montantTva, 10) & ",""" & Left(compte, 4) & """,""" & Left(codeTiers, 4) & """," & Left(coefficient, 8) & ",""" & Left(zoneV, 1) & """,""" & Left(codeBanque, 8) & """,""" & Left(typeEcriture, 1) & """,""" & Left(zoneT, 1) & """,""" & Left(dateEncaissement, 8) & """,""" & Left(typeMontant, 1) & """")
 			FileClose(1)
 		End If
 		savag2035 = -1
@@ -678,10 +678,11 @@ L13:
 				FileClose(1)
 				Resume L14
 			Case Else
-				' Other errors are reported and execution resumes after the failing statement, so
-				' the function can still return -1 and call save_prix_acte.
+				' Other errors are reported, file number 1 is closed, and the function ends with
+				' 0.
 				MsgBox("Erreur n° " & Str(Err.Number) & ". impossible enregistrement!", MsgBoxStyle.Critical, "Annulé")
-				Resume Next
+				FileClose(1)
+				Resume L14
 		End Select
 L14:
 		savag2035 = 0
