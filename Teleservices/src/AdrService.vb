@@ -234,7 +234,7 @@ Public Module AdrService
                     PrintLine(98, "<errors>")
                     PrintLine(98, "     <error>")
                     PrintLine(98, "         <code>" & faultCode & "</code>")
-                    PrintLine(98, "         <message>" & messageErreur & "</message>")
+                    PrintLine(98, "         <message>" & System.Security.SecurityElement.Escape(messageErreur) & "</message>")
                     PrintLine(98, "     </error>")
                     PrintLine(98, "</errors>")
                     FileClose(98)
@@ -245,6 +245,16 @@ Public Module AdrService
                 End If
                 Return "Retour 3"
 
+            Finally
+                If port.State = CommunicationState.Faulted Then
+                    port.Abort()
+                Else
+                    Try
+                        port.Close()
+                    Catch
+                        port.Abort()
+                    End Try
+                End If
             End Try
 
         Catch ex As CommunicationObjectAbortedException
@@ -273,17 +283,17 @@ Public Module AdrService
             End Try
 
             messagelog = Date.Now.ToLongDateString & ": cps = " & id_National & " : erreur = " & messageerreur1
-            ' This path writes under Application.StartupPath, not cheminInstanceApplication.
-            My.Computer.FileSystem.WriteAllText(Application.StartupPath & "/TLSI/FisiADR.log", messagelog, True)
+            ' This path writes under cheminInstanceApplication, like the other paths.
+            My.Computer.FileSystem.WriteAllText(cheminInstanceApplication & "/TLSI/FisiADR.log", messagelog, True)
 
             If directCall Then
                 Dim enc As New System.Text.UTF8Encoding(True)
-                FileOpen(98, Application.StartupPath & "\TLSI\ADRResponse.xml", OpenMode.Output)
+                FileOpen(98, cheminInstanceApplication & "\TLSI\ADRResponse.xml", OpenMode.Output)
                 PrintLine(98, "<?xml version=""1.0"" encoding=""ISO8859-1"" ?>")
                 PrintLine(98, "<errors>")
                 PrintLine(98, "     <error>")
                 PrintLine(98, "         <code></code>")
-                PrintLine(98, "         <message>" & messageerreur1 & "</message>")
+                PrintLine(98, "         <message>" & System.Security.SecurityElement.Escape(messageerreur1) & "</message>")
                 PrintLine(98, "     </error>")
                 PrintLine(98, "</errors>")
                 FileClose(98)
