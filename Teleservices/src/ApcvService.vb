@@ -286,16 +286,18 @@ Public Module ApcvService
             End Try
 
 
-            If ex.InnerException IsNot Nothing Then
+            If error_message <> "" Then
+            ElseIf ex.InnerException IsNot Nothing Then
                 Try
                     ' An inner exception of another type, or a WebException without a response,
                     ' throws here and falls back to ex.Message.
                     Dim webex As System.Net.WebException = CType(ex.InnerException, System.Net.WebException)
                     Dim str As Stream = webex.Response.GetResponseStream()
-                    Dim reader As StreamReader = New StreamReader(str, Encoding.UTF8)
-                    Dim xmlB As System.Xml.Linq.XDocument = System.Xml.Linq.XDocument.Parse(reader.ReadToEnd())
-                    xmlB.Save(cheminInstanceApplication & "/TLSI/AUTH_APCV_ERROR.xml")
-                    reader.Close()
+                    Using reader As StreamReader = New StreamReader(str, Encoding.UTF8)
+                        Dim xmlB As System.Xml.Linq.XDocument = System.Xml.Linq.XDocument.Parse(reader.ReadToEnd())
+                        xmlB.Save(cheminInstanceApplication & "/TLSI/AUTH_APCV_ERROR.xml")
+                        reader.Close()
+                    End Using
                     error_message = handle_APCV_fault(cheminInstanceApplication & "/TLSI/AUTH_APCV_ERROR.xml")
                 Catch
                     'Le serveur à l'autre bout semble ne pas répondre à la réunion du protocole soap
@@ -403,14 +405,16 @@ Public Module ApcvService
             End Try
 
 
-            If ex.InnerException IsNot Nothing Then
+            If error_message <> "" Then
+            ElseIf ex.InnerException IsNot Nothing Then
                 Try
                     Dim webex As System.Net.WebException = CType(ex.InnerException, System.Net.WebException)
                     Dim str As Stream = webex.Response.GetResponseStream()
-                    Dim reader As StreamReader = New StreamReader(str, Encoding.UTF8)
-                    Dim xmlB As System.Xml.Linq.XDocument = System.Xml.Linq.XDocument.Parse(reader.ReadToEnd())
-                    xmlB.Save(Application.StartupPath & "/TLSI/AUTH_APCV_ERROR.xml")
-                    reader.Close()
+                    Using reader As StreamReader = New StreamReader(str, Encoding.UTF8)
+                        Dim xmlB As System.Xml.Linq.XDocument = System.Xml.Linq.XDocument.Parse(reader.ReadToEnd())
+                        xmlB.Save(Application.StartupPath & "/TLSI/AUTH_APCV_ERROR.xml")
+                        reader.Close()
+                    End Using
                     error_message = handle_APCV_fault(Application.StartupPath & "/TLSI/AUTH_APCV_ERROR.xml")
                 Catch
                     'Le serveur à l'autre bout semble ne pas répondre à la réunion du protocole soap
@@ -560,10 +564,11 @@ Public Module ApcvService
 
         'Value="0,00"
         Dim currentCultureName As String = Thread.CurrentThread.CurrentCulture.Name
+        Dim cultureOrigine As CultureInfo = Thread.CurrentThread.CurrentCulture
         Dim cultureInfo As New CultureInfo(currentCultureName)
         ' ToString("0.00") writes the current culture's decimal separator, e.g. "12,50" under a
         ' French culture. The thread culture is switched to "." before the amounts are formatted,
-        ' and the switch stays on the calling thread after this function returns.
+        ' and the calling thread's culture is put back before this function returns.
         If cultureInfo.NumberFormat.NumberDecimalSeparator <> "." Then
             cultureInfo.NumberFormat.NumberDecimalSeparator = "."
             Thread.CurrentThread.CurrentCulture = cultureInfo
@@ -613,6 +618,7 @@ Public Module ApcvService
         Next
 
         req.ResumeFacture.Resume.ListePrestation = liste_prest_computed
+        Thread.CurrentThread.CurrentCulture = cultureOrigine
 
         Return req
 
@@ -637,7 +643,8 @@ Public Module ApcvService
                     reason = node.FirstChild.InnerText
                 Case "DETAIL"
                     detail = node.FirstChild.InnerText
-                    code = node.FirstChild.Attributes(6).InnerText
+                    Dim codeNode As XmlNode = node.FirstChild.Item("CodeErreur", node.FirstChild.NamespaceURI)
+                    If codeNode IsNot Nothing Then code = codeNode.InnerText
             End Select
         Next
 
@@ -879,6 +886,8 @@ Public Module ApcvService
 
             Return True
         Catch ex As Exception
+            Log(ex.Message & vbCrLf & ex.StackTrace)
+            gererErreur(ex.Message)
             Return False
         End Try
     End Function
