@@ -216,6 +216,8 @@ Public Module CommunBiologie
         Else
             getTypeFromLoinc = 0
         End If
+        rs.Close()
+        rs = Nothing
 
     End Function
 
@@ -293,7 +295,7 @@ Public Module CommunBiologie
     Public Function getLibellePlusLisibleVarBio(ByVal libelleOrigine As String) As String
 
         ' Example: "Glucose [Masse/Volume]" has '[' at index 8 and a '/' before ']', so the result
-        ' is "Glucose" (Left keeps 7 characters, then Trim). A '[' with no '/' inside the brackets
+        ' is "Glucose" (Left keeps 8 characters, then Trim). A '[' with no '/' inside the brackets
         ' is stripped the same way. A label with no '[' or starting with '[' is returned
         ' unchanged. A '[' with no ']' after it, or whose first '/' lies after the ']', gives "".
         Dim debLibelleU As Integer = libelleOrigine.IndexOf("[")
@@ -304,7 +306,7 @@ Public Module CommunBiologie
 
                 Dim slash As Integer = libelleOrigine.IndexOf("/", debLibelleU)
                 If slash < finLibelleU Then
-                    getLibellePlusLisibleVarBio = Trim(Left(libelleOrigine, debLibelleU - 1))
+                    getLibellePlusLisibleVarBio = Trim(Left(libelleOrigine, debLibelleU))
                     Exit Function
 
                 End If
@@ -480,6 +482,7 @@ Public Module CommunBiologie
             Loop
             For i = 0 To (ts.Count - 1)
                 ' écrire les nouvelles lignes de biologie pour l'examen
+                Dim teteEcrite As Boolean = False
                 For j = 0 To ts.Item(i).variable.uniteVariable.Count - 1
                     ' Units with an empty value are skipped, so a variable with no value writes no
                     ' row.
@@ -496,9 +499,10 @@ Public Module CommunBiologie
                         ' Here the link holds the unit's position j within its variable, not a row
                         ' id. Head rows leave the field unset, which the loader reads as 0 through
                         ' zerosinull.
-                        If j > 0 Then
+                        If teteEcrite Then
                             BioPs.Fields("id_lign_ex_liee").Value = j
                         End If
+                        teteEcrite = True
                         BioPs.Fields("code_loinc").Value = Left(ts.Item(i).variable.codeVariable, 8)
                         BioPs.Fields("id_exam").Value = id_exam
                         BioPs.Update(1)
