@@ -125,8 +125,8 @@ Public Module DMTiService
     Private Function checkDeclarationFaite() As Integer
         ' Utiliser le NIR du Bénéficiaire si il est présent.
         Dim nir = ServiceCommon.NIR_Beneficiaire : If nir = "" Then nir = ServiceCommon.NIR_Assure
+        Dim rs As Recordset = Nothing
         Try
-            Dim rs As Recordset
             ' Quotes are doubled so the values fit inside the SQL literals. Matching on the first
             ' name as well keeps apart beneficiaries who fall back to the same insured's NIR.
             Dim sql As String = "select * from HistoriqueDMT where NIR='" & Replace(Trim(nir), "'", "''") & "' AND PrenomBeneficiaire='" & Replace(Trim(ServiceCommon.prenom_beneficiaire), "'", "''") & "'"
@@ -148,6 +148,10 @@ Public Module DMTiService
         Catch ex As Exception
             ' A read error counts as "not declared", so the caller goes on with the declaration.
             Return 0
+        Finally
+            If rs IsNot Nothing Then
+                rs.Close()
+            End If
         End Try
     End Function
 
