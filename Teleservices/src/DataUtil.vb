@@ -12,9 +12,11 @@ Module DataUtil
             If attribute IsNot Nothing Then
                 Dim stringLength = DirectCast(attribute, VBFixedStringAttribute).Length
                 Dim strValue = If(elementValue Is Nothing, "", elementValue.ToString())
-                ' Padding and then cutting gives exactly stringLength characters. With length 5,
+                ' Padding and then cutting gives exactly stringLength bytes. With length 5,
                 ' "AB" becomes "AB   " and "ABCDEFG" becomes "ABCDE".
-                Dim bytes = System.Text.Encoding.Default.GetBytes(strValue.PadRight(stringLength, " "c).Substring(0, stringLength))
+                Dim bytes = System.Text.Encoding.Default.GetBytes(New String(" "c, stringLength))
+                Dim strBytes = System.Text.Encoding.Default.GetBytes(strValue)
+                Array.Copy(strBytes, bytes, Math.Min(strBytes.Length, bytes.Length))
                 bw.Write(bytes)
             End If
         ElseIf elementType Is GetType(Short) Then
@@ -154,7 +156,7 @@ Module DataUtil
             Dim customAttributes = TryCast(fi.GetCustomAttribute(GetType(VBFixedStringAttribute)), VBFixedStringAttribute)
 
             ' On lit la bonne longueur pour une chaine de caractere
-            Dim length = If(customAttributes IsNot Nothing, customAttributes.Length, 10)
+            Dim length = If(customAttributes IsNot Nothing, customAttributes.Length, 0)
             ' At end of file this returns fewer bytes without throwing.
             Dim loadedBytes = br.ReadBytes(length)
             ' TrimEnd drops the padding spaces written on save, so trailing spaces in a saved
