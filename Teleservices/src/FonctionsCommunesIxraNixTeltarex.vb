@@ -47,7 +47,7 @@ Public Module FonctionsCommunesIxraNixTeltarex
 
 
         Catch ex As Exception
-
+            Throw
         End Try
 
 
