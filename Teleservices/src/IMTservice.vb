@@ -257,16 +257,26 @@ Public Module IMTservice
                     PrintLine(98, "<errors>")
                     PrintLine(98, "     <error>")
                     PrintLine(98, "         <code>" & errorCode & "</code>")
-                    PrintLine(98, "         <message>" & message & "</message>")
+                    PrintLine(98, "         <message>" & System.Security.SecurityElement.Escape(message) & "</message>")
                     PrintLine(98, "     </error>")
                     PrintLine(98, "</errors>")
                     FileClose(98)
-                    medecinIMT.message = message
-                    gereErreur(methode)
                 Else
                 End If
+                medecinIMT.message = message
+                gereErreur(methode)
 
                 Exit Sub
+            Finally
+                If imtServiceClient.State = CommunicationState.Faulted Then
+                    imtServiceClient.Abort()
+                Else
+                    Try
+                        imtServiceClient.Close()
+                    Catch
+                        imtServiceClient.Abort()
+                    End Try
+                End If
             End Try
 
         Catch eServ As CommunicationObjectAbortedException
@@ -289,6 +299,7 @@ Public Module IMTservice
             Catch ex As Exception
                 message = "Votre connexion Internet semble ne pas fonctionner. Veuillez verifier vos branchements"
             End Try
+            ping.Dispose()
 
             Dim debugString As String = DateTime.Now.ToLongDateString() & ": cps = " & id_National & " : erreur = " & message
             My.Computer.FileSystem.WriteAllText(Application.StartupPath & "/TLSI/FisiIMT.log", debugString, True)
@@ -300,13 +311,13 @@ Public Module IMTservice
                 PrintLine(98, "<errors>")
                 PrintLine(98, "     <error>")
                 PrintLine(98, "         <code></code>")
-                PrintLine(98, "         <message>" & message & "</message>")
+                PrintLine(98, "         <message>" & System.Security.SecurityElement.Escape(message) & "</message>")
                 PrintLine(98, "     </error>")
                 PrintLine(98, "</errors>")
                 FileClose(98)
             Else
             End If
-            ' Unlike the fault path, this path always sets the message and runs the callback,
+            ' Like the fault path, this path always sets the message and runs the callback,
             ' whether or not directCall is set.
             medecinIMT.message = message
             gereErreur(methode)
