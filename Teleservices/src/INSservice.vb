@@ -201,13 +201,25 @@ Public Module INSservice
                             Dim timeIn As String = temps.InnerText
                             Dim dateReponseIntegre As Date = CType(timeIn, DateTime)
                             Dim difAge = DateDiff(DateInterval.Day, Date.Today, dateReponseIntegre)
-                            ' A cache hit only sets the IMT status and returns:
-                            ' handle_INS_response_verif is not run, and retourOK stays False.
+                            ' A cache hit is processed by handle_INS_response_verif and the
+                            ' callback is run as after a live call.
                             If (difAge >= 0) Then
                                 If progress Then bar.Value = 80
                                 docXml.Save(Application.StartupPath & "/TLSI/INSResponse.xml")
                                 If progress Then bar.Value = 100
                                 statutIMT_exec = StatutIMTType.IMT_OK
+                                handle_INS_response_verif(fichier)
+                                If (verificationSeulementSansInterface And Not verificationMiSeulementSansInterface) Then
+                                    If Not methode Is Nothing Then
+                                        If frmSync Is Nothing Then
+                                            methode.Invoke()
+                                        Else
+                                            frmSync.Invoke(methode)
+                                        End If
+                                    End If
+                                Else
+                                    afficheResultINS_verif(methode)
+                                End If
                                 Return
                             End If
                         End If
@@ -343,7 +355,7 @@ Public Module INSservice
                     PrintLine(98, "<errors>")
                     PrintLine(98, "     <error>")
                     PrintLine(98, "         <code>" & errorCode & "</code>")
-                    PrintLine(98, "         <message>" & message & "</message>")
+                    PrintLine(98, "         <message>" & System.Security.SecurityElement.Escape(message) & "</message>")
                     PrintLine(98, "     </error>")
                     PrintLine(98, "</errors>")
                     FileClose(98)
@@ -375,7 +387,7 @@ Public Module INSservice
                 PrintLine(98, "<errors>")
                 PrintLine(98, "     <error>")
                 PrintLine(98, "         <code></code>")
-                PrintLine(98, "         <message>" & message & "</message>")
+                PrintLine(98, "         <message>" & System.Security.SecurityElement.Escape(message) & "</message>")
                 PrintLine(98, "     </error>")
                 PrintLine(98, "</errors>")
                 FileClose(98)
@@ -559,6 +571,7 @@ Public Module INSservice
                         ctxBAM = customBamINS(ctxBAM)
                         beneficiaireINS = Create_beneficiaireINS(ServiceCommon.nom_usuel)
                         reqVit = New rechercherInsAvecCarteVitale(assertions1, ctxLPS, CreateMessageID(), ctxBAM, beneficiaireINS)
+                        xml = SerializeContenuToString(reqVit.RECVITALE, "https://qualiflps.services-ps.ameli.fr/lps")
                         injection1 = DeclareCS32.GetPrivateProfileInt("agrement", "injectionINS2", 0, tcecini)
                         If injection1 = 1 Then
                             Try
@@ -702,7 +715,7 @@ Public Module INSservice
                                     ' response is always read from INSResponse.xml, so each pass
                                     ' overwrites the previous answer in ins_assure.
                                     handle_INS_response(xml)
-                                    If ins_assure.code = "00" Or prenoms.Count = 1 Then
+                                    If ins_assure.code = "00" Or (prenoms.Count = 1 And Not continuerAveclieuNaissanceNull) Then
                                         Exit For
                                     End If
                                 Loop While continuerAveclieuNaissanceNull
@@ -753,7 +766,7 @@ Public Module INSservice
                     PrintLine(98, "<errors>")
                     PrintLine(98, "     <error>")
                     PrintLine(98, "         <code>" & errorCode & "</code>")
-                    PrintLine(98, "         <message>" & message & "</message>")
+                    PrintLine(98, "         <message>" & System.Security.SecurityElement.Escape(message) & "</message>")
                     PrintLine(98, "     </error>")
                     PrintLine(98, "</errors>")
                     FileClose(98)
@@ -788,7 +801,7 @@ Public Module INSservice
                 PrintLine(98, "<errors>")
                 PrintLine(98, "     <error>")
                 PrintLine(98, "         <code></code>")
-                PrintLine(98, "         <message>" & message & "</message>")
+                PrintLine(98, "         <message>" & System.Security.SecurityElement.Escape(message) & "</message>")
                 PrintLine(98, "     </error>")
                 PrintLine(98, "</errors>")
                 FileClose(98)
@@ -1046,9 +1059,9 @@ Public Module INSservice
         Dim annee As String = ""
         Dim mois As String = ""
         Dim jour As String = ""
-        ' An unknown year is asked for again while the answer is empty.
+        ' An unknown year is asked for again while the answer is empty or not numeric.
         If dates(0) = "0000" Then
-            Do While annee = ""
+            Do While annee = "" Or Not IsNumeric(annee)
                 annee = InputBox("Année de naissance du patient estimée", "Année non rensignée")
                 If annee = "" Or Not IsNumeric(annee) Then teleservices_librairie.afficherPopUp("Annee de naissance obligatoire ou incorrect ", PopupErreurType.OK, "")
             Loop
@@ -1059,7 +1072,7 @@ Public Module INSservice
         ' "1980-06-00" gives "1980-06-01". The input needs three dash-separated parts.
         If dates(1) = "00" And dates(2) = "00" Then
             mois = "12"
-            jour = "31 "
+            jour = "31"
         ElseIf dates(1) = "00" Then
             mois = "01"
             jour = dates(2)
@@ -1080,11 +1093,11 @@ Public Module INSservice
             docXml.Load(Application.StartupPath & "/TLSI/INSResponse.xml")
         End If
         ' A response without CrUnitaire is read as a search answer and saved through the search
-        ' path, whatever the verification flags are.
+        ' path, unless verificationSansMajINS is set.
         Dim b As XmlNodeList = docXml.DocumentElement.GetElementsByTagName("CrUnitaire")
         If b.Count = 0 Then
             handle_INS_response("", path_reponse)
-            enregistrerINSApresInterface()
+            If Not verificationSansMajINS Then enregistrerINSApresInterface()
             Exit Sub
         End If
 
