@@ -207,6 +207,7 @@ Public Module ImprimanteUtil
         Dim printSettings As New Spire.Pdf.Print.PdfPrintSettings
         printSettings.PrinterName = settingsInit.PrinterName
         pEvent.Print(printSettings)
+        pEvent.Close()
 
     End Sub
 
