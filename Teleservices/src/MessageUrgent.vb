@@ -19,6 +19,7 @@ Public Class MessageUrgent
             pos = texte.IndexOf("[http", pos)
             If pos >= 0 Then
                 pose = texte.IndexOf("]", pos)
+                If pose < 0 Then Exit While
                 Dim ancien As String = texte.Substring(pos, pose + 1 - pos)
                 Dim nouveau As String = "<a href=""" & ancien.Substring(1, ancien.Length - 2) & """>" & ancien & "</a>"
                 texte = texte.Remove(pos, ancien.Length)
