@@ -81,7 +81,7 @@ Public Module OutilsCDA
                             Dim CDA As Boolean = False
                             ' Vérifier CDA - Contien Stylesheet à 1
                             For Each monNode As Xml.XmlNode In myXML.ChildNodes
-                                If monNode.Name = "stylesheet" Then
+                                If monNode.Name = "xml-stylesheet" Then
                                     CDA = True
                                     Exit For
                                 End If
@@ -95,8 +95,12 @@ Public Module OutilsCDA
                                 File.Copy(fic, nomFicTemp)
                                 fic = nomFicTemp
                                 Dim fluxCDA As New FileStream(fic, FileMode.Open)
-                                Dim monDocumentCDA As CDAReader.CDAFile = CDAReader.getBinaryFileFromCDA(fluxCDA)
-                                fluxCDA.Close()
+                                Dim monDocumentCDA As CDAReader.CDAFile = Nothing
+                                Try
+                                    monDocumentCDA = CDAReader.getBinaryFileFromCDA(fluxCDA)
+                                Finally
+                                    fluxCDA.Close()
+                                End Try
                                 Dim nomFic As String = cheminRessourcesApplication + "/temp/" + "Fic" + DMPLibrary.ServicesDMP.XDSDocumentBaseService.getExtensionFromType(monDocumentCDA.typeFichier)
                                 StreamUtil.ExporterDataDansFichier(monDocumentCDA.contenuFichier, nomFic)
                                 fic = nomFic
@@ -149,7 +153,7 @@ Public Module OutilsCDA
         Else
             indW -= 1
         End If
-        Dim mot = w(indW)
+        Dim mot = If(indW >= 0, w(indW), "")
         While True
             indW -= 1
             If indW < 0 Then Exit While
