@@ -238,6 +238,7 @@ L0:
                 MsgBox("ATTENTION : le chemin des données correspondant à LABOFISI/CABFISI/FISI est incorrect." & vbCrLf & "Vérifiez votre configuration dans Paramètres/Paramètres du module de communication/Mots de passe." & vbCrLf & vbCrLf & "Vous ne devez pas utiliser le module de communication avant d'avoir résolu ce problème...", MsgBoxStyle.Exclamation, titreModuleCommunication)
             End If
         End If
+        dbpara.Close()
 
         ' Any error in this block is swallowed, and every step after it is skipped without a
         ' message.
@@ -488,7 +489,7 @@ L0:
             nomicone = chemicone
         End If
 
-        rs1 = mydbf.OpenRecordset("select * from consultation where identifiant = " & nopat, DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
+        rs1 = mydbf.OpenRecordset("select * from consultation where identifiant = " & nopat & " order by identconsultation", DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
         If rs1.EOF Then
             idx = 0
         Else
@@ -648,6 +649,7 @@ L0:
             db = openDatabaseMdbOuSql(chemPatafisi)
             integ_bd = db
         End If
+        prs.Close()
     End Sub
 
     ''' <summary>
@@ -818,6 +820,7 @@ L0:
             Else
                 retour.idPatient = id_dans_table
             End If
+            Return retour
         End If
 
         If rs Is Nothing Then
@@ -1204,6 +1207,7 @@ L0:
                 retour.Add(r)
                 rs.MoveNext()
             End While
+            rs.Close()
         End If
 
         Return retour
@@ -1336,7 +1340,7 @@ L0:
                             ' bio
                             integ_bd.Execute("Delete * FROM BioLigneExamen WHERE id_exam = " & tableidentifiant(1))
                             Dim rs As DAO.Recordset = integ_bd.OpenRecordset("Select * FROM BioExamen WHERE id_ex = " & tableidentifiant(1))
-                            rs.Delete()
+                            If Not rs.EOF Then rs.Delete()
                             rs.Close()
                         End If
                     End If
@@ -1400,13 +1404,14 @@ L0:
     Public Function lireLigneD(ByRef str As String) As String
 
         lireLigneD = lireLigne(str)
-        If str.Length > lireLigneD.Length Then
+        Dim longueurLue As Integer = longueurLigneLue(str)
+        If str.Length > longueurLue Then
             ' lireLigne keeps only the CR of a CRLF pair, so the LF right after it is skipped
             ' here. Without this, the next read would return an empty line.
-            If str.Chars(lireLigneD.Length - 1) = Chr(13) And str.Chars(lireLigneD.Length) = Chr(10) Then
-                str = str.Substring(lireLigneD.Length + 1)
+            If str.Chars(longueurLue - 1) = Chr(13) And str.Chars(longueurLue) = Chr(10) Then
+                str = str.Substring(longueurLue + 1)
             Else
-                str = str.Substring(lireLigneD.Length)
+                str = str.Substring(longueurLue)
             End If
         Else
             str = ""
@@ -1454,6 +1459,19 @@ L0:
         lireLigne = retG
     End Function
 
+    Private Function longueurLigneLue(str As String) As Integer
+        For i As Integer = 0 To str.Length - 1
+            If str.Chars(i) = Chr(13) Or str.Chars(i) = Chr(10) Then
+                If i > 0 AndAlso str.Chars(i - 1) = "="c Then
+                    If i < str.Length - 1 AndAlso str.Chars(i + 1) = Chr(10) Then i += 1
+                Else
+                    Return i + 1
+                End If
+            End If
+        Next
+        Return str.Length
+    End Function
+
     ''' <summary>
     ''' Removes a leading "Dr ", "Dr. " or "Docteur " title, case-insensitively. The tests run
     ''' in that order, each on the result of the one before, so "Dr Dr. X" gives "X".
@@ -1486,11 +1504,11 @@ L0:
 
         ' For the second and later messages of a file, lines are skipped until niem reaches
         ' finResult(noMess - 1). That count must be a whole number of at least 1, because niem
-        ' is compared only after the first read. When finResult has fewer than noMess - 1
+        ' is compared only after the first read. When finResult has fewer than noMess
         ' entries, nothing is skipped.
         If noMess > 1 Then
             Do
-                If finResult.Length < noMess - 1 Then
+                If finResult.Length < noMess Then
                     Exit Do
                 End If
                 System.Windows.Forms.Application.DoEvents()
@@ -1654,6 +1672,7 @@ L0:
                     ' found.
                     rscorres.Fields("ttx").Value = findexename(chemicorres)
                     rscorres.Update(1, False)
+                    rscorres.Close()
                     resultintegration = "OK (Courriers)"
                     Log("               Intégration dans IxraNix : " & resultintegration)
                 End If
@@ -1684,6 +1703,7 @@ L0:
                     rscorres.Fields("nom").Value = TITRE_CRO_HPRIM & Today.ToString("dd/MM/yyyy")
                     rscorres.Fields("ttx").Value = findexename(chemicorres)
                     rscorres.Update(1, False)
+                    rscorres.Close()
                     resultintegration = "OK (C.R.O.)"
                     Log("               Intégration dans IxraNix : " & resultintegration)
                 End If
@@ -1735,7 +1755,11 @@ L0:
                             ' forced, and its result is returned unchanged.
                             traiterMessage.forcerIdentPatientCDA = identpatient
                             aj_numero_historique = NoHistoAmodifier
-                            Return traiterMessage.traiteCDAZip(pj_hprim)
+                            Dim retourZip As Boolean = traiterMessage.traiteCDAZip(pj_hprim)
+                            If GetPrivateProfileInt("options", "transaction", 0, Filenameini) = 1 Then
+                                DAODBEngine_definst.CommitTrans()
+                            End If
+                            Return retourZip
                         End If
                     End If
 
@@ -1783,6 +1807,7 @@ L0:
                         rscorres.Fields("type").Value = 9999
                     End If
                     rscorres.Update(1, False)
+                    rscorres.Close()
 
                     CreerObjetIxraNixDansConsult(ModObjConsult, dbixranix, identpatient, nocorres)
 
@@ -1795,10 +1820,15 @@ L0:
                             rschisto.Fields("patient").Value = identpatient
                             rschisto.Update(1, False)
                         End If
+                        rschisto.Close()
 
                         'GENERATION BIOLOGIE AVEC COMM
                         Dim retour As Boolean = biologie.BioIntegerDansIxraNix(dbkermed, dbixranix, NoHistoAmodifier, nocorres, medPrescripteurBio)
-                        resultintegration = "OK (Biologie, Corresp.)"
+                        If retour Then
+                            resultintegration = "OK (Biologie, Corresp.)"
+                        Else
+                            resultintegration = "OK (Correspondances)"
+                        End If
                         Log("               Intégration dans IxraNix : " & resultintegration)
                     Else
                         resultintegration = "OK (Correspondances)"
@@ -1855,6 +1885,7 @@ L0:
                 rschisto.Fields("lu").Value = False
                 rschisto.Fields("associeaunumero").Value = aj_numero_historique
                 rschisto.Update(1, False)
+                rschisto.Close()
             Else
                 If integrerdansfm Then
                     ' Mettre à jour la ligne historique on met à jour le statut si transmis avec succés
@@ -1882,6 +1913,7 @@ L0:
                         rschisto.Fields("etat").Value = 0
                         rschisto.Update(1, False)
                     End If
+                    rschisto.Close()
 
                 End If 'If integrerdansfm Then
             End If 'genererlignehistorique
