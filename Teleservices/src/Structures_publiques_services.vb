@@ -53,6 +53,7 @@ Public Class WebSocketClient
                     Exit Sub
                 Else
                     _TcpClient.Close()
+                    Exit While
                 End If
 
             End While
@@ -141,7 +142,7 @@ Public Class WebSocketClient
                 Dim i As Integer = 0
 
                 'apply mask to the message
-                For j As Integer = msgLength To msgLength + msgLengthAdd 'Data + padding
+                For j As Integer = msgLength + 4 To msgLength + 3 + msgLengthAdd 'Data
                     decoded(i) = bytes(j) Xor masks((i Mod 4))
                     i = i + 1
                 Next
@@ -166,15 +167,14 @@ Public Class WebSocketClient
                         End While
                         data2(dataIndex) = 0 'terminal 0
 
-                        Dim receivedData As String = Text.Encoding.UTF8.GetString(data2)
+                        Dim receivedData As String = Text.Encoding.UTF8.GetString(data2, 0, dataIndex)
                         If messageReceivedHandler IsNot Nothing Then messageReceivedHandler.Invoke(receivedData)
 
                     Case 2
 
                         Dim receivedData As String = Text.Encoding.UTF8.GetString(decoded)
 
-                        Dim response As Byte() = Text.Encoding.UTF8.GetBytes("Binary Recieved")
-                        nwStream.Write(response, 0, response.Length)
+                        envoyerMessage("Binary Recieved")
 
                     Case 9
 
@@ -205,7 +205,13 @@ Public Class WebSocketClient
         Dim fr As Byte = CByte(129)
         Dim frameHeader As Byte() = New Byte(1) {fr, 0}
 
-        frameHeader(1) = Convert.ToByte(frameBytes.Length)
+        If frameBytes.Length <= 125 Then
+            frameHeader(1) = Convert.ToByte(frameBytes.Length)
+        ElseIf frameBytes.Length <= 65535 Then
+            frameHeader = New Byte(3) {fr, 126, CByte((frameBytes.Length >> 8) And 255), CByte(frameBytes.Length And 255)}
+        Else
+            frameHeader = New Byte(9) {fr, 127, 0, 0, 0, 0, CByte((frameBytes.Length >> 24) And 255), CByte((frameBytes.Length >> 16) And 255), CByte((frameBytes.Length >> 8) And 255), CByte(frameBytes.Length And 255)}
+        End If
         Dim frame As Byte() = New Byte(frameHeader.Length + frameBytes.Length - 1) {}
         Dim offset As Integer = 0
         Buffer.BlockCopy(frameHeader, 0, frame, offset, frameHeader.Length)
@@ -233,6 +239,7 @@ Public Class WebSocketServer
     Private WithEvents PendingCheckTimer As New System.Timers.Timer(500)
     Private WithEvents ClientDataAvailableTimer As New System.Timers.Timer(50)
     Private _ClientCollection As List(Of WebSocketClient)
+    Private ReadOnly _clientLock As New Object()
 
     Public Property ClientCollection As List(Of WebSocketClient)
         Get
@@ -261,21 +268,25 @@ Public Class WebSocketServer
 
     Private Sub ClientDataAvailableTimer_Elapsed(sender As Object, e As Timers.ElapsedEventArgs) Handles ClientDataAvailableTimer.Elapsed
 
-        ClientCollection.RemoveAll(AddressOf isClientDisconnected)
+        SyncLock _clientLock
+            ClientCollection.RemoveAll(AddressOf isClientDisconnected)
 
-        If ClientCollection.Count < 1 Then
-            ClientDataAvailableTimer.Stop()
-        End If
+            If ClientCollection.Count < 1 Then
+                ClientDataAvailableTimer.Stop()
+            End If
 
-        For Each client As WebSocketClient In ClientCollection
-            client.CheckForDataAvailability2()
-        Next
+            For Each client As WebSocketClient In ClientCollection
+                client.CheckForDataAvailability2()
+            Next
+        End SyncLock
 
     End Sub
 
     Public Sub Client_Connected(ByVal sender As Object, ByRef client As WebSocketClient) Handles Me.OnClientConnect
 
-        ClientCollection.Add(client)
+        SyncLock _clientLock
+            ClientCollection.Add(client)
+        End SyncLock
 
         AddHandler client.onClientDisconnect, AddressOf Client_Disconnected
 
