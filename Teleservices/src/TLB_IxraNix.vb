@@ -143,6 +143,7 @@ Public Class TLB_IxraNix
         rec.Update()
         rec.Close()
         rec = Nothing
+        creerobjetinfoconsult = identobj
     End Function
     Public Function Creercorrespondancelienfichier(ByRef db As DAO.Database, ByVal identpatient As Integer, ByVal dateconsult As DateTime, ByVal consultant As String, ByVal nom As String, ByVal identc As Integer, ByVal ficentree As String, ByVal chemin As String, ByVal avecobjinfo As Boolean, Optional ByRef identconsult As Integer = Nothing, Optional ByRef identobj As Integer = Nothing) As Integer
         Dim ident As Integer
@@ -177,6 +178,7 @@ Public Class TLB_IxraNix
                 ident = creerobjetinfoconsult(db, identpatient, dateconsult, "cor" & Support.Format(ident, "#####0"), chemin, identconsult, identobj)
             End If
         End If
+        Creercorrespondancelienfichier = ident
     End Function
     Public Function Creercorrespondancedepuisrtf(ByRef db As DAO.Database, ByVal identpatient As Integer, ByVal dateconsult As DateTime, ByVal consultant As String, ByVal nom As String, ByVal rtf As String, ByVal identc As Integer, ByVal chemin As String, ByVal avecobjinfo As Boolean, Optional ByRef identconsult As Integer = Nothing, Optional ByRef identobj As Integer = Nothing) As Integer
         Dim ident As Integer
@@ -192,6 +194,7 @@ Public Class TLB_IxraNix
             ' CreerLienFichier.
             ident = creerobjetinfoconsult(db, identpatient, dateconsult, "cor" & Support.Format(identc, "#####0"), chemin, identconsult, identobj)
         End If
+        Creercorrespondancedepuisrtf = ident
     End Function
     Public Function Creercourrierdepuisrtf(ByRef db As DAO.Database, ByVal identpatient As Integer, ByVal dateconsult As DateTime, ByVal consultant As String, ByVal nom As String, ByVal rtf As String, ByVal identc As Integer, ByVal chemin As String, ByVal avecobjinfo As Boolean, Optional ByRef identconsult As Integer = Nothing, Optional ByRef identobj As Integer = Nothing) As Integer
         Dim ident As Integer
@@ -204,6 +207,7 @@ Public Class TLB_IxraNix
             identobj = identobj + 1
             ident = creerobjetinfoconsult(db, identpatient, dateconsult, "cou" & Support.Format(identc, "#####0"), chemin, identconsult, identobj)
         End If
+        Creercourrierdepuisrtf = ident
     End Function
 
     Public Function VersionBaseIxraNix(ByRef d As DAO.Database) As Integer
