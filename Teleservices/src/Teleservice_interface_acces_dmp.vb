@@ -187,14 +187,14 @@ Public MustInherit Class Teleservice_interface_acces_dmp
 
             If insDb.EOF = False And insDb.BOF = False Then
                 Dim tmpNirIndividu As String
-                tmpNirIndividu = CType(insDb.Fields("Nom").Value, String)
-                If Not IsDBNull(tmpNirIndividu) Then INSservice.ins_verif.TraitsIdentiteIndividu.NomNaissance = tmpNirIndividu
-                tmpNirIndividu = CType(insDb.Fields("Prenoms").Value, String)
-                If Not IsDBNull(tmpNirIndividu) Then INSservice.ins_verif.TraitsIdentiteIndividu.ListePrenom = tmpNirIndividu
+                If IsDBNull(insDb.Fields("Nom").Value) Then tmpNirIndividu = Nothing Else tmpNirIndividu = CType(insDb.Fields("Nom").Value, String)
+                If tmpNirIndividu IsNot Nothing Then INSservice.ins_verif.TraitsIdentiteIndividu.NomNaissance = tmpNirIndividu
+                If IsDBNull(insDb.Fields("Prenoms").Value) Then tmpNirIndividu = Nothing Else tmpNirIndividu = CType(insDb.Fields("Prenoms").Value, String)
+                If tmpNirIndividu IsNot Nothing Then INSservice.ins_verif.TraitsIdentiteIndividu.ListePrenom = tmpNirIndividu
                 INSservice.ins_verif.TraitsIdentiteIndividu.LieuNaissance = videsinull(insDb.Fields("LieuNaissance"))
                 If INSservice.ins_verif.TraitsIdentiteIndividu.LieuNaissance.Length = 0 Then INSservice.ins_verif.TraitsIdentiteIndividu.LieuNaissance = Nothing
-                tmpNirIndividu = CType(insDb.Fields("Sexe").Value, String)
-                If Not IsDBNull(tmpNirIndividu) Then INSservice.ins_verif.TraitsIdentiteIndividu.Sexe = tmpNirIndividu
+                If IsDBNull(insDb.Fields("Sexe").Value) Then tmpNirIndividu = Nothing Else tmpNirIndividu = CType(insDb.Fields("Sexe").Value, String)
+                If tmpNirIndividu IsNot Nothing Then INSservice.ins_verif.TraitsIdentiteIndividu.Sexe = tmpNirIndividu
                 tmpNirIndividu = CType(insDb.Fields("InsC").Value, String)
                 ' The two splits agree only for 15 characters: a 13-character number and a
                 ' 2-character key. A value shorter than 13 characters throws and ends the load
@@ -269,8 +269,9 @@ Public MustInherit Class Teleservice_interface_acces_dmp
     ''' </summary>
     Public Overridable Sub setErreurIdentitePatient(idPatient As String, erreur As String, erreurDeVerification As Boolean)
         Dim requete As String = "select * from StatutIns where idPatient=" & Trim(Str(idPatient)) & " ORDER BY DateVerif DESC"
+        Dim insDb As DAO.Recordset = Nothing
         Try
-            Dim insDb As DAO.Recordset = structures_publiques_dmp.dbaseDMP.OpenRecordset(requete, DAO.RecordsetTypeEnum.dbOpenDynaset)
+            insDb = structures_publiques_dmp.dbaseDMP.OpenRecordset(requete, DAO.RecordsetTypeEnum.dbOpenDynaset)
 
             If insDb.EOF = False And insDb.BOF = False Then
                 insDb.Edit()
@@ -279,6 +280,8 @@ Public MustInherit Class Teleservice_interface_acces_dmp
             End If
         Catch ex As Exception
 
+        Finally
+            If insDb IsNot Nothing Then insDb.Close()
         End Try
     End Sub
 
@@ -310,7 +313,7 @@ Public MustInherit Class Teleservice_interface_acces_dmp
         End If
         Try
 
-            Dim requete As String = "select * from StatutIns where NIRINDIVIDU='" & Trim(Str(insPatient)) & "' ORDER BY DateVerif DESC"
+            Dim requete As String = "select * from StatutIns where NIRINDIVIDU='" & Trim(insPatient) & "' ORDER BY DateVerif DESC"
             Dim insDb As DAO.Recordset = structures_publiques_dmp.dbaseDMP.OpenRecordset(requete, DAO.RecordsetTypeEnum.dbOpenDynaset)
 
             mytable = rafraichirIndividusINSDeRecordset(insDb)
