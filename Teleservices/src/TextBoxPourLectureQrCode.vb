@@ -21,11 +21,13 @@ Public Class TextBoxPourLectureQrCode
     End Sub
 
     ''' <summary>
-    ''' For WM_PAINT (&amp;HF) the base painting is skipped and the image is stretched over the
-    ''' whole box, so any scanned text is held in Text but never drawn.
+    ''' For WM_PAINT (&amp;HF) the base painting runs first (it ends the paint request) and the
+    ''' image is then stretched over the whole box, so any scanned text is held in Text but never
+    ''' drawn.
     ''' </summary>
     Protected Overrides Sub WndProc(ByRef e As Message)
         If e.Msg = &HF Then
+            MyBase.WndProc(e)
             Using g As Graphics = Graphics.FromHwnd(Handle)
                 If img2 IsNot Nothing Then g.DrawImage(img2, 0, 0, Width, Height)
             End Using
