@@ -100,11 +100,15 @@ Public Module accesAPCV
                 If resultat.CodeStatut = ServiceSignAPCV.CodeStatutSignerVitaleType.Item4 Then
                     If MsgBox("Nombre de signatures maximales autorisées atteint, voulez vous recommencer l'authentification ?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                         recommencerAuth = True
+                    Else
+                        Return Nothing
                     End If
                 End If
                 If resultat.CodeStatut = ServiceSignAPCV.CodeStatutSignerVitaleType.Item1 Then
                     If MsgBox("Contexte Non valide, voulez vous recommencer l'authentification ?", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
                         recommencerAuth = True
+                    Else
+                        Return Nothing
                     End If
                 End If
             End If
