@@ -90,15 +90,16 @@ Public Module accesIMT
         Else
 
             If parametresIMT.useVitale Then
-                ' An exception from card initialisation is swallowed and the query goes on. Only a
-                ' False return stops it.
+                ' An exception from card initialisation is logged and stops the query, as a False
+                ' return does.
                 Try
                     If Not initialiser_carte_vitale(G_resVitale, CVcompteur) Then
                         Return False
                     End If
 
                 Catch ex As Exception
-
+                    log("exception dans appeler IMT : " & ex.Message & " " & ex.StackTrace)
+                    Return False
                 End Try
             End If
 
