@@ -136,11 +136,11 @@ Public Module accesINS
             Else
                 longueurChaineIni = GetPrivateProfileString("general", "instanceTranscam", "", valeurInstanceTranscam, 255, iniPath)
             End If
-            ' When the key is missing, a new GUID is written to tcecini, so later calls reuse the
-            ' same instance id.
+            ' When the key is missing, a new GUID is written to the ini file that was read, so later
+            ' calls reuse the same instance id.
             If longueurChaineIni = 0 Then
                 valeurInstanceTranscam = Guid.NewGuid.ToString()
-                WritePrivateProfileString("general", "instanceTranscam", valeurInstanceTranscam, structures_publiques_generales.tcecini)
+                WritePrivateProfileString("general", "instanceTranscam", valeurInstanceTranscam, If(iniPath, structures_publiques_generales.tcecini))
             Else
                 valeurInstanceTranscam = Left(valeurInstanceTranscam, longueurChaineIni)
             End If
@@ -288,7 +288,9 @@ Public Module accesINS
 
         ' When no image was produced, an empty string is returned instead of RTF.
         If DataMatrixBitMap IsNot Nothing Then
-            Return ePrescription.InsertWmfImage(DataMatrixBitMap, widthW, heightW)
+            Dim rtfImage = ePrescription.InsertWmfImage(DataMatrixBitMap, widthW, heightW)
+            DataMatrixBitMap.Dispose()
+            Return rtfImage
         End If
         Return ""
 
@@ -309,6 +311,7 @@ Public Module accesINS
                 individuInsSQL.DateNaissance = dateNaissance
                 Dim recapAfficheIns = New ResultINS(individuInsSQL, Nothing)
                 recapAfficheIns.ShowDialog()
+                recapAfficheIns.Dispose()
                 Exit Sub
 
             End If
