@@ -13,7 +13,7 @@ Public Class choixsitucps2
     Private Sub Command1_Click(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles Command1.Click
         ' List indexes start at 0 but situcps is read from index 1, hence the +1. If the specialty
         ' in field 13 is rejected, the dialog stays open and nothing is set.
-        If Not estSpecialiteValide(Val(situcps(List1.SelectedIndex + 1).Fields(13)), pourRemplacant) Then
+        If Not estSpecialiteValide(Val(If(situcps Is Nothing, situcps2(List1.SelectedIndex + 1).Fields(13), situcps(List1.SelectedIndex + 1).Fields(13))), pourRemplacant) Then
             Exit Sub
         End If
 
