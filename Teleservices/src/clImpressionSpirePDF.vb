@@ -22,7 +22,7 @@ Public Class clImpressionSpirePDF
         Dim ratio As Single = 1.4151261 'Inch vs mm
 
         Dim ftPdf As New Spire.Pdf.Graphics.PdfTrueTypeFont(ft)
-        page.Canvas.DrawString(str, ftPdf, br.getBrush(), New RectangleF(rect.X / ratio, rect.Y / ratio, CInt(rect.Width / ratio), CInt(rect.Height)))
+        page.Canvas.DrawString(str, ftPdf, br.getBrush(), New RectangleF(rect.X / ratio, rect.Y / ratio, CInt(rect.Width / ratio), CInt(rect.Height / ratio)))
     End Sub
 
     Public Sub drawStringPos(str As String, ft As Drawing.Font, br As Teleservices.clBrush, x As Single, y As Single) Implements clImpression.drawStringPos
