@@ -30,15 +30,17 @@ Public Class clImpressionStandard
     End Sub
 
     Public Sub drawLine(col As Color, penWidth As Integer, x As Single, y As Single, x2 As Single, y2 As Single) Implements clImpression.drawLine
-        Dim p As New Pen(col)
-        p.Width = penWidth
-        ev.Graphics.DrawLine(p, x, y, x2, y2)
+        Using p As New Pen(col)
+            p.Width = penWidth
+            ev.Graphics.DrawLine(p, x, y, x2, y2)
+        End Using
     End Sub
 
     Public Sub drawRectangle(rect As RectangleF, color1 As Color, color2 As Color) Implements clImpression.drawRectangle
         ' Fills with a left-to-right gradient from color1 to color2.
-        Dim b As New System.Drawing.Drawing2D.LinearGradientBrush(rect, color1, color2, System.Drawing.Drawing2D.LinearGradientMode.Horizontal)
-        ev.Graphics.FillRectangle(b, rect)
+        Using b As New System.Drawing.Drawing2D.LinearGradientBrush(rect, color1, color2, System.Drawing.Drawing2D.LinearGradientMode.Horizontal)
+            ev.Graphics.FillRectangle(b, rect)
+        End Using
     End Sub
 
     Public Sub setMorePage(morePage As Boolean) Implements clImpression.setMorePage
