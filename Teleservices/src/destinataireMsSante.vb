@@ -29,7 +29,7 @@ Public Class destinataireMsSante
         ' Consent and INS checks run only when a current patient exists. Otherwise the typed
         ' address is accepted as it is.
         If identPatient > 0 Then
-            If ins Is Nothing Then
+            If ins Is Nothing And forceSansIns = False Then
                 afficherPopUp("Pas d'INS Qualifié pour ce patient, veuillez lancer la vérification de l'INS auparavant", PopupErreurType.information, "")
                 destinataire = ""
                 Me.Close()
@@ -37,7 +37,7 @@ Public Class destinataireMsSante
             End If
 
             'BLQ/AUT Patient et Autorisé a recevoir des document sur sa messagerie santé.
-            If ins.ins_histo.Count > 0 Then
+            If ins IsNot Nothing AndAlso ins.ins_histo.Count > 0 Then
                 ' The patient address is the first INS history identifier, then its key, then the
                 ' patient domain. Option Compare Text makes this = case-insensitive, while the
                 ' Contains tests below stay case-sensitive.
@@ -181,7 +181,7 @@ Public Class destinataireMsSante
             End If
         Else
             Dim rcs As DAO.Recordset = teleservices_librairie.getRecordsetPatientCourant
-            tbDestinataire.Text = rcs.Fields("telsup4").Value
+            tbDestinataire.Text = videsinull(rcs.Fields("telsup4"))
             rcs.Close()
         End If
 
@@ -207,6 +207,7 @@ Public Class destinataireMsSante
             Button3.Enabled = truesinull(rc.Fields("auto_trans_MSS_pat"))
             Button4.Enabled = truesinull(rc.Fields("auto_trans_MSS_med"))
         End If
+        rc.Close()
 
         ' Ajoutez une initialisation quelconque après l'appel InitializeComponent().
 
@@ -308,6 +309,7 @@ Public Class destinataireMsSante
                 recherche.infosMedecin.tel = "0148199800"
                 recherche.infosMedecin.IdentificationNationalePP = "899900093586"
             End If
+            dests.Clear()
             dests.Add(recherche.infosMedecin)
 
         End If
@@ -317,7 +319,9 @@ Public Class destinataireMsSante
     Public Shared Function recupererDestinataireMsSante(codeType As String, Optional bloquer As Boolean = True, Optional destinataire As String = "") As destinataireMsSante
         Dim dest As New destinataireMsSante(codeType, bloquer)
         dest.destinataire = destinataire
-        dest.ShowDialog()
+        If dest.ShowDialog() <> Windows.Forms.DialogResult.OK Then
+            Return Nothing
+        End If
         If dest.destinataire.Length > 4 Then
             If dest.destinataire.Contains("@") Then
                 If dest.destinataire.Contains(".") Then
