@@ -503,6 +503,7 @@ erreur:
             ' the screen to use.
             If monProcess.MainWindowHandle <> IntPtr.Zero And Not parentControl Is Nothing Then ' :-/ fenetre toute petite pour debutder, et juste après le WaitForInputIdle, elle va d'un seul coup grandir, en faisant un coup à droite ...
                 Call GetWindowRect(monProcess.MainWindowHandle, rect)
+                rect = Rectangle.FromLTRB(rect.X, rect.Y, rect.Width, rect.Height)
                 Dim ecranFenetre As Screen = System.Windows.Forms.Screen.FromControl(parentControl)
                 Dim xfenetre As Double = ecranFenetre.WorkingArea.Left + ecranFenetre.Bounds.Width / 2 - rect.Width / 2
                 Dim yfenetre As Double = ecranFenetre.WorkingArea.Top + ecranFenetre.Bounds.Height * 0.85 / 2 - rect.Height / 2
@@ -523,7 +524,7 @@ erreur:
                 Log("Erreur installation : " & Trim(Str(monProcess.ExitCode)))
                 Result = MsgBox("Erreur " & Trim(Str(monProcess.ExitCode)) & " pendant l'exécution de " & l_exe, MsgBoxStyle.AbortRetryIgnore)
                 If Result = MsgBoxResult.Retry Then
-                    counter = monProcess.ExitCode
+                    counter = 1
                     Log("Erreur installation : retry")
                 End If
                 If Result = MsgBoxResult.Abort Then
@@ -575,7 +576,7 @@ erreur:
             End If
             If positiondeb = 0 Then
                 positiondeb = InStr(List1.Text, " : ", CompareMethod.Text)
-                positiondeb = positiondeb + 4
+                If positiondeb > 0 Then positiondeb = positiondeb + 4
             End If
 
             appli = Space(255)
@@ -597,7 +598,7 @@ erreur:
                                 If Len(winroot) = 10 Then 'appel du shell software de windows implemétant fisifisiniadmin pour les ini, faire un appel direct à fisiniadmin : plus rapide, et pas de souci avec le nom de répertoire windows ou pas (non nommé en dur pour vista ...)
                                     execution_synchrone(winroot & "\" & "fisiniadmin.exe", winroot & "\" & Text, parentControl)
                                 Else
-                                    execution_synchrone("notepad.exe", winroot & "\" & Text, parentControl)
+                                    execution_synchrone(winroot & "\" & "notepad.exe", winroot & "\" & Text, parentControl)
                                 End If
                             Else
                                 MsgBox("fichier : " & winroot & "\" & Text & " non existant.", MsgBoxStyle.Exclamation, "Attention")
@@ -605,7 +606,7 @@ erreur:
                             End If
                         Else
                             If Dir(Text, FileAttribute.Normal) <> "" Then
-                                If Len(path) = 10 And InStr(path.ToLower, "windows".ToLower, CompareMethod.Text) > 0 Then
+                                If Len(path) = 11 And InStr(path.ToLower, "windows".ToLower, CompareMethod.Text) > 0 Then
                                     execution_synchrone(winroot & "\" & "fisiniadmin.exe", Text, parentControl)
                                 Else
                                     execution_synchrone(winroot & "\" & "notepad.exe", Text, parentControl)
@@ -765,9 +766,9 @@ erreur:
             insc = ""
             calculer_insc = False
         Else
-            ' The first name is cut to 10 characters after normalization but is never padded, so a
-            ' shorter name gives a shorter string to hash.
-            prenomInsc = Left(normalizepourinsc(prenom), 10)
+            ' The first name is cut to 10 characters after normalization and padded with spaces to
+            ' its 10-character field.
+            prenomInsc = Left(normalizepourinsc(prenom), 10).PadRight(10)
             dateInsc = Datenaissance
             nirInsc = NIR
             chaine = prenomInsc & dateInsc & nirInsc
@@ -798,10 +799,10 @@ erreur:
     End Function
 
     ''' <summary>
-    ''' Any non-numeric value, not only Null, yields ValeurSiNull, text included.
+    ''' Only Null yields ValeurSiNull; any other value, text included, is returned as stored.
     ''' </summary>
     Function remplaceChaineSiNull(ByVal champbdd As DAO.Field, ByVal ValeurSiNull As String) As String
-        If IsDBNull(champbdd.Value) Or Not IsNumeric(champbdd.Value) Then
+        If IsDBNull(champbdd.Value) Then
             remplaceChaineSiNull = ValeurSiNull
         Else
             remplaceChaineSiNull = champbdd.Value
