@@ -8,6 +8,11 @@ Public Class FrmAuthentificationAppliCarteVitale
         Me.Close()
     End Sub
 
+    Private Sub FrmAuthentificationAppliCarteVitale_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        factory.cardReader.lireVitaleAPCV = saveAPCV
+        frmLectQrCode.frmQrCode.majIdPrescAPCV = saveAPCVQrCode
+    End Sub
+
     Private Sub FrmAuthentificationAppliCarteVitale_Load(sender As Object, e As EventArgs) Handles Me.Load
         ' Keep the previous NFC and QR handlers so Cancel or a received token can put them back;
         ' otherwise later reads would keep calling this closed window.
