@@ -350,11 +350,11 @@ ALTER DATABASE {nomSql(oldName)} MODIFY FILE (NAME = {nomSql(oldName & "_log")},
                     ' server name. Example: "\\SRV\Share\App" gives "\\SRV".
                     chemiSQL = cheminTheorique.Substring(0, cheminTheorique.IndexOf("\", 3))
                 Else
-                    dictDrives = GetMappedDrives()
+                    Dim drivesMappes = GetMappedDrives()
                     Dim lettreSql2 As String = lettreSQL.ToUpper() & ":"
-                    If dictDrives.ContainsKey(lettreSql2) Then
-                        chemiSQL = dictDrives(lettreSql2).Substring(0,
-                            dictDrives(lettreSql2).Replace("/", "\").IndexOf("\", 3))
+                    If drivesMappes.ContainsKey(lettreSql2) Then
+                        chemiSQL = drivesMappes(lettreSql2).Substring(0,
+                            drivesMappes(lettreSql2).Replace("/", "\").IndexOf("\", 3))
                     Else
                         Dim drives = GetDriveType(lettreSql2)
                         ' A local drive that exists maps to ".", which means the SQL Server runs
@@ -369,6 +369,7 @@ ALTER DATABASE {nomSql(oldName)} MODIFY FILE (NAME = {nomSql(oldName & "_log")},
                     WritePrivateProfileString(sectionIni, keyIni, lettreSQL, fichiersIniMapSQL)
                     keyIni = "chemin" & index
                     WritePrivateProfileString(sectionIni, keyIni, chemiSQL, fichiersIniMapSQL)
+                    dictDrives.Add(lettreSQL, chemiSQL)
                 End If
             Else
                 chemiSQL = dictDrives(lettreSQL)
@@ -399,7 +400,7 @@ ALTER DATABASE {nomSql(oldName)} MODIFY FILE (NAME = {nomSql(oldName & "_log")},
             While Not rsdb.EOF
                 Log("add chemin : " & rsdb.Fields("cheminPartage").Value)
                 ' A duplicate cheminPartage throws here.
-                cheminsBases.Add(rsdb.Fields("cheminPartage").Value, rsdb.Fields("prefixBase").Value)
+                cheminsBases.Add(CStr(rsdb.Fields("cheminPartage").Value).ToUpper(), rsdb.Fields("prefixBase").Value)
                 rsdb.MoveNext()
             End While
             rsdb.Close()
