@@ -169,7 +169,7 @@ Public Module interface_generale
     Public Function estOestrogenique(ByRef strSAM As String) As Boolean
         strSAM = SupprimeTousLesAccents(strSAM.ToLower).ToUpper
         If strSAM.Contains("EYHINYLESTRADIOL") Or strSAM.Contains("ESTRADIOL") _
-            Or strSAM.Contains("VALERATE") Or strSAM.Contains("HEMILHYDRATE") Then
+            Or strSAM.Contains("VALERATE D'ESTRADIOL") Or strSAM.Contains("HEMILHYDRATE") Then
             Return True
         Else
             Return False
