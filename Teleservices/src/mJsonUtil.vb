@@ -40,6 +40,7 @@ Public Module mJsonUtil
 
         For i As Integer = 0 To listeElements.Length - 1
             Dim listeElementsSimples() As String = listeElements(i).Split(""""c)
+            Dim decalage As Integer = If(ajoutedanslavaleur, 1, 0)
             If ajoutedanslavaleur Then
                 valeur &= ","
                 If listeElementsSimples.Length > 1 Then
@@ -53,22 +54,26 @@ Public Module mJsonUtil
             End If
 
             For j As Integer = 0 To listeElementsSimples.Length - 1
-                If listeElementsSimples(j).Length > 0 Then
+                Dim morceau As String = listeElementsSimples(j)
+                If (j + decalage) Mod 2 = 0 Then
+                    morceau = morceau.Trim()
+                End If
+                If morceau.Length > 0 Then
                     If separateurvu Then
-                        valeur &= listeElementsSimples(j)
+                        valeur &= morceau
                     Else
-                        If listeElementsSimples(j) = ":" Then
+                        If morceau = ":" Then
                             separateurvu = True
                             If (j + 2) >= listeElementsSimples.Length Then
                                 ajoutedanslavaleur = True
                             End If
 
                         Else
-                            If CStr(listeElementsSimples(j)(0)) = ":" Then
+                            If CStr(morceau(0)) = ":" Then
                                 separateurvu = True
-                                valeur &= listeElementsSimples(j).Substring(1)
+                                valeur &= morceau.Substring(1).Trim()
                             Else
-                                cle &= listeElementsSimples(j)
+                                cle &= morceau
                             End If
                         End If
                     End If
@@ -90,12 +95,11 @@ Public Module mJsonUtil
                 LstJson &= ","
             End If
             LstJson &= """" & a.Key & """" & ":"
-            If Left(a.Value, 1) <> "{" Then
-                LstJson &= """"
-            End If
-            LstJson &= a.Value
-            If Right(a.Value, 1) <> "}" Then
-                LstJson &= """"
+            Dim estObjet As Boolean = Left(a.Value, 1) = "{" AndAlso Right(a.Value, 1) = "}"
+            If estObjet Then
+                LstJson &= a.Value
+            Else
+                LstJson &= """" & Replace(a.Value, """", "\""") & """"
             End If
             first = False
         Next
