@@ -8,14 +8,18 @@ Public Class myInputBox
         form2.defaultRet = ""
 
         form2.TopMost = True
-        form2.ShowDialog()
-
-        InputBox = form2.TextBox1.Text
+        If form2.ShowDialog() = DialogResult.OK Then
+            InputBox = form2.TextBox1.Text
+        Else
+            InputBox = form2.defaultRet
+        End If
+        form2.Dispose()
 
 
     End Function
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
+        Me.DialogResult = DialogResult.OK
         Me.Close()
     End Sub
 
@@ -27,6 +31,7 @@ Public Class myInputBox
 
     Private Sub myInputBox_KeyPress(sender As Object, e As KeyPressEventArgs) Handles Me.KeyPress
         If e.KeyChar = ChrW(Keys.Enter) Then
+            Me.DialogResult = DialogResult.OK
             Me.Close()
         End If
     End Sub
