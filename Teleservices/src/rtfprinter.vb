@@ -626,7 +626,8 @@ Public Class RtfPrinter
         Dim strAExtraire As String = tmpstr.Substring(posDebut)
         strAExtraire = strAExtraire.Replace("}", "")
         strAExtraire = strAExtraire.Replace("}", "")
-        While (strAExtraire.Chars(0) = "\")
+        While (strAExtraire.Length > 0 AndAlso strAExtraire.Chars(0) = "\")
+            strAExtraire = strAExtraire.Substring(1)
             Dim rienLu As Boolean = True
             Dim strLire As String = lireChaine(strAExtraire)
             If strLire.Length > 0 Then
@@ -636,8 +637,9 @@ Public Class RtfPrinter
             If strLire.Length > 0 Then
                 rienLu = False
             End If
-            If strAExtraire.Chars(0) = " " Then
+            If strAExtraire.Length > 1 AndAlso strAExtraire.Chars(0) = " " Then
                 If (strAExtraire.Chars(1) <> "\") Then
+                    strAExtraire = strAExtraire.Substring(1)
                     resultat = resultat & lireChaine(strAExtraire)
                 End If
             End If
@@ -998,7 +1000,7 @@ Public Class RtfPrinter
                 ' returns to the row top for the next cell.
                 Dim baseDecalage As Single = _PixelsToTwipsY(printerFont.Height - 1)
                 If printerY - tabInfosList(indexTableau).yRowTableau + ajouteHauteurPourMesureTableau + baseDecalage + decalageY > tabInfosList(indexTableau).maxHeightRowTableau Then
-                    tabInfosList(indexTableau).maxHeightRowTableau = (printerY - tabInfosList(indexTableau).yRowTableau + ajouteHauteurPourMesureTableau + baseDecalage)
+                    tabInfosList(indexTableau).maxHeightRowTableau = (printerY - tabInfosList(indexTableau).yRowTableau + ajouteHauteurPourMesureTableau + baseDecalage + decalageY)
                 End If
                 If alignementTexte = TextAlign.Center Then
                 End If
@@ -1099,37 +1101,37 @@ Public Class RtfPrinter
                     styllRTF.indexFontActuelle = 0
                 End If
             Case "b" 'gras
-                ' A numeric parameter, as in \b0, flips the flag with Xor; a bare word sets it. i,
-                ' strike and ul work the same way.
+                ' A parameter of 0, as in \b0, clears the flag; any other parameter or a bare word
+                ' sets it. i, strike and ul work the same way.
                 If estNombre(tmpstr.Chars(0)) Then
                     Dim annule As String = lireNombre(tmpstr)
-                    styllRTF.fontStl = styllRTF.fontStl Xor FontStyle.Bold
+                    styllRTF.fontStl = If(annule = "0", styllRTF.fontStl And Not FontStyle.Bold, styllRTF.fontStl Or FontStyle.Bold)
                 Else
                     styllRTF.fontStl = styllRTF.fontStl Or FontStyle.Bold
                 End If
             Case "i" 'italique
                 If estNombre(tmpstr.Chars(0)) Then
                     Dim annule As String = lireNombre(tmpstr)
-                    styllRTF.fontStl = styllRTF.fontStl Xor FontStyle.Italic
+                    styllRTF.fontStl = If(annule = "0", styllRTF.fontStl And Not FontStyle.Italic, styllRTF.fontStl Or FontStyle.Italic)
                 Else
                     styllRTF.fontStl = styllRTF.fontStl Or FontStyle.Italic
                 End If
             Case "strike" 'barré
                 If estNombre(tmpstr.Chars(0)) Then
                     Dim annule As String = lireNombre(tmpstr)
-                    styllRTF.fontStl = styllRTF.fontStl Xor FontStyle.Strikeout
+                    styllRTF.fontStl = If(annule = "0", styllRTF.fontStl And Not FontStyle.Strikeout, styllRTF.fontStl Or FontStyle.Strikeout)
                 Else
                     styllRTF.fontStl = styllRTF.fontStl Or FontStyle.Strikeout
                 End If
             Case "ul"
                 If estNombre(tmpstr.Chars(0)) Then
                     Dim annule As String = lireNombre(tmpstr)
-                    styllRTF.fontStl = styllRTF.fontStl Xor FontStyle.Underline
+                    styllRTF.fontStl = If(annule = "0", styllRTF.fontStl And Not FontStyle.Underline, styllRTF.fontStl Or FontStyle.Underline)
                 Else
                     styllRTF.fontStl = styllRTF.fontStl Or FontStyle.Underline
                 End If
             Case "ulnone"
-                styllRTF.fontStl = styllRTF.fontStl Xor FontStyle.Underline
+                styllRTF.fontStl = styllRTF.fontStl And Not FontStyle.Underline
             Case "fi" 'Modificateur de position
                 ' modifierPositionX is the pending shift for the next text and is cleared after
                 ' use. \fi adds to it, and \li then sets it to the first-line indent plus the left
@@ -1198,6 +1200,7 @@ Public Class RtfPrinter
                     If printerX < styllRTF.posTabulation(i) Then
                         printerX = styllRTF.posTabulation(i)
                         posFound = True
+                        Exit For
                     End If
                 Next i
                 ' With no tab stop to the right of X, the jump is a fixed 650 twips.
@@ -1539,7 +1542,7 @@ Public Class RtfPrinter
             End Try
         End If
         sautDeLigne(_PixelsToTwipsY(heightImage), pourmesure, 0, printerFont)
-        printerX = printerX + _PixelsToTwipsY(widthImage)
+        printerX = printerX + _PixelsToTwipsX(widthImage)
 
     End Sub
     Public Function cloneStyle(ByRef stylInput As RtfPrinter.styleRTF) As styleRTF
@@ -1839,6 +1842,8 @@ Public Class RtfPrinter
                 Dim imageLue As Image = getImageFromString(rtfTexteTmp, strIndex, width, height)
                 Dim bitmap1 As Bitmap = New Bitmap(imageLue, CType(width, Integer), CType(height, Integer))
                 Dim bitmap2 As Bitmap = bitmap1.Clone(New Rectangle(0, 0, bitmap1.Width, bitmap1.Height), qualite)
+                imageLue.Dispose()
+                bitmap1.Dispose()
                 image = bitmap2
             End If
             ' lireBalise left idx2 on the closing brace, so this start position is the opening
@@ -1857,6 +1862,7 @@ Public Class RtfPrinter
                         idx2 = idx2 + strImage.Length
                     End If
                 End If
+                image.Dispose()
             End If
             idx += 1
             ' The next \shprslt and \nonshppict considered are the first ones after this point
@@ -1966,14 +1972,14 @@ Public Class RtfPrinter
         Dim res As String = ""
         For i As Integer = 0 To str.Length - 1
 
-            For j As Int16 = 0 To superscriptNbr.Length - 1
-                If superscriptNbr(j) = str.Chars(i) Then
+            For j As Int16 = 0 To lowerscriptNbr.Length - 1
+                If lowerscriptNbr(j) = str.Chars(i) Then
                     res += Chr(48 + j)
                     Exit For
                 End If
             Next
-            For j As Int16 = 0 To superscriptChr.Length - 1
-                If superscriptChr(j) = str.Chars(i) Then
+            For j As Int16 = 0 To lowerscriptChr.Length - 1
+                If lowerscriptChr(j) = str.Chars(i) Then
                     res += Chr(97 + j)
                     Exit For
                 End If
@@ -2616,7 +2622,7 @@ imprDernLigne:
                         ' so the remaining lines move onto the new page. Footer slots are never
                         ' moved. When a wrapped line was split, the current slot gets the whole
                         ' gap, and later slots get the gap less that line's wrapped height.
-                        Dim decalageFooter As Integer = printerY - optionsImpressionRTFActuelles.h(optionsImpressionRTFActuelles.h(0)) - printerFont.Height + _PixelsToTwipsY(graphic.getMarginBounds.Top)
+                        Dim decalageFooter As Integer = printerY - optionsImpressionRTFActuelles.h(optionsImpressionRTFActuelles.h(0)) - _PixelsToTwipsY(printerFont.Height) + _PixelsToTwipsY(graphic.getMarginBounds.Top)
                         If (decalageFooter) > 0 Then
                             Dim indexTmp As Integer = optionsImpressionRTFActuelles.h(0)
                             If optionsImpressionRTFActuelles.indexHFooter > 0 Then
@@ -2722,7 +2728,9 @@ imprDernLigne:
     Public Shared Function rtfTexteToTexte(ByVal rtf As String) As String
         Dim richTextBox1 As New RichTextBox
         richTextBox1.Rtf = rtf
-        Return richTextBox1.Text
+        Dim texte As String = richTextBox1.Text
+        richTextBox1.Dispose()
+        Return texte
     End Function
     ''' <summary>
     ''' Prepares a document for printing. It cleans the RTF, strips comment groups, parses the
@@ -2790,7 +2798,7 @@ imprDernLigne:
                 End If
             End If
             Dim carHexa As String = (optionsImpressionRTFActuelles.texteEntete.Chars(idx2 + 2) & optionsImpressionRTFActuelles.texteEntete.Chars(idx2 + 3))
-            Dim carAsc As Char = System.Convert.ToChar(Convert.ToUInt32(carHexa, 16))
+            Dim carAsc As Char = Encoding.GetEncoding(1252).GetChars(New Byte() {Convert.ToByte(carHexa, 16)})(0)
             optionsImpressionRTFActuelles.texteEntete = optionsImpressionRTFActuelles.texteEntete.Remove(idx2, 4)
             If carAsc = ChrW(156) Then
                 optionsImpressionRTFActuelles.texteEntete = optionsImpressionRTFActuelles.texteEntete.Insert(idx2, "œ")
