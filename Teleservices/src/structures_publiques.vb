@@ -93,7 +93,7 @@ Public Module structures_publiques_generalesVB
             End If
 
         Catch ex As Exception
-
+            MessageBox.Show("Impossible d'ouvrir le fichier " + nomFic)
         End Try
     End Sub
 
@@ -453,7 +453,7 @@ Public Module StringUtil
             End If
             suivant = texte.IndexOf(carFin, suivant2 + 1)
             Dim suivant3 As Integer = texte.IndexOf(carDebut, suivant2 + 1)
-            If suivant3 > suivant2 Then suivant2 = suivant3
+            suivant2 = suivant3
         End While
         If suivant < 0 Then
             lireEntreCaracteres = texte.Substring(pos)
