@@ -77,7 +77,7 @@ Public Module traiterMessage
             ' For entete.txt, the header lines in front of the lab content are cut off. When no
             ' line feed is left, IndexOf gives -1 and Substring(0) keeps the text unchanged.
             For tr As Integer = 0 To 4
-                index = str.IndexOf(vbLf, index + 1)
+                index = str.IndexOf(vbLf)
                 str = str.Substring(index + 1)
             Next
         End If
@@ -164,7 +164,9 @@ Public Module traiterMessage
     Public Function traiteCDAZip(fichier As String) As Boolean
         Dim rep As Boolean = False
         Dim fileStream As New FileStream(fichier, FileMode.Open)
-        Dim archive As New System.IO.Compression.ZipArchive(fileStream, IO.Compression.ZipArchiveMode.Read)
+        Dim archive As System.IO.Compression.ZipArchive = Nothing
+        Try
+        archive = New System.IO.Compression.ZipArchive(fileStream, IO.Compression.ZipArchiveMode.Read)
         Dim isXdm As Boolean = False
         If System.IO.Path.GetFileName(fichier).ToUpper = "IHE_XDM.ZIP" Then
             isXdm = True
@@ -211,10 +213,12 @@ suite:
                 rep = True
             End If
         End If
-        archive.Dispose()
+        Finally
+        If Not archive Is Nothing Then archive.Dispose()
         archive = Nothing
         fileStream.Close()
         fileStream = Nothing
+        End Try
         Return rep
     End Function
 
@@ -299,7 +303,9 @@ suite:
 
             If System.IO.Path.GetExtension(fic).ToUpper = ".ZIP" Then
                 fsource = New System.IO.FileStream(fic, IO.FileMode.Open)
-                Dim archive As New System.IO.Compression.ZipArchive(fsource, IO.Compression.ZipArchiveMode.Read)
+                Dim archive As System.IO.Compression.ZipArchive = Nothing
+                Try
+                archive = New System.IO.Compression.ZipArchive(fsource, IO.Compression.ZipArchiveMode.Read)
                 ' Other archives are opened and closed without being read.
                 If isXDM And System.IO.Path.GetFileName(fic).ToUpper.Contains("IHE_XDM.ZIP") Then
                     Dim metaData As MemoryStream = Nothing
@@ -340,7 +346,7 @@ suite:
                                 correct = False
                                 If ajoutHistorique Then
 
-                                    If Not CDAEnCours Is Nothing Then
+                                    If Not CDAEnCours Is Nothing AndAlso Not CDAEnCours.patient Is Nothing Then
                                         infosPatient_Entete.nom_naissance = CDAEnCours.patient.nom
                                         infosPatient_Entete.nom_utilise = CDAEnCours.patient.nomUtilise
                                         infosPatient_Entete.prenom = CDAEnCours.patient.prenom
@@ -350,7 +356,7 @@ suite:
                                         infosPatient_Entete.LieuNaissance = CDAEnCours.patient.lieuNaissance
                                     End If
 
-                                    Communication_librairie.ajouteHistoriqueCDAPatientInconnu(folderPath, entete(2), entete(1), infosPatient_Entete)
+                                    Communication_librairie.ajouteHistoriqueCDAPatientInconnu(folderPath, strEntete, entete(1), infosPatient_Entete)
                                 End If
                                 memPJ.Close()
                                 If Not metaData Is Nothing Then metaData.Close()
@@ -383,10 +389,12 @@ suite:
                         If Not metaData Is Nothing Then metaData.Close()
                     End Try
                 End If
-                archive.Dispose()
+                Finally
+                If Not archive Is Nothing Then archive.Dispose()
                 archive = Nothing
-                fsource.Close()
+                If Not fsource Is Nothing Then fsource.Close()
                 fsource = Nothing
+                End Try
             ElseIf entete(1).ToUpper.Contains("DGS-URGENT") Then
                 If afficheDGSUrgent Then
                     ' The alert text starts at the third CRLF. Example: "a\r\nb\r\nc\r\nbody"
