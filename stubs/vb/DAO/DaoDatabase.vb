@@ -480,6 +480,10 @@ Namespace DAO
         Public Sub Execute(Optional Options As Object = Nothing)
             _db.Executer(_sql, Valeurs())
         End Sub
+
+        ' A query holds no open cursor of its own, so closing it frees nothing.
+        Public Sub Close()
+        End Sub
     End Class
 
 End Namespace

@@ -40,6 +40,7 @@ Namespace OleDb
     End Class
 
     Public Class OleDbDataAdapter
+        Implements IDisposable
 
         Private ReadOnly requete As String
         Private ReadOnly connexion As OleDbConnection
@@ -48,6 +49,10 @@ Namespace OleDb
         Public Sub New(ByVal selectCommandText As String, ByVal selectConnection As OleDbConnection)
             requete = selectCommandText
             connexion = selectConnection
+        End Sub
+
+        ' The adapter holds no connection of its own: the caller's connection is closed by the caller.
+        Public Sub Dispose() Implements IDisposable.Dispose
         End Sub
 
         ' The rows of the query added to the table, with a column for each field; the number of rows added.
