@@ -120,6 +120,9 @@ Partial Module S_BCB
             End With
         Next
 
+        rs.Close()
+        rs2.Close()
+
         Return True
 
     End Function
@@ -232,6 +235,7 @@ Partial Module S_BCB
         Else
             ' When the prescription has no line, False is returned and IdOrdo is not set. The
             ' arrays keep the single empty element created by S_BCB_NouvelleOrdonnance.
+            rs.Close()
             Return False
         End If
 
@@ -345,9 +349,13 @@ Partial Module S_BCB
 
                 End While
             End If
+            rs2.Close()
+            rs3.Close()
             rs.MoveNext()
 
         End While
+
+        rs.Close()
 
         Return True
 
