@@ -4,6 +4,8 @@ Partial Friend Class formparamordo
     Inherits System.Windows.Forms.Form
 
     Dim l_rtf_index As Short
+    ' The separator last clicked, on which the separator buttons act.
+    Dim l_sep_index As Short
     Dim vinload As Boolean
     Private Sub formparamordo_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         Label6.Text = "IIIIIIIIIIIIIIIIIIIIIIII " & My.Forms.FlashScreen.ChargerRessource(289, "", "", "", "", "") & "jj/MM/aaaa IIIIIIIIIIIIIIIIIIIIIII"
@@ -150,8 +152,19 @@ Partial Friend Class formparamordo
 
     Private Sub RichTextBox_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles RichTextBox.Leave
         Dim Index As Short = RichTextBox.GetIndex(eventSender)
-        ' Leading and trailing spaces are dropped on leaving a block.
-        RichTextBox(Index).Text = Trim(RichTextBox(Index).Text)
+        ' Leading and trailing spaces are dropped on leaving a block; they are cut out of the text so
+        ' the formatting of the rest stays.
+        Dim t As String = RichTextBox(Index).Text
+        Dim nFin As Integer = Len(t) - Len(RTrim(t))
+        If nFin > 0 Then
+            RichTextBox(Index).Select(Len(t) - nFin, nFin)
+            RichTextBox(Index).SelectedText = ""
+        End If
+        Dim nDebut As Integer = Len(RTrim(t)) - Len(Trim(t))
+        If nDebut > 0 Then
+            RichTextBox(Index).Select(0, nDebut)
+            RichTextBox(Index).SelectedText = ""
+        End If
     End Sub
 
     Private Sub RichTextBoxsep_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RichTextBoxsep.Click
@@ -162,6 +175,7 @@ Partial Friend Class formparamordo
         shapesep.Top = RichTextBoxsep(Index).Top - 5
         ' The panel's Tag keeps which separator was selected last.
         shapesep.Tag = Index
+        l_sep_index = Index
     End Sub
 
     Private Sub RichTextBoxsep_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles RichTextBoxsep.TextChanged
@@ -191,22 +205,22 @@ Partial Friend Class formparamordo
     Private Sub SSCommand10_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SSCommand10.Click
         ' The separator buttons do nothing while the first separator is hidden.
         If RichTextBoxsep(0).Visible Then
-            formatRTF(8, RichTextBoxsep(l_rtf_index), True)
+            formatRTF(8, RichTextBoxsep(l_sep_index), True)
         End If
     End Sub
     Private Sub SSCommand12_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SSCommand12.Click
         If RichTextBoxsep(0).Visible Then
-            formatRTF(2, RichTextBoxsep(l_rtf_index), True)
+            formatRTF(2, RichTextBoxsep(l_sep_index), True)
         End If
     End Sub
     Private Sub SSCommand13_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SSCommand13.Click
         If RichTextBoxsep(0).Visible Then
-            formatRTF(1, RichTextBoxsep(l_rtf_index), True)
+            formatRTF(1, RichTextBoxsep(l_sep_index), True)
         End If
     End Sub
     Private Sub SSCommand14_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SSCommand14.Click
         If RichTextBoxsep(0).Visible Then
-            formatRTF(0, RichTextBoxsep(l_rtf_index), True)
+            formatRTF(0, RichTextBoxsep(l_sep_index), True)
         End If
     End Sub
     Private Sub SSCommand2_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SSCommand2.Click
@@ -215,7 +229,7 @@ Partial Friend Class formparamordo
 
     Private Sub SSCommand3_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SSCommand3.Click
         If RichTextBoxsep(0).Visible Then
-            Aligment_RichTextBox(RichTextBoxsep(l_rtf_index), 1)
+            Aligment_RichTextBox(RichTextBoxsep(l_sep_index), 1)
         End If
     End Sub
 
@@ -233,12 +247,12 @@ Partial Friend Class formparamordo
     End Sub
     Private Sub SSCommand8_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SSCommand8.Click
         If RichTextBoxsep(0).Visible Then
-            Aligment_RichTextBox(RichTextBoxsep(l_rtf_index), 2)
+            Aligment_RichTextBox(RichTextBoxsep(l_sep_index), 2)
         End If
     End Sub
     Private Sub SSCommand9_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SSCommand9.Click
         If RichTextBoxsep(0).Visible Then
-            Aligment_RichTextBox(RichTextBoxsep(l_rtf_index), 0)
+            Aligment_RichTextBox(RichTextBoxsep(l_sep_index), 0)
         End If
     End Sub
 
@@ -247,6 +261,7 @@ Partial Friend Class formparamordo
         ' The colour from before the dialog is saved as an OLE integer, for example white as
         ' 16777215.
         SSPanel7.Tag = System.Drawing.ColorTranslator.ToOle(SSPanel7.BackColor)
+        MDIForm1.CMDialog1Color.Color = SSPanel7.BackColor
         If MDIForm1.CMDialog1Color.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         SSPanel7.BackColor = MDIForm1.CMDialog1Color.Color
 

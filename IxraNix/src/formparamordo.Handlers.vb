@@ -99,7 +99,7 @@ Partial Class formparamordo
     ' consultation settings have them: the left button applies formatRTF's style 9, the right one 10.
     Private Sub SSCommand11_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles SSCommand11.MouseDown
         If Not RichTextBoxsep(0).Visible Then Exit Sub
-        formatRTF(IIf(e.Button = MouseButtons.Right, 10, 9), RichTextBoxsep(l_rtf_index), True)
+        formatRTF(IIf(e.Button = MouseButtons.Right, 10, 9), RichTextBoxsep(l_sep_index), True)
     End Sub
 
     Private Sub sCommand1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles sCommand1.MouseDown

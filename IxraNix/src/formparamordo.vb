@@ -124,34 +124,34 @@ bb:
     Private Sub btspacemoin_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btspacemoin.Click
         ' The separator boxes are hidden while Checkformatsep is unchecked, and then there is
         ' nothing to shrink.
-        If Not RichTextBoxsep.Item(l_rtf_index).Visible Then Exit Sub
+        If Not RichTextBoxsep.Item(l_sep_index).Visible Then Exit Sub
 
         Dim currstatedebutloc As String
-        currstatedebutloc = RichTextBoxsep.Item(l_rtf_index).Text
+        currstatedebutloc = RichTextBoxsep.Item(l_sep_index).Text
 
         ' Shrinks only when the text has a space at both ends, so padding is removed in pairs. For
         ' example, " * " becomes "*", while "* " is left as it is.
-        If VB.Left(RichTextBoxsep.Item(l_rtf_index).Text, 1) = " " And VB.Right(RichTextBoxsep.Item(l_rtf_index).Text, 1) = " " Then
+        If VB.Left(RichTextBoxsep.Item(l_sep_index).Text, 1) = " " And VB.Right(RichTextBoxsep.Item(l_sep_index).Text, 1) = " " Then
             ' btspaceplus.Tag counts the padding level and goes down by one per pair removed.
             btspaceplus.Tag = Val(btspaceplus.Tag) - 1
             Dim varChaine As String
             ' Left drops the last character and Mid from position 2 drops the first.
-            varChaine = VB.Left(RichTextBoxsep.Item(l_rtf_index).Text, Len(RichTextBoxsep.Item(l_rtf_index).Text) - 1)
+            varChaine = VB.Left(RichTextBoxsep.Item(l_sep_index).Text, Len(RichTextBoxsep.Item(l_sep_index).Text) - 1)
             varChaine = Mid(varChaine, 2)
             ' The plain text is swapped inside the RTF markup with String.Replace, which changes
             ' every occurrence of that text in the markup.
-            RichTextBoxsep.Item(l_rtf_index).Rtf = RichTextBoxsep.Item(l_rtf_index).Rtf.Replace(currstatedebutloc, varChaine)
+            RichTextBoxsep.Item(l_sep_index).Rtf = RichTextBoxsep.Item(l_sep_index).Rtf.Replace(currstatedebutloc, varChaine)
         End If
         btOK.Tag = True
     End Sub
     Private Sub btspaceplus_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btspaceplus.Click
         Dim currstatedebutloc As String
-        currstatedebutloc = RichTextBoxsep.Item(l_rtf_index).Text
+        currstatedebutloc = RichTextBoxsep.Item(l_sep_index).Text
 
         Dim varChaine As String
         ' Adds one space on each side. For example, "*" becomes " * ".
-        varChaine = " " & RichTextBoxsep.Item(l_rtf_index).Text & " "
-        RichTextBoxsep.Item(l_rtf_index).Rtf = RichTextBoxsep.Item(l_rtf_index).Rtf.Replace(currstatedebutloc, varChaine)
+        varChaine = " " & RichTextBoxsep.Item(l_sep_index).Text & " "
+        RichTextBoxsep.Item(l_sep_index).Rtf = RichTextBoxsep.Item(l_sep_index).Rtf.Replace(currstatedebutloc, varChaine)
         btspaceplus.Tag = Val(btspaceplus.Tag) + 1
         btOK.Tag = True
 
