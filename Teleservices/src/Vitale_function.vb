@@ -448,7 +448,7 @@ Public Module Vitale_function
             reslong = GetPrivateProfileString("general", "resvitale", vitaleDefaut, ress, 250, Filenameini)
             If reslong = 0 Then
                 G_resVitale = vitaleDefaut
-                cpsNonTrouvee = False
+                vitaleNonTrouvee = True
             Else
                 G_resVitale = Left(ress, reslong)
                 vitaleNonTrouvee = False
