@@ -115,7 +115,7 @@ Friend Module DonneesDeTest
                     pin.BeginInvoke(New MethodInvoker(AddressOf pin.Command1.PerformClick))
                 ElseIf TypeOf f Is Teleservices.myInputBox AndAlso f.Visible Then
                     f.Controls.Find("TextBox1", True)(0).Text = saisie
-                    f.Close()
+                    CType(f.Controls.Find("Button1", True)(0), Button).PerformClick()
                 End If
             Next
         End Sub
