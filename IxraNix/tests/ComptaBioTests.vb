@@ -529,4 +529,114 @@ Public Class ComptaBioTests
         End Try
     End Sub
 
+    ' An AG2035 exchange file not yet imported, grown past 32767 bytes over several days of fees: the
+    ' next fee sent to it does not take it for a faulty file to delete, and it keeps what it holds.
+    <Fact>
+    Public Sub Fichier_d_echange_AG2035_de_plus_de_32767_octets_garde()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
+        ouvrirSession()
+        Dim t As Repondeur = repondeur()
+        Dim ancien As String = g_export
+        Try
+            mydbc.Execute("INSERT INTO ACTES (nomacte, RANG) VALUES ('Consultation', 1)")
+            patientCourant("DURAND", "Anne")
+            F2.nom.Text = "DURAND"
+            F2.Prenom.Text = "Anne"
+            FC.Show()
+            Application.DoEvents()
+            FC.TSMI_Nouveau.PerformClick()
+            FC.EditBox.Text = "consultation"
+            taper(FC.EditBox, ChrW(13))
+            Dim lignes As New Text.StringBuilder
+            While lignes.Length <= 40000
+                lignes.Append("""01/12/26"",""90"",""0"",25.00,0,""MARTIN Paul"","""",""A"",""REG"",0.00,"""","""",1.0,"""","""",""T"","""","""",""1""" & vbCrLf)
+            End While
+            g_export = Path.GetFullPath("ag2035.txt")
+            File.WriteAllText(g_export, lignes.ToString())
+            ' A question to delete the file would be answered No: the file stays for the checks.
+            t.reponse = DialogResult.No
+            SaveDel.savag2035()
+            Assert.DoesNotContain(t.textes, Function(m) m.Contains("semble erroné"))
+            Assert.True(File.Exists(g_export))
+            Assert.StartsWith(lignes.ToString(), File.ReadAllText(g_export))
+        Finally
+            g_export = ancien
+            t.Dispose()
+            fermerTout(True)
+        End Try
+    End Sub
+
+    ' The receipts statement of a day where fifty cents were paid in cash: the totals show the amount, not a blank.
+    <Fact>
+    Public Sub Etat_des_recettes_total_de_moins_d_un_euro()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
+        ouvrirSession()
+        Dim t As Repondeur = repondeur()
+        Try
+            Dim f As formetat = etats("DUPONT", "Jean")
+            paiement("DUPONT Jean", New Date(2026, 1, 15), 0.5, 0.5, "E")
+            f.Text1.Text = "01/01/2026"
+            f.Text2.Text = "31/01/2026"
+            Dim l As String = lignes(f)
+            Assert.Contains("|15/01/2026|DUPONT Jean|DUPONT Jean|0,50|0,50|0,50|||", l)
+            Assert.EndsWith("||||TOTAUX :|0,50||||0,50", l)
+        Finally
+            t.Dispose()
+            fermerTout(True)
+        End Try
+    End Sub
+
+    ' The cheque remittance statement with a subtotal per bank: the cheques of one bank are listed together under
+    ' one subtotal, whichever payers wrote them.
+    <Fact>
+    Public Sub Remise_de_cheques_sous_totaux_par_banque()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
+        ouvrirSession()
+        Dim t As Repondeur = repondeur()
+        Try
+            Dim f As formetat = etats("DUPONT", "Jean")
+            For Each c As String() In {({"ARNAUD", "BNP", "10"}), ({"BERNARD", "LCL", "20"}), ({"CARON", "BNP", "30"})}
+                mydbc.Execute("INSERT INTO PAIEMENT (PATIENT, PAYEUR, BANQUEPAYEUR, CODEPAIEMENT, crystal, Montantpaye) VALUES ('" & c(0) & "', '" & c(0) & "', '" & c(1) & "', 'C', 'X', " & c(2) & ")")
+            Next
+            f.Check1.Checked = True
+            f.SSTab1.SelectedIndex = 2
+            Dim l As String = lignes(f)
+            Assert.Equal(2, Text.RegularExpressions.Regex.Matches(l, "\|\s+Total :\|").Count)
+            Assert.Matches("Nombres de chèques: 2\|\s+Total :\|40,00", l)
+            Assert.Matches("Nombres de chèques: 1\|\s+Total :\|20,00", l)
+            Assert.Matches("Nombres de chèques: 3\|\s+Montant total :\|60,00", l)
+        Finally
+            t.Dispose()
+            fermerTout(True)
+        End Try
+    End Sub
+
+    ' An exam whose second line holds two units, the first without value (as a laboratory report files them), and whose
+    ' first line has its scale right after its name: its result saved, both lines read back whole with their values.
+    <Fact>
+    Public Sub Resultat_sur_ligne_a_deux_unites_dont_la_premiere_vide_enregistre_et_relu()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
+        ouvrirSession()
+        Dim t As Repondeur = repondeur()
+        Try
+            Dim b As Bio_Form = biologie("BERNARD", "Jean")
+            For Each l As String In {"Glucose[Masse/Volume]", "Urée"}
+                Dim it As ListViewItem = b.FisiPresc.Items.Add(l)
+                it.SubItems.AddRange({"g/l", "", "", ""})
+            Next
+            b.TxtLibEx.Text = "Bilan"
+            cliquer(b.BTenregistrer)
+            ' The unit of the urea that holds its value, linked to its line.
+            mydb.Execute("insert into bioligneexamen (id_exam, libelle_lign_ex, valeur_lign_ex, unite_lign_ex, id_lign_ex_liee) select id_exam, 'Urée', '5,8', 'mmol/l', 1 from bioligneexamen where libelle_lign_ex = 'Urée'")
+            cliquer(b.SSCmdanul)
+            resultats(b, {"Glucose[Masse/Volume]", "1,05"})
+            Assert.Equal({"Glucose", "Urée"}, b.FisiOldPresc.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray())
+            Assert.Equal("5,8", lire("select * from bioligneexamen where libelle_lign_ex = 'Urée'", "valeur_lign_ex"))
+            Assert.Equal("1,05", lire("select * from bioligneexamen where libelle_lign_ex = 'Glucose'", "valeur_lign_ex"))
+        Finally
+            t.Dispose()
+            fermerTout(True)
+        End Try
+    End Sub
+
 End Class
