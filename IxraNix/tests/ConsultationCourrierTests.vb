@@ -425,4 +425,35 @@ Public Class ConsultationCourrierTests
         Assert.Equal("100", DFG("79,6 µmol/l", "70", True, naissance))
     End Sub
 
+    ' The patient's letters deleted by the program's Supprimer on the letters screen, the file of
+    ' the first one already gone from the disk: every letter leaves the record and the file still
+    ' there is removed.
+    <Fact>
+    Public Sub Courriers_supprimes_meme_quand_un_fichier_manque()
+        Using r As New Repondeur(DialogResult.Yes)
+            Try
+                Dim id As Integer = session()
+                Dim present As String = Path.GetFullPath(Path.Combine("courrier", "present" & id & ".rtf"))
+                File.WriteAllText(present, "{\rtf1\ansi Lettre.\par}")
+                For Each fichier As String In {Path.GetFullPath(Path.Combine("courrier", "parti" & id & ".rtf")), present}
+                    Dim rs As DAO.Recordset = mydb.OpenRecordset("select * from courrier", DAO.RecordsetTypeEnum.dbOpenDynaset)
+                    rs.AddNew()
+                    rs.Fields("identifiant").Value = id
+                    rs.Fields("nom").Value = Path.GetFileNameWithoutExtension(fichier)
+                    rs.Fields("Date").Value = Today
+                    rs.Fields("NomFichier").Value = fichier
+                    rs.Update()
+                    rs.Close()
+                Next
+                gereform1("Form7cou", 1)
+                Assert.Same(Fm.Form7cou, Fm.MDIForm1.ActiveMdiChild)
+                SaveDel.supprimer()
+                Assert.Null(lire("select * from courrier where identifiant = " & id, "nom"))
+                Assert.False(File.Exists(present))
+            Finally
+                fermerTout(True)
+            End Try
+        End Using
+    End Sub
+
 End Class
