@@ -132,4 +132,52 @@ Public Class EPrescriptionTests
         Assert.Equal("medecin@cabinet.localhost:1", lireIni("MsSante", "emails"))
     End Sub
 
+    <Fact>
+    Public Sub Prescription_retrouvee_pour_un_patient_sans_numero_d_assure()
+        Using r As New Repondeur(DialogResult.Yes)
+            Dim id As Integer = patientCourant("MARTIN", "Marie")
+            F2.nom.Text = "MARTIN"
+            F2.Prenom.Text = "Marie"
+            F2.dnaiss.Text = "12/03/1985"
+            F2.secu.Text = "2 85 03 75 115 123 79"
+            ' Her own number only: no insured's number stored (secuassu left null).
+            mydb.Execute("update patient set secu = '285037511512379', secuassu = null, dnaiss = #1985-03-12# where identifiant = " & id)
+            Dim f As Form4ord = IxraNix.My.MyProject.Forms.Form4ord
+            Try
+                f.Show()
+                Application.DoEvents()
+                S_General.OrdoStruct_Renamed.DateOrdo = Today
+                S_General.OrdoStruct_Renamed.Lignes = New S_General.T_LigneOrdoStruct(1) {}
+                S_General.OrdoStruct_Renamed.Lignes(1).Libelle = "AMOXICILLINE 1 g"
+                S_General.OrdoStruct_Renamed.Lignes(1).Posologie = "1 comprimé matin et soir"
+                S_General.OrdoStruct_Renamed.Lignes(1).duree = 6
+                S_General.OrdoStruct_Renamed.Lignes(1).Duree_En = "J"
+                cliquer(f.BTimprimer_Epres_s_C)
+                Dim numero As String = Teleservices.ePrescription.identifiantUniqueEPrescription
+                Assert.Equal(18, numero.Length)
+
+                ' The search of the structured prescription's screen finds it.
+                Dim a As New frmOrdoStructAjout
+                Try
+                    a.IxraNixDb = mydb
+                    a.IxranixIni = Filenameini
+                    a.IdPatient = id
+                    a.consultant = varconsultant
+                    a.Show()
+                    Application.DoEvents()
+                    a.cbTypePresc.Text = "PRODUITS_SANTE"
+                    a.tb_dnaiss.Text = "12/03/1985"
+                    cliquer(a.btRechercherPrescription)
+                    Assert.DoesNotContain(r.textes, Function(t) t.Contains("exception dans appeler ePrescription"))
+                    Assert.Contains(a.ListePrescriptions.Items.Cast(Of ListViewItem)(), Function(i) i.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Any(Function(s) s.Text.Contains(numero)))
+                Finally
+                    a.Dispose()
+                End Try
+            Finally
+                f.Dispose()
+                fermerTout(True)
+            End Try
+        End Using
+    End Sub
+
 End Class
