@@ -172,4 +172,21 @@ Public Class InsiTests
         End Using
     End Sub
 
+    ' A new record whose birthplace alone tells apart two identities of the same traits: the search its creation runs
+    ' (automatic: without the birthplace first, then with it) finds his INS.
+    <Fact>
+    Public Sub Nouveau_dossier_INS_trouve_avec_son_lieu_de_naissance()
+        Using r As New Repondeur(DialogResult.Yes)
+            Dim id As Integer = patient("DUPONT", "JEAN", True, "01/01/1970", "1 70 01 69 123 001 03", "69123")
+            Dim rs As DAO.Recordset = mydb.OpenRecordset("select * from patient where identifiant = " & id, DAO.RecordsetTypeEnum.dbOpenDynaset)
+            rs.Edit()
+            rs.Fields("secu").Value = F2.secu.Text
+            rs.Fields("dnaiss").Value = New Date(1970, 1, 1)
+            rs.Update()
+            rs.Close()
+            SaveDel.nouveauPatientINS()
+            Assert.Equal("170016912300103", F2.TextBox_INS.Text)
+        End Using
+    End Sub
+
 End Class
