@@ -365,4 +365,76 @@ Public Class OrdonnanceTests
         Assert.Equal("", S_General.S_DeterminerLibelleDuree(5, ""))
     End Sub
 
+    ' A model naming the same field twice, a space apart, with a value shorter than the field's name
+    ' (a short first name): the merge that prints on a model run fills both places.
+    <Fact>
+    Public Sub Champ_repete_d_un_modele_rempli_a_chaque_place()
+        Dim modele As String = Path.GetTempFileName()
+        Dim resultat As String = Path.GetTempFileName()
+        Using r As New Repondeur(DialogResult.OK)
+            File.WriteAllText(modele, "{\rtf1\ansi\deff0{\fonttbl{\f0 Arial;}}\f0\fs20 Dr %prenom %prenom\par}" & vbCrLf)
+            Dim motsCles() As String = {"", "%prenom"}
+            Dim valeurs() As String = {"", "Li"}
+            Assert.True(RTF_Fusionner(modele, 1, motsCles, valeurs, resultat, Path.Combine(Path.GetTempPath(), "absent.ini")))
+            Dim texte As String = File.ReadAllText(resultat)
+            Assert.Contains("Dr {Li} {Li}\par", texte)
+            Assert.DoesNotContain("%prenom", texte)
+        End Using
+        File.Delete(modele)
+        File.Delete(resultat)
+    End Sub
+
+    ' The patient's prescriptions deleted by the program's Supprimer on the prescription screen
+    ' (SaveDel.supprimer: vardel 0, the question asked first): kept when it is cancelled, deleted
+    ' once it is confirmed.
+    <Fact>
+    Public Sub Ordonnances_supprimees_par_le_menu_une_fois_confirme()
+        Dim ici As String = Environment.CurrentDirectory
+        Using r As New Repondeur(DialogResult.Cancel)
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
+            ouvrirSession()
+            IxraNix.My.MyProject.Forms.MDIForm1.Timer2.Enabled = False
+            Dim id As Integer = patientCourant()
+            mydb.Execute("INSERT INTO ordonnance (identifiant, date, Texte) VALUES (" & id & ", #12/01/2026#, 'AMOXICILLINE 1 g')")
+            mydb.Execute("INSERT INTO ordonnance (identifiant, date, Texte) VALUES (" & id & ", #12/02/2026#, 'PARACETAMOL 500 mg')")
+            Dim sql As String = "select * from ordonnance where identifiant = " & id
+            Try
+                vardel = 0
+                SaveDel.delordonnance()
+                Assert.NotNull(lire(sql, "identordonnance"))
+                r.reponse = DialogResult.OK
+                vardel = 0
+                SaveDel.delordonnance()
+                Assert.Contains(r.textes, Function(t) t.Contains("va être supprimée"))
+                Assert.Null(lire(sql, "identordonnance"))
+            Finally
+                fermerTout(True)
+                Environment.CurrentDirectory = ici
+            End Try
+        End Using
+    End Sub
+
+    ' The number a composed posology button asks (modposo.nouvellequantité, posovaleur): a text is
+    ' refused and the quantity shown again; 90 is taken and handed back to the caller.
+    <Fact>
+    Public Sub Quantite_d_une_posologie_composee_rendue_a_l_appelant()
+        Dim refusee As Boolean = False
+        Dim quantite As Single = 1
+        Dim unite As String = ""
+        Using p As New Pilote(Of posovaleur)(Sub(f)
+                                                  f.txt_quantité.Text = "2 cp"
+                                                  f.OKButton.PerformClick()
+                                                  refusee = f.Visible AndAlso f.txt_quantité.Text = "1"
+                                                  f.txt_quantité.Text = "90"
+                                                  f.txt_unité.Text = "mg"
+                                                  f.OKButton.PerformClick()
+                                                  If f.Visible Then f.Close()
+                                              End Sub)
+            modposo.nouvellequantité(quantite, unite)
+        End Using
+        Assert.True(refusee)
+        Assert.Equal(90.0F, quantite)
+        Assert.Equal("mg", unite)
+    End Sub
+
 End Class
