@@ -291,7 +291,8 @@ Public Class ParametresTests
             f.Show()
             Dim it As ListViewItem = f.ListView1.Items(1)
             f.ListView1.FocusedItem = it
-            appeler(f.ListView1, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+            ' A click on the row's box, at the left of the row.
+            appeler(f.ListView1, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, it.Bounds.X + 4, it.Bounds.Y + it.Bounds.Height \ 2, 0))
             it.Checked = False
             Assert.Equal(CheckState.Indeterminate, f.CheckBox_tous.CheckState)
             fermerEnEnregistrant(f)
@@ -427,6 +428,32 @@ Public Class ParametresTests
             lanceobjet("autre", "", "Form2", 0, "")
             Threading.Thread.Sleep(300)
             Assert.False(File.Exists(sortie))
+        Finally
+            fermerTout()
+        End Try
+    End Sub
+
+    ' A click on a row's label leaves its box as it is: with one row left unchecked the check-all
+    ' box stays undetermined and closing saves that row, not "Tous".
+    <Fact>
+    Public Sub Types_DMP_clic_sur_un_libelle_ne_coche_pas_tout()
+        ouvrirSession()
+        Dim table As String = DMPLibrary.Tools.Tables.cheminTable("JDV_J66-TypeCode-DMP.xml")
+        Directory.CreateDirectory(Path.GetDirectoryName(table))
+        File.WriteAllText(table, "<ValueSet><Concept code=""11488-4"" displayName=""Compte rendu de consultation""/><Concept code=""57833-6"" displayName=""Ordonnance""/></ValueSet>")
+        WritePrivateProfileString("DMP", "listDmpType", "57833-6", Filenameini)
+        Try
+            Dim f As Form_param_typesDMP = Fm.Form_param_typesDMP
+            f.Show()
+            Dim it As ListViewItem = f.ListView1.Items.Cast(Of ListViewItem)().Single(Function(i) i.Text = "57833-6")
+            Assert.False(it.Checked)
+            f.ListView1.FocusedItem = it
+            Dim libelle As System.Drawing.Rectangle = it.GetBounds(ItemBoundsPortion.Label)
+            appeler(f.ListView1, "OnMouseClick", New MouseEventArgs(MouseButtons.Left, 1, libelle.X + libelle.Width \ 2, libelle.Y + libelle.Height \ 2, 0))
+            Assert.False(it.Checked)
+            Assert.Equal(CheckState.Indeterminate, f.CheckBox_tous.CheckState)
+            fermerEnEnregistrant(f)
+            Assert.Equal("57833-6", lireIni("DMP", "listDmpType"))
         Finally
             fermerTout()
         End Try
