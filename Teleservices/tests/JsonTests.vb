@@ -27,4 +27,22 @@ Public Class JsonTests
         Assert.Equal("B", l(1)("nom"))
     End Sub
 
+    ' An answer written with spaces after the colons and commas (as a web service's pretty output is) is read
+    ' with its plain keys and values; a text value with a comma keeps it.
+    <Fact>
+    Public Sub ObjetJson_AvecEspaces_Lu()
+        Dim d As Dictionary(Of String, String) = mJsonUtil.decodeJSON("{ ""summary"": ""Patient stable, revu"", ""id"": 12 }")
+        Assert.Equal("Patient stable, revu", d("summary"))
+        Assert.Equal("12", d("id"))
+        Dim l = mJsonUtil.decodeJSONListe("[{""id"": ""1""}, {""id"": ""2""}]")
+        Assert.Equal("2", l(1)("id"))
+    End Sub
+
+    ' A text value holding double quotes is written escaped, so the object stays valid JSON.
+    <Fact>
+    Public Sub ObjetJson_Ecrit_GuillemetsEchappes()
+        Dim d As New Dictionary(Of String, String) From {{"transcript", "il dit ""oui"""}}
+        Assert.Equal("{ ""transcript"":""il dit \""oui\"""" }", mJsonUtil.encodeJSONListe(d))
+    End Sub
+
 End Class
