@@ -21,4 +21,13 @@ Public Class OutilsCDATests
         Assert.Equal("12/03/1985", ind.DateNaissance)
     End Sub
 
+    <Fact>
+    Public Sub PatientDuSujet_SeulementLaDate()
+        Dim entete() As String = {"", "", "19850312"}
+        Dim ind As Structures_publiques_services.INDIVIDU_INS = OutilsCDA.getInformationsPatientStandard(entete)
+        Assert.Equal("", ind.nom_naissance)
+        Assert.Equal("", ind.prenom)
+        Assert.Equal("12/03/1985", ind.DateNaissance)
+    End Sub
+
 End Class
