@@ -156,6 +156,23 @@ Public Module INSservice
         Next
         Return res
     End Function
+
+    ' The end of a verification, live or from the cache: console mode, unless only partly console, always runs
+    ' the callback; the other path runs it only when the code is not 00.
+    Private Sub rappelerVerifINS(methode As BasicCallbackMethode, frmSync As Form)
+        If (verificationSeulementSansInterface And Not verificationMiSeulementSansInterface) Then
+            If Not methode Is Nothing Then
+                If frmSync Is Nothing Then
+                    methode.Invoke()
+                Else
+                    frmSync.Invoke(methode)
+                End If
+            End If
+        Else
+            afficheResultINS_verif(methode)
+        End If
+    End Sub
+
     Public Sub verifierINS(Optional methode As BasicCallbackMethode = Nothing, Optional frmSync As Form = Nothing, Optional bar As ProgressBar = Nothing) '
         retourOK = False
         Try
@@ -209,17 +226,7 @@ Public Module INSservice
                                 If progress Then bar.Value = 100
                                 statutIMT_exec = StatutIMTType.IMT_OK
                                 handle_INS_response_verif(fichier)
-                                If (verificationSeulementSansInterface And Not verificationMiSeulementSansInterface) Then
-                                    If Not methode Is Nothing Then
-                                        If frmSync Is Nothing Then
-                                            methode.Invoke()
-                                        Else
-                                            frmSync.Invoke(methode)
-                                        End If
-                                    End If
-                                Else
-                                    afficheResultINS_verif(methode)
-                                End If
+                                rappelerVerifINS(methode, frmSync)
                                 Return
                             End If
                         End If
@@ -330,19 +337,7 @@ Public Module INSservice
                     Return
                 End If
                 If progress Then bar.Value = 100
-                ' Console mode, unless only partly console, always runs the callback; the other
-                ' path runs it only when the code is not 00.
-                If (verificationSeulementSansInterface And Not verificationMiSeulementSansInterface) Then
-                    If Not methode Is Nothing Then
-                        If frmSync Is Nothing Then
-                            methode.Invoke()
-                        Else
-                            frmSync.Invoke(methode)
-                        End If
-                    End If
-                Else
-                    afficheResultINS_verif(methode)
-                End If
+                rappelerVerifINS(methode, frmSync)
 
             Catch e As System.ServiceModel.FaultException
                 Dim errorCode As String = ""
