@@ -78,6 +78,42 @@ error1:
         loadlistview1()
         TSMI2_Courrier.Visible = True
 
+        ajouterMenusDocument()
+
+        On Error GoTo 0
+        Cursor.Current = Cursors.Default
+        Utilisateurs.active_control_droit(Me.Name)
+        initmenuobjet()
+        If Me.WindowState = FormWindowState.Maximized Then SIZING.Gere_Resize_police(Me, False)
+
+        TLP0.Top = 0
+
+        ResizeWallpaper(Me, Me.Name)
+        Color_Barre(Me.BackColor, False)
+
+        Exit Sub
+error_Renamed:
+        Select Case Err.Number
+            Case 5
+                conteur = conteur + 1
+                If conteur > 10 Then
+                    conteur = 0
+                    Resume Next
+                End If
+                Resume
+            Case Else
+        End Select
+        g_MSG_titre = "Attention l'erreur " & Str(Err.Number) & " a été générée par " & Err.Source
+        g_MSG1 = Err.Description & vbLf & vbCr & FlashScreen.ChargerRessource(102)
+        MsgBox(g_MSG1, MsgBoxStyle.Critical, g_MSG_titre)
+        Me.Close()
+        Resume L1
+
+L1:
+    End Sub
+    ' The document context menu's entries, the same for both loads: DMP send and status, mail or MSSanté
+    ' send as set up, and the document's metadata.
+    Private Sub ajouterMenusDocument()
         If g_DMP Then
             Me.EnvoyerDocumentDmp.Image = My.Resources.Resources.DMP1
             Me.EnvoyerDocumentDmp.Name = "EnvoyerDocumentDmp"
@@ -113,37 +149,6 @@ error1:
         Me.VoirMetadonnees.Text = "Voir les Métadonnées du Document"
         Me.ContextMenuStrip2.Items.Add(Me.VoirMetadonnees)
         Me.VoirMetadonnees.Visible = False
-
-        On Error GoTo 0
-        Cursor.Current = Cursors.Default
-        Utilisateurs.active_control_droit(Me.Name)
-        initmenuobjet()
-        If Me.WindowState = FormWindowState.Maximized Then SIZING.Gere_Resize_police(Me, False)
-
-        TLP0.Top = 0
-
-        ResizeWallpaper(Me, Me.Name)
-        Color_Barre(Me.BackColor, False)
-
-        Exit Sub
-error_Renamed:
-        Select Case Err.Number
-            Case 5
-                conteur = conteur + 1
-                If conteur > 10 Then
-                    conteur = 0
-                    Resume Next
-                End If
-                Resume
-            Case Else
-        End Select
-        g_MSG_titre = "Attention l'erreur " & Str(Err.Number) & " a été générée par " & Err.Source
-        g_MSG1 = Err.Description & vbLf & vbCr & FlashScreen.ChargerRessource(102)
-        MsgBox(g_MSG1, MsgBoxStyle.Critical, g_MSG_titre)
-        Me.Close()
-        Resume L1
-
-L1:
     End Sub
     Public Sub load_function_form()
         enresize = True
@@ -215,41 +220,7 @@ error1:
 
         TSMI2_Courrier.Visible = True
 
-        If g_DMP Then
-            Me.EnvoyerDocumentDmp.Image = My.Resources.Resources.DMP1
-            Me.EnvoyerDocumentDmp.Name = "EnvoyerDocumentDmp"
-            Me.EnvoyerDocumentDmp.Size = New System.Drawing.Size(133, 22)
-            Me.EnvoyerDocumentDmp.Text = "Envoyer vers le Dmp"
-            Me.ContextMenuStrip2.Items.Add(Me.EnvoyerDocumentDmp)
-
-            Me.ModifierStatutDocumentDmp.Image = My.Resources.Resources.DMP2
-            Me.ModifierStatutDocumentDmp.Name = "ModifierStatutDocumentDmp"
-            Me.ModifierStatutDocumentDmp.Size = New System.Drawing.Size(133, 22)
-            Me.ModifierStatutDocumentDmp.Text = "Modifier le statut du Document dans le DMP"
-            Me.ContextMenuStrip2.Items.Add(Me.ModifierStatutDocumentDmp)
-            ModifierStatutDocumentDmp.Visible = False
-        End If
-        If g_MAIL And g_MsSante = False Then
-            Me.EnvoyerDocumentMAIL.Image = My.Resources.Resources.MAIL
-            Me.EnvoyerDocumentMAIL.Name = "EnvoyerDocumentMAIL"
-            Me.EnvoyerDocumentMAIL.Size = New System.Drawing.Size(133, 22)
-            Me.EnvoyerDocumentMAIL.Text = "Envoyer par Mail"
-            Me.ContextMenuStrip2.Items.Add(Me.EnvoyerDocumentMAIL)
-        End If
-        If g_MAIL And g_MsSante Then
-            Me.EnvoyerDocumentMSSANTE.Image = My.Resources.Resources.MAIL
-            Me.EnvoyerDocumentMSSANTE.Name = "EnvoyerDocumentMSSANTE"
-            Me.EnvoyerDocumentMSSANTE.Size = New System.Drawing.Size(133, 22)
-            Me.EnvoyerDocumentMSSANTE.Text = "Envoyer par MS Santé"
-            Me.ContextMenuStrip2.Items.Add(Me.EnvoyerDocumentMSSANTE)
-        End If
-
-        Me.VoirMetadonnees.Image = My.Resources.Resources.loupe2
-        Me.VoirMetadonnees.Name = "VoirMetadonnees"
-        Me.VoirMetadonnees.Size = New System.Drawing.Size(133, 22)
-        Me.VoirMetadonnees.Text = "Voir les Métadonnées du Document"
-        Me.ContextMenuStrip2.Items.Add(Me.VoirMetadonnees)
-        Me.VoirMetadonnees.Visible = False
+        ajouterMenusDocument()
 
         enresize = False
 
