@@ -63,21 +63,7 @@ Partial Friend Class frmBCB
                 End If
                 RlblProduit.Tag = R_Tab_Pdt(RListe.SelectedRows(0).Index).cip
 
-                ' Same slot rule as further down: reuse an empty slot 0, otherwise append a line
-                ' whose negative idLigneOrdo equals minus its index. A reused slot 0 keeps its
-                ' existing idLigneOrdo.
-                If R_ModeSaisie = eModeSaisie.Creation Or O_LigneOrdoEC = -1 Then
-                    ligneOrdo = UBound(BCB_Ordonnance.BCB_LigneOrdonnance)
-                    If ligneOrdo = 0 And BCB_Ordonnance.BCB_LigneOrdonnance(ligneOrdo).PosoReference.Code_CIP = "" Then
-                        ligneOrdo = 0
-                    Else
-                        ligneOrdo = ligneOrdo + 1
-                        ReDim Preserve BCB_Ordonnance.BCB_LigneOrdonnance(ligneOrdo)
-                        BCB_Ordonnance.BCB_LigneOrdonnance(ligneOrdo).idLigneOrdo = CShort(-ligneOrdo)
-                    End If
-                Else
-                    ligneOrdo = O_LigneOrdoEC
-                End If
+                ligneOrdo = R_ChoisirLigneOrdo()
 
                 R_CurrentPoso.Code_CIP = RlblProduit.Tag
 
@@ -359,22 +345,7 @@ Partial Friend Class frmBCB
             Call AffichageMessagesSAM(R_CurrentPoso.Code_CIP, Me.RlblProduit.Text)
         End If
 
-        ' The slot is chosen the same way as in the direct path. Creation mode, or O_LigneOrdoEC =
-        ' -1, means a new line: slot 0 is reused while its PosoReference.Code_CIP is "", otherwise
-        ' the array grows by one and the new line gets idLigneOrdo = -index (the fourth slot,
-        ' index 3, gets -3). Modification reuses O_LigneOrdoEC.
-        If R_ModeSaisie = eModeSaisie.Creation Or O_LigneOrdoEC = -1 Then
-            ligneOrdo = UBound(BCB_Ordonnance.BCB_LigneOrdonnance)
-            If ligneOrdo = 0 And BCB_Ordonnance.BCB_LigneOrdonnance(ligneOrdo).PosoReference.Code_CIP = "" Then
-                ligneOrdo = 0
-            Else
-                ligneOrdo = ligneOrdo + 1
-                ReDim Preserve BCB_Ordonnance.BCB_LigneOrdonnance(ligneOrdo)
-                BCB_Ordonnance.BCB_LigneOrdonnance(ligneOrdo).idLigneOrdo = CShort(-ligneOrdo)
-            End If
-        Else
-            ligneOrdo = O_LigneOrdoEC
-        End If
+        ligneOrdo = R_ChoisirLigneOrdo()
 
         If flgTSO Then BCB_Ordonnance.BCB_LigneOrdonnance(ligneOrdo).FlgTSO = True
         If flgPharmaciePossible Then BCB_Ordonnance.BCB_LigneOrdonnance(ligneOrdo).FlgPharmaciePossible = True
@@ -512,6 +483,27 @@ Partial Friend Class frmBCB
     ''' <summary>
     ''' Both close buttons are enabled again once a line is stored.
     ''' </summary>
+    ' The slot of the line added or modified. Creation mode, or O_LigneOrdoEC = -1, means a new line:
+    ' slot 0 is reused while its PosoReference.Code_CIP is "" (it keeps its idLigneOrdo), otherwise the
+    ' array grows by one and the new line gets idLigneOrdo = -index (the fourth slot, index 3, gets -3).
+    ' Modification reuses O_LigneOrdoEC.
+    Private Function R_ChoisirLigneOrdo() As Short
+        Dim ligneOrdo As Short
+        If R_ModeSaisie = eModeSaisie.Creation Or O_LigneOrdoEC = -1 Then
+            ligneOrdo = UBound(BCB_Ordonnance.BCB_LigneOrdonnance)
+            If ligneOrdo = 0 And BCB_Ordonnance.BCB_LigneOrdonnance(ligneOrdo).PosoReference.Code_CIP = "" Then
+                ligneOrdo = 0
+            Else
+                ligneOrdo = ligneOrdo + 1
+                ReDim Preserve BCB_Ordonnance.BCB_LigneOrdonnance(ligneOrdo)
+                BCB_Ordonnance.BCB_LigneOrdonnance(ligneOrdo).idLigneOrdo = CShort(-ligneOrdo)
+            End If
+        Else
+            ligneOrdo = O_LigneOrdoEC
+        End If
+        Return ligneOrdo
+    End Function
+
     Private Sub G_ActualiserBoutonsSortie()
         RbtnFermer.Enabled = True
         ObtnFermer.Enabled = True
