@@ -35,6 +35,17 @@ Public Class ConsultationCourrierTests
         Return id
     End Function
 
+    ' A consultation of the patient on that day, with that text.
+    Private Shared Sub ajouterConsultation(ByVal id As Integer, ByVal jour As Date, ByVal texte As String)
+        Dim rs As DAO.Recordset = mydb.OpenRecordset("select * from consultation", DAO.RecordsetTypeEnum.dbOpenDynaset)
+        rs.AddNew()
+        rs.Fields("identifiant").Value = id
+        rs.Fields("Date").Value = jour
+        rs.Fields("Texte").Value = texte
+        rs.Update()
+        rs.Close()
+    End Sub
+
     <Fact>
     Public Sub Consultation_enregistree_relue_par_date_et_supprimee()
         Using r As New Repondeur(DialogResult.Yes)
@@ -132,15 +143,8 @@ Public Class ConsultationCourrierTests
         Using r As New Repondeur(DialogResult.Yes)
             Try
                 Dim id As Integer = session()
-                Dim rs As DAO.Recordset = mydb.OpenRecordset("select * from consultation", DAO.RecordsetTypeEnum.dbOpenDynaset)
-                For Each c In {New With {.jour = Today.AddYears(-2), .texte = "Angine"}, New With {.jour = Today.AddDays(-3), .texte = "Otite"}}
-                    rs.AddNew()
-                    rs.Fields("identifiant").Value = id
-                    rs.Fields("Date").Value = c.jour
-                    rs.Fields("Texte").Value = c.texte
-                    rs.Update()
-                Next
-                rs.Close()
+                ajouterConsultation(id, Today.AddYears(-2), "Angine")
+                ajouterConsultation(id, Today.AddDays(-3), "Otite")
                 Dim f As Form3 = Fm.Form3
                 f.Show()
                 Application.DoEvents()
@@ -162,13 +166,7 @@ Public Class ConsultationCourrierTests
         Using r As New Repondeur(DialogResult.Yes)
             Try
                 Dim id As Integer = session()
-                Dim rs As DAO.Recordset = mydb.OpenRecordset("select * from consultation", DAO.RecordsetTypeEnum.dbOpenDynaset)
-                rs.AddNew()
-                rs.Fields("identifiant").Value = id
-                rs.Fields("Date").Value = Today
-                rs.Fields("Texte").Value = "Angine"
-                rs.Update()
-                rs.Close()
+                ajouterConsultation(id, Today, "Angine")
                 WritePrivateProfileString("consultation", "queconsultant", "1", Filenameini)
                 WritePrivateProfileString("consultation", "sansconsultant", "1", Filenameini)
                 g_ttes_consult = True
@@ -193,13 +191,7 @@ Public Class ConsultationCourrierTests
         Using r As New Repondeur(DialogResult.Yes)
             Try
                 Dim id As Integer = session()
-                Dim rs As DAO.Recordset = mydb.OpenRecordset("select * from consultation", DAO.RecordsetTypeEnum.dbOpenDynaset)
-                rs.AddNew()
-                rs.Fields("identifiant").Value = id
-                rs.Fields("Date").Value = Today.AddDays(-3)
-                rs.Fields("Texte").Value = "Otite"
-                rs.Update()
-                rs.Close()
+                ajouterConsultation(id, Today.AddDays(-3), "Otite")
                 WritePrivateProfileString("consultation", "Checkformatsep", "1", Filenameini)
                 WritePrivateProfileString("consultation", "formatsep", "{\rtf1\ansi Vu le jj/mm/aaaa FORMATSEP\par}", Filenameini)
                 g_ttes_consult = True

@@ -17,6 +17,22 @@ Public Class EPrescriptionTests
         Return IxraNix.My.MyProject.Forms.Form2
     End Function
 
+    ' The structured prescription's screen for the patient, its search of prescriptions (health products, born
+    ' 12/03/1985) run.
+    Private Shared Function prescriptionsCherchees(ByVal id As Integer) As frmOrdoStructAjout
+        Dim a As New frmOrdoStructAjout
+        a.IxraNixDb = mydb
+        a.IxranixIni = Filenameini
+        a.IdPatient = id
+        a.consultant = varconsultant
+        a.Show()
+        Application.DoEvents()
+        a.cbTypePresc.Text = "PRODUITS_SANTE"
+        a.tb_dnaiss.Text = "12/03/1985"
+        cliquer(a.btRechercherPrescription)
+        Return a
+    End Function
+
     Public Sub New()
         Dim port As Integer
         serveur = InsiTests.serveurTeleservices(port, etat)
@@ -86,17 +102,8 @@ Public Class EPrescriptionTests
                 Assert.Equal(numero, CStr(lire("select * from ordonnance where identifiant = " & id, "identepresc")))
 
                 ' Found again by the search of the structured prescription's screen.
-                Dim a As New frmOrdoStructAjout
+                Dim a As frmOrdoStructAjout = prescriptionsCherchees(id)
                 Try
-                    a.IxraNixDb = mydb
-                    a.IxranixIni = Filenameini
-                    a.IdPatient = id
-                    a.consultant = varconsultant
-                    a.Show()
-                    Application.DoEvents()
-                    a.cbTypePresc.Text = "PRODUITS_SANTE"
-                    a.tb_dnaiss.Text = "12/03/1985"
-                    cliquer(a.btRechercherPrescription)
                     Assert.Contains(a.ListePrescriptions.Items.Cast(Of ListViewItem)(), Function(i) i.Text.Contains(numero) OrElse i.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Any(Function(s) s.Text.Contains(numero)))
                 Finally
                     a.Dispose()
@@ -157,17 +164,8 @@ Public Class EPrescriptionTests
                 Assert.Equal(18, numero.Length)
 
                 ' The search of the structured prescription's screen finds it.
-                Dim a As New frmOrdoStructAjout
+                Dim a As frmOrdoStructAjout = prescriptionsCherchees(id)
                 Try
-                    a.IxraNixDb = mydb
-                    a.IxranixIni = Filenameini
-                    a.IdPatient = id
-                    a.consultant = varconsultant
-                    a.Show()
-                    Application.DoEvents()
-                    a.cbTypePresc.Text = "PRODUITS_SANTE"
-                    a.tb_dnaiss.Text = "12/03/1985"
-                    cliquer(a.btRechercherPrescription)
                     Assert.DoesNotContain(r.textes, Function(t) t.Contains("exception dans appeler ePrescription"))
                     Assert.Contains(a.ListePrescriptions.Items.Cast(Of ListViewItem)(), Function(i) i.SubItems.Cast(Of ListViewItem.ListViewSubItem)().Any(Function(s) s.Text.Contains(numero)))
                 Finally
