@@ -497,7 +497,7 @@ Partial Module Divers
         replace_acc_rtf = Newstr
     End Function
     Public Function supRTF(ByVal srtf As String) As String
-        Dim Buffer As String, asup As String, val_asup As String, Retval As Integer, aremp As String, val_aremp As String
+        Dim Buffer As String, asup As String, Retval As Integer, aremp As String, val_aremp As String
 
         Buffer = Space(255)
         ' By default this removes the Symbol font entry and puts nothing in its place.
@@ -508,17 +508,9 @@ Partial Module Divers
         Retval = GetPrivateProfileString("option", "RTFAREMP", "", Buffer, 255, Filenameini)
         aremp = Left$(Buffer, Retval)
 
-        ' Every occurrence of asup is replaced with aremp. The text after a match starts at
-        ' position val_asup + Len(asup).
-        Dim debut As Integer = 1
-        Do
-            If asup = "" Then Exit Do
-            val_asup = CStr(InStr(debut, srtf, asup))
-            If val_asup > 0 Then
-                srtf = Left(srtf, val_asup - 1) & aremp & Right(srtf, Len(srtf) - (val_asup + (Len(asup) - 1)))
-                debut = CInt(val_asup) + Len(aremp)
-            End If
-        Loop Until val_asup <= 0
+        ' Every occurrence of asup is replaced with aremp, left to right, ordinal (as the binary InStr
+        ' was); the inserted text is not searched again. An empty asup replaces nothing.
+        If asup <> "" AndAlso srtf IsNot Nothing Then srtf = srtf.Replace(asup, aremp)
         supRTF = srtf
     End Function
 
