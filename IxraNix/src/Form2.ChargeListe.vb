@@ -378,13 +378,13 @@ Recordset_Ouvert:
                 i0 = 0
             Else
                 If Not (mydynalist.EOF And mydynalist.BOF) Then
-                    mydynalist.MoveLast()
-                    mydynalist.MoveFirst()
-                    If mydynalist.RecordCount = 1 Then
+                    mydynalist.MoveNext()
+                    If mydynalist.EOF Then
                         i0 = 0
                     Else
                         i0 = -1
                     End If
+                    mydynalist.MoveFirst()
                 End If
             End If
 
