@@ -319,7 +319,7 @@ Partial Friend Class Form4ord
     Public Sub Imagetab_outline(Optional ByRef l_index As String = "")
     End Sub
     Public Sub compare_selection_vidal()
-        Dim l_icmax, l_icmin, l_idx As Short
+        Dim l_idx As Short
         Dim l_exist, l_med_export, l_cip, l_libelle, l_type, l_chaine_remplace, l_ordo_temp As String
         l_exist = ""
         l_med_export = ""
@@ -385,31 +385,14 @@ Partial Friend Class Form4ord
                     ' separator directly precedes the label in the text, the separator in front of
                     ' the label is removed along with it.
                     If InStr(l_ordo_temp, l_chaine_remplace, CompareMethod.Binary) Then
-                        If InStr(l_ordo_temp, l_str_sep + l_chaine_remplace, CompareMethod.Binary) = 0 Then
-                            ' InStr is 1-based, so subtracting 1 gives the count of characters
-                            ' kept before the match. For text "xxDOLIyy" and label "DOLI": InStr
-                            ' is 3, l_icmax 2, l_icmin 6, and Left 2 plus Right 2 gives "xxyy".
-                            l_icmax = InStr(l_ordo_temp, l_chaine_remplace, CompareMethod.Binary) - 1
-                            l_icmin = l_icmax + Len(l_chaine_remplace)
-                        Else
-                            l_icmax = InStr(l_ordo_temp, l_str_sep + l_chaine_remplace, CompareMethod.Binary) - 1
-                            l_icmin = l_icmax + Len(l_str_sep + l_chaine_remplace)
-                        End If
-                        ordonnance.Text = VB.Left(l_ordo_temp, l_icmax) + VB.Right(l_ordo_temp, Len(l_ordo_temp) - l_icmin)
+                        ordonnance.Text = retirerLibelle(l_ordo_temp, l_chaine_remplace, l_str_sep)
                     Else
                         ' When the label is not in the plain text box, the same cut is tried on
                         ' the raw RTF of the second box, so the label must appear there
                         ' unformatted.
                         l_ordo_temp = ordo2.Rtf 'pour les rtf
                         If InStr(l_ordo_temp, l_chaine_remplace, CompareMethod.Binary) Then
-                            If InStr(l_ordo_temp, l_str_sep + l_chaine_remplace, CompareMethod.Binary) = 0 Then
-                                l_icmax = InStr(l_ordo_temp, l_chaine_remplace, CompareMethod.Binary) - 1
-                                l_icmin = l_icmax + Len(l_chaine_remplace)
-                            Else
-                                l_icmax = InStr(l_ordo_temp, l_str_sep + l_chaine_remplace, CompareMethod.Binary) - 1
-                                l_icmin = l_icmax + Len(l_str_sep + l_chaine_remplace)
-                            End If
-                            ordo2.Rtf = VB.Left(l_ordo_temp, l_icmax) + VB.Right(l_ordo_temp, Len(l_ordo_temp) - l_icmin)
+                            ordo2.Rtf = retirerLibelle(l_ordo_temp, l_chaine_remplace, l_str_sep)
                         End If
                     End If
                 End If
@@ -456,6 +439,24 @@ Partial Friend Class Form4ord
         btinter.ForeColor = System.Drawing.Color.White
 
     End Sub
+    ''' <summary>
+    ''' Cuts the first l_sep + l_libelle from l_texte, or the first l_libelle when the separator
+    ''' directly precedes it nowhere. l_texte must contain l_libelle. The match is case-sensitive.
+    ''' </summary>
+    Private Function retirerLibelle(ByVal l_texte As String, ByVal l_libelle As String, ByVal l_sep As String) As String
+        Dim l_icmax, l_icmin As Short
+        ' InStr is 1-based, so subtracting 1 gives the count of characters kept before the match.
+        ' For text "xxDOLIyy" and label "DOLI": InStr is 3, l_icmax 2, l_icmin 6, and Left 2 plus
+        ' Right 2 gives "xxyy".
+        l_icmax = InStr(l_texte, l_sep + l_libelle, CompareMethod.Binary) - 1
+        If l_icmax < 0 Then
+            l_icmax = InStr(l_texte, l_libelle, CompareMethod.Binary) - 1
+            l_icmin = l_icmax + Len(l_libelle)
+        Else
+            l_icmin = l_icmax + Len(l_sep + l_libelle)
+        End If
+        Return VB.Left(l_texte, l_icmax) + VB.Right(l_texte, Len(l_texte) - l_icmin)
+    End Function
 #End Region
 
 End Class
