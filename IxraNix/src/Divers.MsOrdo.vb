@@ -324,59 +324,6 @@ Errtaille:
 	End Sub
 
 	Sub unload_MsOrdo_d(ByVal l_fichier As String)
-
-
-		'Pour tester les fichiers ouverts et identifier sa vision
-		Dim processStructure As System.Diagnostics.Process
-		Dim processlist() As System.Diagnostics.Process
-		Dim l_wind As Integer
-		Dim l_RTFstring As String
-		Dim l_result As Integer
-
-		Select Case g_MsOrdo
-			Case 2, 3
-				'Ferme le doc dans msOrdo
-				Try
-					l_fichier = GetFileName(l_fichier)
-					'si la fenetre exist : on continue à sauvegarder
-					While True
-						processlist = Process.GetProcesses()
-						l_wind = -1
-						For Each processStructure In processlist
-							l_RTFstring = processStructure.ProcessName
-							l_wind = l_RTFstring.IndexOf(l_fichier)
-							If l_wind >= 0 Then Exit For
-						Next
-
-						' Pas de fichier ouvert : on sort
-						If l_wind < 0 Then
-							Exit While
-						End If
-
-					End While
-
-				Catch ex As Exception
-
-					MsgBox("Erreur, impossible d'ouvrir le fichier : " & l_fichier)
-
-				End Try
-				'ferme l'appli
-				Try
-					processlist = Process.GetProcesses()
-					For Each processStructure In processlist
-						If processStructure.ProcessName = "Messagerie Santé" Then
-							processStructure.CloseMainWindow()
-							Exit For
-						End If
-					Next
-				Catch ex As Exception
-
-					MsgBox("Erreur, impossible de fermer la Messagerie Santé")
-
-				End Try
-		End Select
-
-		save_iniMSOrdo("", "", "", "")
-
+		unload_MsOrdo(l_fichier)
 	End Sub
 End Module
