@@ -597,9 +597,6 @@ Partial Friend Class Bio_Form
 
     'UPGRADE_WARNING: Gestionnaire d'événements Event Form.Closing peut se déclencher lors de l'initialisation du formulaire. Cliquez pour en savoir plus : 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="88B12AE1-6DE0-48A0-86F1-60C0686C026A"'
     Private Sub Bio_Form_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        ' Cancel is a local copy of eventArgs.Cancel. Assigning it below only steers which branch
-        ' runs further down. Only assignments to eventArgs.Cancel keep the form open.
-        Dim Cancel As Boolean = eventArgs.Cancel
         Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
 
         ' Column widths are written before either prompt, so they are kept even when the user
@@ -629,7 +626,6 @@ Partial Friend Class Bio_Form
 
                 Case MsgBoxResult.Cancel
 
-                    Cancel = True
                     eventArgs.Cancel = True
                     Exit Sub
 
@@ -656,7 +652,6 @@ Partial Friend Class Bio_Form
 
                 Case MsgBoxResult.Cancel
 
-                    Cancel = True
                     eventArgs.Cancel = True
             End Select
         End If ' If BTenregistrer.Enabled Then
@@ -671,7 +666,7 @@ Partial Friend Class Bio_Form
             ' Unless the user cancelled or varEXIT is set, closing does not destroy the form. It
             ' clears the form, hides it, marks it me_hided and cancels the close, so Activated can
             ' reload the next patient into the same instance.
-            If Not Cancel Then
+            If Not eventArgs.Cancel Then
                 If Not varEXIT Then
 
 

@@ -16,42 +16,30 @@ Partial Friend Class Bio_Labo
         'True si la saisie a été modifiée
         'Affecte le CmdEnregLabo.
 
-        If Not nouveau Then
-            If Not BioRl.EOF And Not BioRl.BOF Then
-                If Trim(TxtNomLabo.Text) <> Teleservices.fonctionsCommunes.videsinull(BioRl.Fields("nom_labo")) Then
-                    CmdEnregLabo.Enabled = True
-                ElseIf Trim(TxtRespLabo.Text) <> Teleservices.fonctionsCommunes.videsinull(BioRl.Fields("resp_labo")) Then
-                    CmdEnregLabo.Enabled = True
-                ElseIf Trim(TxtAd1.Text) <> Teleservices.fonctionsCommunes.videsinull(BioRl.Fields("Ad1_labo")) Then
-                    CmdEnregLabo.Enabled = True
-                ElseIf Trim(TxtAd2.Text) <> Teleservices.fonctionsCommunes.videsinull(BioRl.Fields("ad2_labo")) Then
-                    CmdEnregLabo.Enabled = True
-                ElseIf Trim(Acp.Text) <> Teleservices.fonctionsCommunes.videsinull(BioRl.Fields("cp_labo")) Then
-                    CmdEnregLabo.Enabled = True
-                ElseIf Trim(ComboAville.Text) <> Teleservices.fonctionsCommunes.videsinull(BioRl.Fields("ville_labo")) Then
-                    CmdEnregLabo.Enabled = True
-                ElseIf Trim(TxtTel1.Text) <> Teleservices.fonctionsCommunes.videsinull(BioRl.Fields("tel1_labo")) Then
-                    CmdEnregLabo.Enabled = True
-                ElseIf Trim(TxtTel2.Text) <> Teleservices.fonctionsCommunes.videsinull(BioRl.Fields("tel2_labo")) Then
-                    CmdEnregLabo.Enabled = True
-                ElseIf Trim(TxtFax.Text) <> Teleservices.fonctionsCommunes.videsinull(BioRl.Fields("fax_labo")) Then
-                    CmdEnregLabo.Enabled = True
-                ElseIf Trim(TxtEmail.Text) <> Teleservices.fonctionsCommunes.videsinull(BioRl.Fields("email_labo")) Then
-                    CmdEnregLabo.Enabled = True
-                End If
-            Else
-                If (Trim(TxtNomLabo.Text) <> "") And Not IsDBNull(TxtNomLabo.Text) Then
-                    CmdEnregLabo.Enabled = True
-                Else
-                    CmdEnregLabo.Enabled = False
-                End If
+        If Not nouveau AndAlso (Not BioRl.EOF And Not BioRl.BOF) Then
+            If Trim(TxtNomLabo.Text) <> Teleservices.fonctionsCommunes.videsinull(BioRl.Fields("nom_labo")) Then
+                CmdEnregLabo.Enabled = True
+            ElseIf Trim(TxtRespLabo.Text) <> Teleservices.fonctionsCommunes.videsinull(BioRl.Fields("resp_labo")) Then
+                CmdEnregLabo.Enabled = True
+            ElseIf Trim(TxtAd1.Text) <> Teleservices.fonctionsCommunes.videsinull(BioRl.Fields("Ad1_labo")) Then
+                CmdEnregLabo.Enabled = True
+            ElseIf Trim(TxtAd2.Text) <> Teleservices.fonctionsCommunes.videsinull(BioRl.Fields("ad2_labo")) Then
+                CmdEnregLabo.Enabled = True
+            ElseIf Trim(Acp.Text) <> Teleservices.fonctionsCommunes.videsinull(BioRl.Fields("cp_labo")) Then
+                CmdEnregLabo.Enabled = True
+            ElseIf Trim(ComboAville.Text) <> Teleservices.fonctionsCommunes.videsinull(BioRl.Fields("ville_labo")) Then
+                CmdEnregLabo.Enabled = True
+            ElseIf Trim(TxtTel1.Text) <> Teleservices.fonctionsCommunes.videsinull(BioRl.Fields("tel1_labo")) Then
+                CmdEnregLabo.Enabled = True
+            ElseIf Trim(TxtTel2.Text) <> Teleservices.fonctionsCommunes.videsinull(BioRl.Fields("tel2_labo")) Then
+                CmdEnregLabo.Enabled = True
+            ElseIf Trim(TxtFax.Text) <> Teleservices.fonctionsCommunes.videsinull(BioRl.Fields("fax_labo")) Then
+                CmdEnregLabo.Enabled = True
+            ElseIf Trim(TxtEmail.Text) <> Teleservices.fonctionsCommunes.videsinull(BioRl.Fields("email_labo")) Then
+                CmdEnregLabo.Enabled = True
             End If
         Else
-            If (Trim(TxtNomLabo.Text) <> "") And Not IsDBNull(TxtNomLabo.Text) Then
-                CmdEnregLabo.Enabled = True
-            Else
-                CmdEnregLabo.Enabled = False
-            End If
+            CmdEnregLabo.Enabled = (Trim(TxtNomLabo.Text) <> "")
         End If
 
     End Sub

@@ -119,9 +119,6 @@ Partial Friend Class Form2
             End If
         End If
 
-        If Declaration.modeHAS Then
-        Else 'pas HAS
-        End If
         compAuteurPhysio = Nothing
 
         BCOLOR = loadsize(Me, "dossier")
