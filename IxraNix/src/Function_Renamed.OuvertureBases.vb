@@ -361,11 +361,6 @@ Partial Module Function_Renamed
 
                         End If
 
-                        If Right(UCase(g_banque), 3) = "MDB" Then
-                            db7 = New ADODB.Connection
-                            db7 = OuvrirBaseAg7(g_banque)
-                        End If
-
                     End If
 
                     ' db7 is opened for any .mdb calendar base, whether or not liendde is yes.
