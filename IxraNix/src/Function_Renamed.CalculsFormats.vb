@@ -306,8 +306,6 @@ fin:
                     lcompteparDefaut = "7060"
                 End If
             End If
-            Rs.Close()
-            ldb_ag7.Close()
 
         End If
 
