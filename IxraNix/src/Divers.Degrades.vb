@@ -291,11 +291,17 @@ Error_Handler:
         End Select
         g.Dispose()
         If Not b2 Is Nothing Then b2.Dispose()
-        Dim oldImg As Image = l_form.BackgroundImage
-        l_form.BackgroundImage = bmp
-        If Not oldImg Is Nothing Then oldImg.Dispose()
+        RemplacerImageFond(l_form, bmp)
         System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
         g_degrade = False
+    End Sub
+    ''' <summary>
+    ''' Puts the new background image on the control and disposes the image it replaces.
+    ''' </summary>
+    Friend Sub RemplacerImageFond(ByVal ctrl As System.Windows.Forms.Control, ByVal nouvelle As Image)
+        Dim ancienne As Image = ctrl.BackgroundImage
+        ctrl.BackgroundImage = nouvelle
+        If ancienne IsNot Nothing Then ancienne.Dispose()
     End Sub
     Public Sub Log(Msg As String)
         ''======================================================

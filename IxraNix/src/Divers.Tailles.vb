@@ -102,11 +102,7 @@ Partial Module Divers
             If InStrRev(tab, "\") = 0 Then tab = varpathmod & tab
             ' When the file is missing, the current image stays but the layout below is still
             ' applied.
-            If System.IO.File.Exists(tab) Then
-                Dim ancienneImage As System.Drawing.Image = l_form.BackgroundImage
-                l_form.BackgroundImage = System.Drawing.Image.FromFile(tab)
-                If ancienneImage IsNot Nothing Then ancienneImage.Dispose()
-            End If
+            If System.IO.File.Exists(tab) Then RemplacerImageFond(l_form, System.Drawing.Image.FromFile(tab))
             numero = GetPrivateProfileInt(l_appnameini, "typeimage", 0, Filenameini)
             Select Case numero
                 Case 0

@@ -87,9 +87,9 @@ Partial Friend Class Formparamprop
                 ' when it does. Each Image.FromFile call opens its own image and keeps the file
                 ' locked while that image lives.
                 If My.Computer.FileSystem.FileExists(Text_Image_Barre.Text) Then
-                    RemplacerImageBarre(MDIForm1.MainMenu1, Text_Image_Barre.Text)
-                    RemplacerImageBarre(MDIForm1.ToolStrip1, Text_Image_Barre.Text)
-                    RemplacerImageBarre(MDIForm1.Statusbar1, Text_Image_Barre.Text)
+                    RemplacerImageFond(MDIForm1.MainMenu1, Image.FromFile(Text_Image_Barre.Text))
+                    RemplacerImageFond(MDIForm1.ToolStrip1, Image.FromFile(Text_Image_Barre.Text))
+                    RemplacerImageFond(MDIForm1.Statusbar1, Image.FromFile(Text_Image_Barre.Text))
                 End If
             End If
             If (ChoixCouleurBarreEActif.Checked = True) Then
@@ -592,12 +592,6 @@ Err_Renamed:
         TopMost = True
 
 
-    End Sub
-
-    Private Sub RemplacerImageBarre(ByVal ctrl As Control, ByVal chemin As String)
-        Dim ancienneImage As Image = ctrl.BackgroundImage
-        ctrl.BackgroundImage = Image.FromFile(chemin)
-        If ancienneImage IsNot Nothing Then ancienneImage.Dispose()
     End Sub
 
     Private Sub btOK_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btOK.Click

@@ -263,9 +263,7 @@ Err_Renamed:
             Exit Sub
         End If
         If System.IO.File.Exists(CStr(arrayprop(List3.SelectedIndex).pathimage)) Then
-            Dim oldImage As System.Drawing.Image = Picture_degrade.BackgroundImage
-            Picture_degrade.BackgroundImage = System.Drawing.Image.FromFile(arrayprop(List3.SelectedIndex).pathimage)
-            If oldImage IsNot Nothing Then oldImage.Dispose()
+            RemplacerImageFond(Picture_degrade, System.Drawing.Image.FromFile(arrayprop(List3.SelectedIndex).pathimage))
         Else
             Picture_degrade.BackgroundImage = Nothing
             Picture_degrade.Refresh()
