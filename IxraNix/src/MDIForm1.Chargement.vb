@@ -1707,12 +1707,14 @@ Partial Friend Class MDIForm1
                 Dim rsHist As DAO.Recordset
                 rsHist = mydbHist.OpenRecordset("Select * FROM historique WHERE lu = False AND criticite > 0")
                 Dim nbrMess As Integer
+                ' Both branches below read all unread records, critical or not.
+                Dim critique As Boolean = Not rsHist.EOF
+                rsHist.Close()
+                rsHist = mydbHist.OpenRecordset("Select * FROM historique WHERE lu = False")
                 ' This branch runs when at least one unread record has criticite > 0, but the
                 ' number shown counts all unread records, critical or not. The question times out
                 ' after 5 seconds with the answer Non.
-                If Not rsHist.EOF Then
-                  rsHist.Close()
-                  rsHist = mydbHist.OpenRecordset("Select * FROM historique WHERE lu = False")
+                If critique Then
                   ' A DAO dynaset reports in RecordCount only the records reached so far, so
                   ' MoveLast must come before reading the count.
                   rsHist.MoveLast()
@@ -1725,8 +1727,6 @@ Partial Friend Class MDIForm1
                 Else
                   ' No critical record: the same count of unread records is shown with a 4-second
                   ' timeout, and nothing is asked when there are none.
-                  rsHist.Close()
-                  rsHist = mydbHist.OpenRecordset("Select * FROM historique WHERE lu = False")
                   If Not rsHist.EOF Then
                     rsHist.MoveLast()
                     nbrMess = rsHist.RecordCount
