@@ -45,6 +45,8 @@ Partial Friend Class Form4ord
                 Response = MsgBox(g_MSG2, DgDef, g_MSG_titre)
             End If
         End If
+        ' r_enr1 was only needed for the question above; the Yes path reopens it after the S_Ordo step.
+        r_enr1.Close()
 
 
         Select Case Response
@@ -61,12 +63,10 @@ Partial Friend Class Form4ord
                     Else
                         MsgBox("Cette ordonnance a été générée en mode structurée, " & vbCrLf & "le mode structurée n'étant pas actif sur ce poste" & vbCrLf & "vous ne pouvez pas supprimer cette ordonnance.", MsgBoxStyle.Information)
                         r_fic.Close()
-                        r_enr1.Close()
                         Cursor.Current = Cursors.Default
                         Exit Sub
                     End If
                 End If
-                r_enr1.Close()
                 Msg = "select * from objet where identpatient = " & identgene & "  and identattach= " & arrayidentordo(Combodateordo.SelectedIndex) & " and attachobjet=""ordonnance"""
                 r_enr1 = mydb.OpenRecordset(Msg, DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
 
@@ -112,8 +112,6 @@ Partial Friend Class Form4ord
                 ' disappears from both.
                 load_liste_icone()
                 comboordoprecedente()
-            Case MsgBoxResult.No
-                r_enr1.Close()
         End Select
         Cursor.Current = Cursors.Default
         Exit Sub
