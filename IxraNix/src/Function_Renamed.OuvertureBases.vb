@@ -236,11 +236,9 @@ Partial Module Function_Renamed
                         Loop
                         UpgradeSupport.DAODBEngine_definst.CommitTrans()
                     End If
-                    rcRecord.Close()
-                    rcRecord = Nothing
                 End If
 
-                If rcRecord IsNot Nothing Then rcRecord.Close()
+                rcRecord.Close()
             End If
 
 
