@@ -134,14 +134,9 @@ Partial Module Function_Renamed
             Dim R3 As DAO.Recordset
             Dim R4 As DAO.Recordset
             R3 = mydb.OpenRecordset("select * from patient", DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
-            Try
-                R4 = mydb.OpenRecordset("select * from utilisateurs", DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
-            Catch
-                R3.Close()
-                Throw
-            End Try
-            R4.Close()
             R3.Close()
+            R4 = mydb.OpenRecordset("select * from utilisateurs", DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
+            R4.Close()
 
         Catch ex As Exception
             Base_patient_Open = False
