@@ -211,8 +211,8 @@ Partial Friend Class FormparamEtete
         Try
             BtColor.ForeColor = l_RTB.SelectionColor
             ' SelectionFont is Nothing when the selection mixes fonts. The resulting exception
-            ' lands in the Catch, and every later step here is skipped; the Catch still clears the
-            ' selection.
+            ' lands in the Catch, and every later step in the Try is skipped; the selection is
+            ' still collapsed after it.
             Combo5.Text = CStr(l_RTB.SelectionFont.SizeInPoints)
             Label40.Text = l_RTB.SelectionFont.Name
             SSCommand1.Tag = l_RTB.SelectionStart
@@ -222,11 +222,10 @@ Partial Friend Class FormparamEtete
             End If
 
             SSCommand5.Font = New System.Drawing.Font(SSCommand5.Font, If(l_RTB.SelectionFont.Italic, System.Drawing.FontStyle.Italic, System.Drawing.FontStyle.Regular))
-            ' Collapses the selection again at the caret so that typing does not replace the whole text.
-            l_RTB.Select(l_caret, 0)
         Catch ex As Exception
-            l_RTB.Select(l_caret, 0)
         End Try
+        ' Collapses the selection again at the caret so that typing does not replace the whole text.
+        l_RTB.Select(l_caret, 0)
     End Sub
     Private Sub RichTextBox1_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
 
