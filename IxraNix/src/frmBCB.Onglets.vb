@@ -32,7 +32,6 @@ Partial Friend Class frmBCB
 
                 'récupére le tableau de lien BCB
                 R_Erreur = bcb.ListeLien_Bcb(R_Tab_Pdt(Rliste.SelectedRows.Item(0).Index).cip, R_Tab_Lien)
-                If R_Erreur >= 0 Then S_BCB.S_BCB_Erreur(R_Erreur, True, False)
 
                 ' A negative result means failure; zero or more continues.
                 If R_Erreur >= 0 Then
