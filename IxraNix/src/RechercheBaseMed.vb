@@ -1623,6 +1623,7 @@ Partial Public Class RechercheBaseMed
         scode = ListeRecherche.Items(index_sel).SubItems.Item(2).Text
         stype = ListeRecherche.Items(index_sel).SubItems.Item(3).Text
         sBDM = ListeRecherche.Items(index_sel).SubItems.Item(4).Text
+        ' CIM10 codes are stored without dots, so J45.0 becomes J450.
         If sclassification = "CIM10" Then scode = Replace(scode, ".", "")
 
         'VERIFIE QU'ON 'EXISTE PAS DEJA'
@@ -1650,12 +1651,7 @@ Partial Public Class RechercheBaseMed
             .Numero = 0
             .BDM = sBDM
             .Classification = sclassification
-            If sclassification = "CIM10" Then
-                ' CIM10 codes are stored without dots, so J45.0 becomes J450.
-                .Code = Replace(Expression:=scode, Find:=".", Replacement:="")
-            Else
-                .Code = scode
-            End If
+            .Code = scode
             .Libelle = slibelle
             .Ajoute = True
             .Supprime = False

@@ -483,6 +483,8 @@ Partial Friend Class S_RechercheDictionnaire
 		' methods add them in.
 		l_Classification = ListeRecherche.Items.Item(l_Ind).SubItems.Item(1).Text
 		l_Code = ListeRecherche.Items.Item(l_Ind).SubItems.Item(2).Text
+		' CIM10 codes are stored without dots, so "A01.2" becomes "A012".
+		If l_Classification = "CIM10" Then l_Code = Replace(l_Code, ".", "")
 		l_Type = ListeRecherche.Items.Item(l_Ind).SubItems.Item(3).Text
 		l_BDM = ListeRecherche.Items.Item(l_Ind).SubItems.Item(4).Text
 		
@@ -490,7 +492,7 @@ Partial Friend Class S_RechercheDictionnaire
 			With m_Donnees(c)
 				' Deleted entries are ignored here, so a removed item can be added again as a new
 				' entry.
-				If .Type = l_Type And .Classification = l_Classification And .Code = IIf(l_Classification = "CIM10", Replace(l_Code, ".", ""), l_Code) And Not .Supprime Then
+				If .Type = l_Type And .Classification = l_Classification And .Code = l_Code And Not .Supprime Then
 					MsgBox("Cet élément a déjà été ajouté.", MsgBoxStyle.Information)
 					Exit Sub
 				End If
@@ -506,12 +508,7 @@ Partial Friend Class S_RechercheDictionnaire
 			.Numero = 0
 			.BDM = l_BDM
 			.Classification = l_Classification
-			' CIM10 codes are stored without dots, so "A01.2" becomes "A012".
-			If l_Classification = "CIM10" Then
-				.Code = Replace(l_Code, ".", "")
-			Else
-				.Code = l_Code
-			End If
+			.Code = l_Code
 			.Libelle = l_Libelle
 			.Ajoute = True
 			.Supprime = False
