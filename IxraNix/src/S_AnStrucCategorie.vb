@@ -35,9 +35,13 @@ Friend Class S_AnStrucCategorie
             rc = db.OpenRecordset(QuelSQL, DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
 			
 			Dim NumeroInsert As Integer = 0
+			Dim InsertTrouve As Boolean = False
 			If (IdCategorie <> 0) Then
 				Dim rp As DAO.Recordset = db.OpenRecordset("select * from s_Categorie where s_Categorie.id = " & IdCategorie, DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
-				If Not rp.EOF Then NumeroInsert = rp.Fields("Numero").Value
+				If Not rp.EOF Then
+					NumeroInsert = rp.Fields("Numero").Value
+					InsertTrouve = True
+				End If
 				rp.Close()
 			End If
 			
@@ -64,14 +68,7 @@ Friend Class S_AnStrucCategorie
                 Numero = rc.Fields("Numero").Value + 1
             End If
 			
-			If (IdCategorie <> 0) Then
-                QuelSQL = "select * from s_Categorie where s_Categorie.id = " & IdCategorie
-                Dim rr As DAO.Recordset = db.OpenRecordset(QuelSQL, DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
-                If Not rr.EOF Then
-                    Numero = NumeroInsert
-                End If
-                rr.Close()
-            End If
+			If InsertTrouve Then Numero = NumeroInsert
 			
 			' enregistrement de la nouvelle catégorie
             DAODBEngine_definst.BeginTrans()
