@@ -363,11 +363,10 @@ Partial Module TVS_Module1
                     chemin = Replace(chemin, "file:/", "")
                     chemin = Replace(chemin, "/", "\")
                     chemin = Replace(chemin, "%20", " ")
-                    If Left(chemin, 5) = "http:" Then chemin = chemin & "#pub" & typmono
 
                     ' The http branch navigates directly, with no local copy.
                     If Left(chemin, 5) = "http:" Then
-                        wb.Navigate(chemin)
+                        wb.Navigate(chemin & "#pub" & typmono)
                         wb.Show()
                         Exit For
                     Else
@@ -442,10 +441,9 @@ Partial Module TVS_Module1
                         chemin = Replace(chemin, "file:/", "")
                         chemin = Replace(chemin, "/", "\")
                         chemin = Replace(chemin, "%20", " ")
-                        If Left(chemin, 5) = "http:" Then chemin = chemin & "#pub" & typmono
 
                         If Left(chemin, 5) = "http:" Then
-                            wb.Navigate(chemin)
+                            wb.Navigate(chemin & "#pub" & typmono)
                             Exit For
                         Else
 
