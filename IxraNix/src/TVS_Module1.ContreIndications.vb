@@ -73,16 +73,12 @@ Partial Module TVS_Module1
         Dim temp As String
         Dim oCiepp As VidalAPI.Domain.Epp
         Dim itype As VidalAPI.Domain.ContraIndicationType
-        Dim choix_alla As VidalAPI.Domain.Breastfeeding = Global.VidalAPI.Domain.Breastfeeding.Unknow
-        Dim choix_sexe As VidalAPI.Domain.Gender = nvciSexe
 
         g_cindic = ""
 
         ' When profilcid is 0 in the ini file, the patient values used below are whatever was
         ' loaded last.
         If GetPrivateProfileInt("vidal", "profilcid", 1, Filenameini) = 1 Then nv_load_struct_codes_contreindic()
-        choix_alla = nvcibf
-        choix_sexe = nvciSexe
 
         If GetPrivateProfileInt("vidal", "antecid", 1, Filenameini) = 1 Then
             vantecedent = nv_load_string_antecedent()
@@ -126,7 +122,7 @@ Partial Module TVS_Module1
             Next
 
             ' array_med is passed with its trailing 0 slot included.
-            vcicindic = vapi.GetService(Of VidalAPI.Services.ContraIndicationService)().SearchByProductsIdsAndEpp(array_med, nvcidnaiss, nvcipoids, choix_alla, nvcisemaineam, nvcicreat, choix_sexe)
+            vcicindic = vapi.GetService(Of VidalAPI.Services.ContraIndicationService)().SearchByProductsIdsAndEpp(array_med, nvcidnaiss, nvcipoids, nvcibf, nvcisemaineam, nvcicreat, nvciSexe)
 
             ' When the EPP search returns Nothing, only the history matches above can flag a drug.
             If Not vcicindic Is Nothing Then
