@@ -40,9 +40,7 @@ Partial Friend Class OrdoStruct
             ' Zero means a new prescription. The id is the highest id plus one, e.g. highest id 41
             ' gives 42; an empty table gives 1.
             If IdOrdoStruct = 0 Then
-                rs = db.OpenRecordset("select max(id) as maxid from S_Ordo", DAO.RecordsetTypeEnum.dbOpenDynaset, Declaration.dbOptions)
-                Idnew = Str(zerosinull(rs.Fields("maxid")) + 1)
-                rs.Close()
+                Idnew = S_ProchainId(db, "S_Ordo")
                 rs = db.OpenRecordset("S_Ordo", DAO.RecordsetTypeEnum.dbOpenDynaset, Declaration.dbOptions)
                 rs.AddNew()
                 Log("update 0 idnew = " & Idnew)
@@ -139,9 +137,7 @@ Partial Friend Class OrdoStruct
                 rs = db.OpenRecordset("select * from S_LigneOrdo where id = " & .idLigneOrdo & " and idordo = " & OrdoStruct_Renamed.id, DAO.RecordsetTypeEnum.dbOpenDynaset, Declaration.dbOptions)
                 If rs.EOF Then
                     rs.Close()
-                    rs = db.OpenRecordset("select max(id) as maxid from S_LigneOrdo", DAO.RecordsetTypeEnum.dbOpenDynaset, Declaration.dbOptions)
-                    Idnew = Str(zerosinull(rs.Fields("maxid")) + 1)
-                    rs.Close()
+                    Idnew = S_ProchainId(db, "S_LigneOrdo")
                     rs = db.OpenRecordset("S_LigneOrdo", DAO.RecordsetTypeEnum.dbOpenDynaset, Declaration.dbOptions)
                     rs.AddNew()
                     Log("update 3")

@@ -76,13 +76,9 @@ Partial Module S_BCB
 
         ' The next id is the highest id plus one, so a highest id of 41 gives 42. An empty table
         ' (max is Null) starts at 1.
-        rs = baseordo.OpenRecordset("select max(id) as id from BCB_Type_Posologie", DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
-        newId = CInt(Str(zerosinull(rs.Fields("id")) + 1))
-        rs.Close()
+        newId = S_ProchainId(baseordo, "BCB_Type_Posologie")
         rs = baseordo.OpenRecordset("BCB_Type_Posologie", DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
-        rs2 = baseordo.OpenRecordset("select max(id) as id from BCB_Type_PosoDec", DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
-        newId2 = CInt(Str(zerosinull(rs2.Fields("id")) + 1))
-        rs2.Close()
+        newId2 = S_ProchainId(baseordo, "BCB_Type_PosoDec")
         rs2 = baseordo.OpenRecordset("BCB_Type_PosoDec", DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
 
         ' Clearing runs after the next ids have been read and before any row of this prescription

@@ -647,6 +647,15 @@ GestionErr:    'Gestion des erreurs
         S_LibellePathologies = buffer
     End Function
 
+    ''' <summary>
+    ''' The next free id of a table: its highest id plus one, or 1 when the table is empty.
+    ''' </summary>
+    Public Function S_ProchainId(ByVal db As DAO.Database, ByVal table As String) As Integer
+        Dim rs As DAO.Recordset = db.OpenRecordset("select max(id) as maxid from " & table, DAO.RecordsetTypeEnum.dbOpenDynaset, Declaration.dbOptions)
+        S_ProchainId = zerosinull(rs.Fields("maxid")) + 1
+        rs.Close()
+    End Function
+
     Public Sub S_SupprimerOrdonnance(ByRef db As DAO.Database, ByVal noordo As Integer, ByVal consultant As String, ByVal Mode As String)
         Dim rs As DAO.Recordset, rs2 As DAO.Recordset
 
