@@ -132,7 +132,7 @@ Partial Module SaveDel
     Public Sub SaveIniUti()
         ' The entry is written only when fisim32.ini already exists. This sub never creates the
         ' file.
-        If File.Exists(Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Windows), "fisim32.ini")) Then
+        If File.Exists(Path.Combine(GetWindowsDir(), "fisim32.ini")) Then
             Dim retour = WritePrivateProfileString("path", "iniuti", Filenameini, "fisim32.ini")
         End If
     End Sub
