@@ -153,6 +153,24 @@ Partial Module Function_Renamed
 
 	End Sub
 
+	''' <summary>
+	''' Removes leading and trailing spaces by cutting them out of the text, so the formatting
+	''' of the rest is kept (assigning Text would drop it).
+	''' </summary>
+	Public Sub TrimRichTextBox(ByVal l_control As System.Windows.Forms.RichTextBox)
+		Dim t As String = l_control.Text
+		Dim nFin As Integer = Len(t) - Len(RTrim(t))
+		If nFin > 0 Then
+			l_control.Select(Len(t) - nFin, nFin)
+			l_control.SelectedText = ""
+		End If
+		Dim nDebut As Integer = Len(RTrim(t)) - Len(Trim(t))
+		If nDebut > 0 Then
+			l_control.Select(0, nDebut)
+			l_control.SelectedText = ""
+		End If
+	End Sub
+
 	Public Function paire(ByVal nb As Integer) As Boolean
 		paire = (nb Mod 2) = 0
 	End Function

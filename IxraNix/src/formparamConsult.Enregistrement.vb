@@ -404,12 +404,9 @@ erreur:
     Private Sub RichTextBox_Leave(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles RichTextBox.Leave
 
         Dim Index As Short = RichTextBox.GetIndex(eventSender)
-        With RichTextBox.Item(Index)
-            .Select(Len(RTrim(.Text)), Len(.Text) - Len(RTrim(.Text)))
-            If .SelectionLength > 0 Then .SelectedText = ""
-            .Select(0, Len(.Text) - Len(LTrim(.Text)))
-            If .SelectionLength > 0 Then .SelectedText = ""
-        End With
+        TrimRichTextBox(RichTextBox.Item(Index))
+        ' This form has always left the caret at the start of the block.
+        RichTextBox.Item(Index).Select(0, 0)
     End Sub
 
     Private Sub RichTextBoxsep_TextChanged(ByVal eventSender As Object, ByVal eventArgs As EventArgs) Handles RichTextBoxsep.TextChanged

@@ -154,17 +154,7 @@ Partial Friend Class formparamordo
         Dim Index As Short = RichTextBox.GetIndex(eventSender)
         ' Leading and trailing spaces are dropped on leaving a block; they are cut out of the text so
         ' the formatting of the rest stays.
-        Dim t As String = RichTextBox(Index).Text
-        Dim nFin As Integer = Len(t) - Len(RTrim(t))
-        If nFin > 0 Then
-            RichTextBox(Index).Select(Len(t) - nFin, nFin)
-            RichTextBox(Index).SelectedText = ""
-        End If
-        Dim nDebut As Integer = Len(RTrim(t)) - Len(Trim(t))
-        If nDebut > 0 Then
-            RichTextBox(Index).Select(0, nDebut)
-            RichTextBox(Index).SelectedText = ""
-        End If
+        TrimRichTextBox(RichTextBox(Index))
     End Sub
 
     Private Sub RichTextBoxsep_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles RichTextBoxsep.Click
