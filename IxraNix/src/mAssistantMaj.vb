@@ -50,9 +50,6 @@ Public Module mAssistantMaj
         Majeure = 30
         Critique = 40
     End Enum
-    Private chargerFichierUrl As String = ""
-    Private chargerFichierDestination As String = ""
-    Private chargerFichierCheminFichier As String = ""
     Public Delegate Sub ProgressCallBackMethode(ByVal bytesRestant As Long, ByVal desc As descriptionMaj, ByVal chargement As Boolean)
     Public progressFct As ProgressCallBackMethode
 
@@ -666,17 +663,15 @@ Public Module mAssistantMaj
             Dim cheminFichier As String = desc.cheminFichier
             Dim installPath As String = getInstallPath(path)
             Dim urlfichier As String = getUrlFichier(desc)
-            chargerFichierUrl = urlfichier
-            chargerFichierDestination = path
             Dim descChargerFichierLoc As descriptionMaj = desc
             Dim listeparamChemin As String() = cheminFichier.Split("/")
-            chargerFichierCheminFichier = listeparamChemin(listeparamChemin.Length - 1)
+            Dim nomFichier As String = listeparamChemin(listeparamChemin.Length - 1)
             retourMethodeMajFichiers = AddressOf retourChargerFichier
             If desc.type = typeMaj.CD And File.Exists(installPath & "\" & cheminFichier) = True Then
                 lancerMajFichier(path, cheminFichier, desc)
             Else
                 Try
-                    Dim threadIns As New Thread(New ThreadStart(Sub() chargerFichierThread(urlfichier, path, listeparamChemin(listeparamChemin.Length - 1), descChargerFichierLoc)))
+                    Dim threadIns As New Thread(New ThreadStart(Sub() chargerFichierThread(urlfichier, path, nomFichier, descChargerFichierLoc)))
                     SyncLock assistantMajFichierThreads
                         assistantMajFichierThreads.Add(threadIns)
                     End SyncLock
