@@ -2800,13 +2800,7 @@ imprDernLigne:
             Dim carHexa As String = (optionsImpressionRTFActuelles.texteEntete.Chars(idx2 + 2) & optionsImpressionRTFActuelles.texteEntete.Chars(idx2 + 3))
             Dim carAsc As Char = Encoding.GetEncoding(1252).GetChars(New Byte() {Convert.ToByte(carHexa, 16)})(0)
             optionsImpressionRTFActuelles.texteEntete = optionsImpressionRTFActuelles.texteEntete.Remove(idx2, 4)
-            If carAsc = ChrW(156) Then
-                optionsImpressionRTFActuelles.texteEntete = optionsImpressionRTFActuelles.texteEntete.Insert(idx2, "œ")
-            ElseIf carAsc = ChrW(140) Then
-                optionsImpressionRTFActuelles.texteEntete = optionsImpressionRTFActuelles.texteEntete.Insert(idx2, "Œ")
-            Else
-                optionsImpressionRTFActuelles.texteEntete = optionsImpressionRTFActuelles.texteEntete.Insert(idx2, carAsc)
-            End If
+            optionsImpressionRTFActuelles.texteEntete = optionsImpressionRTFActuelles.texteEntete.Insert(idx2, carAsc)
             idx2 = idx2 + 1
         End While
         optionsImpressionRTFActuelles.stylePourEdition = optionsImpressionRTFActuelles.defaultStyle.style
