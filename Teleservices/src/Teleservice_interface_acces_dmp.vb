@@ -187,13 +187,13 @@ Public MustInherit Class Teleservice_interface_acces_dmp
 
             If insDb.EOF = False And insDb.BOF = False Then
                 Dim tmpNirIndividu As String
-                If IsDBNull(insDb.Fields("Nom").Value) Then tmpNirIndividu = Nothing Else tmpNirIndividu = CType(insDb.Fields("Nom").Value, String)
+                tmpNirIndividu = remplaceChaineSiNull(insDb.Fields("Nom"), Nothing)
                 If tmpNirIndividu IsNot Nothing Then INSservice.ins_verif.TraitsIdentiteIndividu.NomNaissance = tmpNirIndividu
-                If IsDBNull(insDb.Fields("Prenoms").Value) Then tmpNirIndividu = Nothing Else tmpNirIndividu = CType(insDb.Fields("Prenoms").Value, String)
+                tmpNirIndividu = remplaceChaineSiNull(insDb.Fields("Prenoms"), Nothing)
                 If tmpNirIndividu IsNot Nothing Then INSservice.ins_verif.TraitsIdentiteIndividu.ListePrenom = tmpNirIndividu
                 INSservice.ins_verif.TraitsIdentiteIndividu.LieuNaissance = videsinull(insDb.Fields("LieuNaissance"))
                 If INSservice.ins_verif.TraitsIdentiteIndividu.LieuNaissance.Length = 0 Then INSservice.ins_verif.TraitsIdentiteIndividu.LieuNaissance = Nothing
-                If IsDBNull(insDb.Fields("Sexe").Value) Then tmpNirIndividu = Nothing Else tmpNirIndividu = CType(insDb.Fields("Sexe").Value, String)
+                tmpNirIndividu = remplaceChaineSiNull(insDb.Fields("Sexe"), Nothing)
                 If tmpNirIndividu IsNot Nothing Then INSservice.ins_verif.TraitsIdentiteIndividu.Sexe = tmpNirIndividu
                 tmpNirIndividu = CType(insDb.Fields("InsC").Value, String)
                 ' The two splits agree only for 15 characters: a 13-character number and a
