@@ -246,15 +246,7 @@ Public Module AdrService
                 Return "Retour 3"
 
             Finally
-                If port.State = CommunicationState.Faulted Then
-                    port.Abort()
-                Else
-                    Try
-                        port.Close()
-                    Catch
-                        port.Abort()
-                    End Try
-                End If
+                ServiceCommon.fermerClientWcf(port)
             End Try
 
         Catch ex As CommunicationObjectAbortedException

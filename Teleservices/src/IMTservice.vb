@@ -268,15 +268,7 @@ Public Module IMTservice
 
                 Exit Sub
             Finally
-                If imtServiceClient.State = CommunicationState.Faulted Then
-                    imtServiceClient.Abort()
-                Else
-                    Try
-                        imtServiceClient.Close()
-                    Catch
-                        imtServiceClient.Abort()
-                    End Try
-                End If
+                ServiceCommon.fermerClientWcf(imtServiceClient)
             End Try
 
         Catch eServ As CommunicationObjectAbortedException

@@ -467,6 +467,21 @@ Public Module ServiceCommon
     End Function
 
     ''' <summary>
+    ''' Closes a WCF client, or aborts it when it is faulted or when Close throws.
+    ''' </summary>
+    Friend Sub fermerClientWcf(client As ICommunicationObject)
+        If client.State = CommunicationState.Faulted Then
+            client.Abort()
+        Else
+            Try
+                client.Close()
+            Catch
+                client.Abort()
+            End Try
+        End If
+    End Sub
+
+    ''' <summary>
     ''' Shows the text of a card reader error code: a negative one other than -4 (no more group, which
     ''' ends every read of a card's groups); zero and the positive codes are the groups' types.
     ''' </summary>
