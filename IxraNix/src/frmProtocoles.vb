@@ -7,7 +7,6 @@ Public Class frmProtocoles
     Dim ident As Double
     Dim _mydb As DAO.Database
     Dim dtp As New DateTimePicker
-    Private _sauvegardeReussie As Boolean
 
     Public Const KEY_DELETE As Integer = 46
 
@@ -55,8 +54,7 @@ Public Class frmProtocoles
         End If
     End Sub
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        sauvegardeGrille()
-        If _sauvegardeReussie Then
+        If sauvegardeGrille() Then
             Me.Close()
         End If
     End Sub
@@ -104,8 +102,7 @@ Public Class frmProtocoles
             empty = empty
         End If
     End Sub
-    Sub sauvegardeGrille()
-        _sauvegardeReussie = False
+    Function sauvegardeGrille() As Boolean
         DAODBEngine_definst.BeginTrans()
         Try
             _mydb.Execute("delete * from Protocoles where identifiant=" & ident)
@@ -115,11 +112,11 @@ Public Class frmProtocoles
         Catch ex As Exception
             DAODBEngine_definst.Rollback()
             MsgBox(ex.Message)
-            Exit Sub
+            Return False
         End Try
         DAODBEngine_definst.CommitTrans()
-        _sauvegardeReussie = True
-    End Sub
+        Return True
+    End Function
     Private Sub DataGridView1_Scroll(ByVal sender As Object, ByVal e As ScrollEventArgs) Handles DataGridView1.Scroll
         dtp.Visible = False
     End Sub
