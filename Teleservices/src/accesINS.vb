@@ -131,16 +131,13 @@ Public Module accesINS
             ' The buffer has to be pre-filled to 255 characters. The API returns the number of
             ' characters copied, and Left keeps only those.
             valeurInstanceTranscam = Space(255)
-            If iniPath Is Nothing Then
-                longueurChaineIni = GetPrivateProfileString("general", "instanceTranscam", "", valeurInstanceTranscam, 255, structures_publiques_generales.tcecini)
-            Else
-                longueurChaineIni = GetPrivateProfileString("general", "instanceTranscam", "", valeurInstanceTranscam, 255, iniPath)
-            End If
+            Dim fichierIni As String = If(iniPath, structures_publiques_generales.tcecini)
+            longueurChaineIni = GetPrivateProfileString("general", "instanceTranscam", "", valeurInstanceTranscam, 255, fichierIni)
             ' When the key is missing, a new GUID is written to the ini file that was read, so later
             ' calls reuse the same instance id.
             If longueurChaineIni = 0 Then
                 valeurInstanceTranscam = Guid.NewGuid.ToString()
-                WritePrivateProfileString("general", "instanceTranscam", valeurInstanceTranscam, If(iniPath, structures_publiques_generales.tcecini))
+                WritePrivateProfileString("general", "instanceTranscam", valeurInstanceTranscam, fichierIni)
             Else
                 valeurInstanceTranscam = Left(valeurInstanceTranscam, longueurChaineIni)
             End If
