@@ -3,8 +3,8 @@ using System.Collections.Generic;
 namespace DMPLibrary.ServicesDMP
 {
     /// <summary>
-    /// The rest of BaseService: the patient, practitioner and document fields that the newer
-    /// document builders (XDSDocumentBaseService) and the program's callers use.
+    /// The patient, practitioner and document fields that the document builders
+    /// (XDSDocumentBaseService) and the program use.
     /// </summary>
     public partial class BaseService
     {

@@ -400,7 +400,7 @@ namespace DMPLibrary.ServicesDMP
 
         public static VIHF.Role creerRoleDeTableEtCode(string table, string code)
         {
-            // The newer value sets are .xml files (Sharing Value Sets layout).
+            // Value sets in .xml files (Sharing Value Sets layout) are read by Tools.Tables.
             if (table.EndsWith(".xml"))
                 return Tools.Tables.getRole(table, code);
             // Tables are read from the "tables" folder next to the program (as Tools.Tables reads

@@ -6,8 +6,7 @@ using DMPLibrary.SoapService;
 namespace DMPLibrary.ServicesDMP
 {
     /// <summary>
-    /// The rest of CreationPatient: the list of the practitioner's patients whose record changed
-    /// since a date.
+    /// The list of the practitioner's patients whose record changed since a date.
     /// </summary>
     public partial class CreationPatient : BaseService
     {

@@ -11,9 +11,8 @@ using DMPLibrary.VIHF;
 namespace DMPLibrary.ServicesDMP
 {
     /// <summary>
-    /// The members that the newer XDSDocumentBaseService and the program call and that no
-    /// file defines: the CDA header and body parts of the structured documents, the registry
-    /// queries, the retrieval of a document and the change of a document's status.
+    /// The CDA header and body parts of the structured documents, the registry queries, the
+    /// retrieval of a document and the change of a document's status.
     /// </summary>
     public partial class XDSDocumentBaseService : BaseService
     {

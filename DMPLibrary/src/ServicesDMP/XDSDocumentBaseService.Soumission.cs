@@ -8,12 +8,9 @@ using DMPLibrary.VIHF;
 namespace DMPLibrary.ServicesDMP
 {
     /// <summary>
-    /// Members of the older single-file XDSDocumentBaseService (DMPLibrary/src/ServicesDMP/
-    /// XDSDocumentBaseService.cs, left out of the build) that the newer class (XDSDocumentBaseService.Documents.cs
-    /// and .MesuresEtVaccination.cs) and the program call and the newer class lacks: the XDS.b submission builders, the registry status helpers and
-    /// the CDA header parts (author, custodian, authenticator, documentationOf, componentOf).
-    /// Carried over as they stand; the value sets are the .xml tables the newer class reads, and
-    /// the older copy's creerCodeElement is the newer class's creerCodeElementRole.
+    /// The XDS.b submission builders, the registry status helpers and the CDA header parts
+    /// (author, custodian, authenticator, documentationOf, componentOf). Coded values are looked
+    /// up in the .xml value-set tables.
     /// </summary>
     public partial class XDSDocumentBaseService : BaseService
     {
