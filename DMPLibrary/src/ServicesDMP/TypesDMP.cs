@@ -68,8 +68,8 @@ namespace DMPLibrary.ServicesDMP
         {
             tInfosDMP retour = new tInfosDMP();
             retour.erreur = infos.erreur;
-            retour.statutDMP = (tStatutDMP)(int)infos.statutDMP;
-            retour.statutAutorisation = (tStatutAutorisation)(int)infos.statutAutorisation;
+            retour.statutDMP = (tStatutDMP)infos.statutDMP;
+            retour.statutAutorisation = (tStatutAutorisation)infos.statutAutorisation;
             retour.autorisationMedecinTraitant = infos.autorisationMedecinTraitant;
             retour.infosFermeture.dateFermeture = infos.infosFermeture.dateFermeture;
             retour.infosFermeture.raisonFermeture = infos.infosFermeture.raisonFermeture;
