@@ -509,8 +509,8 @@ namespace DMPLibrary.ServicesDMP
                 // segment, and to the part after the first '^' when that segment contains one.
                 if (ancienneInstanceDocumentId.Substring(0, BaseService.lps_oid.Length) == BaseService.lps_oid)
                 {
-                    string[] temps = this.ancienneInstanceDocumentId.Split('.');
-                    oid = temps[temps.Length - 2];
+                    string[] segments = this.ancienneInstanceDocumentId.Split('.');
+                    oid = segments[segments.Length - 2];
                     if (oid.Contains("^"))
                         oid = oid.Split('^')[1];
                 }
