@@ -457,11 +457,11 @@ namespace DMPLibrary.ServicesDMP
                 createBasicSubElement(document, tr, "td", roleReference + " " + this.nom_medecin_effectuant_acte + " " + this.prenom_medecin_effectuant_acte, "");
                 createBasicSubElement(document, tr, "td", AuthentificationUtil.AuthentificationUtil_instance.nom_Patronymique_medecin + " " + AuthentificationUtil.AuthentificationUtil_instance.prenom_Usuel_medecin + "-" + role.displayName.Replace(" - ", "-"), "");
             }
-            string referenceValeurreac = "uuid-" + Guid.NewGuid().ToString().ToUpper();
+            string referenceValeurReaction = "uuid-" + Guid.NewGuid().ToString().ToUpper();
 
             td = document.CreateElement("td", hl7Uri);
             val = document.CreateAttribute("ID");
-            val.Value = referenceValeurreac;
+            val.Value = referenceValeurReaction;
             td.Attributes.Append(val);
             td.InnerText = donneesVaccination.reactionEventuelle;
             tr.AppendChild(td);
@@ -828,7 +828,7 @@ namespace DMPLibrary.ServicesDMP
             rf = document.CreateElement("reference", hl7Uri);
             act.AppendChild(rf);
             val = document.CreateAttribute("value");
-            val.Value = "#" + referenceValeurreac;
+            val.Value = "#" + referenceValeurReaction;
             rf.Attributes.Append(val);
             st.AppendChild(rf);
 

@@ -97,12 +97,12 @@ namespace DMPLibrary.ServicesDMP
 
             XmlElement textElt = document.CreateElement("text", hl7Uri);
 
-            XmlElement tableELt = document.CreateElement("table", hl7Uri);
+            XmlElement tableElt = document.CreateElement("table", hl7Uri);
             XmlElement theadElt = document.CreateElement("thead", hl7Uri);
             XmlElement trElt = document.CreateElement("tr", hl7Uri);
             createBasicSubElement(document, trElt, "th", "Mesures", "center");
             theadElt.AppendChild(trElt);
-            tableELt.AppendChild(theadElt);
+            tableElt.AppendChild(theadElt);
             this.indexReferenceText += 1;
             XmlElement tbodyElt = document.CreateElement("tbody", hl7Uri);
             XmlElement tdElt;
@@ -158,9 +158,9 @@ namespace DMPLibrary.ServicesDMP
             tbodyElt.AppendChild(trElt);
             #endregion
 
-            tableELt.AppendChild(tbodyElt);
+            tableElt.AppendChild(tbodyElt);
 
-            textElt.AppendChild(tableELt);
+            textElt.AppendChild(tableElt);
 
             sectionElt.AppendChild(textElt);
 

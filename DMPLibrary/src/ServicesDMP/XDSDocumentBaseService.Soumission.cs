@@ -890,9 +890,9 @@ namespace DMPLibrary.ServicesDMP
             creerEffectiveTime(document, encompassingEncounterElt, false);
 
             XmlElement locationElt = document.CreateElement("location", hl7Uri);
-            XmlElement healtcCareElt = document.CreateElement("healthCareFacility", hl7Uri);
-            creerCodeElementRole(document, healtcCareElt, "code", "JDV_J61-HealthcareFacilityTypeCode-DMP.xml", secteurActiviteRPPS, "R02");
-            locationElt.AppendChild(healtcCareElt);
+            XmlElement healthCareFacilityElt = document.CreateElement("healthCareFacility", hl7Uri);
+            creerCodeElementRole(document, healthCareFacilityElt, "code", "JDV_J61-HealthcareFacilityTypeCode-DMP.xml", secteurActiviteRPPS, "R02");
+            locationElt.AppendChild(healthCareFacilityElt);
 
             encompassingEncounterElt.AppendChild(locationElt);
             componentOfElt.AppendChild(encompassingEncounterElt);
