@@ -467,8 +467,8 @@ namespace DMPLibrary.ServicesDMP
             // int.MaxValue bytes. Read can return fewer bytes than asked, hence the loop. If the
             // stream ends early, the tail of the buffer stays zero.
             byte[] buffer = new byte[ms.Length]; //declare arraysize
-            int restant = (int)ms.Length; ;
-            int position = 0; ;
+            int restant = (int)ms.Length;
+            int position = 0;
             while (restant > 0)
             {
                 int m = ms.Read(buffer, position, restant);

@@ -218,7 +218,7 @@ namespace DMPLibrary.ServicesDMP
                     XmlElement templateId2c = creerTemplateIdElement(document, "1.3.6.1.4.1.19376.1.5.3.1.4.13.2");
                     observation.AppendChild(templateId2c);
                     XmlElement templateId2d = creerTemplateIdElement(document, "1.2.250.1.213.1.1.3.50");
-                    observation.AppendChild(templateId2d); ;
+                    observation.AppendChild(templateId2d);
                     creerCodeElement(document, observation, unechamp.codePatho, unechamp.nomPatho, "2.16.840.1.113883.6.1", "LOINC");
 
                     XmlElement textElt2 = document.CreateElement("text", hl7Uri);
@@ -250,7 +250,7 @@ namespace DMPLibrary.ServicesDMP
                     this.indexReferenceText += 1;
                     referenceElt.Attributes.Append(att2b);
                     textElt2.AppendChild(referenceElt);
-                    observation.AppendChild(textElt2); ;
+                    observation.AppendChild(textElt2);
 
                     statusCodeElt = document.CreateElement("statusCode", hl7Uri);
                     att2 = document.CreateAttribute("code");
