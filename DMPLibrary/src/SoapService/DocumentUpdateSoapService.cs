@@ -86,8 +86,7 @@ namespace DMPLibrary.SoapService
         public DocumentRegistry_Service2.AdhocQueryResponse GetDocumentSet(DocumentRegistry_Service2.AdhocQueryRequest request, X509Certificate2 signatureCertificate, DMPLibrary.VIHF.VIHF vihf,  bool signVIHF, bool useCPS)
         {
             // This action string is the same one declared on DocumentRegistry_RegistryStoredQuery.
-            SoapUnknownHeader[] header = SoapServiceBase.createHeader("urn:ihe:iti:2007:RegistryStoredQuery", vihf, signatureCertificate, signVIHF, useCPS);
-            service.defineVihf(header);
+            service.defineVihf(SoapServiceBase.createHeader("urn:ihe:iti:2007:RegistryStoredQuery", vihf, signatureCertificate, signVIHF, useCPS));
             
 
             //Serialisation de la requête et sauvegarde pour host en http post

@@ -27,8 +27,7 @@ namespace DMPLibrary.SoapService
         /// </summary>
         public PatientsService.PRPA_IN201311UV02_ResponseType addPatient(PatientsService.PRPA_IN201311UV02 hl7creationMessage, VIHF.VIHF vihf, X509Certificate2 signatureCertificate, bool signVIHF, bool useCPS)
         {
-            SoapUnknownHeader[] header = SoapServiceBase.createHeader("urn:hl7-org:v3:PRPA_IN201311UV02", vihf, signatureCertificate, signVIHF, useCPS);
-            service.defineVihf(header);
+            service.defineVihf(SoapServiceBase.createHeader("urn:hl7-org:v3:PRPA_IN201311UV02", vihf, signatureCertificate, signVIHF, useCPS));
 
             return service.PatientAdd_PRPA_IN201311UV02(hl7creationMessage);
         }
@@ -39,8 +38,7 @@ namespace DMPLibrary.SoapService
         /// </summary>
         public PatientsService.PRPA_IN201308UV02 getInfosDMP(PatientsService.PRPA_IN201307UV02 hl7creationMessage, VIHF.VIHF vihf, X509Certificate2 signatureCertificate, bool signVIHF, bool useCPS)
         {
-            SoapUnknownHeader[] header = SoapServiceBase.createHeader("urn:hl7-org:v3:PRPA_IN201307UV02", vihf, signatureCertificate, signVIHF, useCPS);
-            service.defineVihf(header);
+            service.defineVihf(SoapServiceBase.createHeader("urn:hl7-org:v3:PRPA_IN201307UV02", vihf, signatureCertificate, signVIHF, useCPS));
 
             //Serialisation de la requête et sauvegarde pour host en http post
             System.Xml.Serialization.XmlSerializer serializer = new System.Xml.Serialization.XmlSerializer(typeof(PatientsService.PRPA_IN201307UV02));

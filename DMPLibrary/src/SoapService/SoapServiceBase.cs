@@ -107,8 +107,7 @@ namespace DMPLibrary.SoapService
             keyInfo.AddClause(new KeyInfoX509Data(certificate));
             signedXml.KeyInfo = keyInfo;
             signedXml.ComputeSignature();
-            XmlElement signature = signedXml.GetXml();
-            assertion.InsertAfter(doc.ImportNode(signature, true), assertion.FirstChild);
+            assertion.InsertAfter(doc.ImportNode(signedXml.GetXml(), true), assertion.FirstChild);
         }
     }
 }
