@@ -29,10 +29,10 @@ namespace DMPLibrary.SoapService
 
         public WebServiceResponse setAuthorization(actionType type, roleType role, bool defineRole, X509Certificate2 signatureCertificate, VIHF.VIHF vihf, bool signVIHF, bool useCPS)
         {
-            SoapUnknownHeader[] h = SoapServiceBase.createHeader("urn:si-dmp-habilitations:HabilitationsEndPoint:setAuthorization", vihf, signatureCertificate, signVIHF, useCPS);
+            SoapUnknownHeader[] header = SoapServiceBase.createHeader("urn:si-dmp-habilitations:HabilitationsEndPoint:setAuthorization", vihf, signatureCertificate, signVIHF, useCPS);
             // The header is stored on the service object, so it is set before every call and
             // replaces the previous one.
-            service.defineVihf(h);
+            service.defineVihf(header);
             // The second argument is always true here. Callers cannot change it.
             return service.setAuthorization(type, true, role, defineRole);
         }
