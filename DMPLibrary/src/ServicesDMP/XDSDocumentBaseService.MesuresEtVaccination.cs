@@ -195,9 +195,9 @@ namespace DMPLibrary.ServicesDMP
             // Only the three measurement codes shown in the table produce an observation, and each
             // one follows the order of synthese.signesVitaux. A duplicated code yields one
             // observation per entry, while the table above shows only the first value.
-            foreach (clUnePathologie unechamp in synthese.signesVitaux)
+            foreach (clUnePathologie signeVital in synthese.signesVitaux)
             {
-                if (unechamp.codePatho == "29463-7" || unechamp.codePatho == "8302-2" || unechamp.codePatho == "8287-5")
+                if (signeVital.codePatho == "29463-7" || signeVital.codePatho == "8302-2" || signeVital.codePatho == "8287-5")
                 {
                     XmlElement componentElt2 = document.CreateElement("component", hl7Uri);
                     att2 = document.CreateAttribute("typeCode");
@@ -219,7 +219,7 @@ namespace DMPLibrary.ServicesDMP
                     observation.AppendChild(templateId2c);
                     XmlElement templateId2d = creerTemplateIdElement(document, "1.2.250.1.213.1.1.3.50");
                     observation.AppendChild(templateId2d);
-                    creerCodeElement(document, observation, unechamp.codePatho, unechamp.nomPatho, "2.16.840.1.113883.6.1", "LOINC");
+                    creerCodeElement(document, observation, signeVital.codePatho, signeVital.nomPatho, "2.16.840.1.113883.6.1", "LOINC");
 
                     XmlElement textElt2 = document.CreateElement("text", hl7Uri);
                     XmlElement referenceElt = document.CreateElement("reference", hl7Uri);
@@ -227,7 +227,7 @@ namespace DMPLibrary.ServicesDMP
                     // The default branch is never reached here, because the enclosing if admits
                     // only the three codes handled above. Any code added to that if also needs its
                     // own case and its own table ID.
-                    switch (unechamp.codePatho)
+                    switch (signeVital.codePatho)
                     {
                         case "29463-7":
                             att2b.Value = "#poids";
@@ -272,7 +272,7 @@ namespace DMPLibrary.ServicesDMP
                     // This value gets the same comma-to-dot conversion as the narrative table, so
                     // the coded value and the displayed value agree. For example, "52,5" becomes
                     // "52.5".
-                    att2.Value = unechamp.etat.Replace(",",".");
+                    att2.Value = signeVital.etat.Replace(",",".");
                     valueElt.Attributes.Append(att2);
                     observation.AppendChild(valueElt);
 
@@ -571,11 +571,11 @@ namespace DMPLibrary.ServicesDMP
             eltDoc.AppendChild(effectiveTimeElt);
 
             creerCodeElementRole(document, eltDoc, "confidentialityCode", "JDV_J58-ConfidentialityCode-DMP.xml", "N", "");
-            XmlElement elt2 = document.CreateElement("languageCode", hl7Uri);
+            XmlElement languageCodeElt = document.CreateElement("languageCode", hl7Uri);
             att = document.CreateAttribute("code");
             att.Value = "fr-FR";
-            elt2.Attributes.Append(att);
-            eltDoc.AppendChild(elt2);
+            languageCodeElt.Attributes.Append(att);
+            eltDoc.AppendChild(languageCodeElt);
             // setId is written only for this type, and it carries a root without an extension.
             if (codeTypeDocument == "60591-5")
             {
