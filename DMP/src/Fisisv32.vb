@@ -248,9 +248,9 @@ Partial Public Module Fisisv32
     ''' titled with Fnct. The code is always returned unchanged, so a library call can be wrapped
     ''' and its result still tested.
     ''' </summary>
-    Public Function TrapSSVError(ByVal err_Renamed As Integer, ByRef bDisplay As Short, Optional ByRef Fnct As String = "") As Integer
+    Public Function TrapSSVError(ByVal codeErreur As Integer, ByRef bDisplay As Short, Optional ByRef Fnct As String = "") As Integer
 
-        Dim msg_Renamed As String
+        Dim libelleErreur As String
         Dim stitre As Object
         Dim Style As Object
         Dim OldCursor As System.Windows.Forms.Cursor
@@ -259,556 +259,556 @@ Partial Public Module Fisisv32
         ' Zero and -99 are returned as they come, with no text built and SSV_LibelleDerniereErreur
         ' left as it was. After a successful call it still holds the message of the previous
         ' error.
-        If err_Renamed = 0 Or err_Renamed = -99 Then
-            Return err_Renamed
+        If codeErreur = 0 Or codeErreur = -99 Then
+            Return codeErreur
         End If
 
         ' Every branch of the Select assigns a message, including the last fallback. This empty
         ' value therefore never reaches SSV_LibelleDerniereErreur for a code other than 0 or -99.
-        msg_Renamed = ""
+        libelleErreur = ""
         ' Exact codes are matched first, and only a code with no Case of its own reaches the
         ' prefix ranges in Case Else. For example, 0xFD00 (64768) gets its own text even though
         ' its prefix "FD0" lies in the FDii range.
-        Select Case err_Renamed
+        Select Case codeErreur
             Case -11
                 ' Hex of a negative Integer gives its 32-bit two's complement, so -11 is shown as
                 ' "0xFFFFFFF5 (-11)".
-                msg_Renamed = "Erreur FISISV 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf & _
+                libelleErreur = "Erreur FISISV 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf & _
                 "Erreur rencontrée pendant la décompression d'un fichier avec ZLIB.DLL."
             Case -10
-                msg_Renamed = "Erreur FISISV 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf & _
+                libelleErreur = "Erreur FISISV 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf & _
                 "Erreur rencontrée pendant la compression d'un fichier avec ZLIB.DLL."
             Case -9
-                msg_Renamed = "Erreur FISISV 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf & _
+                libelleErreur = "Erreur FISISV 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf & _
                 "Impossible de charger la bibliothèque de compression ZLIB.DLL." + vbCrLf & _
                 "Cette bibliothèque n'existe pas sur votre système ou n'est pas de la bonne version."
             Case -8
-                msg_Renamed = "Erreur FISISV 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf & _
+                libelleErreur = "Erreur FISISV 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf & _
                 "Le bloc renvoyé est plus grand que 64 Ko"
             Case -7
-                msg_Renamed = "Erreur FISISV 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf & _
+                libelleErreur = "Erreur FISISV 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf & _
                 "Problème dans la structure passée en argument"
             Case -6
-                msg_Renamed = "Erreur FISISV 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf & _
+                libelleErreur = "Erreur FISISV 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf & _
                 "Mauvais type de structure passé en argument"
             Case -5
-                msg_Renamed = "Erreur FISISV 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf & _
+                libelleErreur = "Erreur FISISV 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf & _
                 "Ordre d'appel des fonctions incorrect"
             Case -4
-                msg_Renamed = "Erreur FISISV 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf & _
+                libelleErreur = "Erreur FISISV 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf & _
                 "Structure non existante"
             Case -3
-                msg_Renamed = "Erreur FISISV 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf & _
+                libelleErreur = "Erreur FISISV 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf & _
                 "Taille de bloc incorrecte"
             Case -2
-                msg_Renamed = "Erreur FISISV 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf & _
+                libelleErreur = "Erreur FISISV 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf & _
                 "Buffer trop petit"
             Case -1
-                msg_Renamed = "Erreur FISISV 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf & _
+                libelleErreur = "Erreur FISISV 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf & _
                 "Taille de buffer incorrecte"
 
                 ' Non geré par le GALSS
             Case 1
                 ' From here on, positive codes are labelled SESAM-Vitale, while the negative codes
                 ' above are labelled FISISV.
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Erreur interne au Gestionnaire d'Accès au Lecteur Santé Social (GALSS)"
             Case 2
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Nombre de sessions demandées trop important par rapport à la mémoire disponible"
             Case 4
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Pose d'exclusivité impossible : une autre application monopolise le canal qui permet d'accéder à la ressource"
             Case 8
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Pose d'exclusivité impossible : une autre application a déjà posé une exclusivité via la même fonction rendant un lecteur inaccessible"
             Case 16
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Allocation de mémoire insuffisante pour y copier le contexte de la Carte de Professionnel de Santé"
 
                 ' Erreur propre aux fonctions Charger/Decharger/Effacer Bloc Contexte
             Case 32
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Bloc ou contexte inexistant : Numéro de bloc incorrect ou pas de donnée de contexte"
 
                 ' Erreurs renvoyées par le LECTEUR 
             Case 64
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Echange abandonné par le lecteur (lecteur réinitialisé)."
             Case 128
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Abandon de l'échange par la station"
             Case 256
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Le temps de traitement maximal alloué par l'application au protocole est dépassé"
             Case 512
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Erreur de protocole lors d'un échange avec le lecteur."
             Case 1024
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Le lecteur de cartes SESAM-Vitale ne répond pas."
             Case 2048
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Ouverture de session impossible : une session liant la ressource à une autre application est déjà ouverte par la même fonction"
             Case 4096
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Numéro de session inconnu"
             Case 8192
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Nom de ressource absent du fichier galss.ini"
             Case 32769
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Fichier GALSS.INI non trouvé ou illisible"
             Case 32770
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Serveur des fonctions du GALSS non trouvé"
             Case 32771
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Nombre de canaux incorrect dans le GALSS.INI ou Trop de ressources dans le GALSS.INI par rapport à la mémoire disponible"
             Case 32772
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Section [CANAL] ou valeur 'Protocole' absentes du GALSS.INI"
             Case 32773
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Valeur 'Protocole' incorrecte dans le GALSS.INI"
             Case 32774
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Section [Protocole0] ou valeur 'NomLib' incorrecte dans le GALSS.INI"
             Case 32775
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Valeurs 'Tcanal' ou 'Index' incorrectes dans le GALSS.INI"
             Case 32778
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "La fonction d'initialisation du PSS signale une erreur"
             Case 32780
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "La fonction d'initialisation du PSS signale une erreur ou valeurs 'Tcanal' et 'Caractéristiques' incorrectes dans le GALSS.INI"
             Case 32781
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Section [CONFIG] ou valeur 'NbCanaux' absentes du GALSS.INI ou fichier GALSS.INI bloqué par une autre application"
             Case 32782
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Versions des fichiers relatifs au GALSS et au PSS incompatibles"
             Case 32783
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Valeur PAD incorrecte dans le GALSS.INI"
             Case 32784
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Valeur LAD incorrecte dans le GALSS.INI"
             Case 32785
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Nom ou alias de LAD incorrect dans le GALSS.INI"
             Case 32786
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "La fonction de déconnexion du port série du PSS a provoqué une erreur"
             Case 32788
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "L'appel d'une fonction du PSS reste impossible"
             Case 36863
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Fonctionnalités du GALSS inaccessibles."
 
                 ' Erreurs retournées par le SSV 
             Case 40960
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Taille de mémoire en entrée inattendue : aucune donnée n'est attendue en entrée"
             Case 49408
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Le numéro d'identification facturation du PS figurant dans une des factures est différent de celui passé en paramètre"
             Case 49664
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Le numéro du certificat de conformité du logiciel TLA est invalide"
             Case 49920
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Le chargement d'une DRE est impossible avec ce lecteur"
             Case 53248
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Identifiant du service inconnu de la fonction"
             Case 53249
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Aucun acte ne correspond au critère de recherche"
             Case 53250
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Donnée absente du référentiel électronique"
             Case 53251
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Pas de valeur à la date de référence"
             Case 53252
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Date d'effet de la modification hors historique"
             Case 53253
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Donnée exempte de tout modification par le PS"
             Case 53254
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Numéro de caisse invalide"
             Case 53255
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Code regroupement invalide à la date d'effet"
             Case 53256
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Code regroupement figurant déjà dans le référentiel"
             Case 53257
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Code regroupement = lettre clé de la NGAP"
             Case 53504
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Identifiant du service inconnu de la fonction"
             Case 53506
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Erreur d'exécution inhérente à des données incorrectes en entrée"
             Case 53507
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Date invalide en entrée"
             Case 53510
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Date de déplacement différente de la date d'exécution de l'acte"
             Case 53511
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Renseignement des codes modificateurs erroné"
             Case 53512
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Renseignement des numéros de dents erroné"
             Case 53513
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Nombre de groupes 151x incorrect en entrée"
             Case 53520
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Le code prestation est renseigné par un code regroupement"
             Case 53521
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Actes incompatibles entre eux"
             Case 53522
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Groupe 3430 incohérent"
             Case 53523
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Date de référence antérieure à le date de naissance"
             Case 53524
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Groupe 2020 manquant"
             Case 53525
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Groupe 3430 incohérent"
             Case 53537
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Erreur détectée sur une règle qui peut être outrepassée"
             Case 53538
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Erreur détectée sur une règle imposée"
             Case 53760
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Numéro du module à tracer inconnu"
             Case 53761
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Erreur à l'ouverture du fichier de trace"
                 ' Erreur spécifiques aux référentiels 
             Case 54784
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Image du référentiel électronique déjà en mémoire OU module STS non encore initialisé"
             Case 54800
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Accès au fichier tablebin.srt impossible OU un des fichiers de tables STS est introuvable"
             Case 54801
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Accès au fichier modifref.srt impossible"
             Case 54816
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Version du fichier tablebin.srt incompatible avec la bibliothèque de fonctions"
             Case 54817
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Version du fichier modifref.srt incompatible avec la bibliothèque de fonctions"
             Case 54832
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Erreur de checksum sur le fichier tablebin.srt"
             Case 54833
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Erreur de checksum sur le fichier modifref.srt"
             Case 54848
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Erreur de structure du fichier tablebin.srt"
             Case 54849
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Erreur de structure du fichier modifref.srt"
             Case 54864
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Contenu du fichier tablebin.srt incorrect"
             Case 54865
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Contenu du fichier modifref.srt incorrect"
             Case 54896
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Les modules STS sont déjà initialisés"
                 ' Erreur de paramétrage 
             Case 54912
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                     "Fichier sesam.ini illisible ou incorrect, ou chemin des fichiers de tables externes incorrect (vérifiez RepertoireTable)"
 
             Case 55040
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Sauvegarde du référentiel impossible : pas d'accès en écriture"
             Case 55280
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Le lecteur est en mode de sécurisation de lots en série"
             Case 55296
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "STS : l n'y a pas de fichier de tables externes pour la famille du PS ayant éléboré la facture"
 
             Case 57088
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Impossible de charger le référentiel CCAM"
             Case 57089
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Référentiel en cours d'utilisation"
             Case 57327
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Saturation de la mémoire vive"
             Case 57340
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Saturation de la mémoire vive"
             Case 57342
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Erreur interne au référentiel électronique"
             Case 57343
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Erreur interne aux SRT"
             Case 57600
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Nombre trop important de groupes de données de type 1610, 1620, 1630, 1710 ou 1720 dans la facture."
 
             Case 58112
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "La désynchronisation n'est pas utilisable avec cette version de lecteur"
             Case 58128
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "La DRE est non sécurisée car un lecteur de version antérieure à la 1.40 est branché sur le poste de travail" + vbLf + vbCr + _
                         "Elle est néanmoins transmise et recevable par l'AMC"
             Case 61441
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Carte de Professionnel de Santé absente du lecteur"
             Case 61442
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Carte de Professionnel de Santé bloquée."
             Case 61443
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Opération impossible : le code porteur que vous avez saisi est faux."
             Case 61444
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Carte de Professionnel de Santé non valide."
             Case 61445
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Carte de Professionnel de Santé retirée du lecteur."
             Case 61446
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Carte de Professionnel de Santé non autorisée à formater une facture ou un lot de factures." + vbCrLf + _
                         "Si vous souhaitez formater une facture, vous pouvez utiliser le mode désynchronisé."
             Case 61447
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Carte de Professionnel de Santé inaccessible"
             Case 61457
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Carte Vitale absente du lecteur"
             Case 61460
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Défaut de communication avec la carte Vitale."
             Case 61461
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Carte Vitale retirée du lecteur."
             Case 61462
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Code du régime d'assurance maladie inscrit sur la carte Vitale non géré par le lecteur."
             Case 61463
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Anomalie de la date d'exonération du ticket modérateur de l'assuré"
             Case 61464
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Anomalie de la date d'exonération du ticket modérateur du bénéficiaire"
             Case 61465
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Incohérence des données mutuelles et AMC situées en carte"
             Case 61474
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Sécurisation d'une série de lots en cours ou version du logiciel lecteur incorrecte (< 2.0) pour cette opération"
             Case 61475
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Numéro d'immatriculation transmis différent de celui de la carte Vitale."
             Case 61476
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Carte Professionnel de Santé ne correspondant pas à l'operation demandée."
             Case 61477
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Le numéro de situation fourni en entrée ne figure pas sur la CPS."
             Case 61478
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Les deux cartes introduites dans le lecteur sont incompatibles : l'une est une carte de test alors que l'autre est une carte réelle ou type de CPS présente incompatible avec les lots à traiter"
             Case 61488
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Erreur du lecteur de cartes à puces."
             Case 61489
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Délai de saisie du code porteur atteint"
             Case 61490
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Problème de chargement interne au lecteur"
             Case 61491
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Version logiciel déjà hébergée ou obsolète"
             Case 61492
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Le format du logiciel lecteur est incorrect"
             Case 61493
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "La taille du logiciel lecteur est trop importante par rapport à la mémoire du lecteur"
             Case 61504
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "La mémoire du TLA est insuffisante"
             Case 61522
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Entête FSE non initialisée sur le TLA"
             Case 61570
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Le délai de confirmation est atteint"
             Case 61572
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Problème de chargement interne au lecteur"
             Case 61576
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Date invalide lors de la mise à jour de la date du lecteur ou champs du groupe 51 incorrects dans ChargerApplication"
             Case 61585
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Le lecteur de cartes a refusé la mise à jour"
             Case 61586
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "L'utilisateur a refusé la mise à jour"
             Case 61587
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "La version du logiciel est déjà hébergée ou obsolète"
             Case 61588
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "La mise à jour de l'application TLA est impossible car des données sont mémorisées dans le TLA"
             Case 61589
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Taille du logiciel trop importante par rapport à la mémoire du lecteur"
             Case 61590
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "L'application à charger n'est pas authentique"
             Case 61591
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Le format du logiciel est incorrect"
             Case 61680
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Présence simultanée de périodes de droits mutuelles et AMC"
             Case 61695
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Message du lecteur incohérent."
             Case 61696
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Erreur de synchronisation dans les échanges entre le lecteur et l'ordinateur"
             Case 61697
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Nom de ressource inexistant dans le fichier de configuration GALSS.INI ou ressources incompatibles."
             Case 62976
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "La fonction InitialiserBibliothèque n'est pas encore appelée ou la fonction Terminer a déjà été appelée"
             Case 62344
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "La fonction InitialiserBibliothèque a déjà été appelée"
             Case 62360
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Le chemin des tables binaires des SSV est absent du fichier sesam.ini"
             Case 63217
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Chemin d'accès aux fichiers des FSV absent du fichier sesam.ini"
             Case 63218
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Accès aux fichiers des FSV impossible"
             Case 63488
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Zone de mémoire non allouée en sortie"
             Case 63489
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Erreur d'allocation de la zone mémoire en sortie."
             Case 63490
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Un des paramètres obligatoires d'entrée est non alloué ou invalide"
             Case 63491
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Zone mémoire d'entrée non valide."
             Case 63495
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "No de session inconnu ou pas de zone de mémoire associée en entrée"
             Case 63504
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Erreur de format de zone mémoire d'entrée"
             Case 64256
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Nombre de factures incorrect"
             Case 64257
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Incohérence entre les factures et leur CRL"
             Case 64258
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Dépassement de capacité du cumul des totaux des FSE ou DRE du lot"
             Case 64259
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Une facture est signée avec un numéro d'identification de facturation différent de celui du lot"
             Case 64260
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Les données de la ou des factures fournies en entrée sont incohérentes"
             Case 64261
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Formatage de la série de lots en cours interrompu"
             Case 64262
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Mode de sécurisation incorrect"
             Case 64263
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Version Terminal Lecteur incompatible"
             Case 64513
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Erreur caractéristique regroupement fichier."
             Case 64514
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Incohérence entre le nombre de lots et la taille de l'ensemble des lots"
             Case 64768
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Pas d'ARL dans le fichier de retour."
             Case 65023
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Contenu du 255ème ARL incorrect ou nombre d'ARL trop important dans le fichier de retour"
             Case 65024
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Champ de données incorrect."
             Case 65280
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Le lecteur est en mode de sécurisation des lots en série."
 
             Case 65314
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Section MGC absente, ou clé RepertoireConfigTrace absente, ou fichier log4crc.xml non trouvé à l’emplacement indiqué par la clé RepertoireConfigTrace."
             Case 65315
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Fonctionnalité non gérée par les lecteurs PC/SC."
             Case 65316
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Interface Full PC/SC : Ressource CPS déjà prise en exclusivité par cette instance de SSV."
             Case 65317
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Interface Full PC/SC : Problème de chargement de la librairie cryptographique ou erreur retournée par la librairie cryptographique."
             Case 65318
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Les certificats de chiffrement utilisés sont révoqués, vous devez les remplacer." + vbCrLf + _
                         "Veuillez contacter votre éditeur"
 
             Case 65319
-                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "Type de lecteur incorrect : le lecteur, utilisé pour sécuriser la facture en mode désynchronisé avec CPS, est de type (PC/SC, Terminal Lecteur) différent de celui utilisé pour réaliser la première sécurisation (avec la carte Vitale)."
 
                 ' Value = 99999
             Case 99999
                 ' This code is shown in decimal only, without the hex form used in every other
                 ' message.
-                msg_Renamed = "Erreur SESAM-Vitale " & err_Renamed & " : " + vbCrLf + _
+                libelleErreur = "Erreur SESAM-Vitale " & codeErreur & " : " + vbCrLf + _
                     "Fonction inexistante dans la bibliothèque SSVW32.DLL"
 
             Case Else
@@ -817,7 +817,7 @@ Partial Public Module Fisisv32
                 Dim istr1 As String
                 Dim ibpos2 As Boolean
                 ' le 1er truc correspond a l entier le plus significatif
-                istr1 = Hex(err_Renamed)
+                istr1 = Hex(codeErreur)
                 ' Only the first three digits of the padded hex text are tested. The fourth digit
                 ' is the i in the messages below. Example: 54802 is 0xD612, whose prefix "D61"
                 ' selects the D61i text for file 2. Hex text longer than four digits is tested on
@@ -830,123 +830,123 @@ Partial Public Module Fisisv32
                 ' sort before letters.
                 ibpos2 = istr1 >= "900" And istr1 <= "9FF"
                 If ibpos2 = True Then
-                    msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                    libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "9iii : Format du iiième champ de l'ensemble des groupes mémoires fournis en entrée non valide"
                 Else
                     ibpos2 = istr1 >= "A00" And istr1 <= "A7F"
                     If ibpos2 = True Then
-                        msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                        libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                             "Aiii : Identifiant du iiième groupe des groupes mémoires fournis en entrée non géré par la fonction"
                     Else
                         ibpos2 = istr1 >= "A80" And istr1 <= "AFF"
                         If ibpos2 = True Then
-                            msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                            libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                                 "A??? - A800 = i : Nombre de champs incorrect dans le ième groupe de la zone mémoire présentée en entrée"
                         Else
                             ibpos2 = istr1 >= "B00" And istr1 <= "BFF"
                             If ibpos2 = True Then
-                                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                                     "Bnnn : Le groupe nnn de la zone présentée en entrée manque ou est présent plusieurs fois"
                             Else
                                 ibpos2 = istr1 = "D61"
                                 If ibpos2 = True Then
-                                    msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                                    libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                                         "D61i : Un fichier de tables externes du module STS no i est inaccessible"
                                 Else
                                     ibpos2 = istr1 = "D62"
                                     If ibpos2 = True Then
-                                        msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                                        libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                                             "D62i : La version d'un fichier de tables externes est incompatible avec la version du module STS no i"
                                     Else
                                         ibpos2 = istr1 = "D63"
                                         If ibpos2 = True Then
-                                            msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                                            libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                                                 "D63i : Un fichier de tables externes du module STS no i n'est pas intègre"
                                         Else
                                             ibpos2 = istr1 = "D64"
                                             If ibpos2 = True Then
-                                                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                                                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                                                     "D64i : Un fichier de tables externes du module STS no i n'est pas valide"
                                             Else
                                                 ibpos2 = istr1 = "D65"
                                                 If ibpos2 = True Then
-                                                    msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                                                    libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                                                         "D65i : Un fichier de tables externes du module STS no i n'est pas complet"
                                                 Else
                                                     ibpos2 = istr1 = "D66"
                                                     If ibpos2 = True Then
-                                                        msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                                                        libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                                                             "D66i : Le nom d'un fichier de tables externes du module STS no i est différent de celui indiqué dans son entête"
                                                     Else
                                                         ibpos2 = istr1 = "DFE"
                                                         If ibpos2 = True Then
-                                                            msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                                                            libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                                                                 "DFEi : Erreur interne du module STS no i"
                                                         Else
                                                             ibpos2 = istr1 >= "E00" And istr1 <= "E0F"
                                                             If ibpos2 = True Then
-                                                                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                                                                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                                                                     "E0ii : Groupe 1610 de la prestation ii présentée en entrée incorrect OU incompatibilité 1610/1620/1810 en entrée des STS"
                                                             Else
                                                                 ibpos2 = istr1 >= "E20" And istr1 <= "E2F"
                                                                 If ibpos2 = True Then
-                                                                    msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                                                                    libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                                                                         "E2ii : Valeur du iième champ incorrecte"
                                                                 Else
                                                                     ibpos2 = istr1 = "F61"
                                                                     If ibpos2 = True Then
-                                                                        msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                                                                        libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                                                                             "F61i : Le fichier contenant les tables SSV, identifié par i est inaccessible"
                                                                     Else
                                                                         ibpos2 = istr1 = "F62"
                                                                         If ibpos2 = True Then
-                                                                            msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                                                                            libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                                                                                 "F62i : Le fichier contenant les tables SSV, identifié par i est incompatible avec la bibliothèque"
                                                                         Else
                                                                             ibpos2 = istr1 = "F63"
                                                                             If ibpos2 = True Then
-                                                                                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                                                                                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                                                                                     "F63i : Le fichier contenant les tables SSV, identifié par i est non intègre"
                                                                             Else
                                                                                 ibpos2 = istr1 = "F64"
                                                                                 If ibpos2 = True Then
-                                                                                    msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                                                                                    libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                                                                                         "F64i : Le fichier contenant les tables SSV, identifié par i a une structure interne incorrecte"
                                                                                 Else
                                                                                     ibpos2 = istr1 = "F65"
                                                                                     If ibpos2 = True Then
-                                                                                        msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                                                                                        libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                                                                                             "F65i : Des tables du fichier contenant les tables SSV identifié par i n'ont pas pu être chargée"
                                                                                     Else
                                                                                         ibpos2 = istr1 = "F66"
                                                                                         If ibpos2 = True Then
-                                                                                            msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                                                                                            libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                                                                                                 "F66i : Le nom du fichier contenant les tables SSV identifié par i est incorrect"
                                                                                         Else
                                                                                             ibpos2 = istr1 >= "F80" And istr1 <= "F8F"
                                                                                             If ibpos2 = True Then
-                                                                                                msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                                                                                                libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                                                                                                     "Erreur de paramètre"
                                                                                             Else
                                                                                                 ibpos2 = istr1 >= "F90" And istr1 <= "FAF"
                                                                                                 If ibpos2 = True Then
-                                                                                                    msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                                                                                                    libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                                                                                                         "F??? - F900 = i : ième groupe de données non valide ou mal positionné dans la zone d'entrée"
                                                                                                 Else
                                                                                                     ibpos2 = (istr1 >= "FD0") And (istr1 <= "FDF")
                                                                                                     If ibpos2 = True Then
-                                                                                                        msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                                                                                                        libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                                                                                                             "FDii : Contenu du iième ARL incorrect"
                                                                                                     Else
                                                                                                         ibpos2 = (istr1 >= "FF0") And (istr1 <= "FFF")
                                                                                                         If ibpos2 = True Then
-                                                                                                            msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ") : " + vbCrLf + _
+                                                                                                            libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                                                                                                                     "Erreur interne aux services SESAM-Vitale"
                                                                                                         Else
                                                                                                             ' A code that matches nothing gets only its number,
                                                                                                             ' with no explanation. Examples are 3 (prefix "000")
                                                                                                             ' and 0x1234 (prefix "123").
-                                                                                                            msg_Renamed = "Erreur SESAM-Vitale 0x" + Hex(err_Renamed) + " (" & err_Renamed & ")"
+                                                                                                            libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ")"
                                                                                                         End If
                                                                                                     End If
                                                                                                 End If
@@ -988,14 +988,14 @@ Partial Public Module Fisisv32
             ' user closes the box.
             OldCursor = System.Windows.Forms.Cursor.Current
             System.Windows.Forms.Cursor.Current = Cursors.Default
-            SSV_LibelleDerniereErreur = msg_Renamed
-            Dim lret As Object = MsgBox(msg_Renamed, Style, stitre)
+            SSV_LibelleDerniereErreur = libelleErreur
+            Dim lret As Object = MsgBox(libelleErreur, Style, stitre)
             System.Windows.Forms.Cursor.Current = OldCursor
         Else
-            SSV_LibelleDerniereErreur = msg_Renamed
+            SSV_LibelleDerniereErreur = libelleErreur
         End If
 
-        Return err_Renamed
+        Return codeErreur
 
     End Function
 
