@@ -989,7 +989,7 @@ Partial Public Module Fisisv32
             OldCursor = System.Windows.Forms.Cursor.Current
             System.Windows.Forms.Cursor.Current = Cursors.Default
             SSV_LibelleDerniereErreur = libelleErreur
-            Dim lret As Object = MsgBox(libelleErreur, Style, stitre)
+            MsgBox(libelleErreur, Style, stitre)
             System.Windows.Forms.Cursor.Current = OldCursor
         Else
             SSV_LibelleDerniereErreur = libelleErreur
