@@ -66,8 +66,6 @@ Public Class fcodepin
 	
 	
 	Private Sub Command1_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Command1.MouseMove
-		Dim Button As Short = eventArgs.Button \ &H100000
-		Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
 		If Me.Cursor <> System.Windows.Forms.Cursors.Arrow Then Me.Cursor = System.Windows.Forms.Cursors.Arrow
 	End Sub
 	
@@ -124,8 +122,6 @@ Public Class fcodepin
 	
 	
 	Private Sub Text1_MouseMove(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.MouseEventArgs) Handles Text1.MouseMove
-		Dim Button As Short = eventArgs.Button \ &H100000
-		Dim Shift As Short = System.Windows.Forms.Control.ModifierKeys \ &H10000
 		If Me.Cursor <> System.Windows.Forms.Cursors.Arrow Then Me.Cursor = System.Windows.Forms.Cursors.Arrow
 	End Sub
 End Class
