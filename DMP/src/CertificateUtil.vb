@@ -23,11 +23,6 @@ Public Module CertificateUtil
             ' Expired and not-yet-valid certificates are dropped before the subject match, so an
             ' out-of-date card certificate is never returned even when its name matches.
             Dim validCerts As X509Certificate2Collection = certs.Find(X509FindType.FindByTimeValid, DateTime.Now(), False)
-            Dim cert As X509Certificate2
-            Dim strCnom As String
-            For Each cert In validCerts
-                strCnom = cert.SubjectName.Name
-            Next cert
             ' FindBySubjectName matches a substring of the subject, so several certificates can
             ' match; the first one in store order wins.
             Dim selectedCerts As X509Certificate2Collection = validCerts.Find(X509FindType.FindBySubjectName, certName, False)
