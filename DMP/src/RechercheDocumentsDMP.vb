@@ -302,14 +302,14 @@ Partial Public Class RechercheDocumentsDMP
                 ' of the checked entries are shown. Checking more boxes widens that set, but
                 ' checking any box hides plain visible documents.
                 If visibiliteDoc.Count > 0 Then
-                    Dim existeDoublon As Boolean = False
+                    Dim visibiliteDemandee As Boolean = False
                     For j As Integer = 0 To visibiliteDoc.Count - 1
                         If visibiliteDoc(j) = docTmp.visibilite & "^^^1.2.250.1.213.1.1.4.13" Then
-                            existeDoublon = True
+                            visibiliteDemandee = True
                             Exit For
                         End If
                     Next
-                    If existeDoublon = False Then
+                    If visibiliteDemandee = False Then
                         Continue For
                     End If
                 End If
