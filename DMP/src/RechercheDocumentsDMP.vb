@@ -439,16 +439,16 @@ Partial Public Class RechercheDocumentsDMP
         Try
             Dim ressource As Byte() = dmp.getDocumentDmpPatient(listeDocs(listeIndex(indexDocument)).externalId, listeDocs(listeIndex(indexDocument)).repositoryId)
             Dim _cdaFile As Tools.CDAReader.CDAFile = dmpInterface.getCDAFile(ressource)
-            Dim changementNomDoc As Boolean = False
+            Dim contientFichier As Boolean = False
             ' The consultation is logged and shown in place only when the CDA carries an embedded
             ' file.
             If _cdaFile Is Nothing = False Then
                 If _cdaFile.contenuFichier Is Nothing = False Then
-                    changementNomDoc = True
+                    contientFichier = True
                 End If
             End If
 
-            If changementNomDoc Then
+            If contientFichier Then
                 dmp.logModificationDMP(_cdaFile.patient.id, _
                                 listeDocs(listeIndex(indexDocument)).uuid, _
                                 listeDocs(listeIndex(indexDocument)).nomDocument, _
