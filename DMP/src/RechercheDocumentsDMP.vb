@@ -123,8 +123,6 @@ Partial Public Class RechercheDocumentsDMP
             Dim listeAuteur As New List(Of String)
             Dim listeVisib As New List(Of String)
             listeVisib.Add("urn:oasis:names:tc:ebxml-regrep:StatusType:Approved")
-            Dim idTableDocument As String = dmp.getDMPParameter("idTableDocument")
-            Dim listeDocs2 As New List(Of XDSDocumentBaseService.tDocumentInfos)
             ' listeDocs is shared and written from this background thread; it is the same list the
             ' form displays and indexes.
             RechercheDocumentsDMP.listeDocs = dmp.getListeDocumentsDmpPatient(XDSDocumentBaseService.eTypeRequeteRechercheAttribut.TypeRequeteRechercheFolder, _
@@ -230,9 +228,7 @@ Partial Public Class RechercheDocumentsDMP
             'rechercher les documents en date d'ajout
             '1 rechercher les soumissions ajoutées
             '2 rechercher les documents de ces soumissions
-            Dim idTableDocument As String = dmp.getDMPParameter("idTableDocument")
             listeDocs = New List(Of XDSDocumentBaseService.tDocumentInfos)
-            Dim listeLots As New List(Of XDSDocumentBaseService.tDocumentInfos)
 
             Dim listeDocumentsAjoutes As List(Of XDSDocumentBaseService.tDocumentInfos) = dmp.getListeDocumentsDmpPatient(XDSDocumentBaseService.eTypeRequeteRechercheAttribut.TypeRequeteRechercheSubmission, _
                                                                 codeTypeDoc, _
