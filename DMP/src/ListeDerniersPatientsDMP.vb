@@ -50,11 +50,8 @@ Public Class ListeDerniersPatientsDMP
     Private Sub ListeDerniersPatientsDMP_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         ' Clear also drops the designer column, so all eight columns are rebuilt here.
         ListView1.Clear()
-        ' Crée une nouvelle police avec la taille de 12
-        Dim nouvellePolice As New Font("Arial", 12, FontStyle.Regular) ' Remplacez "Arial" par la police de votre choix et ajustez le style au besoin
-
-        ' Applique la nouvelle police à la grille
-        ListView1.Font = nouvellePolice
+        ' Applique à la grille une police Arial de taille 12
+        ListView1.Font = New Font("Arial", 12, FontStyle.Regular)
 
         ListView1.Columns.Add("MT", 20, HorizontalAlignment.Center)
         ListView1.Columns.Add("Nom Patient", 120, HorizontalAlignment.Left)
