@@ -54,15 +54,15 @@ Module Mmain
 
     Public Sub Log(ByRef msg As String)
         Try
-            Dim directoryName As String = My.Application.Info.DirectoryPath
-            If Right(directoryName, 1) <> "\" Then
-                directoryName &= "\"
+            Dim cheminLog As String = My.Application.Info.DirectoryPath
+            If Right(cheminLog, 1) <> "\" Then
+                cheminLog &= "\"
             End If
-            directoryName &= "TransCAM.log"
+            cheminLog &= "TransCAM.log"
 
             ' File number 1 is fixed. Any failure to open or write ends in a message box instead
             ' of an exception reaching the caller.
-            FileOpen(1, directoryName, OpenMode.Append)
+            FileOpen(1, cheminLog, OpenMode.Append)
             PrintLine(1, Microsoft.VisualBasic.Today & " " & TimeOfDay & " :  " & msg)
             FileClose(1)
         Catch ex As Exception
