@@ -19,7 +19,7 @@ Public Class AccesDirect
 
 
     Public WithEvents proc As Process = Nothing
-    Private Sub myProcess_Exited(ByVal sender As Object, ByVal e As System.EventArgs) Handles proc.Exited
+    Private Sub proc_Exited(ByVal sender As Object, ByVal e As System.EventArgs) Handles proc.Exited
 
     End Sub
     Public nirLoc As String = ""
