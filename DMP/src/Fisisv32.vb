@@ -814,132 +814,132 @@ Partial Public Module Fisisv32
             Case Else
 
                 ' Cas general
-                Dim istr1 As String
-                Dim ibpos2 As Boolean
+                Dim hexa As String
+                Dim dansPlage As Boolean
                 ' le 1er truc correspond a l entier le plus significatif
-                istr1 = Hex(codeErreur)
+                hexa = Hex(codeErreur)
                 ' Only the first three digits of the padded hex text are tested. The fourth digit
                 ' is the i in the messages below. Example: 54802 is 0xD612, whose prefix "D61"
                 ' selects the D61i text for file 2. Hex text longer than four digits is tested on
                 ' its three leading digits. A negative code not listed above, such as -12
                 ' ("FFFFFFF4"), has the prefix "FFF" and lands in the internal error branch.
-                istr1 = Left(HexaSur4(istr1), 3)
+                hexa = Left(HexaSur4(hexa), 3)
 
                 ' The ranges compare text, not numbers. This still follows numeric order because
                 ' Hex gives uppercase digits, both sides are exactly three characters, and digits
                 ' sort before letters.
-                ibpos2 = istr1 >= "900" And istr1 <= "9FF"
-                If ibpos2 = True Then
+                dansPlage = hexa >= "900" And hexa <= "9FF"
+                If dansPlage = True Then
                     libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                         "9iii : Format du iiième champ de l'ensemble des groupes mémoires fournis en entrée non valide"
                 Else
-                    ibpos2 = istr1 >= "A00" And istr1 <= "A7F"
-                    If ibpos2 = True Then
+                    dansPlage = hexa >= "A00" And hexa <= "A7F"
+                    If dansPlage = True Then
                         libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                             "Aiii : Identifiant du iiième groupe des groupes mémoires fournis en entrée non géré par la fonction"
                     Else
-                        ibpos2 = istr1 >= "A80" And istr1 <= "AFF"
-                        If ibpos2 = True Then
+                        dansPlage = hexa >= "A80" And hexa <= "AFF"
+                        If dansPlage = True Then
                             libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                                 "A??? - A800 = i : Nombre de champs incorrect dans le ième groupe de la zone mémoire présentée en entrée"
                         Else
-                            ibpos2 = istr1 >= "B00" And istr1 <= "BFF"
-                            If ibpos2 = True Then
+                            dansPlage = hexa >= "B00" And hexa <= "BFF"
+                            If dansPlage = True Then
                                 libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                                     "Bnnn : Le groupe nnn de la zone présentée en entrée manque ou est présent plusieurs fois"
                             Else
-                                ibpos2 = istr1 = "D61"
-                                If ibpos2 = True Then
+                                dansPlage = hexa = "D61"
+                                If dansPlage = True Then
                                     libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                                         "D61i : Un fichier de tables externes du module STS no i est inaccessible"
                                 Else
-                                    ibpos2 = istr1 = "D62"
-                                    If ibpos2 = True Then
+                                    dansPlage = hexa = "D62"
+                                    If dansPlage = True Then
                                         libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                                             "D62i : La version d'un fichier de tables externes est incompatible avec la version du module STS no i"
                                     Else
-                                        ibpos2 = istr1 = "D63"
-                                        If ibpos2 = True Then
+                                        dansPlage = hexa = "D63"
+                                        If dansPlage = True Then
                                             libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                                                 "D63i : Un fichier de tables externes du module STS no i n'est pas intègre"
                                         Else
-                                            ibpos2 = istr1 = "D64"
-                                            If ibpos2 = True Then
+                                            dansPlage = hexa = "D64"
+                                            If dansPlage = True Then
                                                 libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                                                     "D64i : Un fichier de tables externes du module STS no i n'est pas valide"
                                             Else
-                                                ibpos2 = istr1 = "D65"
-                                                If ibpos2 = True Then
+                                                dansPlage = hexa = "D65"
+                                                If dansPlage = True Then
                                                     libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                                                         "D65i : Un fichier de tables externes du module STS no i n'est pas complet"
                                                 Else
-                                                    ibpos2 = istr1 = "D66"
-                                                    If ibpos2 = True Then
+                                                    dansPlage = hexa = "D66"
+                                                    If dansPlage = True Then
                                                         libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                                                             "D66i : Le nom d'un fichier de tables externes du module STS no i est différent de celui indiqué dans son entête"
                                                     Else
-                                                        ibpos2 = istr1 = "DFE"
-                                                        If ibpos2 = True Then
+                                                        dansPlage = hexa = "DFE"
+                                                        If dansPlage = True Then
                                                             libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                                                                 "DFEi : Erreur interne du module STS no i"
                                                         Else
-                                                            ibpos2 = istr1 >= "E00" And istr1 <= "E0F"
-                                                            If ibpos2 = True Then
+                                                            dansPlage = hexa >= "E00" And hexa <= "E0F"
+                                                            If dansPlage = True Then
                                                                 libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                                                                     "E0ii : Groupe 1610 de la prestation ii présentée en entrée incorrect OU incompatibilité 1610/1620/1810 en entrée des STS"
                                                             Else
-                                                                ibpos2 = istr1 >= "E20" And istr1 <= "E2F"
-                                                                If ibpos2 = True Then
+                                                                dansPlage = hexa >= "E20" And hexa <= "E2F"
+                                                                If dansPlage = True Then
                                                                     libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                                                                         "E2ii : Valeur du iième champ incorrecte"
                                                                 Else
-                                                                    ibpos2 = istr1 = "F61"
-                                                                    If ibpos2 = True Then
+                                                                    dansPlage = hexa = "F61"
+                                                                    If dansPlage = True Then
                                                                         libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                                                                             "F61i : Le fichier contenant les tables SSV, identifié par i est inaccessible"
                                                                     Else
-                                                                        ibpos2 = istr1 = "F62"
-                                                                        If ibpos2 = True Then
+                                                                        dansPlage = hexa = "F62"
+                                                                        If dansPlage = True Then
                                                                             libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                                                                                 "F62i : Le fichier contenant les tables SSV, identifié par i est incompatible avec la bibliothèque"
                                                                         Else
-                                                                            ibpos2 = istr1 = "F63"
-                                                                            If ibpos2 = True Then
+                                                                            dansPlage = hexa = "F63"
+                                                                            If dansPlage = True Then
                                                                                 libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                                                                                     "F63i : Le fichier contenant les tables SSV, identifié par i est non intègre"
                                                                             Else
-                                                                                ibpos2 = istr1 = "F64"
-                                                                                If ibpos2 = True Then
+                                                                                dansPlage = hexa = "F64"
+                                                                                If dansPlage = True Then
                                                                                     libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                                                                                         "F64i : Le fichier contenant les tables SSV, identifié par i a une structure interne incorrecte"
                                                                                 Else
-                                                                                    ibpos2 = istr1 = "F65"
-                                                                                    If ibpos2 = True Then
+                                                                                    dansPlage = hexa = "F65"
+                                                                                    If dansPlage = True Then
                                                                                         libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                                                                                             "F65i : Des tables du fichier contenant les tables SSV identifié par i n'ont pas pu être chargée"
                                                                                     Else
-                                                                                        ibpos2 = istr1 = "F66"
-                                                                                        If ibpos2 = True Then
+                                                                                        dansPlage = hexa = "F66"
+                                                                                        If dansPlage = True Then
                                                                                             libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                                                                                                 "F66i : Le nom du fichier contenant les tables SSV identifié par i est incorrect"
                                                                                         Else
-                                                                                            ibpos2 = istr1 >= "F80" And istr1 <= "F8F"
-                                                                                            If ibpos2 = True Then
+                                                                                            dansPlage = hexa >= "F80" And hexa <= "F8F"
+                                                                                            If dansPlage = True Then
                                                                                                 libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                                                                                                     "Erreur de paramètre"
                                                                                             Else
-                                                                                                ibpos2 = istr1 >= "F90" And istr1 <= "FAF"
-                                                                                                If ibpos2 = True Then
+                                                                                                dansPlage = hexa >= "F90" And hexa <= "FAF"
+                                                                                                If dansPlage = True Then
                                                                                                     libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                                                                                                         "F??? - F900 = i : ième groupe de données non valide ou mal positionné dans la zone d'entrée"
                                                                                                 Else
-                                                                                                    ibpos2 = (istr1 >= "FD0") And (istr1 <= "FDF")
-                                                                                                    If ibpos2 = True Then
+                                                                                                    dansPlage = (hexa >= "FD0") And (hexa <= "FDF")
+                                                                                                    If dansPlage = True Then
                                                                                                         libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                                                                                                             "FDii : Contenu du iième ARL incorrect"
                                                                                                     Else
-                                                                                                        ibpos2 = (istr1 >= "FF0") And (istr1 <= "FFF")
-                                                                                                        If ibpos2 = True Then
+                                                                                                        dansPlage = (hexa >= "FF0") And (hexa <= "FFF")
+                                                                                                        If dansPlage = True Then
                                                                                                             libelleErreur = "Erreur SESAM-Vitale 0x" + Hex(codeErreur) + " (" & codeErreur & ") : " + vbCrLf + _
                                                                                                                     "Erreur interne aux services SESAM-Vitale"
                                                                                                         Else
