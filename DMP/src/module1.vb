@@ -115,7 +115,7 @@ Module Module1
     ''' without one it climbs from lepere.
     ''' </summary>
     Public Sub parniveausupparam(ByRef fen As frmparam)
-        Dim instr As String
+        Dim requete As String
         'appeler uniquement si niveauglobal =2
         If fen.List1.SelectedIndex > -1 Then
             ' Below level 1 there is nothing above, so the call does nothing.
@@ -123,23 +123,23 @@ Module Module1
                 'on est au plus bas niveau : root ou 0
             Else
                 'cherche qui est identpere
-                instr = "select * from [" & ntable & "] where ident=" & VB.Trim(Str(fen.list1ItemData(fen.List1.SelectedIndex)))
-                dynapar = mydb.OpenRecordset(instr, RecordsetTypeEnum.dbOpenDynaset)
+                requete = "select * from [" & ntable & "] where ident=" & VB.Trim(Str(fen.list1ItemData(fen.List1.SelectedIndex)))
+                dynapar = mydb.OpenRecordset(requete, RecordsetTypeEnum.dbOpenDynaset)
                 If dynapar.EOF And dynapar.BOF Then
                 Else
                     fen.List1.Items.Clear()
                     ' An identpere of 0 marks a top-level row.
                     If dynapar.Fields("identpere").Value <> 0 Then
-                        instr = "select * from [" & ntable & "] where ident=" & VB.Trim(Str(dynapar.Fields("identpere").Value))
-                        dynapar = mydb.OpenRecordset(instr, RecordsetTypeEnum.dbOpenDynaset)
+                        requete = "select * from [" & ntable & "] where ident=" & VB.Trim(Str(dynapar.Fields("identpere").Value))
+                        dynapar = mydb.OpenRecordset(requete, RecordsetTypeEnum.dbOpenDynaset)
                         If dynapar.EOF And dynapar.BOF Then
                         Else
                             Dim nouatt As Integer
                             ' lepere becomes the grandparent, the common parent of the rows now
                             ' listed.
                             lepere = dynapar.Fields("identpere").Value
-                            instr = "select * from [" & ntable & "] where identpere=" & VB.Trim(Str(dynapar.Fields("identpere").Value))
-                            dynapar = mydb.OpenRecordset(instr, RecordsetTypeEnum.dbOpenDynaset)
+                            requete = "select * from [" & ntable & "] where identpere=" & VB.Trim(Str(dynapar.Fields("identpere").Value))
+                            dynapar = mydb.OpenRecordset(requete, RecordsetTypeEnum.dbOpenDynaset)
                             If dynapar.EOF And dynapar.BOF Then
                             Else
                                 Do While Not dynapar.EOF
@@ -155,9 +155,9 @@ Module Module1
                         niveau = 1
                         lepere = 0
                         ' At the top, only labels are loaded and niveau is reset to 1.
-                        instr = "select * from " & ntable & _
+                        requete = "select * from " & ntable & _
                         " where identpere=0"
-                        snapb = mydb.OpenRecordset(instr, RecordsetTypeEnum.dbOpenSnapshot)
+                        snapb = mydb.OpenRecordset(requete, RecordsetTypeEnum.dbOpenSnapshot)
                         If snapb.EOF And snapb.BOF Then
                             MsgBox("Pas de table")
                         Else
