@@ -3,9 +3,8 @@ Option Explicit On
 Imports VB = Microsoft.VisualBasic
 
 ''' <summary>
-''' Members of DMP's Vitale_function that Teleservices' copy lacks (the CPS reading, the ALD and
-''' situation lookups of the 1.40 cards), joined here to the library's Vitale_function; the rest
-''' of DMP's file is the same as this one's. TrapSSVError is Fisisv32's.
+''' Vitale_function's CPS reading and the ALD and situation lookups of the 1.40 cards.
+''' TrapSSVError is Fisisv32's.
 ''' </summary>
 Partial Public Module Vitale_function
 
