@@ -30,8 +30,7 @@ Public Module LectureHPRIM
             Dim v As New var_biologie
             v.libelleVariable = champ(1)
             v.codeVariable = champ(2)
-            Dim u1 As New uneUniteVariable With {.numForme = 1, .valeurVariable = champ(4), .uniteVariable = champ(5), .lowRef = champ(6), .highRef = champ(7)}
-            v.uniteVariable.Add(u1)
+            v.uniteVariable.Add(New uneUniteVariable With {.numForme = 1, .valeurVariable = champ(4), .uniteVariable = champ(5), .lowRef = champ(6), .highRef = champ(7)})
             If champ(10).Length > 0 Then
                 v.uniteVariable.Add(New uneUniteVariable With {.numForme = 2, .valeurVariable = champ(10), .uniteVariable = champ(11), .lowRef = champ(12), .highRef = champ(13)})
             End If
