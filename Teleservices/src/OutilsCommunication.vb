@@ -469,7 +469,7 @@ L0:
     ''' </summary>
     Public Sub CreerObjetIxraNixDansConsult(ByRef ModObjCons As Short, ByRef mydbf As DAO.Database, ByVal nopat As Integer, ByRef nocorres As Integer)
         Dim identconsult As Integer
-        Dim tlb2 As New TLB_IxraNix
+        Dim tlbIxraNix As New TLB_IxraNix
         Dim tlb3 As New TLB.TLB_Outils
         Dim titre As String
         Dim chemicone As String
@@ -511,13 +511,13 @@ L0:
 
             Case 2  ' creer une consult automatique le jour si n'existe pas
                 If idx = 0 Then
-                    identconsult = tlb2.CreerConsultation(mydbf, nopat, Today, medPrescripteurBio, ordre, titre, "")
+                    identconsult = tlbIxraNix.CreerConsultation(mydbf, nopat, Today, medPrescripteurBio, ordre, titre, "")
                 Else
                     identconsult = idx
                 End If
 
             Case 3  ' creer toujours une consult automatique
-                identconsult = tlb2.CreerConsultation(mydbf, nopat, Today, medPrescripteurBio, ordre, titre, "")
+                identconsult = tlbIxraNix.CreerConsultation(mydbf, nopat, Today, medPrescripteurBio, ordre, titre, "")
         End Select
 
         ' This filter opens a dynaset only to add a row. The new identobjet is the current
