@@ -2168,7 +2168,7 @@ Public Class RtfPrinter
                             max = 0
                             printerY = 0
                             estHeader = False
-                            Dim ee As Integer = optionsImpressionRTFActuelles.h(0)
+                            Dim slotAvantEntete As Integer = optionsImpressionRTFActuelles.h(0)
                             ReDim Preserve optionsImpressionRTFActuelles.h(optionsImpressionRTFActuelles.h.Length + optionsImpressionRTFActuelles.indexHHeader - 1)
                             For i As Integer = optionsImpressionRTFActuelles.h.Length - 1 To optionsImpressionRTFActuelles.h(0) Step -1
                                 optionsImpressionRTFActuelles.h(i) = optionsImpressionRTFActuelles.h(i - optionsImpressionRTFActuelles.indexHHeader)
@@ -2179,7 +2179,7 @@ Public Class RtfPrinter
                             Next i
                             Call imprRTF(graphic, default_font, pourMesure)
                             estTableau = False
-                            optionsImpressionRTFActuelles.h(0) = ee + optionsImpressionRTFActuelles.indexHHeader
+                            optionsImpressionRTFActuelles.h(0) = slotAvantEntete + optionsImpressionRTFActuelles.indexHHeader
                             printerY = printerYMoinsSautHaut
                             optionsImpressionRTFActuelles.styllRTF = oldstylllRTF
                         End If
