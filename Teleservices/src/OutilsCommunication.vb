@@ -1500,7 +1500,7 @@ L0:
     ''' </summary>
     Public Sub infosPatient(ByVal contenuFichier As String, ByRef noMess As Double)
         Dim niem As Double
-        Dim bc As String
+        Dim ligneLue As String
 
         ' For the second and later messages of a file, lines are skipped until niem reaches
         ' finResult(noMess - 1). That count must be a whole number of at least 1, because niem
@@ -1513,7 +1513,7 @@ L0:
                 End If
                 System.Windows.Forms.Application.DoEvents()
                 niem = niem + 1
-                bc = lireLigneD(contenuFichier)
+                ligneLue = lireLigneD(contenuFichier)
             Loop Until niem = finResult(noMess - 1)
         End If
 
@@ -1531,19 +1531,19 @@ L0:
         adrPatient = ""
 
         'ligne d'adresse 1
-        bc = lireLigneD(contenuFichier)
-        adrPatient = adrPatient + bc
+        ligneLue = lireLigneD(contenuFichier)
+        adrPatient = adrPatient + ligneLue
         'ligne d'adresse 2
-        bc = lireLigneD(contenuFichier)
+        ligneLue = lireLigneD(contenuFichier)
         ' The two address lines are always joined with " ; ", even when the second one is
         ' empty.
-        adrPatient = adrPatient + " ; " + bc
+        adrPatient = adrPatient + " ; " + ligneLue
         'ligne d'adresse 3 : code postal + ville
-        bc = lireLigneD(contenuFichier)
+        ligneLue = lireLigneD(contenuFichier)
         ' Postal code and city share one line. The first 5 characters are the code and the
         ' city starts at character 7. Example: "75012 PARIS" gives "75012" and "PARIS".
-        CPPatient = Left(bc, 5)
-        VillePatient = Mid(bc, 7)
+        CPPatient = Left(ligneLue, 5)
+        VillePatient = Mid(ligneLue, 7)
         dateNaissPatient = lireLigneD(contenuFichier)
         nirPatientHPRIM = lireLigneD(contenuFichier).Replace(" ", "") 'NIR
         ' Two lines are read here and only the second is kept as the sampling date.
