@@ -1953,15 +1953,15 @@ L0:
 
         If result > 32 Then
             ' Found same directory
-            Dim s1 As String, i As Short, l1 As Short, cvar As String
-            s1 = Trim(reppgrm)
-            l1 = Len(s1)
-            For i = 1 To l1
-                cvar = Mid(s1, i, 1)
-                If Asc(cvar) = 0 Or cvar = "" Then
-                    findexename = Left(s1, i - 1)
-                    ' Setting i to l1 ends the loop after this pass.
-                    i = l1
+            Dim cheminExe As String, i As Short, longueur As Short, caractere As String
+            cheminExe = Trim(reppgrm)
+            longueur = Len(cheminExe)
+            For i = 1 To longueur
+                caractere = Mid(cheminExe, i, 1)
+                If Asc(caractere) = 0 Or caractere = "" Then
+                    findexename = Left(cheminExe, i - 1)
+                    ' Setting i to longueur ends the loop after this pass.
+                    i = longueur
                 End If
             Next i
         Else
