@@ -457,9 +457,7 @@ Public Module CommunBiologie
         ' An unparsable date gives "01/01/0001", the default DateTime.
         If retour = Nothing Then
 
-            Dim retour2 As New System.DateTime
-            retour2 = retour2
-            Return retour2.ToString("dd/MM/yyyy")
+            Return New System.DateTime().ToString("dd/MM/yyyy")
         Else
             Return retour.ToString("dd/MM/yyyy")
         End If
