@@ -818,10 +818,10 @@ Public Module ApcvService
             VITALE.benef(1).Fields(VITALE_NOM_USUEL) = INS_histo_princip.nom_utilise
 
             VITALE.benef(1).Fields(VITALE_PRENOM) = profilAPCV.Utilisateur.CarteVitaleIndividu.IdentiteAMO.Prenom.ToUpper
-            Dim dz As String = profilAPCV.Utilisateur.CarteVitaleIndividu.IdentiteAMO.DateNaissance.Value
+            Dim dateNaissance As String = profilAPCV.Utilisateur.CarteVitaleIndividu.IdentiteAMO.DateNaissance.Value
             ' Turns "YYYY-MM-DD" into "YYYYMMDD0000", e.g. "1985-03-07" gives "198503070000". A
             ' value shorter than 10 characters throws, and the whole load returns False.
-            VITALE.benef(1).Fields(VITALE_DATE_NAISSANCE) = dz.Substring(0, 4) & dz.Substring(5, 2) & dz.Substring(8, 2) & "0000" 'à ras minuit =0000
+            VITALE.benef(1).Fields(VITALE_DATE_NAISSANCE) = dateNaissance.Substring(0, 4) & dateNaissance.Substring(5, 2) & dateNaissance.Substring(8, 2) & "0000" 'à ras minuit =0000
             VITALE.benef(1).Fields(VITALE_RANG_GEMELLAIRE) = profilAPCV.Utilisateur.CarteVitaleIndividu.IdentiteAMO.DateNaissance.rang
             VITALE.benef(1).Fields(VITALE_NIR_CERTIFIE) = profilAPCV.Utilisateur.CarteVitaleIndividu.IdentiteAMO.NIRCertifie.Value
             VITALE.benef(1).Fields(VITALE_CLE_NIR_CERTIFIE) = profilAPCV.Utilisateur.CarteVitaleIndividu.IdentiteAMO.NIRCertifie.cle
@@ -866,8 +866,8 @@ Public Module ApcvService
                     VITALE.benef(i + 2).Fields(VITALE_NOM_PATRO) = normalizeSansAccent(videsinothing(profilAPCV.Individu(i).CarteVitaleIndividu.IdentiteAMO.NomFamille))
                     VITALE.benef(i + 2).Fields(VITALE_NOM_USUEL) = normalizeSansAccent(videsinothing(profilAPCV.Individu(i).CarteVitaleIndividu.IdentiteAMO.NomUsage))
                     VITALE.benef(i + 2).Fields(VITALE_PRENOM) = normalizeSansAccent(profilAPCV.Individu(i).CarteVitaleIndividu.IdentiteAMO.Prenom)
-                    dz = profilAPCV.Individu(i).CarteVitaleIndividu.IdentiteAMO.DateNaissance.Value
-                    VITALE.benef(i + 2).Fields(VITALE_DATE_NAISSANCE) = dz.Substring(0, 4) & dz.Substring(5, 2) & dz.Substring(8, 2) & "0000" 'à ras minuit =0000
+                    dateNaissance = profilAPCV.Individu(i).CarteVitaleIndividu.IdentiteAMO.DateNaissance.Value
+                    VITALE.benef(i + 2).Fields(VITALE_DATE_NAISSANCE) = dateNaissance.Substring(0, 4) & dateNaissance.Substring(5, 2) & dateNaissance.Substring(8, 2) & "0000" 'à ras minuit =0000
                     VITALE.benef(i + 2).Fields(VITALE_RANG_GEMELLAIRE) = profilAPCV.Individu(i).CarteVitaleIndividu.IdentiteAMO.DateNaissance.rang
                     VITALE.benef(i + 2).Fields(VITALE_NIR_CERTIFIE) = profilAPCV.Individu(i).CarteVitaleIndividu.IdentiteAMO.NIRCertifie.Value
                     VITALE.benef(i + 2).Fields(VITALE_CLE_NIR_CERTIFIE) = profilAPCV.Individu(i).CarteVitaleIndividu.IdentiteAMO.NIRCertifie.cle
