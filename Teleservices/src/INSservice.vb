@@ -1256,16 +1256,16 @@ Public Module INSservice
             ' After an MSH segment a PID is expected two lines later; otherwise the next four
             ' lines are skipped as well. Only the first PID found is imported, then the loop ends.
             If Cols(0).Replace(Chr(10), "") = "MSH" Then
-                Dim Cols2 As String() = Lines(i + 2).Split("|")
-                If Cols2(0).Replace(Chr(10), "") = "PID" Then
+                Dim colsPID As String() = Lines(i + 2).Split("|")
+                If colsPID(0).Replace(Chr(10), "") = "PID" Then
 
                     patient = New DMPLibrary.Tools.CDAReader.clUnePersonne()
                     ' The identifier field needs at least four ^ components: the first is the
                     ' identifier, the fourth the assigning organisation.
-                    Dim id As String() = Cols2(3).Split("^")
+                    Dim id As String() = colsPID(3).Split("^")
                     patient.id = id(0)
                     patient.idOrganisation = id(3)
-                    Dim nom As String() = Cols2(5).Split("~")
+                    Dim nom As String() = colsPID(5).Split("~")
                     For j = 0 To nom.Length - 1
                         Dim nom2 As String() = nom(j).Split("^")
                         ' The name type is the seventh component: L fills the birth name and first
@@ -1284,9 +1284,9 @@ Public Module INSservice
 
                     ' The birth date must be exactly yyyyMMdd, else ParseExact throws: "20010203"
                     ' becomes "03/02/2001".
-                    patient.dateNaissanceStr = DateTime.ParseExact(Cols2(7), "yyyyMMdd", Nothing).ToString("dd/MM/yyyy")
-                    patient.sexe = Cols2(8)
-                    Dim col11 As String() = Cols2(11).Split("^")
+                    patient.dateNaissanceStr = DateTime.ParseExact(colsPID(7), "yyyyMMdd", Nothing).ToString("dd/MM/yyyy")
+                    patient.sexe = colsPID(8)
+                    Dim col11 As String() = colsPID(11).Split("^")
                     If col11.Length >= 5 Then
                         patient.lieuNaissance = col11(4)
                     End If
