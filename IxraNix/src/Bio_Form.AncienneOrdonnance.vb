@@ -24,12 +24,11 @@ Partial Friend Class Bio_Form
     Private Sub SSCmdanul_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SSCmdanul.Click
         g_MSG_titre = FlashScreen.ChargerRessource(103, "", "", "", "", "")
         g_MSG1 = FlashScreen.ChargerRessource(261, "", "", "", "", "")
-        ' 52 is Yes/No with a warning icon. Only Yes (6) discards the edits and reloads the order
-        ' of the selected date.
-        DgDef = 52
+        ' Only Yes discards the edits and reloads the order of the selected date.
+        DgDef = MsgBoxStyle.YesNo Or MsgBoxStyle.Exclamation
         Response = MsgBox(g_MSG1, DgDef, g_MSG_titre)
         Select Case Response
-            Case 6
+            Case MsgBoxResult.Yes
                 ModifOldPresc = False
                 ModeRec()
                 CmbDate_SelectedIndexChanged(CmbDate, New System.EventArgs())
@@ -51,20 +50,19 @@ Partial Friend Class Bio_Form
         Dim StrImg, Ch, STRQty, StrAtc, StrLoinc As String
         Dim li As Object
 
-        ' 7 is the No answer. It stays so when the prompt is not shown, so the old order is
-        ' deleted only after an explicit Yes.
-        Response = 7
+        ' The answer stays No when the prompt is not shown, so the old order is deleted only
+        ' after an explicit Yes.
+        Response = MsgBoxResult.No
         supoldpre = GetPrivateProfileInt("biologie", "supexamold", 0, Filenameini)
         ' The prompt appears only when the ini setting is 1 and the user holds the delete right.
-        ' 563 is Yes/No/Cancel with a warning icon and Cancel as default. Cancel (2) stops before
-        ' anything is copied.
+        ' Cancel is the default, and it stops before anything is copied.
         If supoldpre = "1" Then
             If controle_droit(Me.Name, "Suppression") Then
                 g_MSG_titre = FlashScreen.ChargerRessource(103, "", "", "", "", "")
                 g_MSG1 = FlashScreen.ChargerRessource(280, "", "", "", "", "")
-                DgDef = 563
+                DgDef = MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Exclamation Or MsgBoxStyle.DefaultButton3
                 Response = MsgBox(g_MSG1, DgDef, g_MSG_titre)
-                If Response = 2 Then Exit Sub
+                If Response = MsgBoxResult.Cancel Then Exit Sub
             End If
         End If
         Ch = "" : StrQty = "" : StrImg = "" : StrAtc = "" : StrLoinc = ""
@@ -93,7 +91,7 @@ Partial Friend Class Bio_Form
         If TxtComGen.Tag = "moiaussi" Then
             TxtComGen.Text = TxtComGenOld.Text
         End If
-        If Response = 6 Then
+        If Response = MsgBoxResult.Yes Then
             ' Deletion comes after the copy so the rows are read before the old order goes. The
             ' tag skips the confirmation in SSCmdsup_Click, which clears it again.
             SSCmdsup.Tag = "no_msg"
@@ -116,11 +114,10 @@ Partial Friend Class Bio_Form
         If vmsgsave = True Then
             g_MSG_titre = FlashScreen.ChargerRessource(262, "", "", "", "", "")
             g_MSG1 = FlashScreen.ChargerRessource(263, "", "", "", "", "")
-            ' 49 is OK/Cancel with a warning icon, shown only when vmsgsave is True. Cancel (2)
-            ' leaves the old order unsaved.
-            DgDef = 49
+            ' Asked only when vmsgsave is True. Cancel leaves the old order unsaved.
+            DgDef = MsgBoxStyle.OkCancel Or MsgBoxStyle.Exclamation
             Response = MsgBox(g_MSG1, DgDef, g_MSG_titre)
-            If Response = 2 Then Exit Sub
+            If Response = MsgBoxResult.Cancel Then Exit Sub
         End If
         saveoldpresc()
     End Sub
@@ -128,16 +125,16 @@ Partial Friend Class Bio_Form
     Private Sub SSCmdsup_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SSCmdsup.Click
         If SSCmdsup.Tag = "no_msg" Then
             SSCmdsup.Tag = ""
-            ' 1 stands for OK, so the deletion below runs without asking.
-            Response = 1
+            ' The deletion below runs without asking.
+            Response = MsgBoxResult.Ok
         Else
             g_MSG_titre = FlashScreen.ChargerRessource(141, "", "", "", "", "")
             g_MSG2 = FlashScreen.ChargerRessource(262, "", "", "", "", "")
             g_MSG1 = FlashScreen.ChargerRessource(229, g_MSG2, (CmbLibelEx.Text), "", "", "")
-            DgDef = 49
+            DgDef = MsgBoxStyle.OkCancel Or MsgBoxStyle.Exclamation
             Response = MsgBox(g_MSG1, DgDef, g_MSG_titre)
         End If
-        If Response = 1 Then
+        If Response = MsgBoxResult.Ok Then
             supoldpresc()
         End If
     End Sub
