@@ -981,7 +981,7 @@ Partial Friend Class Form2
                 ii = 1
                 minute2(ii)
                 gauge1.Value = listViewCacheSize
-                MsgBox(FlashScreen.ChargerRessource(336), 64, FlashScreen.ChargerRessource(337))
+                MsgBox(FlashScreen.ChargerRessource(336), MsgBoxStyle.Information, FlashScreen.ChargerRessource(337))
             Else
                 Bt_exporterliste.Tag = bt_requete.Tag
                 'initialisation de la collection
@@ -1210,7 +1210,7 @@ Partial Friend Class Form2
             gauge1.Value = listViewCacheSize
             Select Case Err.Number
                 Case 6
-                    MsgBox("Trop de réponses, affiner votre recherche.", 0, "Attention")
+                    MsgBox("Trop de réponses, affiner votre recherche.", MsgBoxStyle.OkOnly, "Attention")
                 Case Else
                     MsgBox("Erreur n°:" & Err.Number & " Vérifier les critères de recherche.", MsgBoxStyle.Information, "Attention")
             End Select

@@ -129,9 +129,7 @@ Partial Friend Class Form2
             End If
             Msg = Msg & Chr(13) & "et pour séparateur d'enregistrements : '" & Fin & "'"
             Msg = Msg & Chr(13) & Chr(13) & "Confirmez-vous l'export de la liste des patients sélectionnés ?"
-            ' 36 is Yes/No buttons (4) with a question icon (32). The 7 tested below is the No
-            ' answer.
-            DgDef = 36
+            DgDef = MsgBoxStyle.YesNo + MsgBoxStyle.Question
             Response = MsgBox(Msg, DgDef, Title)
             If Response = vbNo Then Exit Sub
         End If

@@ -29,8 +29,7 @@ Partial Friend Class Form2
 
 			Declaration.g_MSG1 = IxraNix.FlashScreen.ChargerRessource(135)
 
-			' 48 shows an exclamation box with OK only.
-			Declaration.DgDef = 48
+			Declaration.DgDef = MsgBoxStyle.Exclamation
 			Declaration.Response = MsgBox(Declaration.g_MSG1, Declaration.DgDef, Declaration.g_MSG_titre)
 
 
@@ -52,9 +51,8 @@ Partial Friend Class Form2
 				Declaration.g_MSG2 = IxraNix.FlashScreen.ChargerRessource(276)
 				Declaration.g_MSG3 = IxraNix.FlashScreen.ChargerRessource(275, Declaration.g_MSG2)
 				Declaration.g_MSG1 = Declaration.g_MSG1 & vbCrLf & vbCrLf & Declaration.g_MSG3
-				' 308 = 4 (Yes/No) + 48 (exclamation) + 256 (second button default), so No is
-				' preselected.
-				Declaration.DgDef = 308
+				' No is preselected.
+				Declaration.DgDef = MsgBoxStyle.YesNo + MsgBoxStyle.Exclamation + MsgBoxStyle.DefaultButton2
 
 				Declaration.Response = MsgBox(Declaration.g_MSG1, Declaration.DgDef, Declaration.g_MSG_titre)
 				' No clears the future date; Yes keeps it as entered.
@@ -102,7 +100,7 @@ Errorhandler:
 		Declaration.g_MSG1 = Declaration.g_MSG1 & vbCrLf & vbCrLf & Declaration.g_MSG3
 
 
-		Declaration.DgDef = 308
+		Declaration.DgDef = MsgBoxStyle.YesNo + MsgBoxStyle.Exclamation + MsgBoxStyle.DefaultButton2
 
 		Declaration.Response = MsgBox(Declaration.g_MSG1, Declaration.DgDef, Declaration.g_MSG_titre)
 		dnaiss.BackColor = System.Drawing.Color.LightPink

@@ -144,26 +144,24 @@ Partial Friend Class Form2
         Cursor.Current = Cursors.WaitCursor
         maxidf = 0
 
-        ' DgDef 51 is Yes/No/Cancel (3) plus the exclamation icon (48). The replies 6, 2 and 7 are
-        ' Yes, Cancel and No.
         If Me.Tag = 1 And MDIForm1._menufichier_2.Enabled Then
-            DgDef = 51
+            DgDef = MsgBoxStyle.YesNoCancel + MsgBoxStyle.Exclamation
             g_MSG_titre = FlashScreen.ChargerRessource(125)
             g_MSG1 = FlashScreen.ChargerRessource(126)
             Response = MsgBox(g_MSG1, DgDef, g_MSG_titre)
             Select Case Response
-                Case 6 'oui
+                Case MsgBoxResult.Yes 'oui
                     vexit = True
                     savefichedescriptive()
                     varenregistrer = 1
                     Cancel = False
 
-                Case 2 'annuler
+                Case MsgBoxResult.Cancel 'annuler
                     Cancel = True
                     Cursor.Current = Cursors.Default
                     eventArgs.Cancel = Cancel
                     Exit Sub
-                Case 7 'non
+                Case MsgBoxResult.No 'non
                     varenregistrer = 1
                     varnosave = 1
                     Cancel = False
