@@ -272,14 +272,12 @@ LABEL1:
             If varenregistrer = 0 Then
                 g_MSG_titre = FlashScreen.ChargerRessource(125, "", "", "", "", "")
                 g_MSG1 = FlashScreen.ChargerRessource(152, "", "", "", "", "")
-                ' 51 is YesNoCancel (3) plus Exclamation (48). The replies are 6 for Yes, 7 for No
-                ' and 2 for Cancel.
-                DgDef = 51
+                DgDef = MsgBoxStyle.YesNoCancel + MsgBoxStyle.Exclamation
                 Response = MsgBox(g_MSG1, DgDef, g_MSG_titre)
                 Select Case Response
-                    Case 6
+                    Case vbYes
                         Cancel = saveconsultation()
-                    Case 7
+                    Case vbNo
                         BtAnnuler_Click(Btannuler, New System.EventArgs())
                         ' A Tag of "true" left by the cancel handler keeps the form open. The tag
                         ' is cleared so the next close starts fresh.
@@ -290,7 +288,7 @@ LABEL1:
                         Else
                             Cancel = False
                         End If
-                    Case 2
+                    Case vbCancel
                         Cancel = True
                         System.Windows.Forms.Cursor.Current = Cursors.Default
                 End Select

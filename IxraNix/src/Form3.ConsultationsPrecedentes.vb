@@ -334,10 +334,10 @@ Partial Friend Class Form3
             Else
                 g_MSG_titre = FlashScreen.ChargerRessource(141)
                 g_MSG1 = FlashScreen.ChargerRessource(149, Trim(vardel))
-                DgDef = 305
+                DgDef = MsgBoxStyle.OkCancel + MsgBoxStyle.Exclamation + MsgBoxStyle.DefaultButton2
 
                 Response = CStr(MsgBox(g_MSG1, CType(DgDef, MsgBoxStyle), g_MSG_titre))
-                If CDbl(Response) = 2 Then
+                If CDbl(Response) = vbCancel Then
                     System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
                     rs.Close()
                     Exit Sub

@@ -244,7 +244,7 @@ Partial Friend Class Form3
             DgDef = vbYesNo + vbExclamation
             Response = MsgBox(g_MSG1, DgDef, g_MSG_titre)
         End If
-        If Response <> 6 Then
+        If Response <> vbYes Then
             loadphysio(False)
             Exit Sub
         End If
