@@ -37,8 +37,7 @@ Partial Friend Class Form4ord
         Else
             g_MSG_titre = FlashScreen.ChargerRessource(103)
             g_MSG1 = FlashScreen.ChargerRessource(271)
-            ' 36 + 16 = 52, which is Yes/No buttons (4) plus the exclamation icon (48).
-            DgDef = 36 + 16
+            DgDef = vbYesNo + vbExclamation
             Response = MsgBox(g_MSG1, DgDef, g_MSG_titre)
         End If
         If Response = vbYes Then

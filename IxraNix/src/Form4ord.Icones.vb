@@ -112,11 +112,10 @@ Partial Friend Class Form4ord
 		If fichier_exe = "" Then
 			g_MSG_titre = FlashScreen.ChargerRessource(131, "", "", "", "", "")
 			g_MSG1 = FlashScreen.ChargerRessource(132, "", "", "", "", "")
-			' 308 is 4 + 48 + 256: Yes/No buttons, exclamation icon, No as the default. A result
-			' of 7 means No, which cancels the open.
-			DgDef = CStr(308)
+			' No is the default, and it cancels the open.
+			DgDef = MsgBoxStyle.YesNo + MsgBoxStyle.Exclamation + MsgBoxStyle.DefaultButton2
 			Response = CStr(MsgBox(g_MSG1, DgDef, g_MSG_titre))
-			If Response = 7 Then
+			If Response = vbNo Then
 				System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 				Exit Sub
 			End If
@@ -256,9 +255,9 @@ gestion_erreur:
 		If fichier_exe = "" Then
 			g_MSG_titre = FlashScreen.ChargerRessource(131, "", "", "", "", "")
 			g_MSG1 = FlashScreen.ChargerRessource(132, "", "", "", "", "")
-			DgDef = CStr(308)
+			DgDef = MsgBoxStyle.YesNo + MsgBoxStyle.Exclamation + MsgBoxStyle.DefaultButton2
 			Response = CStr(MsgBox(g_MSG1, DgDef, g_MSG_titre))
-			If Response = 7 Then
+			If Response = vbNo Then
 				System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 				Exit Sub
 			End If

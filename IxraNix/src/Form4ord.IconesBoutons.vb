@@ -127,9 +127,7 @@ Partial Friend Class Form4ord
         If chem_exec = "" Then
             g_MSG_titre = FlashScreen.ChargerRessource(131, "", "", "", "", "")
             g_MSG1 = FlashScreen.ChargerRessource(132, "", "", "", "", "")
-            ' 4 + 256 + 48 = 308, which gives Yes and No buttons, the second button as default and
-            ' an exclamation icon.
-            DgDef = 4 + 256 + 48
+            DgDef = MsgBoxStyle.YesNo + MsgBoxStyle.DefaultButton2 + MsgBoxStyle.Exclamation
             Response = MsgBox(g_MSG1, DgDef, g_MSG_titre)
             If Response = vbNo Then       ' L'utilisateur a choisi Non.
                 Cursor.Current = System.Windows.Forms.Cursors.Default

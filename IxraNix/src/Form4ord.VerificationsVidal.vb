@@ -514,13 +514,12 @@ saut:
                         Msg = Msg & vbLf & vbCrLf & vbCrLf & "Voulez vous le conserver pour le contrôle d'interaction ?"
                         Title = "Attention"
                         Response = MsgBox(Msg, MsgBoxStyle.YesNoCancel, Title)
-                        ' 6, 7 and 2 are the Yes, No and Cancel results. The return codes are 1 to
-                        ' keep the drug, 2 to drop it and 0 to cancel.
-                        If Response = CStr(6) Then ' yes
+                        ' The return codes are 1 to keep the drug, 2 to drop it and 0 to cancel.
+                        If Response = MsgBoxResult.Yes Then ' yes
                             ctlcip2 = 1
-                        ElseIf Response = CStr(7) Then    ' no
+                        ElseIf Response = MsgBoxResult.No Then    ' no
                             ctlcip2 = 2
-                        ElseIf Response = CStr(2) Then    ' cancel
+                        ElseIf Response = MsgBoxResult.Cancel Then    ' cancel
                             ctlcip2 = 0
                         End If
                     End If
