@@ -441,9 +441,8 @@ Partial Module Divers
 
         End If
         Msg = Msg & vbLf & vbCr & vbLf & vbCr & "Voulez vous vraiment poursuivre ?"
-        ' 308 is 4 (YesNo) + 256 (second button default) + 48 (Exclamation), so No is the default
-        ' answer.
-        DgDef = 308 'YesNo+DefaultButton2 + Exclamation
+        ' No is the default answer.
+        DgDef = vbYesNo + vbDefaultButton2 + vbExclamation
         Response = MsgBox(Msg, DgDef, Title)
         If Response = vbNo Then
             Exit Sub
