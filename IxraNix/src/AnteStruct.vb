@@ -609,9 +609,9 @@ Public Class AnteStruct
 		Dim Shift As Short = eventArgs.KeyData \ &H10000
 		vkeycombo = False
         Select Case KeyCode
-			Case 27 'echape
+			Case System.Windows.Forms.Keys.Escape 'echape
 				Combo1.Visible = False
-			Case 46 'suppr
+			Case System.Windows.Forms.Keys.Delete 'suppr
                 Dim x3, x2 As String
 				x3 = TreeView1.SelectedNode.Name
 				x2 = Trim(Combo1.Text)
@@ -620,7 +620,7 @@ Public Class AnteStruct
 				Combo_Supp_Item(Trim(x3), x2)
 				Combo_load(Trim(x3))
                 Combo1.Text = ""
-			Case 13 'entrer
+			Case System.Windows.Forms.Keys.Return 'entrer
 				Dim x3, x2 As String
 				Dim x1 As Integer
 				x3 = TreeView1.SelectedNode.Name
