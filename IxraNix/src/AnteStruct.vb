@@ -612,26 +612,26 @@ Public Class AnteStruct
 			Case System.Windows.Forms.Keys.Escape 'echape
 				Combo1.Visible = False
 			Case System.Windows.Forms.Keys.Delete 'suppr
-                Dim x3, x2 As String
-				x3 = TreeView1.SelectedNode.Name
-				x2 = Trim(Combo1.Text)
+                Dim cleSection, texte As String
+				cleSection = TreeView1.SelectedNode.Name
+				texte = Trim(Combo1.Text)
 				' Delete removes the typed text from the lookup table, not from the patient's
 				' section.
-				Combo_Supp_Item(Trim(x3), x2)
-				Combo_load(Trim(x3))
+				Combo_Supp_Item(Trim(cleSection), texte)
+				Combo_load(Trim(cleSection))
                 Combo1.Text = ""
 			Case System.Windows.Forms.Keys.Return 'entrer
-				Dim x3, x2 As String
-				Dim x1 As Integer
-				x3 = TreeView1.SelectedNode.Name
-				x2 = Trim(Combo1.Text)
+				Dim cleSection, texte As String
+				Dim numSection As Integer
+				cleSection = TreeView1.SelectedNode.Name
+				texte = Trim(Combo1.Text)
                 ' Enter first stores the text in the lookup table and reloads the list. The text
                 ' is then appended to the section under the selected node.
-                Combo_Add_item(Trim(x3), x2)
-                Combo_load(Trim(x3))
-                x1 = Val(Strings.Right(x3, 1))
-				Combo_Add_Ante(x1, x2)
-				Combo1.Text = x2
+                Combo_Add_item(Trim(cleSection), texte)
+                Combo_load(Trim(cleSection))
+                numSection = Val(Strings.Right(cleSection, 1))
+				Combo_Add_Ante(numSection, texte)
+				Combo1.Text = texte
 				Combo1.Visible = False
 		End Select
 	End Sub
