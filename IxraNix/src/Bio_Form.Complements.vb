@@ -9,7 +9,7 @@ Partial Friend Class Bio_Form
         Dim Value As String
         Dim min As String
         Dim max As String
-        Dim Date_Renamed As String
+        Dim DateResultat As String
         Dim commentaire As String
     End Structure
 

@@ -97,7 +97,7 @@ Partial Friend Class Bio_Form
                     Histotab(N_Histo).Value = ValHist
                     Histotab(N_Histo).min = minHist
                     Histotab(N_Histo).max = maxhist
-                    Histotab(N_Histo).Date_Renamed = dateHist
+                    Histotab(N_Histo).DateResultat = dateHist
                     Histotab(N_Histo).commentaire = commentaire
                     BioHisto.MoveNext()
                 Loop
@@ -130,7 +130,7 @@ Partial Friend Class Bio_Form
                     LI.SubItems.Add(Histotab(k).Unit)
                     LI.SubItems.Add(Histotab(k).min)
                     LI.SubItems.Add(Histotab(k).max)
-                    LI.SubItems.Add(Histotab(k).Date_Renamed)
+                    LI.SubItems.Add(Histotab(k).DateResultat)
                     LI.SubItems.Add(Histotab(k).commentaire)
                 End With
             Next k
