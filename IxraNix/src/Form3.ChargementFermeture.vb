@@ -135,20 +135,20 @@ Partial Friend Class Form3
             vlongFont = GetPrivateProfileString("consultation", "formatFont" & Trim(j), "Microsoft Sans Serif", vFont, 255, Filenameini)
             vFont = VB.Left(vFont, vlongFont)
             formatTab(j).FontName = vFont
-            formatTab(j).size_Renamed = GetPrivateProfileInt("consultation", "formatSize" & Trim(j), 8, Filenameini)
+            formatTab(j).FontSize = GetPrivateProfileInt("consultation", "formatSize" & Trim(j), 8, Filenameini)
             vlongRTF = GetPrivateProfileInt("consultation", "formatRTF" & Trim(j), 0, Filenameini)
             ' Option Strict Off converts the string for the comparison, so only a stored 1 enables
             ' the format.
             If vlongRTF = "1" Then
-                formatTab(j).enabled_Renamed = True
+                formatTab(j).enabled = True
             Else
-                formatTab(j).enabled_Renamed = False
+                formatTab(j).enabled = False
             End If
         Next j
 
         ' Slot 2 governs the consultation box. Without it, bold follows vstyletext unless fonts
         ' are resized.
-        If formatTab(2).enabled_Renamed Then
+        If formatTab(2).enabled Then
             si_vide_format(consultation)
         Else
             If vstyletext = True And g_police_resize = False Then

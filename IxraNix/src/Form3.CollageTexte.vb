@@ -21,10 +21,10 @@ Partial Friend Class Form3
     End Sub
 
     Private Structure tabformat
-        Dim enabled_Renamed As Boolean
+        Dim enabled As Boolean
         Dim rtftext As String
         Dim FontName As String
-        Dim size_Renamed As Short
+        Dim FontSize As Short
     End Structure
 
 

@@ -221,15 +221,15 @@ Partial Friend Class Form4ord
 			'UPGRADE_WARNING: Couldn't resolve default property of object i. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 			formatTab(i).FontName = chppath
 			'UPGRADE_WARNING: Couldn't resolve default property of object GetPrivateProfileInt(). Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-			formatTab(i).size_Renamed = GetPrivateProfileInt("ordonnance", "formatSize" & Trim(CStr(i)), 8, Filenameini)
+			formatTab(i).FontSize = GetPrivateProfileInt("ordonnance", "formatSize" & Trim(CStr(i)), 8, Filenameini)
 			'UPGRADE_WARNING: Couldn't resolve default property of object GetPrivateProfileInt(). Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 			index = GetPrivateProfileInt("ordonnance", "formatRTF" & Trim(CStr(i)), 0, Filenameini)
 			'UPGRADE_WARNING: Couldn't resolve default property of object index. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 			'UPGRADE_WARNING: Couldn't resolve default property of object formatTab(). Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 			If index = "1" Then
-				formatTab(i).enabled_Renamed = True
+				formatTab(i).enabled = True
 			Else
-				formatTab(i).enabled_Renamed = False
+				formatTab(i).enabled = False
 			End If
 		Next 
 		' chargement du format du texte FIN
@@ -255,7 +255,7 @@ Partial Friend Class Form4ord
 		' When the third format is enabled the age and weight text is inserted through
 		' SelectedText into the emptied box. Otherwise it replaces the plain text and the caret
 		' goes to its end.
-		If formatTab(2).enabled_Renamed = True Then
+		If formatTab(2).enabled = True Then
 			ordonnance.Text = ""
 			ordo2.Text = ""
 			si_vide_format(ordonnance)

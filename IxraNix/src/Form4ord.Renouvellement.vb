@@ -12,10 +12,10 @@ Partial Friend Class Form4ord
 
 
     Private Structure tabformat
-        Dim enabled_Renamed As Boolean
+        Dim enabled As Boolean
         Dim rtftext As String
         Dim FontName As String
-        Dim size_Renamed As Short
+        Dim FontSize As Short
     End Structure
 
     Private Sub command3d2_Click(sender As Object, e As EventArgs) Handles command3d2.Click

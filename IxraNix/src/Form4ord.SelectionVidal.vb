@@ -155,7 +155,7 @@ Partial Friend Class Form4ord
                     End If
                     ' When formatTab(2) is enabled, the header goes in through SelectedText at the
                     ' caret. Otherwise the text is replaced and the caret moves to its end.
-                    If formatTab(2).enabled_Renamed Then
+                    If formatTab(2).enabled Then
                         If l_agepoids <> "" Then ordonnance.SelectedText = l_agepoids
                     Else
                         ordonnance.Text = l_agepoids
@@ -346,7 +346,7 @@ Partial Friend Class Form4ord
                 l_agepoids = l_poids & l_saut & l_age & l_saut
             End If
         End If
-        If formatTab(2).enabled_Renamed Then
+        If formatTab(2).enabled Then
             If l_agepoids <> "" Then ordonnance.SelectedText = l_agepoids
         Else
             ordonnance.Text = l_agepoids
