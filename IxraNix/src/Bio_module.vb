@@ -104,14 +104,14 @@ SUITE:
 		My.Forms.Bio_Form.FisiOldPresc.Visible = True
 	End Sub
 	
-	Function CNumerique(ByRef str_Renamed As String) As Boolean
+	Function CNumerique(ByRef chaine As String) As Boolean
 		
 		Dim i As Short
 		Dim lettre As String
 		
-		If Trim(str_Renamed) <> "" Then
-			For i = 1 To Trim(CStr(Len(str_Renamed)))
-				lettre = Mid(str_Renamed, i, 1)
+		If Trim(chaine) <> "" Then
+			For i = 1 To Trim(CStr(Len(chaine)))
+				lettre = Mid(chaine, i, 1)
 				' Only digits pass, plus a sign in first position, so "1.5" or "1 000" gives
 				' False; a blank string also gives False.
 				If lettre = "0" Or lettre = "1" Or lettre = "2" Or lettre = "3" Or lettre = "4" Or lettre = "5" Or lettre = "6" Or lettre = "7" Or lettre = "8" Or lettre = "9" Then  
