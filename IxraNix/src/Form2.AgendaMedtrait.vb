@@ -433,17 +433,17 @@ affichefic_err:
 		' does not run the IMC, Lorentz and date updates a second time.
 		If _textinf1_1.Text = _textinf1_1.Tag Then Exit Sub
 
-        Dim tmp As String = _textinf1_1.Text
+        Dim taille As String = _textinf1_1.Text
 		
 		If IsNumeric(_textinf1_1.Text) Then
-			Label_IMC.Text = IMC(_textinf1_0.Text, tmp)
-            Label_Lorentz.Text = LORENTZ(tmp, masculin.Checked)
+			Label_IMC.Text = IMC(_textinf1_0.Text, taille)
+            Label_Lorentz.Text = LORENTZ(taille, masculin.Checked)
         Else
 			Label_Lorentz.Text = ""
 			Label_IMC.Text = ""
 		End If
-        _textinf1_1.Tag = tmp
-		_textinf1_1.Text = tmp
+        _textinf1_1.Tag = taille
+		_textinf1_1.Text = taille
 		_textinf2_1.Text = Now.ToString("dd/MM/yyyy")
         _textinf2_1.Text = Now.ToString("dd/MM/yyyy")
         updateCompAuteurPhysio("taille")
