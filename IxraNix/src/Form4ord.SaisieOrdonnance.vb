@@ -795,8 +795,8 @@ quitter:
 	End Sub
 	
 	Private Sub ordonnance_txt_DblClick()
-		Dim test As String
-		test = ordonnance.Rtf
+		Dim texteRtf As String
+		texteRtf = ordonnance.Rtf
 	End Sub
 	
 	Private Sub Os_BarreResize_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)

@@ -69,7 +69,7 @@ Partial Friend Class Form4ord
             If IsNumeric(vidcip) Then
                 Dim packs As newvidalModule1_declaration.Pack = newvidalModule1_declaration.PackService_searchByCip(newvidalModule1_declaration.VIDALAPI, CStr(vidcip))
                 If packs.internal Then
-                    Dim test As Long = newvidalModule1_declaration.Pack_getId(packs)
+                    Dim idPack As Long = newvidalModule1_declaration.Pack_getId(packs)
                     nv_load_structure_cip(packs)
                     newvidalModule1_declaration.Pack_release(packs)
                     vlabo = fiche_cip.description
