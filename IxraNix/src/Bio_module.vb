@@ -10,14 +10,14 @@ Module Bio_module
 		Dim Comment As String
 		Dim Texte As String
 		Dim lStat As Object
-		Dim v1 As Boolean
-		Dim v2 As Boolean
-		Dim v3 As Boolean
-		Dim vv1 As Double
-		Dim vv2 As Double
-		Dim vv3 As Double
+		Dim valeurNumerique As Boolean
+		Dim refBasseNumerique As Boolean
+		Dim refHauteNumerique As Boolean
+		Dim valeurNb As Double
+		Dim refBasseNb As Double
+		Dim refHauteNb As Double
 		
-		v1 = v2 <> v3
+		valeurNumerique = refBasseNumerique <> refHauteNumerique
 		
 		Libel = ""
 		Valeur = ""
@@ -40,22 +40,22 @@ Module Bio_module
 			Libel = BioTab(l).variable.libelleVariable
 			Valeur = BioTab(l).variable.uniteVariable(BioTab(l).indexParcoursLie).valeurVariable
 			If IsNumeric(Valeur) Then
-				v1 = True
-				vv1 = Convert.ToDouble(Valeur)
+				valeurNumerique = True
+				valeurNb = Convert.ToDouble(Valeur)
 			End If
 			
 			Unite = BioTab(l).variable.uniteVariable(BioTab(l).indexParcoursLie).uniteVariable
 			
 			RefLow = BioTab(l).variable.uniteVariable(BioTab(l).indexParcoursLie).lowRef
 			If IsNumeric(RefLow) Then
-				v2 = True
-				vv2 = Convert.ToDouble(RefLow)
+				refBasseNumerique = True
+				refBasseNb = Convert.ToDouble(RefLow)
 			End If
 			
 			RefHigh = BioTab(l).variable.uniteVariable(BioTab(l).indexParcoursLie).highRef
 			If IsNumeric(RefHigh) Then
-				v3 = True
-				vv3 = Convert.ToDouble(RefHigh)
+				refHauteNumerique = True
+				refHauteNb = Convert.ToDouble(RefHigh)
 			End If
 			Comment = BioTab(l).Comment
 			
@@ -66,17 +66,17 @@ Module Bio_module
 				.SubItems.add(RefHigh)
 				.SubItems.add(Comment)
 				
-				If (v3 And v2 And v1) Then
+				If (refHauteNumerique And refBasseNumerique And valeurNumerique) Then
 					
 					
 					' Colours are applied only when the value and both bounds are numeric and low
 					' is strictly below high; otherwise the row keeps its default colour.
-					If (vv2 < vv3) Then
+					If (refBasseNb < refHauteNb) Then
 						
 						' Bounds are inclusive: with low 3.5 and high 5, values 3.5 and 5 count as
 						' within range.
-						If ((vv1 <= vv3) And (vv1 >= vv2)) Then .BackColor = System.Drawing.ColorTranslator.FromOle(&HC0FFC0)
-						If (vv1 > vv3) Then .BackColor = System.Drawing.ColorTranslator.FromOle(&HC0C0FF) Else If (vv1 < vv2) Then .BackColor = System.Drawing.Color.LightBlue
+						If ((valeurNb <= refHauteNb) And (valeurNb >= refBasseNb)) Then .BackColor = System.Drawing.ColorTranslator.FromOle(&HC0FFC0)
+						If (valeurNb > refHauteNb) Then .BackColor = System.Drawing.ColorTranslator.FromOle(&HC0C0FF) Else If (valeurNb < refBasseNb) Then .BackColor = System.Drawing.Color.LightBlue
 						
 					End If
 					
@@ -85,14 +85,14 @@ Module Bio_module
 			
 			' Reset after every row so that a non-numeric value, low or high in the next row does
 			' not reuse this row's numbers.
-			vv1 = 0
-			v1 = False
+			valeurNb = 0
+			valeurNumerique = False
 			
-			vv2 = 0
-			v2 = False
+			refBasseNb = 0
+			refBasseNumerique = False
 			
-			vv3 = 0
-			v3 = False
+			refHauteNb = 0
+			refHauteNumerique = False
 			
 SUITE: 
 		Next l
