@@ -29,7 +29,7 @@ Partial Friend Class Form2
         Dim nom1 As String
         Dim nom2, nom3 As String
         Dim dat As String
-        Dim texte4 As String
+        Dim texteLibre As String
         Dim allait As String
         Dim ecart As Long
         Dim rst As Recordset
@@ -350,27 +350,27 @@ Suite:
             SSCommandplus.ForeColor = ColorTranslator.FromOle(0)
 
             For i = 0 To 3
-                texte4 = ""
+                texteLibre = ""
                 Select Case i
                     Case 0
-                        If Not IsDBNull(rst.Fields("free0").Value) Then texte4 = rst.Fields("free0").Value
-                        _Text_free_0.Text = texte4
-                        _combo_free_0.Text = texte4
+                        If Not IsDBNull(rst.Fields("free0").Value) Then texteLibre = rst.Fields("free0").Value
+                        _Text_free_0.Text = texteLibre
+                        _combo_free_0.Text = texteLibre
                     Case 1
-                        If Not IsDBNull(rst.Fields("free1").Value) Then texte4 = rst.Fields("free1").Value
-                        _Text_free_1.Text = texte4
-                        _combo_free_1.Text = texte4
+                        If Not IsDBNull(rst.Fields("free1").Value) Then texteLibre = rst.Fields("free1").Value
+                        _Text_free_1.Text = texteLibre
+                        _combo_free_1.Text = texteLibre
                     Case 2
-                        If Not IsDBNull(rst.Fields("free2").Value) Then texte4 = rst.Fields("free2").Value
-                        _Text_free_2.Text = texte4
-                        _combo_free_2.Text = texte4
+                        If Not IsDBNull(rst.Fields("free2").Value) Then texteLibre = rst.Fields("free2").Value
+                        _Text_free_2.Text = texteLibre
+                        _combo_free_2.Text = texteLibre
                     Case 3
-                        If Not IsDBNull(rst.Fields("free3").Value) Then texte4 = rst.Fields("free3").Value
-                        _Text_free_3.Text = texte4
-                        _combo_free_3.Text = texte4
+                        If Not IsDBNull(rst.Fields("free3").Value) Then texteLibre = rst.Fields("free3").Value
+                        _Text_free_3.Text = texteLibre
+                        _combo_free_3.Text = texteLibre
                 End Select
 
-                If texte4 <> "" Then SSCommandplus.ForeColor = ColorTranslator.FromOle(&HC0&)
+                If texteLibre <> "" Then SSCommandplus.ForeColor = ColorTranslator.FromOle(&HC0&)
 
             Next i
 
