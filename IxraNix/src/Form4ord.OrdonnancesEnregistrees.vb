@@ -17,28 +17,28 @@ Partial Friend Class Form4ord
 		Dim x As Single = 15 * eventArgs.X
 		Dim y As Single = 15 * eventArgs.Y
 		command3d20.PerformClick()
-		Dim recordset2 As vdao.Recordset
+		Dim rsOrdoStruct As vdao.Recordset
 		If Combodateordo.SelectedIndex = -1 Then Exit Sub
 		
         ' A saved prescription that has a linked S_Ordo record is renewed through the structured
         ' editor, and this handler returns without offering deletion.
-        recordset2 = mydb.OpenRecordset("select * from S_Ordo where idordosimple = " & Val(arrayidentordo(Combodateordo.SelectedIndex)), vdao.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
-        If Not (recordset2.EOF) Then
+        rsOrdoStruct = mydb.OpenRecordset("select * from S_Ordo where idordosimple = " & Val(arrayidentordo(Combodateordo.SelectedIndex)), vdao.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
+        If Not (rsOrdoStruct.EOF) Then
             If GetPrivateProfileInt("ordo_struct", "ordo_struct", 0, Filenameini) = 1 Then
                 If Not Os.Visible Then
                     Imagetab_Click(Imagetab.Item(4), New System.EventArgs())
                 End If
-                Os.IdOrdoStruct = recordset2.Fields("id").Value
+                Os.IdOrdoStruct = rsOrdoStruct.Fields("id").Value
                 Os.ChargerOrdonnance()
                 Os.Renouveller()
                 Os.Afficher()
             Else
                 MsgBox("Cette ordonnance a été générée en mode structurée, " & vbCrLf & "le mode structurée n'étant pas actif sur ce poste" & vbCrLf & "vous ne pouvez pas renouveler cette ordonnance.", vbInformation)
             End If
-            recordset2.Close()
+            rsOrdoStruct.Close()
             Exit Sub
         End If
-        recordset2.Close()
+        rsOrdoStruct.Close()
 
         '  'verifie les droits de suppression
         'si suppression d'un droit autorise
