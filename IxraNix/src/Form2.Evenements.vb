@@ -436,7 +436,7 @@ Partial Friend Class Form2
             change()
             IxraNix.Divers.deftitre()
             Combo4.Text = Declaration.vtitre
-            Label_Lorentz.Text = LORENTZ(_textinf1_1.Text, CBool(masculin.Checked))
+            Label_Lorentz.Text = LORENTZ(_textinf1_1.Text, masculin.Checked)
             Call LISTPATIENT.panel_Ameno(Me.Name, False)
             _textinf1_5_TextChanged("", New System.EventArgs())
         Else
