@@ -230,7 +230,7 @@ gestion_erreur:
 		Dim Index As Short = panel_icone.GetIndex(eventSender)
 		' The tooltip is looked up once per icon. Later moves reuse the text already set.
 		If ToolTip1.GetToolTip(panel_icone(Index)) <> "" Then Exit Sub
-		Dim ident As String = CStr(liste_ico_old(CInt(panel_icone(Index).Tag)).ident_objet)
+		Dim ident As String = liste_ico_old(CInt(panel_icone(Index).Tag)).ident_objet
 		ToolTip1.SetToolTip(panel_icone(Index), load_tooltip_objet(ident))
 	End Sub
 
