@@ -381,11 +381,11 @@ Partial Friend Class Bio_Labo
     Public Sub ShowLabo()
 
         Dim x As Object
-        Dim v As String
-        Dim VL As String
+        Dim nomLabo As String
+        Dim villeLabo As String
 
-        v = ""
-        VL = ""
+        nomLabo = ""
+        villeLabo = ""
         ' Any pending new-record state is dropped whenever the list is reloaded.
         nouveau = False
 
@@ -402,10 +402,10 @@ Partial Friend Class Bio_Labo
         Else
             Do While BioRl.EOF = False
                 BioRl.Edit()
-                v = Trim(Teleservices.fonctionsCommunes.videsinull(BioRl.Fields("nom_labo")))
-                VL = Trim(Teleservices.fonctionsCommunes.videsinull(BioRl.Fields("ville_labo")))
-                x = ListViewLabo.Items.Add(v)
-                x.SubItems.add(VL)
+                nomLabo = Trim(Teleservices.fonctionsCommunes.videsinull(BioRl.Fields("nom_labo")))
+                villeLabo = Trim(Teleservices.fonctionsCommunes.videsinull(BioRl.Fields("ville_labo")))
+                x = ListViewLabo.Items.Add(nomLabo)
+                x.SubItems.add(villeLabo)
                 BioRl.MoveNext()
             Loop
             ListViewLabo.Alignment = System.Windows.Forms.ListViewAlignment.Top
