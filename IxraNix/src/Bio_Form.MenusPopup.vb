@@ -343,42 +343,42 @@ Partial Friend Class Bio_Form
     End Sub
     Sub InitFisiOldPresc()
         Dim colname As String = "cololdpresc"
-        Dim WW As Integer
+        Dim largeur As Integer
         With FisiOldPresc
             .Columns(0).Text = "Examen"
             ' Widths are read from the "biologie" section, under the keys cololdpresc0 to
             ' cololdpresc5, with the designer width as the default. A value 15 times the default
             ' or more is replaced, so for example a Résultat width of 750 or more falls back to
             ' 52.
-            WW = GetPrivateProfileInt("biologie", colname & 0, 130, FilenameIni)
+            largeur = GetPrivateProfileInt("biologie", colname & 0, 130, FilenameIni)
             ' The first column may not be as wide as the whole list.
-            If WW >= .Width Then WW = 130
-            .Columns(0).Width = WW
+            If largeur >= .Width Then largeur = 130
+            .Columns(0).Width = largeur
 
             .Columns(1).Text = "Résultat"
-            WW = GetPrivateProfileInt("biologie", colname & 1, 50, FilenameIni)
-            If WW >= 50 * 15 Then WW = 50 + 2
-            .Columns(1).Width = WW
+            largeur = GetPrivateProfileInt("biologie", colname & 1, 50, FilenameIni)
+            If largeur >= 50 * 15 Then largeur = 50 + 2
+            .Columns(1).Width = largeur
 
             .Columns(2).Text = "Unité"
-            WW = GetPrivateProfileInt("biologie", colname & 2, 33, FilenameIni)
-            If WW >= 33 * 15 Then WW = 33 + 7
-            .Columns(2).Width = WW
+            largeur = GetPrivateProfileInt("biologie", colname & 2, 33, FilenameIni)
+            If largeur >= 33 * 15 Then largeur = 33 + 7
+            .Columns(2).Width = largeur
 
             .Columns(3).Text = "Min"
-            WW = GetPrivateProfileInt("biologie", colname & 3, 33, FilenameIni)
-            If WW >= 33 * 15 Then WW = 33
-            .Columns(3).Width = WW
+            largeur = GetPrivateProfileInt("biologie", colname & 3, 33, FilenameIni)
+            If largeur >= 33 * 15 Then largeur = 33
+            .Columns(3).Width = largeur
 
             .Columns(4).Text = "Max"
-            WW = GetPrivateProfileInt("biologie", colname & 4, 33, FilenameIni)
-            If WW >= 33 * 15 Then WW = 33
-            .Columns(4).Width = WW
+            largeur = GetPrivateProfileInt("biologie", colname & 4, 33, FilenameIni)
+            If largeur >= 33 * 15 Then largeur = 33
+            .Columns(4).Width = largeur
 
             .Columns(5).Text = "Commentaire"
-            WW = GetPrivateProfileInt("biologie", colname & 5, 133, FilenameIni)
-            If WW >= 133 * 15 Then WW = 133
-            .Columns(5).Width = WW
+            largeur = GetPrivateProfileInt("biologie", colname & 5, 133, FilenameIni)
+            If largeur >= 133 * 15 Then largeur = 133
+            .Columns(5).Width = largeur
 
             ' Column 6 is kept at zero width, and ColumnWidthChanging cancels any attempt to widen
             ' it.
