@@ -485,7 +485,7 @@ Recordset_Ouvert:
 
                 While Not mydynalist.EOF
 
-                    Dim kz As Boolean = Listcol1.CheckedItems.Contains("Et nom de naissance")
+                    Dim avecNomNaissance As Boolean = Listcol1.CheckedItems.Contains("Et nom de naissance")
 
                     strdnaiss = ""
                     Dim sexe As String = ""
@@ -505,7 +505,7 @@ Recordset_Ouvert:
 
                     strnomjeunefille = ""
                     strprenomUtilise = ""
-                    If kz Then strnomjeunefille = Trim(fonctionsCommunes.videsinull(mydynalist.Fields("nomjf")))
+                    If avecNomNaissance Then strnomjeunefille = Trim(fonctionsCommunes.videsinull(mydynalist.Fields("nomjf")))
                     strprenomUtilise = Trim(fonctionsCommunes.videsinull(mydynalist.Fields("prenomUtilise")))
 
                     Cpvar = ""
