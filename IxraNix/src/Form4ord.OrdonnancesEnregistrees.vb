@@ -265,7 +265,7 @@ Partial Friend Class Form4ord
     Private Sub Command3D1_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Command3D1.Click
         Dim novalue
         Dim rs As vdao.Recordset
-        Dim mg As String = ""
+        Dim texteRtf As String = ""
         Dim text As String = ""
         Formcorrection.Hide()
 
@@ -329,49 +329,49 @@ Partial Friend Class Form4ord
                     ' With one zone, column 0 is collapsed. With two zones, column 1 is collapsed
                     ' instead.
                     Formcorrection.TLP1.ColumnStyles(0).Width = 0
-                    mg = ""
+                    texteRtf = ""
                     text = ""
                     If Not IsDBNull(rs.Fields("Rtf").Value) Then
-                        mg = rs.Fields("Rtf").Value
+                        texteRtf = rs.Fields("Rtf").Value
                     End If
                     If Not IsDBNull(rs.Fields("Texte").Value) Then
                         text = rs.Fields("Texte").Value
                     End If
                     If IsDBNull(rs.Fields("Datemaj").Value) Then
-                        mg = ""
+                        texteRtf = ""
                     End If
-                    Call add_richtextbox(Formcorrection.text1, mg, text, True, 0, 0)
+                    Call add_richtextbox(Formcorrection.text1, texteRtf, text, True, 0, 0)
                     Formcorrection.text1.Tag = Formcorrection.text1.Rtf
                 Else
                     Formcorrection.text1.Visible = False
                     Formcorrection.Text2.Visible = True
                     Formcorrection.Text3.Visible = True
                     Formcorrection.TLP1.ColumnStyles(1).Width = 0
-                    mg = ""
+                    texteRtf = ""
                     text = ""
                     If Not IsDBNull(rs.Fields("Rtf").Value) Then
-                        mg = rs.Fields("Rtf").Value
+                        texteRtf = rs.Fields("Rtf").Value
                     End If
                     If Not IsDBNull(rs.Fields("Texte").Value) Then
                         text = rs.Fields("Texte").Value
                     End If
                     If IsDBNull(rs.Fields("Datemaj").Value) Then
-                        mg = ""
+                        texteRtf = ""
                     End If
-                    Call add_richtextbox(Formcorrection.Text2, mg, text, True, 0, 0)
+                    Call add_richtextbox(Formcorrection.Text2, texteRtf, text, True, 0, 0)
                     Formcorrection.Text2.Tag = Formcorrection.Text2.Rtf
-                    mg = ""
+                    texteRtf = ""
                     text = ""
                     If Not IsDBNull(rs.Fields("rtf2").Value) Then
-                        mg = rs.Fields("rtf2").Value
+                        texteRtf = rs.Fields("rtf2").Value
                     End If
                     If Not IsDBNull(rs.Fields("texte2").Value) Then
                         text = rs.Fields("texte2").Value
                     End If
                     If IsDBNull(rs.Fields("Datemaj").Value) Then
-                        mg = ""
+                        texteRtf = ""
                     End If
-                    Call add_richtextbox(Formcorrection.Text3, mg, text, True, 0, 0)
+                    Call add_richtextbox(Formcorrection.Text3, texteRtf, text, True, 0, 0)
                     Formcorrection.Text3.Tag = Formcorrection.Text3.Rtf
 
                 End If

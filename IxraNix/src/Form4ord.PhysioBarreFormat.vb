@@ -515,17 +515,17 @@ L0:
 	Private Sub _panel_new_icone_0_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles _panel_new_icone_0.DoubleClick
         Dim indexx As Short
         Dim repertoire, fic_doc, fic_exe As String
-		Dim Q1 As System.Windows.Forms.Control
+		Dim ctrl As System.Windows.Forms.Control
 		
 		
         ' The sender is matched by name inside panel_new_liste. If nothing matches, indexx stays 0
         ' and entry 0 is used.
-        For Each Q1 In panel_new_liste.Controls
-            If Q1.Name = sender.name Then
-                indexx = Q1.Tag
+        For Each ctrl In panel_new_liste.Controls
+            If ctrl.Name = sender.name Then
+                indexx = ctrl.Tag
                 Exit For
             End If
-        Next Q1
+        Next ctrl
 
 
         Cursor.Current = Cursors.WaitCursor
