@@ -398,15 +398,11 @@ Partial Friend Class Form4ord
                 End If
             End If
         Next
-        Dim x As Integer
-        x = vidximport - 1
         ' Second pass: each imported code absent from the previous selection is appended to vordo,
         ' with a blank line before it unless vordo is empty.
-        For i = 0 To x
+        For i = 0 To vidximport - 1
             l_exist = "non"
-            Dim y As Integer
-            y = vidxinter - 1
-            For l_idx = 0 To y
+            For l_idx = 0 To vidxinter - 1
                 If myarrayinter(0, l_idx) = myarrayimport(0, i) Then
                     l_exist = "oui"
                     Exit For
@@ -424,9 +420,7 @@ Partial Friend Class Form4ord
         ' The previous selection is then replaced by the trimmed import, so the next call compares
         ' against this one.
         vidxinter = 0
-        Dim z As Integer
-        z = vidximport - 1
-        For i = 0 To z
+        For i = 0 To vidximport - 1
             ReDim Preserve myarrayinter(1, vidxinter)
             myarrayinter(0, vidxinter) = VB.Trim(myarrayimport(0, i))
             myarrayinter(1, vidxinter) = VB.Trim(myarrayimport(1, i))
