@@ -1104,11 +1104,11 @@ Partial Class Form2
         ' recherche
         ' 
         recherche.AcceptsReturn = True
-        InitializeComponentPart2()
-        InitializeComponentPart3()
-        InitializeComponentPart4()
-        InitializeComponentPart5()
-        InitializeComponentPart6()
-        InitializeComponentPart7()
+        InitializeMiseEnPageRecherche()
+        InitializeMiseEnPageIdentite()
+        InitializeMiseEnPageAssure()
+        InitializeMiseEnPageInfos()
+        InitializeMiseEnPageMedtraitDMP()
+        InitializeMiseEnPageFenetre()
     end sub
 End Class

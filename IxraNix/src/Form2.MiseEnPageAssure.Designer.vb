@@ -6,7 +6,7 @@ Partial Class Form2
     'Elle peut être modifiée à l'aide du Concepteur Windows Form.  
     'Ne la modifiez pas à l'aide de l'éditeur de code.
     <System.Diagnostics.DebuggerStepThrough()>
-    Private Sub InitializeComponentPart4()
+    Private Sub InitializeMiseEnPageAssure()
         Me._PA_1.RowStyles.Add(New System.Windows.Forms.RowStyle)
         Me._PA_1.Size = New System.Drawing.Size(344, 23)
         Me._PA_1.TabIndex = 341

@@ -8,7 +8,7 @@ Partial Class Form2
     'Elle peut être modifiée à l'aide du Concepteur Windows Form.  
     'Ne la modifiez pas à l'aide de l'éditeur de code.
     <System.Diagnostics.DebuggerStepThrough()>
-    Private Sub InitializeComponentPart7()
+    Private Sub InitializeMiseEnPageFenetre()
         Me.Timer_load_ico = New System.Windows.Forms.Timer(Me.components)
         '
         'TLP0_2_1 (identité)

@@ -1,7 +1,7 @@
 Partial Friend Class Form2
     Inherits System.Windows.Forms.Form
 #Region "Windows Form Designer generated code "
-    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponentPart3()
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeMiseEnPageIdentite()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Form2))
         Me.ListViewVirtualMode.ImeMode = System.Windows.Forms.ImeMode.NoControl
         Me.ListViewVirtualMode.Location = New System.Drawing.Point(0, 0)

@@ -5,7 +5,7 @@ Partial Class Form2
     'Elle peut être modifiée à l'aide du Concepteur Windows Form.  
     'Ne la modifiez pas à l'aide de l'éditeur de code.
     <System.Diagnostics.DebuggerStepThrough()> _
-    Private Sub InitializeComponentPart5()
+    Private Sub InitializeMiseEnPageInfos()
 		Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Form2))
 		Me.Label59.Location = New System.Drawing.Point(144, 65)
 		Me.Label59.Margin = New System.Windows.Forms.Padding(0)

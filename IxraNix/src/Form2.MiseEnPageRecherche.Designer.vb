@@ -1,7 +1,7 @@
 Partial Class Form2
     Inherits System.Windows.Forms.Form
 #Region "Windows Form Designer generated code "
-    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponentPart2()
+    <System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeMiseEnPageRecherche()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Form2))
         Me.recherche.BackColor = System.Drawing.Color.White
         Me.recherche.Cursor = System.Windows.Forms.Cursors.IBeam
