@@ -5,7 +5,7 @@ Partial Class Form3
     'Elle peut être modifiée à l'aide du Concepteur Windows Form.
     'Ne la modifiez pas à l'aide de l'éditeur de code.
     <System.Diagnostics.DebuggerStepThrough()> _
-    Private Sub InitializeComponentPart2()
+    Private Sub InitializeMiseEnPageAntecedents()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Form3))
         Me.BTPathologieType.Size = New System.Drawing.Size(24, 23)
         Me.BTPathologieType.TabIndex = 8

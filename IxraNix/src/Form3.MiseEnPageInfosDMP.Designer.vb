@@ -29,7 +29,7 @@ Partial Class Form3
     Public WithEvents Timer_panel_gauche As Timer
 
     <System.Diagnostics.DebuggerStepThrough()>
-    Private Sub InitializeComponentPart4()
+    Private Sub InitializeMiseEnPageInfosDMP()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Form3))
         Me._textinf2_5.Cursor = System.Windows.Forms.Cursors.IBeam
         Me._textinf2_5.Dock = System.Windows.Forms.DockStyle.Fill

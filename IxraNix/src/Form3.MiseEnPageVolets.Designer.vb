@@ -6,7 +6,7 @@ Partial Class Form3
     Public WithEvents btSynapse As System.Windows.Forms.Button
 
     <System.Diagnostics.DebuggerStepThrough()>
-    Private Sub InitializeComponentPart3()
+    Private Sub InitializeMiseEnPageVolets()
         Me.Comboconsultype.ForeColor = System.Drawing.SystemColors.WindowText
         Me.Comboconsultype.Location = New System.Drawing.Point(24, 0)
         Me.Comboconsultype.Margin = New System.Windows.Forms.Padding(0, 1, 0, 0)

@@ -1033,9 +1033,9 @@ Partial Class Form3
         Me.BTPathologieType.Location = New System.Drawing.Point(0, 0)
         Me.BTPathologieType.Margin = New System.Windows.Forms.Padding(0)
         Me.BTPathologieType.Name = "BTPathologieType"
-        InitializeComponentPart2()
-        InitializeComponentPart3()
-        InitializeComponentPart4()
+        InitializeMiseEnPageAntecedents()
+        InitializeMiseEnPageVolets()
+        InitializeMiseEnPageInfosDMP()
     End Sub
 
 End Class
