@@ -1042,9 +1042,9 @@ Partial Class Form4ord
         Me._Label9_22.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
         Me.TLP_info.SetColumnSpan(Me._Label9_22, 2)
         Me._Label9_22.Dock = System.Windows.Forms.DockStyle.Fill
-        Me.InitializeComponentPart2()
-        Me.InitializeComponentPart3()
-        Me.InitializeComponentPart4()
+        Me.InitializeMiseEnPageOrdonnance()
+        Me.InitializeMiseEnPageVolets()
+        Me.InitializeMiseEnPageInfosDMP()
 
     End Sub
 

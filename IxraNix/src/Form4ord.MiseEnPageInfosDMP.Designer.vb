@@ -1,7 +1,7 @@
 Partial Class Form4ord
 	Inherits System.Windows.Forms.Form
 #Region "Windows Form Designer generated code "
-	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeComponentPart4()
+	<System.Diagnostics.DebuggerStepThrough()> Private Sub InitializeMiseEnPageInfosDMP()
 		Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Form4ord))
 		Me.Panel4.Controls.Add(_Pante_3, 0, 0)
 		Me.Panel4.Dock = System.Windows.Forms.DockStyle.Fill

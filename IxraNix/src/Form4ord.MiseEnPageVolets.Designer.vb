@@ -5,7 +5,7 @@ Partial Class Form4ord
     'Elle peut être modifiée à l'aide du Concepteur Windows Form.  
     'Ne la modifiez pas à l'aide de l'éditeur de code.
     <System.Diagnostics.DebuggerStepThrough()> _
-    Private Sub InitializeComponentPart3()
+    Private Sub InitializeMiseEnPageVolets()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(Form4ord))
         Me._SSPanel3_0.BackColor = System.Drawing.Color.Transparent
         Me._SSPanel3_0.Dock = System.Windows.Forms.DockStyle.Fill
