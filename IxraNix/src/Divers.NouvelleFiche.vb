@@ -131,8 +131,8 @@ Partial Module Divers
             Form2._Option5_2.Checked = False
             Form2._Option5_3.Checked = False
             Form2._Option5_4.Checked = False
-            Form2.Check1.CheckState = 0
-            Form2.Check2.CheckState = 0
+            Form2.Check1.CheckState = System.Windows.Forms.CheckState.Unchecked
+            Form2.Check2.CheckState = System.Windows.Forms.CheckState.Unchecked
             Form2.notesitu.Visible = False
             Form2.datesitu.Visible = False
             Form2.Ldatesitu.Visible = False
@@ -250,7 +250,7 @@ Partial Module Divers
 
         Form2.SSCheck1.Checked = False
         Form2.SSCheck2.Checked = False
-        Form2.CheckALD.CheckState = 0
+        Form2.CheckALD.CheckState = System.Windows.Forms.CheckState.Unchecked
         Form2.Text13.Text = ""
         Form2.ListView1.Items.Clear()
         ' When g_nouveautotal is False, the name and address block above was not cleared, so focus
