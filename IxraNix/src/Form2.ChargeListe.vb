@@ -26,7 +26,7 @@ Partial Friend Class Form2
         Dim STRitemGS As String = ""
         Dim STRGS As String = ""
         Dim STRGSDATECoche As String = ""
-        Dim z As String = ""
+        Dim filtreCouleurs As String = ""
         Dim y As String = ""
         Dim x As String = ""
         Dim Avecfcnom As Boolean
@@ -303,26 +303,26 @@ Partial Friend Class Form2
             If Avecfcnom Then
                 Select Case Listcol1.GetItemChecked(3)
                     Case True
-                        z = "patient.fcnom Like -2147483640 "
+                        filtreCouleurs = "patient.fcnom Like -2147483640 "
                 End Select
                 Select Case Listcol1.GetItemChecked(4)
                     Case True
-                        If z <> "" Then z = z & " Or "
-                        z = z & "patient.fcnom Like 255 "
+                        If filtreCouleurs <> "" Then filtreCouleurs = filtreCouleurs & " Or "
+                        filtreCouleurs = filtreCouleurs & "patient.fcnom Like 255 "
                 End Select
                 Select Case Listcol1.GetItemChecked(5)
                     Case True
-                        If z <> "" Then z = z & " Or "
-                        z = z & "patient.fcnom Like 32768 "
+                        If filtreCouleurs <> "" Then filtreCouleurs = filtreCouleurs & " Or "
+                        filtreCouleurs = filtreCouleurs & "patient.fcnom Like 32768 "
                 End Select
                 Select Case Listcol1.GetItemChecked(6)
                     Case True
-                        If z <> "" Then z = z & " Or "
-                        z = z & "patient.fcnom Like 12582912 "
+                        If filtreCouleurs <> "" Then filtreCouleurs = filtreCouleurs & " Or "
+                        filtreCouleurs = filtreCouleurs & "patient.fcnom Like 12582912 "
                 End Select
 
-                If z <> "" Then
-                    STRre = STRre & " And ( " & z & " ) "
+                If filtreCouleurs <> "" Then
+                    STRre = STRre & " And ( " & filtreCouleurs & " ) "
                 End If
             End If
 

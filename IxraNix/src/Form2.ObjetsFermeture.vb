@@ -187,7 +187,7 @@ erreur_Renamed:
     Private Sub Form2_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 
         Dim n As Integer
-        Dim ic, cx, cy, Y, X As Integer
+        Dim gauche, cx, cy, Y, X As Integer
 
         On Error GoTo erreur
 
@@ -266,9 +266,9 @@ erreur_Renamed:
         cx = 15 * (Me.Width)
         cy = 15 * (Me.Height)
         Y = 15 * (Me.Top)
-        ic = 15 * (Me.Left)
+        gauche = 15 * (Me.Left)
 
-        If varchive = False Then savesize(cx, cy, Y, ic, X, n, appnameini)
+        If varchive = False Then savesize(cx, cy, Y, gauche, X, n, appnameini)
         varchive = False
 
 
