@@ -574,7 +574,7 @@ Partial Class Form4ord
         Dim vPack As VidalAPI.Domain.Pack
 
         Dim i As Long
-        Dim vn As Integer
+        Dim idProduit As Integer
 
         Dim j As Integer
 
@@ -587,7 +587,7 @@ Partial Class Form4ord
             vPack = vapi.GetService(Of PackService)().SearchByCip(cips(i))
 
             If Not vPack Is Nothing Then
-                vn = vPack.ProductId
+                idProduit = vPack.ProductId
                 vPack.Dispose()
 
                 ' Each pack found grows the three arrays by one and fills the slot before the
@@ -599,10 +599,10 @@ Partial Class Form4ord
 
                 ReDim Preserve vn_list(UBound(vn_list) + 1)
 
-                dip.pid(UBound(dip.pid) - 1) = vn
+                dip.pid(UBound(dip.pid) - 1) = idProduit
                 dip.cip(UBound(dip.cip) - 1) = cips(i)
 
-                vn_list(UBound(vn_list) - 1) = vn
+                vn_list(UBound(vn_list) - 1) = idProduit
             End If
         Next
 
@@ -630,7 +630,7 @@ Partial Class Form4ord
         ' With no history there is nothing to match, so the result is False.
         If antecedents = "" Then Exit Function
         Dim i As Long
-        Dim vn As Long
+        Dim idProduit As Long
 
 
         Dim vPack As VidalAPI.Domain.Pack
@@ -648,11 +648,11 @@ Partial Class Form4ord
             vPack = vapi.GetService(Of PackService)().SearchByCip(cips(i))
 
             If Not vPack Is Nothing Then
-                vn = vPack.ProductId
+                idProduit = vPack.ProductId
                 ' Only ProductId is needed from the pack, so it is released here.
                 vPack.Dispose()
 
-                lisco = vapi.GetService(Of ContraIndicationService)().SearchByProductId(vn)
+                lisco = vapi.GetService(Of ContraIndicationService)().SearchByProductId(idProduit)
 
                 If lisco.Count > 0 Then
                     For j = 0 To lisco.Count - 1
