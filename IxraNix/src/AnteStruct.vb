@@ -656,15 +656,15 @@ Public Class AnteStruct
 		End If
 	End Sub
 	Private Sub Text1_DoubleClick(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Text1.DoubleClick
-		Dim litem1, litem2 As Object
+		Dim ligne, hauteurLigne As Object
 		Dim i As Integer
 		' A double click switches between filling the rest of the tree and fitting the line count.
 		If Text1.Height = (TreeView1.Height - Text1.Top) Then
-			litem2 = TreeView1.ItemHeight
-            For Each litem1 In Split(Text1.Text, vbCrLf)
+			hauteurLigne = TreeView1.ItemHeight
+            For Each ligne In Split(Text1.Text, vbCrLf)
                 i = i + 1
             Next
-			Text1.Height = litem2 * i
+			Text1.Height = hauteurLigne * i
 			If Text1.Height > (TreeView1.Height - Text1.Top) Then
 				Text1.Height = TreeView1.Height - Text1.Top
 			End If
