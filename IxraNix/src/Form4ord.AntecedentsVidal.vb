@@ -556,7 +556,7 @@ Partial Friend Class Form4ord
     ''' </summary>
     Public Sub load_menu_ante()
         Dim i As Integer
-        Dim tmp As String
+        Dim cleLibelle As String
         Dim entree As String
 
         appnameini = "ordonnance"
@@ -564,10 +564,10 @@ Partial Friend Class Form4ord
 
         For i = 0 To 6
             entree = Space(255)
-            tmp = "LibAnte" & i
+            cleLibelle = "LibAnte" & i
             ' The buffer is 255 spaces but at most 250 characters are read. Left keeps only the
             ' returned length.
-            Dim Longueur As Integer = GetPrivateProfileString("option", tmp, "", entree, 250, Filenameini)
+            Dim Longueur As Integer = GetPrivateProfileString("option", cleLibelle, "", entree, 250, Filenameini)
             Dim entree_label As String = Microsoft.VisualBasic.Left(entree, Longueur)
             If GetPrivateProfileInt(appnameini, "CAv" & Trim(i), 1, Filenameini) = 1 Then
                 Select Case i
