@@ -436,8 +436,8 @@ Partial Friend Class S_RechercheDictionnaire
 		Dim KeyCode As Short = e.KeyCode
 		Dim Shift As Short = e.KeyData \ &H10000
 		
-		' 46 is the Delete key, which removes the selected item.
-		If KeyCode = 46 Then
+		' The Delete key removes the selected item.
+		If KeyCode = System.Windows.Forms.Keys.Delete Then
 			btnSupprimer_Click(btnSupprimer, New System.EventArgs())
 		End If
 		
