@@ -258,7 +258,7 @@ L0:
 						' Keeps characters 15 through Len-4 of g_banque as the DAO query. A
 						' 30-character value yields characters 15 to 26.
 						requete = Mid(Declaration.g_banque, 15, Len(Declaration.g_banque) - 18)
-						rsDao = Declaration.db.OpenRecordset(requete, 4)
+						rsDao = Declaration.db.OpenRecordset(requete, DAO.RecordsetTypeEnum.dbOpenSnapshot)
 						If Not (rsDao.BOF And rsDao.EOF) Then
 							rsDao.MoveFirst()
 							Do While Not rsDao.EOF
@@ -365,7 +365,7 @@ L0:
 					rsAdo.Close()
 				Else
 					requete = Mid(Declaration.g_banque, 15, Len(Declaration.g_banque) - 18)
-					rsDao = Declaration.db.OpenRecordset(requete, 4)
+					rsDao = Declaration.db.OpenRecordset(requete, DAO.RecordsetTypeEnum.dbOpenSnapshot)
 					If Not (rsDao.BOF And rsDao.EOF) Then
 						rsDao.MoveFirst()
 						Do While Not rsDao.EOF
@@ -414,7 +414,7 @@ L0:
 								rsAdo.Close()
 							Else
 								requete = Mid(Declaration.g_banque, 15, Len(Declaration.g_banque) - 18)
-								rsDao = Declaration.db.OpenRecordset(requete, 4)
+								rsDao = Declaration.db.OpenRecordset(requete, DAO.RecordsetTypeEnum.dbOpenSnapshot)
 								If Not (rsDao.BOF And rsDao.EOF) Then
 									rsDao.MoveFirst()
 									Do While Not rsDao.EOF
@@ -487,7 +487,7 @@ L0:
 				rsAdo.Close()
 			Else
 				requete = Mid(Declaration.g_banque, 15, Len(Declaration.g_banque) - 18)
-				rsDao = Declaration.db.OpenRecordset(requete, 4)
+				rsDao = Declaration.db.OpenRecordset(requete, DAO.RecordsetTypeEnum.dbOpenSnapshot)
 				If Not (rsDao.BOF And rsDao.EOF) Then
 					For i = 0 To Declaration.vnba
 						If My.Forms.Formcptabilisation.Grid1.Items(i).SubItems(4).Text <> "" Then
