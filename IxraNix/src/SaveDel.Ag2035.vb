@@ -62,11 +62,10 @@ L0:
 				Declaration.Title = "Attention"
 				Declaration.Msg = "Le fichier d'échange contient le resultat d'un export." & vbLf & vbCr
 				Declaration.Msg &= "Voulez vous l'effacer pour enregistrer ?"
-				' 52 is the Yes/No buttons (4) plus the exclamation icon (48). A reply of 6 is
-				' Yes.
+				' 52 is the Yes/No buttons (4) plus the exclamation icon (48).
 				Declaration.DgDef = CStr(52)
 				Declaration.Response = CStr(MsgBox(Declaration.Msg, CInt(CDbl(Declaration.DgDef)), Declaration.Title))
-				If CDbl(Declaration.Response) = 6 Then
+				If CDbl(Declaration.Response) = MsgBoxResult.Yes Then
 					Kill(Declaration.g_export)
 				Else
 					savag2035 = 0
@@ -668,7 +667,7 @@ L13:
 				Declaration.Msg &= "Voulez-vous le supprimer ?" & vbCrLf
 				Declaration.DgDef = CStr(52)
 				Declaration.Response = CStr(MsgBox(Declaration.Msg, CInt(CDbl(Declaration.DgDef)), Declaration.Title))
-				If CDbl(Declaration.Response) = 6 Then
+				If CDbl(Declaration.Response) = MsgBoxResult.Yes Then
 					If Dir(Declaration.g_export, FileAttribute.Normal) <> "" Then
 						FileClose(1)
 						Kill(Declaration.g_export)
