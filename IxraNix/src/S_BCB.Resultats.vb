@@ -1,6 +1,5 @@
 ' The readers of the BCB results: bcb32.dll hands each result over as one text (GetString_Bcb),
 ' lines separated by CRLF and fields by @, in the order of the fields of the bcb structures.
-' Written in the form of S_BCB_resultattotableautypeequivalent and its neighbours in S_BCB.Produits.
 Partial Module S_BCB
 
     Public Structure type_typelibelleuniteprise
