@@ -352,43 +352,43 @@ Partial Module S_BCB
     End Function
     Public Function S_BCB_resultattotableaustring(ByRef tp() As String) As Integer
         Dim nbre As Integer
-        Dim ltaux() As String
-        Dim taux1 As String = Space(bcb.GetLenString_Bcb)
+        Dim lignes() As String
+        Dim resultat As String = Space(bcb.GetLenString_Bcb)
 
-        nbre = bcb.GetString_Bcb(taux1)
+        nbre = bcb.GetString_Bcb(resultat)
 
         ' Only one trailing Chr(0) is removed.
-        If Mid(taux1, Len(taux1), 1) = Chr(0) Then
-            taux1 = Mid(taux1, 1, Len(taux1) - 1)
+        If Mid(resultat, Len(resultat), 1) = Chr(0) Then
+            resultat = Mid(resultat, 1, Len(resultat) - 1)
         End If
 
-        ltaux = Split(taux1, vbCrLf)
+        lignes = Split(resultat, vbCrLf)
 
         ' Returns UBound, so an empty result and a single field both return 0.
-        tp = Split(taux1, "@")
+        tp = Split(resultat, "@")
         S_BCB_resultattotableaustring = UBound(tp)
     End Function
     Public Function S_BCB_resultattotableautypeproduitindication( _
                 ByRef tp() As bcb.Type_ProduitIndication) As Integer
 
         Dim nbre As Integer
-        Dim ltaux() As String
+        Dim lignes() As String
         Dim ltp() As String = Nothing
         Dim Indice As Integer
-        Dim taux1 As String = Space(bcb.GetLenString_Bcb)
+        Dim resultat As String = Space(bcb.GetLenString_Bcb)
 
-        nbre = bcb.GetString_Bcb(taux1)
+        nbre = bcb.GetString_Bcb(resultat)
 
-        If Mid(taux1, Len(taux1), 1) = Chr(0) Then
-            taux1 = Mid(taux1, 1, Len(taux1) - 1)
+        If Mid(resultat, Len(resultat), 1) = Chr(0) Then
+            resultat = Mid(resultat, 1, Len(resultat) - 1)
         End If
 
-        ltaux = Split(taux1, vbCrLf)
+        lignes = Split(resultat, vbCrLf)
         ' One element is created per CRLF line, and each line needs at least four @ fields.
-        ReDim tp(UBound(ltaux))
+        ReDim tp(UBound(lignes))
 
-        For Indice = 0 To UBound(ltaux)
-            ltp = Split(ltaux(Indice), "@")
+        For Indice = 0 To UBound(lignes)
+            ltp = Split(lignes(Indice), "@")
             tp(Indice).Flag = ltp(0)
             tp(Indice).Code = ltp(1)
             tp(Indice).Libelle = ltp(2)
@@ -398,7 +398,7 @@ Partial Module S_BCB
 
         ' This is the UBound of the lines, as in the other parsers. For example, three
         ' lines return 2.
-        S_BCB_resultattotableautypeproduitindication = UBound(ltaux)
+        S_BCB_resultattotableautypeproduitindication = UBound(lignes)
 
     End Function
 
@@ -407,16 +407,16 @@ Partial Module S_BCB
 
         Dim nbre As Integer
         Dim ltp() As String = Nothing
-        Dim taux1 As String = Space(bcb.GetLenString_Bcb)
+        Dim resultat As String = Space(bcb.GetLenString_Bcb)
 
-        nbre = bcb.GetString_Bcb(taux1)
+        nbre = bcb.GetString_Bcb(resultat)
 
-        If Mid(taux1, Len(taux1), 1) = Chr(0) Then
-            taux1 = Mid(taux1, 1, Len(taux1) - 1)
+        If Mid(resultat, Len(resultat), 1) = Chr(0) Then
+            resultat = Mid(resultat, 1, Len(resultat) - 1)
         End If
 
         ' At least 16 fields are required. Exactly 16 fields return 15.
-        ltp = Split(taux1, "@")
+        ltp = Split(resultat, "@")
         tp.ForfaitSupplementaire = ltp(0)
         tp.AgrementCollectivite = ltp(1)
         tp.MedicamentException = ltp(2)
@@ -445,26 +445,26 @@ Partial Module S_BCB
                         ByRef tp() As bcb.Type_Equivalent) As Integer
 
         Dim res As Integer
-        Dim ltaux() As String
+        Dim lignes() As String
         Dim ltp() As String = Nothing
         Dim Indice As Integer
-        Dim taux1 As String = Space(bcb.GetLenString_Bcb)
+        Dim resultat As String = Space(bcb.GetLenString_Bcb)
 
-        res = bcb.GetString_Bcb(taux1)
+        res = bcb.GetString_Bcb(resultat)
 
-        If Mid(taux1, Len(taux1), 1) = Chr(0) Then
-            taux1 = Mid(taux1, 1, Len(taux1) - 1)
+        If Mid(resultat, Len(resultat), 1) = Chr(0) Then
+            resultat = Mid(resultat, 1, Len(resultat) - 1)
         End If
 
         ' An empty result returns 0 and leaves tp unchanged. A single line also returns 0, because
-        ' the count is UBound(ltaux).
-        If taux1 = "" Then S_BCB_resultattotableautypeequivalent = 0 : Exit Function
+        ' the count is UBound(lignes).
+        If resultat = "" Then S_BCB_resultattotableautypeequivalent = 0 : Exit Function
 
-        ltaux = Split(taux1, vbCrLf)
-        ReDim tp(UBound(ltaux))
+        lignes = Split(resultat, vbCrLf)
+        ReDim tp(UBound(lignes))
 
-        For Indice = 0 To UBound(ltaux)
-            ltp = Split(ltaux(Indice), "@")
+        For Indice = 0 To UBound(lignes)
+            ltp = Split(lignes(Indice), "@")
             tp(Indice).Flag = ltp(0)
             ' The decimal point is swapped for a comma, for example "65.00" becomes "65,00", so
             ' that it converts under a culture that uses the comma.
@@ -483,37 +483,37 @@ Partial Module S_BCB
 
         Next
 
-        S_BCB_resultattotableautypeequivalent = UBound(ltaux)
+        S_BCB_resultattotableautypeequivalent = UBound(lignes)
 
     End Function
     Public Function S_BCB_resultattotableauproduit(ByRef tp() As bcb.Type_Produit) As Integer
         Dim res As Integer
-        Dim ltaux() As String
+        Dim lignes() As String
         Dim ltp() As String = Nothing
         Dim Indice As Integer
-        Dim taux1 As String = Space(bcb.GetLenString_Bcb)
+        Dim resultat As String = Space(bcb.GetLenString_Bcb)
 
-        res = bcb.GetString_Bcb(taux1)
+        res = bcb.GetString_Bcb(resultat)
 
-        If Mid(taux1, Len(taux1), 1) = Chr(0) Then
-            taux1 = Mid(taux1, 1, Len(taux1) - 1)
+        If Mid(resultat, Len(resultat), 1) = Chr(0) Then
+            resultat = Mid(resultat, 1, Len(resultat) - 1)
         End If
         ' An empty result returns 0 and leaves tp unchanged. One line also returns 0.
-        If taux1 = "" Then S_BCB_resultattotableauproduit = 0 : Exit Function
+        If resultat = "" Then S_BCB_resultattotableauproduit = 0 : Exit Function
 
-        ltaux = Split(taux1, vbCrLf)
-        ReDim tp(UBound(ltaux))
+        lignes = Split(resultat, vbCrLf)
+        ReDim tp(UBound(lignes))
 
-        For Indice = 0 To UBound(ltaux)
+        For Indice = 0 To UBound(lignes)
             ' Each line needs at least three @ fields.
-            ltp = Split(ltaux(Indice), "@")
+            ltp = Split(lignes(Indice), "@")
             tp(Indice).cip = ltp(0)
             tp(Indice).Libelle = ltp(1)
             tp(Indice).Commentaire = ltp(2)
 
         Next
 
-        S_BCB_resultattotableauproduit = UBound(ltaux)
+        S_BCB_resultattotableauproduit = UBound(lignes)
 
     End Function
 

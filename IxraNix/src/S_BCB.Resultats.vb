@@ -9,10 +9,10 @@ Partial Module S_BCB
 
     ''' <summary>The text of the last result, without its closing Chr(0).</summary>
     Private Function S_BCB_LireResultat() As String
-        Dim taux1 As String = Space(bcb.GetLenString_Bcb)
-        bcb.GetString_Bcb(taux1)
-        If Len(taux1) > 0 AndAlso Mid(taux1, Len(taux1), 1) = Chr(0) Then taux1 = Mid(taux1, 1, Len(taux1) - 1)
-        Return taux1
+        Dim resultat As String = Space(bcb.GetLenString_Bcb)
+        bcb.GetString_Bcb(resultat)
+        If Len(resultat) > 0 AndAlso Mid(resultat, Len(resultat), 1) = Chr(0) Then resultat = Mid(resultat, 1, Len(resultat) - 1)
+        Return resultat
     End Function
 
     ''' <summary>Field i of ltp, or an empty text when the line is shorter.</summary>
@@ -28,43 +28,43 @@ Partial Module S_BCB
 
     ''' <summary>The two parts of a result: before and after its first @.</summary>
     Public Function S_BCB_resultattodoublestring(ByRef tp1 As String, ByRef tp2 As String) As Integer
-        Dim taux1 As String = S_BCB_LireResultat()
-        Dim ltp() As String = Split(taux1, "@", 2)
+        Dim resultat As String = S_BCB_LireResultat()
+        Dim ltp() As String = Split(resultat, "@", 2)
         tp1 = S_BCB_Champ(ltp, 0)
         tp2 = S_BCB_Champ(ltp, 1)
         Return UBound(ltp)
     End Function
 
     Public Function S_BCB_resultatAccessoireProduit(ByRef tp() As bcb.Type_AccessoireProduit) As Integer
-        Dim ltaux() As String
+        Dim lignes() As String
         Dim ltp() As String
         Dim Indice As Integer
-        Dim taux1 As String = S_BCB_LireResultat()
+        Dim resultat As String = S_BCB_LireResultat()
 
-        If taux1 = "" Then ReDim tp(0) : Return 0
-        ltaux = Split(taux1, vbCrLf)
-        ReDim tp(UBound(ltaux))
-        For Indice = 0 To UBound(ltaux)
-            ltp = Split(ltaux(Indice), "@")
+        If resultat = "" Then ReDim tp(0) : Return 0
+        lignes = Split(resultat, vbCrLf)
+        ReDim tp(UBound(lignes))
+        For Indice = 0 To UBound(lignes)
+            ltp = Split(lignes(Indice), "@")
             tp(Indice).CodeCIP = CInt(Val(S_BCB_Champ(ltp, 0)))
             tp(Indice).LibelleProduit = S_BCB_Champ(ltp, 1)
             tp(Indice).Codelabo = CInt(Val(S_BCB_Champ(ltp, 2)))
             tp(Indice).Libellelabo = S_BCB_Champ(ltp, 3)
         Next
-        Return UBound(ltaux)
+        Return UBound(lignes)
     End Function
 
     Public Function S_BCB_resultattotableautypeCIProfil2(ByRef tp() As bcb.Type_CIProfil2) As Integer
-        Dim ltaux() As String
+        Dim lignes() As String
         Dim ltp() As String
         Dim Indice As Integer
-        Dim taux1 As String = S_BCB_LireResultat()
+        Dim resultat As String = S_BCB_LireResultat()
 
-        If taux1 = "" Then ReDim tp(0) : Return 0
-        ltaux = Split(taux1, vbCrLf)
-        ReDim tp(UBound(ltaux))
-        For Indice = 0 To UBound(ltaux)
-            ltp = Split(ltaux(Indice), "@")
+        If resultat = "" Then ReDim tp(0) : Return 0
+        lignes = Split(resultat, vbCrLf)
+        ReDim tp(UBound(lignes))
+        For Indice = 0 To UBound(lignes)
+            ltp = Split(lignes(Indice), "@")
             tp(Indice).Niveau = CInt(Val(S_BCB_Champ(ltp, 0)))
             tp(Indice).Origine = CInt(Val(S_BCB_Champ(ltp, 1)))
             tp(Indice).cip = S_BCB_Champ(ltp, 2)
@@ -73,147 +73,147 @@ Partial Module S_BCB
             tp(Indice).Libelle_Mot = S_BCB_Champ(ltp, 5)
             tp(Indice).Coded_In = S_BCB_Champ(ltp, 6)
         Next
-        Return UBound(ltaux)
+        Return UBound(lignes)
     End Function
 
     Public Function S_BCB_resultattotableautypeCodeLibelle(ByRef tp() As bcb.Type_CodeLibelle) As Integer
-        Dim ltaux() As String
+        Dim lignes() As String
         Dim ltp() As String
         Dim Indice As Integer
-        Dim taux1 As String = S_BCB_LireResultat()
+        Dim resultat As String = S_BCB_LireResultat()
 
-        If taux1 = "" Then ReDim tp(0) : Return 0
-        ltaux = Split(taux1, vbCrLf)
-        ReDim tp(UBound(ltaux))
-        For Indice = 0 To UBound(ltaux)
-            ltp = Split(ltaux(Indice), "@")
+        If resultat = "" Then ReDim tp(0) : Return 0
+        lignes = Split(resultat, vbCrLf)
+        ReDim tp(UBound(lignes))
+        For Indice = 0 To UBound(lignes)
+            ltp = Split(lignes(Indice), "@")
             tp(Indice).Code = S_BCB_Champ(ltp, 0)
             tp(Indice).Libelle = S_BCB_Champ(ltp, 1)
         Next
-        Return UBound(ltaux)
+        Return UBound(lignes)
     End Function
 
     Public Function S_BCB_resultattotableautypeDicoPatho(ByRef tp() As bcb.Type_DicoPatho) As Integer
-        Dim ltaux() As String
+        Dim lignes() As String
         Dim ltp() As String
         Dim Indice As Integer
-        Dim taux1 As String = S_BCB_LireResultat()
+        Dim resultat As String = S_BCB_LireResultat()
 
-        If taux1 = "" Then ReDim tp(0) : Return 0
-        ltaux = Split(taux1, vbCrLf)
-        ReDim tp(UBound(ltaux))
-        For Indice = 0 To UBound(ltaux)
-            ltp = Split(ltaux(Indice), "@")
+        If resultat = "" Then ReDim tp(0) : Return 0
+        lignes = Split(resultat, vbCrLf)
+        ReDim tp(UBound(lignes))
+        For Indice = 0 To UBound(lignes)
+            ltp = Split(lignes(Indice), "@")
             tp(Indice).Origine = CInt(Val(S_BCB_Champ(ltp, 0)))
             tp(Indice).Code = S_BCB_Champ(ltp, 1)
             tp(Indice).Libelle = S_BCB_Champ(ltp, 2)
         Next
-        Return UBound(ltaux)
+        Return UBound(lignes)
     End Function
 
     Public Function S_BCB_resultattotableautypeMot(ByRef tp() As bcb.Type_Mot) As Integer
-        Dim ltaux() As String
+        Dim lignes() As String
         Dim ltp() As String
         Dim Indice As Integer
-        Dim taux1 As String = S_BCB_LireResultat()
+        Dim resultat As String = S_BCB_LireResultat()
 
-        If taux1 = "" Then ReDim tp(0) : Return 0
-        ltaux = Split(taux1, vbCrLf)
-        ReDim tp(UBound(ltaux))
-        For Indice = 0 To UBound(ltaux)
-            ltp = Split(ltaux(Indice), "@")
+        If resultat = "" Then ReDim tp(0) : Return 0
+        lignes = Split(resultat, vbCrLf)
+        ReDim tp(UBound(lignes))
+        For Indice = 0 To UBound(lignes)
+            ltp = Split(lignes(Indice), "@")
             tp(Indice).Utilise = CInt(Val(S_BCB_Champ(ltp, 0)))
             tp(Indice).Code_Mot = S_BCB_Champ(ltp, 1)
             tp(Indice).Libelle_Mot = S_BCB_Champ(ltp, 2)
         Next
-        Return UBound(ltaux)
+        Return UBound(lignes)
     End Function
 
     Public Function S_BCB_resultattotableautypeclasse(ByRef tp() As bcb.Type_Classe) As Integer
-        Dim ltaux() As String
+        Dim lignes() As String
         Dim ltp() As String
         Dim Indice As Integer
-        Dim taux1 As String = S_BCB_LireResultat()
+        Dim resultat As String = S_BCB_LireResultat()
 
-        If taux1 = "" Then ReDim tp(0) : Return 0
-        ltaux = Split(taux1, vbCrLf)
-        ReDim tp(UBound(ltaux))
-        For Indice = 0 To UBound(ltaux)
-            ltp = Split(ltaux(Indice), "@")
+        If resultat = "" Then ReDim tp(0) : Return 0
+        lignes = Split(resultat, vbCrLf)
+        ReDim tp(UBound(lignes))
+        For Indice = 0 To UBound(lignes)
+            ltp = Split(lignes(Indice), "@")
             tp(Indice).Classe = S_BCB_Champ(ltp, 0)
             tp(Indice).cip = S_BCB_Champ(ltp, 1)
             tp(Indice).Libelle = S_BCB_Champ(ltp, 2)
         Next
-        Return UBound(ltaux)
+        Return UBound(lignes)
     End Function
 
     Public Function S_BCB_resultattotableautypecontroleallergie(ByRef tp() As bcb.Type_ControleAllergie) As Integer
-        Dim ltaux() As String
+        Dim lignes() As String
         Dim ltp() As String
         Dim Indice As Integer
-        Dim taux1 As String = S_BCB_LireResultat()
+        Dim resultat As String = S_BCB_LireResultat()
 
-        If taux1 = "" Then ReDim tp(0) : Return 0
-        ltaux = Split(taux1, vbCrLf)
-        ReDim tp(UBound(ltaux))
-        For Indice = 0 To UBound(ltaux)
-            ltp = Split(ltaux(Indice), "@")
+        If resultat = "" Then ReDim tp(0) : Return 0
+        lignes = Split(resultat, vbCrLf)
+        ReDim tp(UBound(lignes))
+        For Indice = 0 To UBound(lignes)
+            ltp = Split(lignes(Indice), "@")
             tp(Indice).Flag = CInt(Val(S_BCB_Champ(ltp, 0)))
             tp(Indice).cip = S_BCB_Champ(ltp, 1)
             tp(Indice).Libelle = S_BCB_Champ(ltp, 2)
             tp(Indice).Code = S_BCB_Champ(ltp, 3)
             tp(Indice).Libelle_Code = S_BCB_Champ(ltp, 4)
         Next
-        Return UBound(ltaux)
+        Return UBound(lignes)
     End Function
 
     Public Function S_BCB_resultattotableautypefamille(ByRef tp() As bcb.Type_Famille) As Integer
-        Dim ltaux() As String
+        Dim lignes() As String
         Dim ltp() As String
         Dim Indice As Integer
-        Dim taux1 As String = S_BCB_LireResultat()
+        Dim resultat As String = S_BCB_LireResultat()
 
-        If taux1 = "" Then ReDim tp(0) : Return 0
-        ltaux = Split(taux1, vbCrLf)
-        ReDim tp(UBound(ltaux))
-        For Indice = 0 To UBound(ltaux)
-            ltp = Split(ltaux(Indice), "@")
+        If resultat = "" Then ReDim tp(0) : Return 0
+        lignes = Split(resultat, vbCrLf)
+        ReDim tp(UBound(lignes))
+        For Indice = 0 To UBound(lignes)
+            ltp = Split(lignes(Indice), "@")
             tp(Indice).Famille = S_BCB_Champ(ltp, 0)
             tp(Indice).cip = S_BCB_Champ(ltp, 1)
             tp(Indice).Libelle = S_BCB_Champ(ltp, 2)
         Next
-        Return UBound(ltaux)
+        Return UBound(lignes)
     End Function
 
     Public Function S_BCB_resultattotableautypeforme(ByRef tp() As bcb.Type_Forme) As Integer
-        Dim ltaux() As String
+        Dim lignes() As String
         Dim ltp() As String
         Dim Indice As Integer
-        Dim taux1 As String = S_BCB_LireResultat()
+        Dim resultat As String = S_BCB_LireResultat()
 
-        If taux1 = "" Then ReDim tp(0) : Return 0
-        ltaux = Split(taux1, vbCrLf)
-        ReDim tp(UBound(ltaux))
-        For Indice = 0 To UBound(ltaux)
-            ltp = Split(ltaux(Indice), "@")
+        If resultat = "" Then ReDim tp(0) : Return 0
+        lignes = Split(resultat, vbCrLf)
+        ReDim tp(UBound(lignes))
+        For Indice = 0 To UBound(lignes)
+            ltp = Split(lignes(Indice), "@")
             tp(Indice).forme = S_BCB_Champ(ltp, 0)
             tp(Indice).cip = S_BCB_Champ(ltp, 1)
             tp(Indice).Libelle = S_BCB_Champ(ltp, 2)
         Next
-        Return UBound(ltaux)
+        Return UBound(lignes)
     End Function
 
     Public Function S_BCB_resultattotableautypelien(ByRef tp() As bcb.Type_Lien) As Integer
-        Dim ltaux() As String
+        Dim lignes() As String
         Dim ltp() As String
         Dim Indice As Integer
-        Dim taux1 As String = S_BCB_LireResultat()
+        Dim resultat As String = S_BCB_LireResultat()
 
-        If taux1 = "" Then ReDim tp(0) : Return 0
-        ltaux = Split(taux1, vbCrLf)
-        ReDim tp(UBound(ltaux))
-        For Indice = 0 To UBound(ltaux)
-            ltp = Split(ltaux(Indice), "@")
+        If resultat = "" Then ReDim tp(0) : Return 0
+        lignes = Split(resultat, vbCrLf)
+        ReDim tp(UBound(lignes))
+        For Indice = 0 To UBound(lignes)
+            ltp = Split(lignes(Indice), "@")
             tp(Indice).CodeLien = S_BCB_Champ(ltp, 0)
             tp(Indice).Source = S_BCB_Champ(ltp, 1)
             tp(Indice).Date_Renamed = S_BCB_Champ(ltp, 2)
@@ -227,41 +227,41 @@ Partial Module S_BCB
             tp(Indice).T6 = S_BCB_Champ(ltp, 10)
             tp(Indice).T7 = S_BCB_Champ(ltp, 11)
         Next
-        Return UBound(ltaux)
+        Return UBound(lignes)
     End Function
 
     Public Function S_BCB_resultattotableautypetableau(ByRef tp() As bcb.Type_Tableau) As Integer
-        Dim ltaux() As String
+        Dim lignes() As String
         Dim ltp() As String
         Dim Indice As Integer
-        Dim taux1 As String = S_BCB_LireResultat()
+        Dim resultat As String = S_BCB_LireResultat()
 
-        If taux1 = "" Then ReDim tp(0) : Return 0
-        ltaux = Split(taux1, vbCrLf)
-        ReDim tp(UBound(ltaux))
-        For Indice = 0 To UBound(ltaux)
-            ltp = Split(ltaux(Indice), "@")
+        If resultat = "" Then ReDim tp(0) : Return 0
+        lignes = Split(resultat, vbCrLf)
+        ReDim tp(UBound(lignes))
+        For Indice = 0 To UBound(lignes)
+            ltp = Split(lignes(Indice), "@")
             tp(Indice).Code = CInt(Val(S_BCB_Champ(ltp, 0)))
             tp(Indice).Libelle = S_BCB_Champ(ltp, 1)
         Next
-        Return UBound(ltaux)
+        Return UBound(lignes)
     End Function
 
     Public Function S_BCB_resultattotableautypelibelleuniteprise(ByRef tp() As type_typelibelleuniteprise) As Integer
-        Dim ltaux() As String
+        Dim lignes() As String
         Dim ltp() As String
         Dim Indice As Integer
-        Dim taux1 As String = S_BCB_LireResultat()
+        Dim resultat As String = S_BCB_LireResultat()
 
-        If taux1 = "" Then ReDim tp(0) : Return 0
-        ltaux = Split(taux1, vbCrLf)
-        ReDim tp(UBound(ltaux))
-        For Indice = 0 To UBound(ltaux)
-            ltp = Split(ltaux(Indice), "@")
+        If resultat = "" Then ReDim tp(0) : Return 0
+        lignes = Split(resultat, vbCrLf)
+        ReDim tp(UBound(lignes))
+        For Indice = 0 To UBound(lignes)
+            ltp = Split(lignes(Indice), "@")
             tp(Indice).Code = CInt(Val(S_BCB_Champ(ltp, 0)))
             tp(Indice).libelle = S_BCB_Champ(ltp, 1)
         Next
-        Return UBound(ltaux)
+        Return UBound(lignes)
     End Function
 
     Public Function S_BCB_resultattoTypeReferenceLPP(ByRef tp As bcb.Type_ReferenceLPP) As Integer
