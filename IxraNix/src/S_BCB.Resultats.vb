@@ -28,8 +28,7 @@ Partial Module S_BCB
 
     ''' <summary>The two parts of a result: before and after its first @.</summary>
     Public Function S_BCB_resultattodoublestring(ByRef tp1 As String, ByRef tp2 As String) As Integer
-        Dim resultat As String = S_BCB_LireResultat()
-        Dim ltp() As String = Split(resultat, "@", 2)
+        Dim ltp() As String = Split(S_BCB_LireResultat(), "@", 2)
         tp1 = S_BCB_Champ(ltp, 0)
         tp2 = S_BCB_Champ(ltp, 1)
         Return UBound(ltp)
