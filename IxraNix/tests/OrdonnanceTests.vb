@@ -84,7 +84,7 @@ Public Class OrdonnanceTests
 
                 ' Printed on the default printer (the PDF printer that start.sh and .ci/run set up), its print
                 ' dialog (Mono's DialogForm) answered OK: the page lands as a PDF file in ~/PDF holding the prescription's text,
-                ' each drug numbered in its part as the first commit numbers them (numerotation_).
+                ' each drug numbered in its part as numerotation_ numbers them.
                 Dim avant As Date = Now.AddSeconds(-1)
                 Using t As New Timer With {.Interval = 200}
                     AddHandler t.Tick, Sub()
