@@ -455,8 +455,8 @@ Partial Friend Class frmBCB
                 ' Only the text before the first "*" is added, and only if NonSubst does not
                 ' already contain it (case-insensitive). If "*" is the first character, the prefix
                 ' is empty, InStr returns 1 for it, and nothing is added.
-                If InStr(1, NonSubst, Mid(R_CurrentPoso.Commentaire, 1, CInt(InStr(1, R_CurrentPoso.Commentaire, "*") - 1)), CompareMethod.Text) = 0 Then
-                    NonSubst = NonSubst & vbCrLf & Mid(R_CurrentPoso.Commentaire, 1, CInt(InStr(1, R_CurrentPoso.Commentaire, "*") - 1))
+                If InStr(1, NonSubst, Mid(R_CurrentPoso.Commentaire, 1, InStr(1, R_CurrentPoso.Commentaire, "*") - 1), CompareMethod.Text) = 0 Then
+                    NonSubst = NonSubst & vbCrLf & Mid(R_CurrentPoso.Commentaire, 1, InStr(1, R_CurrentPoso.Commentaire, "*") - 1)
                 End If
             End If
         End If
@@ -482,7 +482,7 @@ Partial Friend Class frmBCB
         End If
         If R_CurrentPoso.Commentaire <> "" Then
             If InStr(1, R_CurrentPoso.Commentaire, "*") > 0 Then
-                NonSubst = NonSubst & vbCrLf & Mid(R_CurrentPoso.Commentaire, 1, CInt(InStr(1, R_CurrentPoso.Commentaire, "*") - 1))
+                NonSubst = NonSubst & vbCrLf & Mid(R_CurrentPoso.Commentaire, 1, InStr(1, R_CurrentPoso.Commentaire, "*") - 1)
             End If
         End If
         ' In modification mode, every redisplay re-enables both buttons.
