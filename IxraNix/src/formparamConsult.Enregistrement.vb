@@ -245,42 +245,42 @@ Partial Friend Class formparamConsult
 
         ' LES FORMAT RTF sep et sans separe
 
-        Dim var1 As String
+        Dim valeur As String
         If _Checkformat_2.Checked = True Then
-            var1 = "1"
-            var1 = "1"
-            ii = DeclareCS32.WritePrivateProfileString("consultation", "formatRTF" & Trim(CStr(2)), var1, Filenameini)
+            valeur = "1"
+            valeur = "1"
+            ii = DeclareCS32.WritePrivateProfileString("consultation", "formatRTF" & Trim(CStr(2)), valeur, Filenameini)
         Else
-            var1 = "0"
-            var1 = "0"
-            ii = DeclareCS32.WritePrivateProfileString("consultation", "formatRTF" & Trim(CStr(2)), var1, Filenameini)
+            valeur = "0"
+            valeur = "0"
+            ii = DeclareCS32.WritePrivateProfileString("consultation", "formatRTF" & Trim(CStr(2)), valeur, Filenameini)
         End If
-        var1 = forma_sans_sautpage(RichTextBox.Item(2).Rtf)
+        valeur = forma_sans_sautpage(RichTextBox.Item(2).Rtf)
         ' supprimer à la main les paragraph
-        var1 = Replace(var1, "\par}", "}")
-        var1 = Replace(var1, "\par }", "}")
+        valeur = Replace(valeur, "\par}", "}")
+        valeur = Replace(valeur, "\par }", "}")
 
-        ii = DeclareCS32.WritePrivateProfileString("consultation", "formatTEXTRTF" & Trim(CStr(2)), var1, Filenameini)
-        var1 = RichTextBox.Item(2).Font.Name
-        ii = DeclareCS32.WritePrivateProfileString("consultation", "formatFont" & Trim(CStr(2)), var1, Filenameini)
+        ii = DeclareCS32.WritePrivateProfileString("consultation", "formatTEXTRTF" & Trim(CStr(2)), valeur, Filenameini)
+        valeur = RichTextBox.Item(2).Font.Name
+        ii = DeclareCS32.WritePrivateProfileString("consultation", "formatFont" & Trim(CStr(2)), valeur, Filenameini)
         ' The size in points is converted with the current culture, so 10.5 can be written as
         ' "10,5".
-        var1 = RichTextBox.Item(2).Font.SizeInPoints
-        ii = DeclareCS32.WritePrivateProfileString("consultation", "formatSize" & Trim(CStr(2)), var1, Filenameini)
+        valeur = RichTextBox.Item(2).Font.SizeInPoints
+        ii = DeclareCS32.WritePrivateProfileString("consultation", "formatSize" & Trim(CStr(2)), valeur, Filenameini)
 
         If Checkformatsep.Checked = True Then
-            var1 = "1"
-            ii = DeclareCS32.WritePrivateProfileString("consultation", "Checkformatsep", var1, Filenameini)
+            valeur = "1"
+            ii = DeclareCS32.WritePrivateProfileString("consultation", "Checkformatsep", valeur, Filenameini)
         Else
-            var1 = "0"
-            ii = DeclareCS32.WritePrivateProfileString("consultation", "Checkformatsep", var1, Filenameini)
+            valeur = "0"
+            ii = DeclareCS32.WritePrivateProfileString("consultation", "Checkformatsep", valeur, Filenameini)
         End If
         If Checkicosep.Checked = True Then
-            var1 = "1"
-            ii = DeclareCS32.WritePrivateProfileString("consultation", "Checkicosep", var1, Filenameini)
+            valeur = "1"
+            ii = DeclareCS32.WritePrivateProfileString("consultation", "Checkicosep", valeur, Filenameini)
         Else
-            var1 = "0"
-            ii = DeclareCS32.WritePrivateProfileString("consultation", "Checkicosep", var1, Filenameini)
+            valeur = "0"
+            ii = DeclareCS32.WritePrivateProfileString("consultation", "Checkicosep", valeur, Filenameini)
         End If
 
         ' The separator layout is saved only while its editor is visible. Otherwise "formatsep"
