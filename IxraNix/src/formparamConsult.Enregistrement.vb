@@ -499,15 +499,13 @@ erreur:
 
     Private Sub SSPanel8_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles SSPanel8.Click
         On Error GoTo erreur
-        Dim temp1 As Object
         ' Keeps the previous colour as an OLE integer, so that only a real colour change sets the
         ' modified flag.
         SSPanel8.Tag = ColorTranslator.ToOle(SSPanel8.BackColor)
 
         If MDIForm1.CMDialog1Color.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
         SSPanel8.BackColor = MDIForm1.CMDialog1Color.Color
-        temp1 = SSPanel8.Tag
-        If temp1 <> ColorTranslator.ToOle(SSPanel8.BackColor).ToString Then
+        If SSPanel8.Tag <> ColorTranslator.ToOle(SSPanel8.BackColor).ToString Then
             btOK.Tag = True
         End If
         Exit Sub
