@@ -70,7 +70,7 @@ Partial Module TVS_Module1
         Dim i_cicindic_c As Long
         Dim oCicindic As VidalAPI.Domain.ContraIndication
         Dim libelle As String
-        Dim temp As String
+        Dim nomContreIndication As String
         Dim oCiepp As VidalAPI.Domain.Epp
         Dim itype As VidalAPI.Domain.ContraIndicationType
 
@@ -105,14 +105,14 @@ Partial Module TVS_Module1
                 prodcicindic_c = vapi.GetService(Of VidalAPI.Services.ContraIndicationService)().SearchByProductId(pk2.ProductId)
                 For i_prod = 0 To prodcicindic_c.Count - 1
                     cicindic = prodcicindic_c(i_prod).ContraIndication
-                    temp = cicindic.Name
+                    nomContreIndication = cicindic.Name
 
                     ' This is a substring match of the upper-cased contraindication name against
                     ' the whole upper-cased history text, not a field or word match.
-                    If InStr(vantecedent, UCase(temp)) <> 0 Then
+                    If InStr(vantecedent, UCase(nomContreIndication)) <> 0 Then
                         add_ico_Cindic(TVS_Form5.ListView1.Items.Item(i - 1).Text)
                         ' Names are appended to g_cindic with no separator.
-                        g_cindic = g_cindic & temp
+                        g_cindic = g_cindic & nomContreIndication
                         is_cindic = True
                     End If
                 Next
