@@ -79,11 +79,11 @@ Partial Friend Class formparamLien
     End Sub
 
     Private Sub Button_choix_types_Click(sender As Object, e As EventArgs) Handles Button_choix_types.Click
-        Dim temp As Form_param_typesDMP = New Form_param_typesDMP
+        Dim choixTypes As Form_param_typesDMP = New Form_param_typesDMP
         Button_choix_types.Tag = "cancel"
         Me.SendToBack()
-        temp.Hide()
-        temp.ShowDialog()
+        choixTypes.Hide()
+        choixTypes.ShowDialog()
         Me.BringToFront()
     End Sub
 
