@@ -321,7 +321,7 @@ Partial Module S_BCB
                                 ' bcb.CIP13_CIP_Bcb writes its result into this 255-space buffer,
                                 ' which S_BCB_resultattostring then handles before it is stored.
                                 Dim cip7 As String = Space(255)
-                                Dim tmp = bcb.CIP13_CIP_Bcb(OrdoDestination.BCB_LigneOrdonnance(NoLigne).PosoReference.Code_CIP, cip7)
+                                bcb.CIP13_CIP_Bcb(OrdoDestination.BCB_LigneOrdonnance(NoLigne).PosoReference.Code_CIP, cip7)
                                 S_BCB_resultattostring(cip7)
                                 OrdoDestination.BCB_LigneOrdonnance(NoLigne).PosoReference.Code_CIP = cip7
                             End If
