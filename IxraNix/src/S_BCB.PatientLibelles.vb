@@ -220,7 +220,7 @@ Partial Module S_BCB
     '=      Créer l'identifiant BCB de l'utilisateur
     '=
     '============================================================================
-    Public Function S_BCB_CreerIdentifiant(ByRef lib_Renamed As String) As String
+    Public Function S_BCB_CreerIdentifiant(ByRef libelle As String) As String
         Dim i As Integer
         Dim lettre As String
 
@@ -228,8 +228,8 @@ Partial Module S_BCB
         S_BCB_CreerIdentifiant = ""
         ' Only A–Z and 0–9 are kept after upper-casing. Spaces, punctuation and accented letters
         ' are dropped, e.g. "Dr. Jean-Luc 2" → "DRJEANLUC2". Empty input gives "".
-        For i = 1 To Len(lib_Renamed)
-            lettre = UCase(Mid(lib_Renamed, i, 1))
+        For i = 1 To Len(libelle)
+            lettre = UCase(Mid(libelle, i, 1))
             If lettre >= "A" And lettre <= "Z" Then
                 S_BCB_CreerIdentifiant = S_BCB_CreerIdentifiant & lettre
             ElseIf lettre >= "0" And lettre <= "9" Then
