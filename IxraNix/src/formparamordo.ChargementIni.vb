@@ -7,7 +7,7 @@ Partial Friend Class formparamordo
 		' Any runtime error, such as a bad font name, an out-of-range index or a non-numeric
 		' colour, skips only the failing statement through Resume Next below, so the rest of the
 		' settings still load and that control keeps its earlier state.
-		On Error GoTo error_renamed
+		On Error GoTo erreur
 
 
 		' vinload stays True for the whole fill and is cleared only at the end; because errors
@@ -538,7 +538,7 @@ Partial Friend Class formparamordo
 		btOK.Tag = False
         ' Exit Sub keeps a normal run from falling into the handler.
         Exit Sub
-error_renamed:
+erreur:
         Resume Next
     End Sub
 End Class
