@@ -67,7 +67,7 @@ Partial Module Function_Renamed
                 ' avec l'exécutable pour ouvrir le document
                 Else
 
-                    MsgBox("Erreur lors du shell de " + vexe_ + " " + vdoc_ + " !" + Chr(13) + Chr(10) + "Fichier exécutable non trouvé." + Chr(13) + Chr(10) + "Vérifier si ce module est bien installé.", 16, "Attention " & " Erreur n° " & vtypeerreur)
+                    MsgBox("Erreur lors du shell de " + vexe_ + " " + vdoc_ + " !" + Chr(13) + Chr(10) + "Fichier exécutable non trouvé." + Chr(13) + Chr(10) + "Vérifier si ce module est bien installé.", MsgBoxStyle.Critical, "Attention " & " Erreur n° " & vtypeerreur)
                     vexitloop = -1 ' sort du do loop
                 End If
 
@@ -152,7 +152,7 @@ Partial Module Function_Renamed
                 Else
 
 
-                    MsgBox("Erreur lors du shell de " + vexe_ + " " + vdoc_ + " !" + Chr(13) + Chr(10) + "Fichier exécutable non trouvé." + Chr(13) + Chr(10) + "Vérifier si ce module est bien installé.", 16, "Attention " & " Erreur n° " & vtypeerreur)
+                    MsgBox("Erreur lors du shell de " + vexe_ + " " + vdoc_ + " !" + Chr(13) + Chr(10) + "Fichier exécutable non trouvé." + Chr(13) + Chr(10) + "Vérifier si ce module est bien installé.", MsgBoxStyle.Critical, "Attention " & " Erreur n° " & vtypeerreur)
                     vexitloop = -1 ' sort du do loop
                 End If
                 ' avec l'exécutable pour ouvrir le document
@@ -178,58 +178,58 @@ Partial Module Function_Renamed
             Select Case vtypeerreur
                 ' Suite
                 Case 0
-                    MsgBox("Erreur lors du shell de " + vexe_ + " " + vdoc_ + " !" + Chr(13) + Chr(10) + "Mémoire saturée.", 16, "Attention " & " Erreur n° " & vtypeerreur)
+                    MsgBox("Erreur lors du shell de " + vexe_ + " " + vdoc_ + " !" + Chr(13) + Chr(10) + "Mémoire saturée.", MsgBoxStyle.Critical, "Attention " & " Erreur n° " & vtypeerreur)
                     vexitloop = -1
                 Case 2
-                    MsgBox("Erreur lors du shell de " + vexe_ + " " + vdoc_ + " !" + Chr(13) + Chr(10) + "Fichier exécutable non trouvé." + Chr(13) + Chr(10) + "Vérifier si ce module est bien installé.", 16, "Attention " & " Erreur n° " & vtypeerreur)
+                    MsgBox("Erreur lors du shell de " + vexe_ + " " + vdoc_ + " !" + Chr(13) + Chr(10) + "Fichier exécutable non trouvé." + Chr(13) + Chr(10) + "Vérifier si ce module est bien installé.", MsgBoxStyle.Critical, "Attention " & " Erreur n° " & vtypeerreur)
                     vexitloop = -1
                 Case 3
-                    MsgBox("Erreur lors du shell de " + vexe_ + " " + vdoc_ + " !" + Chr(13) + Chr(10) + "Chemin invalide", 16, "Attention " & " Erreur n° " & vtypeerreur)
+                    MsgBox("Erreur lors du shell de " + vexe_ + " " + vdoc_ + " !" + Chr(13) + Chr(10) + "Chemin invalide", MsgBoxStyle.Critical, "Attention " & " Erreur n° " & vtypeerreur)
                     vexitloop = -1
                 Case 5
-                    MsgBox("Erreur lors du shell de " + vexe_ + " " + vdoc_ + " !", 16, "Attention " & " Erreur n° " & vtypeerreur)
+                    MsgBox("Erreur lors du shell de " + vexe_ + " " + vdoc_ + " !", MsgBoxStyle.Critical, "Attention " & " Erreur n° " & vtypeerreur)
                     vexitloop = -1
                 Case 6
-                    MsgBox("Erreur lors du shell de " + vexe_ + " " + vdoc_ + " !", 16, "Attention " & " Erreur n° " & vtypeerreur)
+                    MsgBox("Erreur lors du shell de " + vexe_ + " " + vdoc_ + " !", MsgBoxStyle.Critical, "Attention " & " Erreur n° " & vtypeerreur)
                     vexitloop = -1
                 Case 8
-                    MsgBox("Erreur lors du shell de " + vexe_ + " " + vdoc_ + " !" + Chr(13) + Chr(10) + "Le fichier exécutable est inconnu.", 16, "Attention " & " Erreur n° " & vtypeerreur)
+                    MsgBox("Erreur lors du shell de " + vexe_ + " " + vdoc_ + " !" + Chr(13) + Chr(10) + "Le fichier exécutable est inconnu.", MsgBoxStyle.Critical, "Attention " & " Erreur n° " & vtypeerreur)
                     vexitloop = -1
                 Case 10
-                    MsgBox("Erreur lors du shell de " + vexe_ + " " + vdoc_ + " !" + Chr(13) + Chr(10) + "Mauvaise version de windows ", 16, "Attention " & " Erreur n° " & vtypeerreur)
+                    MsgBox("Erreur lors du shell de " + vexe_ + " " + vdoc_ + " !" + Chr(13) + Chr(10) + "Mauvaise version de windows ", MsgBoxStyle.Critical, "Attention " & " Erreur n° " & vtypeerreur)
                     vexitloop = -1
                 Case 11
-                    MsgBox("Erreur lors du shell de " + vexe_ + " " + vdoc_ + " !" + Chr(13) + Chr(10) + "Le fichier exécutable est invalide.", 16, "Attention " & " Erreur n° " & vtypeerreur)
+                    MsgBox("Erreur lors du shell de " + vexe_ + " " + vdoc_ + " !" + Chr(13) + Chr(10) + "Le fichier exécutable est invalide.", MsgBoxStyle.Critical, "Attention " & " Erreur n° " & vtypeerreur)
                     vexitloop = -1
                 Case 12
-                    MsgBox("Erreur lors du shell de " + vexe_ + " " + vdoc_ + " !", 16, "Attention " & " Erreur n° " & vtypeerreur)
+                    MsgBox("Erreur lors du shell de " + vexe_ + " " + vdoc_ + " !", MsgBoxStyle.Critical, "Attention " & " Erreur n° " & vtypeerreur)
                     vexitloop = -1
                 Case 13
-                    MsgBox("Erreur lors du shell de " + vexe_ + " " + vdoc_ + " !", 16, "Attention " & " Erreur n° " & vtypeerreur)
+                    MsgBox("Erreur lors du shell de " + vexe_ + " " + vdoc_ + " !", MsgBoxStyle.Critical, "Attention " & " Erreur n° " & vtypeerreur)
                     vexitloop = -1
                 Case 14
-                    MsgBox("Erreur lors du shell de " + vexe_ + " " + vdoc_ + " !" + Chr(13) + Chr(10) + "Le fichier exécutable est inconnu.", 16, "Attention " & " Erreur n° " & vtypeerreur)
+                    MsgBox("Erreur lors du shell de " + vexe_ + " " + vdoc_ + " !" + Chr(13) + Chr(10) + "Le fichier exécutable est inconnu.", MsgBoxStyle.Critical, "Attention " & " Erreur n° " & vtypeerreur)
                     vexitloop = -1
                 Case 15
-                    MsgBox("Erreur lors du shell de " + vexe_ + " " + vdoc_ + " !" + Chr(13) + Chr(10) + "Mauvaise version de windows (Real-mode).", 16, "Attention " & " Erreur n° " & vtypeerreur)
+                    MsgBox("Erreur lors du shell de " + vexe_ + " " + vdoc_ + " !" + Chr(13) + Chr(10) + "Mauvaise version de windows (Real-mode).", MsgBoxStyle.Critical, "Attention " & " Erreur n° " & vtypeerreur)
                     vexitloop = -1
                 Case 16
-                    MsgBox("Erreur lors du shell de " + vexe_ + " " + vdoc_ + " !" + Chr(13) + Chr(10) + "Le fichier exécutable est déjà ouvert.", 16, "Attention " & " Erreur n° " & vtypeerreur)
+                    MsgBox("Erreur lors du shell de " + vexe_ + " " + vdoc_ + " !" + Chr(13) + Chr(10) + "Le fichier exécutable est déjà ouvert.", MsgBoxStyle.Critical, "Attention " & " Erreur n° " & vtypeerreur)
                     vexitloop = -1
                 Case 19
-                    MsgBox("Erreur lors du shell de " + vexe_ + " " + vdoc_ + " !" + Chr(13) + Chr(10) + "Le fichier exécutable est compressé.", 16, "Attention " & " Erreur n° " & vtypeerreur)
+                    MsgBox("Erreur lors du shell de " + vexe_ + " " + vdoc_ + " !" + Chr(13) + Chr(10) + "Le fichier exécutable est compressé.", MsgBoxStyle.Critical, "Attention " & " Erreur n° " & vtypeerreur)
                     vexitloop = -1
                 Case 20
-                    MsgBox("Erreur lors du shell de " + vexe_ + " " + vdoc_ + " !" + Chr(13) + Chr(10) + "DLL invalide.", 16, "Attention " & " Erreur n° " & vtypeerreur)
+                    MsgBox("Erreur lors du shell de " + vexe_ + " " + vdoc_ + " !" + Chr(13) + Chr(10) + "DLL invalide.", MsgBoxStyle.Critical, "Attention " & " Erreur n° " & vtypeerreur)
                     vexitloop = -1
                 Case 21
-                    MsgBox("Erreur lors du shell de " + vexe_ + " " + vdoc_ + " !" + Chr(13) + Chr(10) + "Cette application fonctionne sous MS.Windows 32 bit.", 16, "Attention " & " Erreur n° " & vtypeerreur)
+                    MsgBox("Erreur lors du shell de " + vexe_ + " " + vdoc_ + " !" + Chr(13) + Chr(10) + "Cette application fonctionne sous MS.Windows 32 bit.", MsgBoxStyle.Critical, "Attention " & " Erreur n° " & vtypeerreur)
                     vexitloop = -1
                 Case 31
                     If vexe_ = "" Then
-                        MsgBox("Erreur lors du shell de " + vexe_ + " " + vdoc_ + " !" + Chr(13) + Chr(10) + "Fichier exécutable non trouvé.", 16, "Attention " & " Erreur n° " & vtypeerreur)
+                        MsgBox("Erreur lors du shell de " + vexe_ + " " + vdoc_ + " !" + Chr(13) + Chr(10) + "Fichier exécutable non trouvé.", MsgBoxStyle.Critical, "Attention " & " Erreur n° " & vtypeerreur)
                     Else
-                        MsgBox("Erreur lors du shell de " + vexe_ + " " + vdoc_ + " !" + Chr(13) + Chr(10) + "Ces deux fichiers ne sont pas associés.", 16, "Attention " & " Erreur n° " & vtypeerreur)
+                        MsgBox("Erreur lors du shell de " + vexe_ + " " + vdoc_ + " !" + Chr(13) + Chr(10) + "Ces deux fichiers ne sont pas associés.", MsgBoxStyle.Critical, "Attention " & " Erreur n° " & vtypeerreur)
                         vexitloop = -1
                     End If
                     'End of Select statement
