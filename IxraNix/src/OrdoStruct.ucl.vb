@@ -14,7 +14,7 @@ Partial Friend Class OrdoStruct
         ' Outside template mode a prescription must be tied to a simple prescription; End here
         ' stops the whole application rather than returning False.
         If Not ModeOrdoType And OrdoStruct_Renamed.IdOrdoSimple = 0 Then
-            MsgBox("ERREUR : impossible d'enregistrer l'ordonnance si le numéro d'ordo simple associée n'est pas défini", 16)
+            MsgBox("ERREUR : impossible d'enregistrer l'ordonnance si le numéro d'ordo simple associée n'est pas défini", vbCritical)
             End
         End If
 
@@ -401,7 +401,7 @@ Partial Friend Class OrdoStruct
 
         ' An unknown patient id shows a message and leaves the clinical fields as they were.
         If rs.EOF Then
-            MsgBox("Numéro de patient invalide dans ChargerOrdonnance OrdoStruct", 16)
+            MsgBox("Numéro de patient invalide dans ChargerOrdonnance OrdoStruct", vbCritical)
         Else
             rs.Edit()
 
