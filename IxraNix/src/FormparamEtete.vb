@@ -415,8 +415,8 @@ Partial Friend Class FormparamEtete
         DgDef = MsgBoxStyle.YesNo + MsgBoxStyle.Exclamation
         Response = CStr(MsgBox(Msg, CType(DgDef, MsgBoxStyle), Title))
 
-        ' 7 is MsgBoxResult.No, so answering No leaves without opening anything.
-        If Response = 7 Then Exit Sub
+        ' Answering No leaves without opening anything.
+        If Response = MsgBoxResult.No Then Exit Sub
 
         ' Each option selects one template file and its own setting value. Option 3 always uses
         ' "no", so it is always opened through fisipad.exe.
