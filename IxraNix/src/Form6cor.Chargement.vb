@@ -17,7 +17,7 @@ Partial Friend Class Form6cor
 
         Dim conteur As Object
 
-        On Error GoTo error_Renamed
+        On Error GoTo erreur
 
         conteur = 0
 error1:
@@ -92,7 +92,7 @@ error1:
         Color_Barre(Me.BackColor, False)
 
         Exit Sub
-error_Renamed:
+erreur:
         Select Case Err.Number
             Case 5
                 conteur = conteur + 1
@@ -234,7 +234,7 @@ error1:
         ResizeWallpaper(Me, Me.Name)
         Color_Barre(Me.BackColor, False)
         Exit Sub
-error_Renamed:
+erreur:
         Select Case Err.Number
             Case 5
                 conteur = conteur + 1

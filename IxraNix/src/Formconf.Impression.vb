@@ -13,7 +13,7 @@ Partial Friend Class Formconf
     Private varsorted As String
     ''' <summary>
     ''' Merges the chosen colleagues into the modliste.rtf template, writes adliste.rtf and opens it
-    ''' in the word processor. Failures end in err_Renamed, which sets g_echec.
+    ''' in the word processor. Failures end in erreur, which sets g_echec.
     ''' </summary>
     Private Sub BTimprimer_Click(ByVal sender As Object, ByVal e As EventArgs) Handles BTimprimer.Click
 
@@ -32,7 +32,7 @@ Partial Friend Class Formconf
         Dim rsouvert As Boolean = False
         Dim modouvert As Boolean = False
 
-        On Error GoTo err_Renamed
+        On Error GoTo erreur
 
         listing = varpathmod & "modliste.rtf"
         endlistmedtrait = varpathmod & "adliste.rtf"
@@ -49,7 +49,7 @@ Partial Friend Class Formconf
         FormMSG.Hide()
 
         ' Read before the dialog for every choice, so a list with no focused item fails into
-        ' err_Renamed even for the search printouts.
+        ' erreur even for the search printouts.
         Dim itm = ListView1.FocusedItem.Index
         FormMSG.Text = FlashScreen.ChargerRessource(249)
         FormMSG.SSFrame1.Text = ""
@@ -127,7 +127,7 @@ Partial Friend Class Formconf
 
 
                         ' varsorted must hold a column list. If it is empty, "order by" is left
-                        ' dangling and the query fails into err_Renamed.
+                        ' dangling and the query fails into erreur.
                         Msg = "select DISTINCTROW confrere.* , specialites.specialite from confrere left JOIN specialites " & _
                                 "ON confrere.identspe = specialites.identspe  " & critere & "  order by " & varsorted
 
@@ -316,7 +316,7 @@ err_1Renamed:
 
 
         Exit Sub
-err_Renamed:
+erreur:
         Cursor.Current = Cursors.Default
 
         Select Case Err.Number

@@ -14,7 +14,7 @@ Partial Friend Class Formparamprop
         ' Any failing statement shows its error number and description, then Resume Next carries
         ' on with the following statement, so one bad value does not stop the remaining keys from
         ' being written.
-        On Error GoTo Err_Renamed
+        On Error GoTo Erreur
         Dim CPS As String
         Dim color As String
         System.Windows.Forms.Cursor.Current = Cursors.WaitCursor
@@ -402,7 +402,7 @@ Partial Friend Class Formparamprop
         savebtsuite()
         System.Windows.Forms.Cursor.Current = Cursors.Default
         Exit Sub
-Err_Renamed:
+Erreur:
         MsgBox(Err.Description, MsgBoxStyle.Exclamation, "Erreur :" & CStr(Err.Number))
         Resume Next
     End Sub

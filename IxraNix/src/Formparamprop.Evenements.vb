@@ -3,7 +3,7 @@ Option Explicit On
 Partial Friend Class Formparamprop
     Inherits System.Windows.Forms.Form
     Private Sub btparcourir_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles btparcourir.Click
-        On Error GoTo Err_Renamed
+        On Error GoTo Erreur
         ' Sent back so the file dialog is not hidden behind this window. It is brought forward
         ' again once the dialog closes.
         Me.SendToBack()
@@ -41,7 +41,7 @@ Partial Friend Class Formparamprop
         ' cancelled.
         btOK.Tag = True
 
-Exit_Renamed:
+Sortie:
         Exit Sub
 Err_Readfile:
         MsgBox("Ce format d'image n'est pas reconnu!")
@@ -49,10 +49,10 @@ Err_Readfile:
         ' so no broken image is shown.
         arrayprop(List3.SelectedIndex).pathimage = "aucun"
         Picture_degrade.Visible = False
-        Resume Exit_Renamed
+        Resume Sortie
 Fin:
-Err_Renamed:
-        Resume Exit_Renamed
+Erreur:
+        Resume Sortie
     End Sub
     Private Sub bttheme_ClickEvent(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs)
         ' The button index comes from the name after the 9-character "_bttheme_" prefix, so
