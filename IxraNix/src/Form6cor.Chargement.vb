@@ -15,11 +15,11 @@ Partial Friend Class Form6cor
         Dim Col0Header, Col1Header, Col2Header As Object
         Dim itemcount As Integer
 
-        Dim conteur As Object
+        Dim nbReprises As Object
 
         On Error GoTo erreur
 
-        conteur = 0
+        nbReprises = 0
 error1:
         If (Me.WindowState <> FormWindowState.Maximized) And g_form_max = False Then
             itemcount = GetPrivateProfileInt("correspondance", "width", 9870, Filenameini)
@@ -95,9 +95,9 @@ error1:
 erreur:
         Select Case Err.Number
             Case 5
-                conteur = conteur + 1
-                If conteur > 10 Then
-                    conteur = 0
+                nbReprises = nbReprises + 1
+                If nbReprises > 10 Then
+                    nbReprises = 0
                     Resume Next
                 End If
                 Resume
@@ -160,9 +160,9 @@ L1:
 
         Dim Col0Header, Col1Header, Col2Header As Object
         Dim itemcount As Integer
-        Dim conteur As Object
+        Dim nbReprises As Object
 
-        conteur = 0
+        nbReprises = 0
 
 error1:
         If (Me.WindowState <> FormWindowState.Maximized) And g_form_max = False Then
@@ -237,9 +237,9 @@ error1:
 erreur:
         Select Case Err.Number
             Case 5
-                conteur = conteur + 1
-                If conteur > 10 Then
-                    conteur = 0
+                nbReprises = nbReprises + 1
+                If nbReprises > 10 Then
+                    nbReprises = 0
                     Resume Next
                 End If
                 Resume

@@ -2,7 +2,7 @@ Partial Class Formcptabilisation
     Inherits System.Windows.Forms.Form
 
     Public Sub load_Function()
-        Dim err_palcemens As Short
+        Dim nbReprises As Short
         Dim strsize As String = ""
         Dim reponse As String = ""
         Dim intsize As Integer
@@ -227,9 +227,9 @@ MsgErr:
             ' For error 5 the failing statement is retried up to 10 times. After that it is
             ' skipped and the counter is reset to 0 for the next occurrence.
             Case 5
-                err_palcemens = err_palcemens + 1
-                If err_palcemens > 10 Then
-                    err_palcemens = 0
+                nbReprises = nbReprises + 1
+                If nbReprises > 10 Then
+                    nbReprises = 0
                     Resume Next
                 Else
                     Resume
@@ -244,7 +244,7 @@ MsgErr:
     Public Sub load_function_form()
         'tout ce qui concerne l'init du formulaire
 
-        Dim err_palcemens As Short
+        Dim nbReprises As Short
         Dim strsize As String = ""
         Dim reponse As String = ""
         Dim intsize As Integer
@@ -450,9 +450,9 @@ MsgErr:
 MsgErr:
         Select Case Err.Number
             Case 5
-                err_palcemens = err_palcemens + 1
-                If err_palcemens > 10 Then
-                    err_palcemens = 0
+                nbReprises = nbReprises + 1
+                If nbReprises > 10 Then
+                    nbReprises = 0
                     Resume Next
                 Else
                     Resume
