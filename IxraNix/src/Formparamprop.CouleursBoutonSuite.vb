@@ -596,7 +596,7 @@ erreur:
 	''' </summary>
 	Public Sub load_remplacant()
 		Dim rs_utilisateurs As DAO.Recordset
-		Dim fait_Renamed As Integer
+		Dim nbUtilisateurs As Integer
 		Dim valeurremplace As Integer
 		Dim remplacepar As Integer
 		Dim selectioncombo As String
@@ -624,7 +624,7 @@ erreur:
 			End If
 			rs_utilisateurs.MoveFirst()
 			Do While Not rs_utilisateurs.EOF
-				fait_Renamed = fait_Renamed + 1
+				nbUtilisateurs = nbUtilisateurs + 1
 				idtemp = ""
 				nometemp = ""
 				prenomtemp = ""
