@@ -539,8 +539,8 @@ L0:
 
 		Dim reste As Long
 
-		Dim resulmn As String
-		Dim resulhe As String
+		Dim texteSecondes As String
+		Dim texteMinutes As String
 
 		' 3725 gives "01:02:05". Hours are not wrapped, so 90000 gives "25:00:00".
 		heures = Fix(Seconde / 3600)
@@ -549,9 +549,9 @@ L0:
 		secondes = reste - Fix(minutes * 60)
 
 		' Str puts a leading space before positive numbers, and Trim removes it before padding.
-		resulmn = If(secondes < 10, "0" & Trim(Str(secondes)), Trim(Str(secondes)))
-		resulhe = If(minutes < 10, "0" & Trim(Str(minutes)), Trim(Str(minutes)))
-		SecondeEnHeure = If(heures < 10, "0" & Trim(Str(heures)), Trim(Str(heures))) & ":" & resulhe & ":" & resulmn
+		texteSecondes = If(secondes < 10, "0" & Trim(Str(secondes)), Trim(Str(secondes)))
+		texteMinutes = If(minutes < 10, "0" & Trim(Str(minutes)), Trim(Str(minutes)))
+		SecondeEnHeure = If(heures < 10, "0" & Trim(Str(heures)), Trim(Str(heures))) & ":" & texteMinutes & ":" & texteSecondes
 
 	End Function
 
