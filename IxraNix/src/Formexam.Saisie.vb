@@ -269,7 +269,7 @@ Partial Friend Class Formexam
         Dim ch_string As String = ""    'contient la formule modifiée prête à inscrire dans la richtextbox
         Dim Str_posologie As String = "" 'contient la posologie avec ou sans modification selon le ini
         Dim i As Short
-        Dim pascal As Integer
+        Dim longueur As Integer
 
         ch_resultat = ChoisirPosologie(mydb, l_ident, l_cip, g_posoFileName, vtb_posologies)
         ch_resultat = resultat
@@ -308,8 +308,8 @@ Partial Friend Class Formexam
             ' characters copied. Left then trims off the padding, so a formula longer than the
             ' buffer is cut short.
             ch_formule = Space(1000)
-            pascal = GetPrivateProfileString("ordonnance", "formatTEXTRTF1", " ", ch_formule, 1000, Filenameini)
-            ch_formule = Strings.Left(ch_formule, pascal)
+            longueur = GetPrivateProfileString("ordonnance", "formatTEXTRTF1", " ", ch_formule, 1000, Filenameini)
+            ch_formule = Strings.Left(ch_formule, longueur)
             ' The formula's POSOLOGIE placeholder receives the dosage. With formatRTF2 the
             ' placeholder is ORDONNANCE, and if neither INI flag is set, ch_string stays "".
             ch_string = replaceword(ch_formule, Str_posologie, "POSOLOGIE")
@@ -317,8 +317,8 @@ Partial Friend Class Formexam
 
             If GetPrivateProfileInt("ordonnance", "formatRTF2", 0, Filenameini) Then
                 ch_formule = Space(1000)
-                pascal = GetPrivateProfileString("ordonnance", "formatTEXTRTF2", " ", ch_formule, 1000, Filenameini)
-                ch_ini = Strings.Left(ch_formule, pascal)
+                longueur = GetPrivateProfileString("ordonnance", "formatTEXTRTF2", " ", ch_formule, 1000, Filenameini)
+                ch_ini = Strings.Left(ch_formule, longueur)
                 ch_string = replaceword(ch_ini, Str_posologie, "ORDONNANCE")
             End If
 
