@@ -390,7 +390,7 @@ Partial Friend Class MDIForm1
     ''' the menu closed without a choice.
     ''' </summary>
     Private Sub _menu_3_DropDownClosed(sender As Object, e As EventArgs) Handles _menu_3.DropDownClosed
-        Dim Bp As String
+        Dim nomFenetre As String
         Dim p As String
         Dim pp As String
         Dim l_chaine As String
@@ -403,9 +403,9 @@ Partial Friend Class MDIForm1
         Dim l_date As String
 
         If _menu_3.Tag = "" Then Exit Sub
-        Bp = ActiveMdiChild.Name
+        nomFenetre = ActiveMdiChild.Name
 
-        Select Case Bp
+        Select Case nomFenetre
             Case "fichedescriptive", "Form2", "dossier"
                 ' List and record screens pass today's date. Consultation and prescription screens
                 ' pass the Text1 field of their own form.
@@ -431,18 +431,18 @@ Partial Friend Class MDIForm1
     Private Sub _menuobjetspara_0_DropDownItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles _menuobjetspara_0.DropDownItemClicked
         'on charge tous les objets dans le menu deroulant
         Dim Loadtype As String
-        Dim parcour As String
+        Dim nomFenetre As String
         Dim rsrecordset As DAO.Recordset
 
         Loadtype = ""
         If e.ClickedItem.Text = "" Then Exit Sub
         Cursor.Current = Cursors.WaitCursor
 
-        parcour = ActiveMdiChild.Name
+        nomFenetre = ActiveMdiChild.Name
 
         ' Each child window name maps to the screen name used in typeobjet. Any other window
         ' leaves Loadtype empty.
-        Select Case parcour
+        Select Case nomFenetre
             Case "Form2", "dossier"
                 Loadtype = "fichedescriptive"
             Case "Form3", "consultation"
