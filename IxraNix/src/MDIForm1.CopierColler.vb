@@ -128,7 +128,7 @@ Partial Friend Class MDIForm1
             If vmsg = "Err326!" Then Exit Sub
             ' Str puts a leading space before positive numbers, so the keys are written as " 101",
             ' " 102" and so on.
-            lii = WritePrivateProfileString("Ressources", Str(var_numero), CStr(vmsg), pfini)
+            lii = WritePrivateProfileString("Ressources", Str(var_numero), vmsg, pfini)
         End While
 fin:
     End Sub

@@ -246,7 +246,7 @@ Partial Friend Class MDIForm1
         If Not DMP.dmpInterface.selectionnerPatientDMP(identgene, False) Then Exit Sub
         Dim dateAlim = DateTime.UtcNow
         DMP.dmp.setDMPParameter("idTableDocument", "60")
-        DMP.dmp.setDMPParameter("idDocumentDansTable", CStr(identgene))
+        DMP.dmp.setDMPParameter("idDocumentDansTable", identgene)
         Dim alim As DMPLibrary.ServicesDMP.Alimentation = creerAlim(dateAlim, "SYNTH", False)
         If alim Is Nothing Then Exit Sub
         Dim cda = mVSM.creerStructureDonneesVSM_IxraNix(identgene, mydb, dbOptions)
@@ -255,7 +255,7 @@ Partial Friend Class MDIForm1
         If pj Is Nothing Then Exit Sub
         Dim sujet As String = "XDM/1.0/DDM+VSM " & structures_publiques_dmp.nom.ToUpper & " " & structures_publiques_dmp.prenom
         If accesMSSante.envoyerPJVersMsSante(CInt(G_IdentUser), "SYNTH", dest.destinataire, sujet, New List(Of accesMSSante.pieceJointe) From {pj}, dest.accuseReception, "", "", False) Then
-            teleservices_lib_dmp.ajouterDocumentMsSante(dateAlim, "60", CStr(identgene), dest.destinataire, sujet)
+            teleservices_lib_dmp.ajouterDocumentMsSante(dateAlim, "60", identgene, dest.destinataire, sujet)
             MsgBox("Message Envoyé")
         Else
             MsgBox("Impossible d'envoyer le message" & ControlChars.NewLine & "Voir les logs pour plus d'informations")
