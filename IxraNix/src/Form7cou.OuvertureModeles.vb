@@ -169,7 +169,7 @@ Partial Friend Class Form7cou
             Case 5
                 Dim itm As ListViewItem = combomedtrait.Items.Add(Trim(Form2.nom.Text & " " & Form2.Prenom.Text), 5)
                 itm.SubItems.Add("")
-                itm.SubItems.Add(CStr(identgene))
+                itm.SubItems.Add(identgene)
                 itm.Selected = True
         End Select
     End Sub
