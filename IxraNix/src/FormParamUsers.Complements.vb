@@ -32,7 +32,7 @@ Partial Class FormParamUsers
         Combo_ini.Items.Clear()
         ' save_user reads the model user's number from the Value of the chosen item.
         Combo_ini.Items.Add(New Declaration.ValueDescriptionPair("0", "Nouvel utilisateur"))
-        Combo_ini.Items.Add(New Declaration.ValueDescriptionPair(CStr(G_IdentUser), "Session en cours"))
+        Combo_ini.Items.Add(New Declaration.ValueDescriptionPair(G_IdentUser, "Session en cours"))
         Combo_ini.Items.Add(New Declaration.ValueDescriptionPair("-1", "Autre fichier ini ..."))
         rs = mydb.OpenRecordset("select * from utilisateurs order by nomuti", DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
         Do While Not rs.EOF
@@ -118,7 +118,7 @@ Partial Class FormParamUsers
     ' Supprimer: deletes the user shown, after confirmation.
     Private Sub _SSCommand1_2_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles _SSCommand1_2.Click
         If Label_ident.Text = "/" Or ListView1.Items.Count = 0 Then Exit Sub
-        If Label_ident.Text = CStr(G_IdentUser) Then
+        If Label_ident.Text = G_IdentUser Then
             MsgBox("L'utilisateur en cours ne peut pas être supprimé.", MsgBoxStyle.Exclamation, "Utilisateurs")
             Exit Sub
         End If
