@@ -257,12 +257,12 @@ Erreur:
         End If
         arrayprop(List3.SelectedIndex).typeimage = Combo_type_image.SelectedIndex
 
-        If CStr(arrayprop(List3.SelectedIndex).pathimage) = "aucun" Then
+        If arrayprop(List3.SelectedIndex).pathimage = "aucun" Then
             Picture_degrade.BackgroundImage = Nothing
             Picture_degrade.Refresh()
             Exit Sub
         End If
-        If System.IO.File.Exists(CStr(arrayprop(List3.SelectedIndex).pathimage)) Then
+        If System.IO.File.Exists(arrayprop(List3.SelectedIndex).pathimage) Then
             RemplacerImageFond(Picture_degrade, System.Drawing.Image.FromFile(arrayprop(List3.SelectedIndex).pathimage))
         Else
             Picture_degrade.BackgroundImage = Nothing
