@@ -150,7 +150,7 @@ Partial Friend Class Form7cou
 		Dim itmx As Object
 		combomedtrait.Items.Clear()
 		Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
-		mavariable = replacecaractère(Trim(Text3.Text), CStr(Chr(34)), "'")
+		mavariable = replacecaractère(Trim(Text3.Text), Chr(34), "'")
 		Msg = "select * from " & vtb_confautre & " where nom like """ & mavariable & "*"" order by nom "
 		mycombomedtrait = mydb.OpenRecordset(Msg, DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
 
@@ -210,7 +210,7 @@ Partial Friend Class Form7cou
         combomedtrait.Visible = False
 
 		combomedtrait.Items.Clear()
-		mavariable = replacecaractère(Trim(Text3.Text), CStr(Chr(34)), "'")
+		mavariable = replacecaractère(Trim(Text3.Text), Chr(34), "'")
 
 		Dim req1 As String
 
@@ -299,7 +299,7 @@ Partial Friend Class Form7cou
 
         Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
-        mavariable = replacecaractère(Trim(Text3.Text), CStr(Chr(34)), "'")
+        mavariable = replacecaractère(Trim(Text3.Text), Chr(34), "'")
 
         If mavariable = "" Then '
             Select Case Text3.Tag
