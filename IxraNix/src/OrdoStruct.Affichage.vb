@@ -24,7 +24,7 @@ Partial Friend Class OrdoStruct
 
         OrdoStruct_Renamed.id = 0
         OrdoStruct_Renamed.IdOrdoSimple = 0
-        OrdoStruct_Renamed.DateOrdo = CDate(Today)
+        OrdoStruct_Renamed.DateOrdo = Today
         OrdoStruct_Renamed.IdPatient = IdPatient
         OrdoStruct_Renamed.consultant = consultant
         OrdoStruct_Renamed.Prescripteur = consultant
@@ -304,7 +304,7 @@ Partial Friend Class OrdoStruct
                                 Else
                                     ' A finished line with the empty end date keeps a blank
                                     ' status.
-                                    If .DateFin < CDate(Today) Then
+                                    If .DateFin < Today Then
                                         If Convert.ToDateTime(.DateFin).ToString("dd/MM/yyyy") <> "30/12/1899" Then
                                             g.Rows(l).Cells(2).Value = "Terminé"
                                         End If
