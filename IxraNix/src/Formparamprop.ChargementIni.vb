@@ -465,7 +465,7 @@ Partial Friend Class Formparamprop
         Else
             Option1.Checked = False
         End If
-        tbTempoAffichage.Text = CInt(g_tempoAffichage)
+        tbTempoAffichage.Text = g_tempoAffichage
 
         LpStr1 = Space(255)
         erreur = GetPrivateProfileString("option", "sizepolice", "", LpStr1, 250, Filenameini)
