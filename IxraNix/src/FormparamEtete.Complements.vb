@@ -48,7 +48,7 @@ Partial Class FormparamEtete
                 ' A stored line that is not valid RTF leaves that line empty.
                 Try
                     If complet <> "" Then
-                        maj_ligne_ET_(rtb(i), court, tbcolor_entete, complet)
+                        maj_ligne_ET_rtf(rtb(i), court, tbcolor_entete, complet)
                     Else
                         maj_ligne_ET(rtb(i), court, tbcolor_entete, "")
                     End If

@@ -457,7 +457,7 @@ Partial Friend Class FormparamEtete
     ''' Here l_text is a full RTF document that is loaded as is. s_valeur is only used for colour
     ''' and alignment.
     ''' </summary>
-    Sub maj_ligne_ET_(ByVal c_rtf As RichTextBox, ByVal s_valeur As String, ByVal l_tbcolor As String, ByVal l_text As String)
+    Sub maj_ligne_ET_rtf(ByVal c_rtf As RichTextBox, ByVal s_valeur As String, ByVal l_tbcolor As String, ByVal l_text As String)
 
         'Mettre à jour une ligne d'entete
         If l_text <> "" Then
