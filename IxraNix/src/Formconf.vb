@@ -35,7 +35,6 @@ Partial Friend Class Formconf
 	''' x is the list row to show; -1 means the focused row.
 	''' </summary>
 	Public Sub affichedetail(Optional ByVal x As Integer = -1)
-		'UPGRADE_WARNING: Impossible de résoudre la propriété par défaut de l'objet ListView1.Items.Count(). Cliquez pour plus d'informations :'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 		If ListView1.Items.Count = 0 Then
 			BTenregistrexam.Enabled = False
 		Else
@@ -101,7 +100,6 @@ Partial Friend Class Formconf
 				mycombomedtrait.Close()
 			Else
 				
-				'UPGRADE_WARNING: Impossible de résoudre la propriété par défaut de l'objet Label_ID. Cliquez pour plus d'informations :'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 				Label_ID.Text = mycombomedtrait.Fields("identconfrere").Value
 				
 				' Each Null field is shown as empty text rather than assigned directly.
@@ -203,7 +201,6 @@ Partial Friend Class Formconf
 					Msg = "select * from specialites where specialites.identspe =" & mycombomedtrait.Fields("identspe").Value
 					myspe = mydb.OpenRecordset(Msg, DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
 					If myspe.BOF And myspe.EOF = True Then
-						'UPGRADE_WARNING: Impossible de résoudre la propriété par défaut de l'objet Combo1.Text. Cliquez pour plus d'informations :'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 						Combo1.Text = ""
 					Else
 						If Not IsDBNull(myspe.Fields("specialite").Value) Then
@@ -214,7 +211,6 @@ Partial Friend Class Formconf
 					End If
 					myspe.Close()
 				Else
-					'UPGRADE_WARNING: Impossible de résoudre la propriété par défaut de l'objet Combo1.Text. Cliquez pour plus d'informations :'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 					Combo1.Text = ""
 				End If
 				
