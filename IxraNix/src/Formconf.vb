@@ -32,9 +32,9 @@ Partial Friend Class Formconf
 	Friend WithEvents ColorDialog1 As System.Windows.Forms.ColorDialog
 	
 	''' <summary>
-	''' x is the list row to show; -1 means the focused row.
+	''' ligne is the list row to show; -1 means the focused row.
 	''' </summary>
-	Public Sub affichedetail(Optional ByVal x As Integer = -1)
+	Public Sub affichedetail(Optional ByVal ligne As Integer = -1)
 		If ListView1.Items.Count = 0 Then
 			BTenregistrexam.Enabled = False
 		Else
@@ -67,17 +67,17 @@ Partial Friend Class Formconf
 			
 			ListView1.FullRowSelect = True
 			ListView1.FullRowSelect = True
-			If x = -1 Then
+			If ligne = -1 Then
 				Try 
-					x = ListView1.FocusedItem.Index
+					ligne = ListView1.FocusedItem.Index
 				Catch ex As Exception
 					' When no row has focus, index 0 (the first row) is used; the list holds at
 					' least one row here.
-					x = 0
+					ligne = 0
 				End Try
 			End If
 			' In search mode, Form2's criteria box receives the id of the shown row.
-			If Form2.SSCommand1.Tag = "recherche" Then Form2.critere.Text = Trim(ListView1.Items.Item(x).SubItems(5).Text)
+			If Form2.SSCommand1.Tag = "recherche" Then Form2.critere.Text = Trim(ListView1.Items.Item(ligne).SubItems(5).Text)
 			Anom.Enabled = False
 			'=====rechercher en fonction de autre medecin
 
@@ -86,9 +86,9 @@ Partial Friend Class Formconf
 				Case "autre"
 					' The colleague id comes from column 5 of the chosen row; Val gives 0 for text
 					' that is not numeric, so such a row queries id 0.
-					Msg = "select * from " & vtb_confautre & " where identconfrere=" & Val(Trim(ListView1.Items.Item(x).SubItems(5).Text))
+					Msg = "select * from " & vtb_confautre & " where identconfrere=" & Val(Trim(ListView1.Items.Item(ligne).SubItems(5).Text))
 				Case Else
-					Msg = "select * from confrere where confrere.identconfrere=" & Val(Trim(ListView1.Items.Item(x).SubItems(5).Text))
+					Msg = "select * from confrere where confrere.identconfrere=" & Val(Trim(ListView1.Items.Item(ligne).SubItems(5).Text))
 			End Select
 			mycombomedtrait = mydb.OpenRecordset(Msg, DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
 			' And binds more loosely than =, so this reads BOF And (EOF = True), which is true
@@ -175,7 +175,7 @@ Partial Friend Class Formconf
 				' The note and the convention flag are loaded only when the form Tag is
 				' "traitant"; otherwise Anote keeps the empty text from the reset.
 				If Me.Tag = "traitant" Then
-					Msg = "select * from medtraitant where identconfrere =" & Val(Trim(ListView1.Items.Item(x).SubItems(5).Text)) & " and identgene =" & identgene
+					Msg = "select * from medtraitant where identconfrere =" & Val(Trim(ListView1.Items.Item(ligne).SubItems(5).Text)) & " and identgene =" & identgene
 					myspe = mydb.OpenRecordset(Msg, DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
 					If myspe.BOF And myspe.EOF = True Then
 						Anote.Text = ""
