@@ -372,12 +372,12 @@ erreur:
     Public Sub convert_RTF_PDF(ByVal filename As String)
 
     End Sub
-    Public Function sizetextmax(ByVal vtring As String) As String
+    Public Function sizetextmax(ByVal texte As String) As String
 
-        If Len(vtring) >= g_textsize Then
-            sizetextmax = Left(vtring, g_textsize)
+        If Len(texte) >= g_textsize Then
+            sizetextmax = Left(texte, g_textsize)
         Else
-            sizetextmax = vtring
+            sizetextmax = texte
         End If
 
         Return (sizetextmax)
@@ -556,19 +556,19 @@ erreur:
         Next
         Return (rech_mlt)
     End Function
-    Public Function isdir(ByVal K As String) As String
+    Public Function isdir(ByVal chemin As String) As String
 
         On Error GoTo erreur
 
-        If Dir(K, FileAttribute.Directory) <> "" Then
-            isdir = K
+        If Dir(chemin, FileAttribute.Directory) <> "" Then
+            isdir = chemin
         Else
             isdir = ""
         End If
         Exit Function
 erreur:
 
-        K = ""
+        chemin = ""
         Resume Next
 
     End Function
