@@ -223,9 +223,7 @@ Partial Friend Class MDIForm1
             identunique = identgene
             Form2.LVVM_loadList("", "")
 
-            '*************************PMA034****************************
             Valnex = WritePrivateProfileString("option", "message", "", Filenameini)
-            '***********************FIN-PMA034**************************
 
             griseobjet()
         End If
