@@ -209,7 +209,6 @@ Partial Friend Class MDIForm1
     ''' the mark filter are cleared first so the chosen patient can appear in the reloaded list.
     ''' </summary>
     Private Sub _menufichierlist_0_DropDownItemClicked(sender As Object, e As ToolStripItemClickedEventArgs) Handles _menufichierlist_0.DropDownItemClicked
-        Dim Valnex As Object
         If e.ClickedItem.Tag <> "" Then
             If Form2.recherche.Text <> "" Then Form2.recherche.Text = ""
             If Form2.recherche2.Text <> "" Then Form2.recherche2.Text = ""
@@ -223,7 +222,7 @@ Partial Friend Class MDIForm1
             identunique = identgene
             Form2.LVVM_loadList("", "")
 
-            Valnex = WritePrivateProfileString("option", "message", "", Filenameini)
+            WritePrivateProfileString("option", "message", "", Filenameini)
 
             griseobjet()
         End If
