@@ -23,13 +23,13 @@ Partial Friend Class MDIForm1
 #Enable Warning BC42105 ' Séquence de retour non accessible
         'copie coupe colle
 
-        Dim mr As String
+        Dim nomFenetre As String
 
         ' This needs an open MDI child; with none, reading Name throws.
-        mr = Me.ActiveMdiChild.Name
+        nomFenetre = Me.ActiveMdiChild.Name
         ' Both the form's name and the alternative name map to the same default form instance. Any
         ' other window leaves the method without action.
-        Select Case mr
+        Select Case nomFenetre
             Case "Form2", "fichedescriptive", "dossier"
                 vform = Form2
             Case "Form3", "consultation"
