@@ -14,24 +14,24 @@ Public Sub ChargerFormulaire(ByRef fcefile As String)
     Dim i As Integer
     Dim nbChamps As Integer
     Dim resultat As Integer
-    Dim delimiteur As Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString
+    Dim tampon As Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString
     Dim length As Integer
     Dim separateur As String
     Dim chaine() As String
 
     length = 1000
-    delimiteur = New Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString((1000))
-    i = GetPrivateProfileString("formulaire", "delimiteur", "//", delimiteur.Value, 1000, fcefile)
+    tampon = New Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString((1000))
+    i = GetPrivateProfileString("formulaire", "delimiteur", "//", tampon.Value, 1000, fcefile)
     ' Keep only the returned character count, dropping the padding of the fixed-length buffer.
-    separateur = Microsoft.VisualBasic.Left(delimiteur.Value, i)
+    separateur = Microsoft.VisualBasic.Left(tampon.Value, i)
     ' Up to 200 keys are read when the count is absent.
     nbChamps = GetPrivateProfileInt("principal", "nombresdechamp", 200, fcefile)
     NombreChamps = 0
     ' Slot 0 stays empty; fields are numbered from 1, matching the champN keys and the save loop.
     ReDim Champ(0)
     For i = 1 To nbChamps
-        resultat = GetPrivateProfileString("formulaire", "champ" & i, "//", delimiteur.Value, length, fcefile)
-        chaine = Split(Microsoft.VisualBasic.Left(delimiteur.Value, resultat), separateur)
+        resultat = GetPrivateProfileString("formulaire", "champ" & i, "//", tampon.Value, length, fcefile)
+        chaine = Split(Microsoft.VisualBasic.Left(tampon.Value, resultat), separateur)
         ' Pad to six parts so a line with fewer separators still reads chaine(1) to chaine(3) as
         ' empty.
         ReDim Preserve chaine(5)
@@ -58,12 +58,12 @@ End Sub
 Public Sub EnregistrerFormulaire(ByRef fcefile As String)
     Dim i, j As Integer
     Dim resultat As String
-    Dim delimiteur As Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString
+    Dim tampon As Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString
     Dim separateur As String
 
-    delimiteur = New Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString(255)
-    i = GetPrivateProfileString("formulaire", "delimiteur", "//", delimiteur.Value, 255, fcefile)
-    separateur = Microsoft.VisualBasic.Left(delimiteur.Value, i)
+    tampon = New Microsoft.VisualBasic.Compatibility.VB6.FixedLengthString(255)
+    i = GetPrivateProfileString("formulaire", "delimiteur", "//", tampon.Value, 255, fcefile)
+    separateur = Microsoft.VisualBasic.Left(tampon.Value, i)
     For i = 1 To UBound(Champ)
         resultat = Trim(Champ(i).Libelle) & separateur & Trim(Champ(i).valeur) & separateur & IIf(Champ(i).carparcar, "1", "0") & separateur & Val(Champ(i).longueurchamp)
         j = WritePrivateProfileString("formulaire", "champ" & i, resultat, fcefile)
