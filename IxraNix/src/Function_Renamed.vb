@@ -329,7 +329,6 @@ SortieGEstionCodeC:
 
         Dim i As Short
         Dim vttxt As String
-        l_ident = l_ident
         vttxt = ""
         Cursor.Current = Cursors.WaitCursor
         Dim dbrecs As DAO.Recordset = mydb.OpenRecordset("select * from " & vtb_flashtype & " order by nom", DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
