@@ -20,9 +20,7 @@ Partial Friend Class FormparamEtete
         Dim Button As Short = eventArgs.Button \ &H100000
         Dim Shift As Short = Control.ModifierKeys \ &H10000
         Dim X As Single
-        X = X
         Dim Y As Single
-        Y = Y
         ' Starts a drag. MouseMove follows the pointer only while Tag is True, and MouseUp clears
         ' it.
         Label32.Tag = True
