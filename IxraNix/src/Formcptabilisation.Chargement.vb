@@ -154,17 +154,15 @@ Partial Class Formcptabilisation
         Else
             _Option_f_e_1.Checked = True
         End If
-        'ajout 2035 15/03/2019
         If g_ag2035 Then
             loadiniag2035()
         End If
-        'fin ajout 2035 15/03/2019
 
         loadactes()
         ' Actions and the mdbc check run after the currency columns are set, and before the bank
         ' and type combos are filled.
         verif_mdbc()
-        '15/02/2023 ajout assistant ccam
+        ' The CCAM coding assistant.
         g_ccam = False
         strsize = Space(255)
         intsize = GetPrivateProfileString("comptabilisation", "lienccam", "no", strsize, 250, Filenameini)
@@ -390,14 +388,13 @@ MsgErr:
         Else
             _Option_f_e_1.Checked = True
         End If
-        'ajout 2035 15/03/2019
         If g_ag2035 Then
             loadiniag2035()
         End If
 
         loadactes()
         verif_mdbc()
-        '15/02/2023 ajout assistant ccam
+        ' The CCAM coding assistant.
         g_ccam = False
         strsize = Space(255)
         intsize = GetPrivateProfileString("comptabilisation", "lienccam", "no", strsize, 250, Filenameini)
@@ -468,7 +465,6 @@ MsgErr:
     Public Sub load_function_patient()
         actionSuite = False
         enresize = True
-        '13/01/2021
         Me.SuspendLayout()
 
         me_hided = False
@@ -502,7 +498,6 @@ MsgErr:
             ' value in typedereg throws ArgumentOutOfRangeException.
             Combotype.SelectedIndex = GetPrivateProfileInt("comptabilisation", "typedereg", 1, Filenameini)
         End If
-        '13/01/2021
         Me.ResumeLayout()
         enresize = False
     End Sub
