@@ -452,7 +452,6 @@ Partial Friend Class OrdoStruct
     End Function
     ''' --------------------------------------------------------------------------------------------------------------------
     Private Sub AfficherPrixGlobal()
-        ' Changement de W+5 a W+6 Le 07/04/2006
         Dim i As Integer, prix As Single, Avec As Boolean
 
         For i = 1 To UBound(S_General.OrdoStruct_Renamed.Lignes)
@@ -472,7 +471,6 @@ Partial Friend Class OrdoStruct
     End Sub
     ''' --------------------------------------------------------------------------------------------------------------------
     Private Sub OrdoStruct_Resize(ByVal eventSender As Object, ByVal eventArgs As System.EventArgs) Handles Me.Resize
-        ' Changement de W+6 a W+7 Le 24/04/2006
 
         lblPrix.BackColor = System.Drawing.Color.PaleGreen
 
