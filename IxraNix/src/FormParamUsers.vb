@@ -309,7 +309,7 @@ Partial Friend Class FormParamUsers
             tbdroit = Split(information, Chr(9))
 
 
-            'pour maj bug sur icone
+            ' An "Administrateur" line at level "Utilisateur" whose image is not 12 is shown with image 17.
             If tbdroit(2) = "Administrateur" And tbdroit(3) = "Utilisateur" And tbdroit(4) <> 12 Then
                 tbdroit(5) = "17"
                 tbdroit(4) = "17"
