@@ -1760,7 +1760,6 @@ Partial Friend Class MDIForm1
     TLSi_AssertionLibrary2.LectQrCode.lectQrCode_Instance.cip = ""
     TLSi_AssertionLibrary2.LectQrCode.lectQrCode_Instance.rpps = ""
 
-    'RAJOUT 2016.12.12
     Teleservices.frmLectQrCode.initialiserCallBacks()
 
     Divers.Log("initialiserGestionQrCode")
