@@ -348,7 +348,7 @@ Partial Friend Class Formparamfliens
 
 	End Function
 	' fonction enregistrement pour ag2035
-	'*** ATTENTON format oblig 8.3 27/02/07
+	'*** ATTENTION format oblig 8.3
 	Public Function savconfag2035() As Boolean
 
 
