@@ -543,18 +543,18 @@ erreur:
     ''' </summary>
     Public Function TantQueMajuscule(ByVal l_text As String) As String
         Dim k As Integer
-        Dim rech As String, rech_mlt As String
+        Dim caractere As String, resultat As String
 
-        rech_mlt = ""
+        resultat = ""
         For k = 1 To Len(l_text)
-            rech = (Mid(l_text, k, 1))
-            If rech = UCase(rech) Then
-                rech_mlt = rech_mlt + rech
+            caractere = (Mid(l_text, k, 1))
+            If caractere = UCase(caractere) Then
+                resultat = resultat + caractere
             Else
                 Exit For
             End If
         Next
-        Return (rech_mlt)
+        Return (resultat)
     End Function
     Public Function isdir(ByVal chemin As String) As String
 
