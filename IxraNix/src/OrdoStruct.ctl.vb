@@ -224,7 +224,7 @@ Partial Friend Class OrdoStruct
                 ' other lengths are kept as read.
                 If .Code.Length = 13 Then
                     Dim cip7 As String = Space(255)
-                    Dim suppr As Object = bcb.CIP13_CIP_Bcb(.Code, cip7)
+                    bcb.CIP13_CIP_Bcb(.Code, cip7)
                     S_BCB.S_BCB_resultattostring(cip7)
                     .Code = cip7
                 End If
