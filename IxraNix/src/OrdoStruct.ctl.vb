@@ -415,15 +415,15 @@ Partial Friend Class OrdoStruct
 
         Dim hauteurCombo As Integer
         Dim i As Integer
-        Dim a As String
-        a = Space(255)
+        Dim valeur As String
+        valeur = Space(255)
         ' The return value is the number of characters copied, used below to trim the padded
         ' buffer.
-        i = GetPrivateProfileString("option", "combonbrdrop", "1", a, 250&, Filenameini)
-        a = VB.Left(a, i)
+        i = GetPrivateProfileString("option", "combonbrdrop", "1", valeur, 250&, Filenameini)
+        valeur = VB.Left(valeur, i)
         ' The default "1", also returned when the key is absent, leaves the drop-down size
         ' untouched.
-        If a = "1" Then Exit Sub
+        If valeur = "1" Then Exit Sub
         ' l_nbrItem is ByRef, so raising it to 1 here also changes the caller's variable.
         If l_nbrItem < 1 Then l_nbrItem = 1
         hauteurCombo = SendMessageLong(l_combo.Handle.ToInt32, 340, 0, 0)
