@@ -306,8 +306,8 @@ Module MODUL_MP
     End Sub
 
     ' --- Utility Routine(s) ---------------------------------
-    Public Function Message(ByVal z As Integer) As Short
-        Select Case z
+    Public Function Message(ByVal codeRetour As Integer) As Short
+        Select Case codeRetour
             Case 0
                 Return 1
             Case ERROR_BAD_DEV_TYPE
@@ -341,7 +341,7 @@ Module MODUL_MP
             Case ERROR_NO_NETWORK
                 MsgBox("Connexion au " & vlibelle & " : ERROR_NO_NETWORK", , "Fisinet")
             Case Else
-                MsgBox("Erreur: " & CType(z, String), , "Fisinet")
+                MsgBox("Erreur: " & CType(codeRetour, String), , "Fisinet")
         End Select
         Return 3
     End Function
