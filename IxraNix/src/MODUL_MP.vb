@@ -341,7 +341,7 @@ Module MODUL_MP
             Case ERROR_NO_NETWORK
                 MsgBox("Connexion au " & vlibelle & " : ERROR_NO_NETWORK", , "Fisinet")
             Case Else
-                MsgBox("Erreur: " & CType(codeRetour, String), , "Fisinet")
+                MsgBox("Erreur: " & codeRetour, , "Fisinet")
         End Select
         Return 3
     End Function
