@@ -277,7 +277,7 @@ L1:
 
         Else
 
-            If CBool(DMP.dmpInterface.statutDMP.statutDMP) And Not (DMP.dmpInterface.statutDMP.statutAutorisation = CType(2, DMPLibrary.ServicesDMP.tStatutAutorisation)) Then
+            If CBool(DMP.dmpInterface.statutDMP.statutDMP) And Not (DMP.dmpInterface.statutDMP.statutAutorisation = DMPLibrary.ServicesDMP.tStatutAutorisation.restreindre) Then
 
                 EnvoyerDocumentDmp.Visible = True
                 ModifierStatutDocumentDmp.Visible = True
