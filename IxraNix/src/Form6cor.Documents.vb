@@ -210,7 +210,7 @@ Partial Friend Class Form6cor
         Dim l_doc As ListViewItem = ListView1.SelectedItems(0)
         Dim dest = destinataireMsSante.recupererDestinataireMsSante("", False, "")
         If dest Is Nothing Then Exit Sub
-        envoyerDocument(l_doc.SubItems(1).Text, l_doc.Text, dest.destinataire, 30, CInt(Val(l_doc.SubItems(2).Text)))
+        envoyerDocument(l_doc.SubItems(1).Text, l_doc.Text, dest.destinataire, Teleservices.typeDocumentDMP.correspondance, CInt(Val(l_doc.SubItems(2).Text)))
     End Sub
 
     ''' <summary>The "classify in" menu lists the folders.</summary>
