@@ -45,8 +45,7 @@ Namespace My.Resources
 
         ' A blank (transparent) picture of the given size.
         Private Function imageVide(ByVal largeur As Integer, ByVal hauteur As Integer) As Global.System.Drawing.Bitmap
-            Dim b As New Global.System.Drawing.Bitmap(largeur, hauteur, Global.System.Drawing.Imaging.PixelFormat.Format32bppArgb)
-            Return b
+            Return New Global.System.Drawing.Bitmap(largeur, hauteur, Global.System.Drawing.Imaging.PixelFormat.Format32bppArgb)
         End Function
 
         ' A blank (transparent) 16x16 icon, built as an .ico file in memory.
