@@ -15,8 +15,7 @@ Partial Friend Class OrdoStruct
 
     Private Sub g_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles g.CellClick
         If e.RowIndex < 0 Then Exit Sub
-        Dim ligne As Integer = LigneDeLaRangee(e.RowIndex)
-        SelectionnerLigne(ligne)
+        SelectionnerLigne(LigneDeLaRangee(e.RowIndex))
     End Sub
 
     Private Sub g_DoubleClick(sender As Object, e As EventArgs) Handles g.DoubleClick
