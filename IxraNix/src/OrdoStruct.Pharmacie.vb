@@ -155,8 +155,7 @@ Partial Class OrdoStruct
     End Sub
 
     Private Sub btMsSante_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btMsSante.Click
-        Dim Oform = CType(ParentForm, Form4ord)
-        Oform.RecupererOrdostruct()
+        CType(ParentForm, Form4ord).RecupererOrdostruct()
         Dim cheminOrdo As String = imp_ordo_fichier()
         ' An empty path means no file was produced, so nothing is sent.
         If cheminOrdo.Length = 0 Then Return
