@@ -143,15 +143,15 @@ Partial Friend Class Form7cou
 	Sub loadcomboautre()
 
 		Dim temp As String
-		Dim mavariable As String
-		Dim myvariableretour As String
-		Dim myhistorique As String
+		Dim nomRecherche As String
+		Dim libelle As String
+		Dim identifiant As String
 		Dim lastcode As String
 		Dim itmx As Object
 		combomedtrait.Items.Clear()
 		Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
-		mavariable = replacecaractère(Trim(Text3.Text), Chr(34), "'")
-		Msg = "select * from " & vtb_confautre & " where nom like """ & mavariable & "*"" order by nom "
+		nomRecherche = replacecaractère(Trim(Text3.Text), Chr(34), "'")
+		Msg = "select * from " & vtb_confautre & " where nom like """ & nomRecherche & "*"" order by nom "
 		mycombomedtrait = mydb.OpenRecordset(Msg, DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
 
 		If (mycombomedtrait.BOF And mycombomedtrait.EOF) = True Then
@@ -170,19 +170,19 @@ Partial Friend Class Form7cou
 		lastcode = CStr(True)
 		Do While Not mycombomedtrait.EOF
 			temp = ""
-			myvariableretour = ""
-			myhistorique = ""
+			libelle = ""
+			identifiant = ""
 			If Not IsDbNull(mycombomedtrait.Fields("nom").Value) Then
 				temp = Trim(mycombomedtrait.Fields("nom").Value)    '$NOM MEDECIN TRAITANT$
 			Else
 				temp = LSet("", Len(lastcode))
 			End If
 
-			myhistorique = Trim(mycombomedtrait.Fields("identconfrere").Value)    '$CODE MEDECIN TRAITANT$
+			identifiant = Trim(mycombomedtrait.Fields("identconfrere").Value)    '$CODE MEDECIN TRAITANT$
 
             itmx = combomedtrait.Items.Add(temp, 5)
-            itmx.SubItems.Add(myvariableretour)
-            itmx.SubItems.Add(myhistorique)
+            itmx.SubItems.Add(libelle)
+            itmx.SubItems.Add(identifiant)
 
             mycombomedtrait.MoveNext()
         Loop 
@@ -201,16 +201,16 @@ Partial Friend Class Form7cou
 
 		Dim itmx As Object
 
-		Dim mavariable As String = ""
-		Dim myvariableretour As String = ""
+		Dim nomRecherche As String = ""
+		Dim libelle As String = ""
 		Dim mymedtrait As String = ""
-        Dim myhistorique As String = ""
+        Dim identifiant As String = ""
 
 
         combomedtrait.Visible = False
 
 		combomedtrait.Items.Clear()
-		mavariable = replacecaractère(Trim(Text3.Text), Chr(34), "'")
+		nomRecherche = replacecaractère(Trim(Text3.Text), Chr(34), "'")
 
 		Dim req1 As String
 
@@ -229,9 +229,9 @@ Partial Friend Class Form7cou
 
 		While Not rs1.EOF
 
-			myvariableretour = ""
+			libelle = ""
 			mymedtrait = ""
-			myhistorique = ""
+			identifiant = ""
 
 			req2 = "select * from famille_type where code = '" & rs1.Fields("Code").Value & "'"
 
@@ -245,19 +245,19 @@ Partial Friend Class Form7cou
 			If Not rs2.EOF Then
 				Dim rs3 As DAO.Recordset
 
-				req2 = "select * from patient where identifiant =" & rs1.Fields("ident_d").Value & " and nom like """ & mavariable & "*"" order by nom "
+				req2 = "select * from patient where identifiant =" & rs1.Fields("ident_d").Value & " and nom like """ & nomRecherche & "*"" order by nom "
 				rs3 = mydb.OpenRecordset(req2, DAO.RecordsetTypeEnum.dbOpenSnapshot, dbOptions)
 				If Not rs3.EOF Then
-					myvariableretour = Trim(rs3.Fields("nom").Value)
-					myvariableretour = myvariableretour & " " & rs3.Fields("prenom").Value
-					myvariableretour = myvariableretour & " - " & Trim(rs2.Fields("Libelle").Value)
+					libelle = Trim(rs3.Fields("nom").Value)
+					libelle = libelle & " " & rs3.Fields("prenom").Value
+					libelle = libelle & " - " & Trim(rs2.Fields("Libelle").Value)
 					If rs3.Fields("Archivage").Value Then
-                        myvariableretour = myvariableretour & " [Dossier Archivé]"
+                        libelle = libelle & " [Dossier Archivé]"
                     End If
-                    myhistorique = rs1.Fields("ident_d").Value
-                    itmx = combomedtrait.Items.Add(myvariableretour, 5)
+                    identifiant = rs1.Fields("ident_d").Value
+                    itmx = combomedtrait.Items.Add(libelle, 5)
                     itmx.SubItems.Add(mymedtrait)
-                    itmx.SubItems.Add(myhistorique)
+                    itmx.SubItems.Add(identifiant)
                 End If
                 rs3.Close()
             End If
@@ -286,9 +286,9 @@ Partial Friend Class Form7cou
         Dim temp As String
         Dim itmx As Object
 
-        Dim mavariable As String
-        Dim myvariableretour As String
-        Dim myhistorique As String
+        Dim nomRecherche As String
+        Dim libelle As String
+        Dim identifiant As String
         Dim lastcode As String
         Dim code_perso As String
         Dim mldret As Integer
@@ -299,9 +299,9 @@ Partial Friend Class Form7cou
 
         Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 
-        mavariable = replacecaractère(Trim(Text3.Text), Chr(34), "'")
+        nomRecherche = replacecaractère(Trim(Text3.Text), Chr(34), "'")
 
-        If mavariable = "" Then '
+        If nomRecherche = "" Then '
             Select Case Text3.Tag
                 Case "*", ""
                 Case "/"
@@ -309,7 +309,7 @@ Partial Friend Class Form7cou
 
                     Exit Sub
                 Case Else
-                    mavariable = Trim(Text3.Tag)
+                    nomRecherche = Trim(Text3.Tag)
             End Select
         End If
 
@@ -325,7 +325,7 @@ Partial Friend Class Form7cou
         code_perso = Microsoft.VisualBasic.Left(code_perso, mldret)
         Text3.Tag = code_perso
 
-        Msg = "select * from confrere where nom like """ & mavariable & "*"" order by nom "
+        Msg = "select * from confrere where nom like """ & nomRecherche & "*"" order by nom "
 
         mycombomedtrait = mydb.OpenRecordset(Msg, DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
         If (mycombomedtrait.BOF And mycombomedtrait.EOF) = True Then
@@ -344,10 +344,10 @@ Partial Friend Class Form7cou
         lastcode = CStr(True)
         Do While Not mycombomedtrait.EOF
             temp = ""
-            myvariableretour = ""
-            myhistorique = ""
+            libelle = ""
+            identifiant = ""
 
-            myhistorique = Trim(mycombomedtrait.Fields("identconfrere").Value)    '$CODE MEDECIN TRAITANT$
+            identifiant = Trim(mycombomedtrait.Fields("identconfrere").Value)    '$CODE MEDECIN TRAITANT$
             If Not IsDbNull(mycombomedtrait.Fields("nom").Value) Then
                 If Not IsDbNull(mycombomedtrait.Fields("prenom").Value) Then
                     temp = Trim(mycombomedtrait.Fields("nom").Value) & "  " & Trim(mycombomedtrait.Fields("prenom").Value)    '$NOM MEDECIN TRAITANT$
@@ -359,8 +359,8 @@ Partial Friend Class Form7cou
             End If
 
             itmx = combomedtrait.Items.Add(temp, 5)
-            itmx.SubItems.Add(myvariableretour)
-            itmx.SubItems.Add(myhistorique)
+            itmx.SubItems.Add(libelle)
+            itmx.SubItems.Add(identifiant)
 
             mycombomedtrait.MoveNext()
         Loop
