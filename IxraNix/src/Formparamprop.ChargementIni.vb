@@ -25,8 +25,8 @@ Partial Friend Class Formparamprop
         Dim myString As String = Space(11)
         Dim smessage As String = ""
         loadapparence(Filenameini)
-        Dim o As Boolean = False
-        Call loadcombotheme(o)
+        Dim trouve As Boolean = False
+        Call loadcombotheme(trouve)
         If g_lecteur_vital Then
             bt_cps.Enabled = True
         End If
