@@ -16,7 +16,7 @@ Partial Friend Class Form2
 
     Private Sub Form2_Load(eventSender As Object, eventArgs As EventArgs) Handles MyBase.Load
 
-        On Error GoTo erreur_Renamed
+        On Error GoTo erreur
 
         inloadform2 = True
         Log("Form2.load")
@@ -833,7 +833,7 @@ Partial Friend Class Form2
             chargee = True
         End If
         Exit Sub
-erreur_Renamed:
+erreur:
         ' Str adds a leading space for positive error numbers.
         g_MSG_titre = "Erreur " & Str(Err.Number) & " a été générée par " & Err.Source
         g_MSG1 = Err.Description

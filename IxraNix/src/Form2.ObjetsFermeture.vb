@@ -140,7 +140,7 @@ Partial Friend Class Form2
         Dim Cancel As Boolean = eventArgs.Cancel
         Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
 
-        On Error GoTo erreur_Renamed
+        On Error GoTo erreur
         Cursor.Current = Cursors.WaitCursor
         maxidf = 0
 
@@ -175,7 +175,7 @@ Partial Friend Class Form2
 
 ' Resume Next continues after any failing statement, so an error while saving does not stop the
 ' form from closing.
-erreur_Renamed:
+erreur:
         Resume Next
         eventArgs.Cancel = Cancel
     End Sub

@@ -10,7 +10,7 @@ Partial Friend Class Form3
 
     Private Sub load_Function()
 
-        On Error GoTo error_Renamed
+        On Error GoTo erreur
         enresize = True 'pas de resize
         Me.BackColor = MDIForm1.BackColor
         varformulaire = ("Form3")
@@ -210,7 +210,7 @@ Partial Friend Class Form3
         System.Windows.Forms.Cursor.Current = Cursors.Default
         On Error GoTo 0
         Exit Sub
-error_Renamed:
+erreur:
         ' Error 5 re-runs the failing statement. After more than 10 retries the counter resets and
         ' the statement is skipped. Any other error shows a message and closes the form.
         Select Case Err.Number
