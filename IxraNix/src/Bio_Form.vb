@@ -61,7 +61,6 @@ Partial Friend Class Bio_Form
         TLP3_P3.ColumnStyles(1).Width = 17
 
     End Sub
-    'UPGRADE_WARNING: Gestionnaire d'événements Event CmbExType.SelectedIndexChanged peut se déclencher lors de l'initialisation du formulaire. Cliquez pour en savoir plus : 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="88B12AE1-6DE0-48A0-86F1-60C0686C026A"'
     Private Sub CmbExType_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmbExType.SelectedIndexChanged
 
 
@@ -103,7 +102,6 @@ Partial Friend Class Bio_Form
     End Sub
 
 
-    'UPGRADE_WARNING: Gestionnaire d'événements Event -Form.CmbFamille.DropDown peut se déclencher lors de l'initialisation du formulaire. Cliquez pour en savoir plus : 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="88B12AE1-6DE0-48A0-86F1-60C0686C026A"'
     Private Sub CmbFamille_DropDown(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmbFamille.DropDown
         ' While the list is dropped down, column 1 shrinks to 1 and column 2 takes the rest. For
         ' example, with a panel width of 600 and column 0 at 100, column 2 gets 600 - 101 = 499.
@@ -112,7 +110,6 @@ Partial Friend Class Bio_Form
         vkeycombo = True
         vdowncombo = True
     End Sub
-    'UPGRADE_WARNING: Gestionnaire d'événements Event -Form.CmbFamille.Leave peut se déclencher lors de l'initialisation du formulaire. Cliquez pour en savoir plus : 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="88B12AE1-6DE0-48A0-86F1-60C0686C026A"'
     Private Sub CmbFamille_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmbFamille.Leave
         TLP3_P2.ColumnStyles(0).Width = 1
         TLP3_P2.ColumnStyles(1).Width = TLP3_P2.Width
@@ -123,7 +120,6 @@ Partial Friend Class Bio_Form
         TLP3_P2.ColumnStyles(2).Width = 17
 
     End Sub
-    'UPGRADE_WARNING: Gestionnaire d'événements Event CmbLabo.SelectedIndexChanged peut se déclencher lors de l'initialisation du formulaire. Cliquez pour en savoir plus : 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="88B12AE1-6DE0-48A0-86F1-60C0686C026A"'
     Private Sub CmbLabo_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmbLabo.SelectedIndexChanged
 
         If CmbLabo.SelectedIndex <> -1 Then
@@ -142,16 +138,13 @@ Partial Friend Class Bio_Form
 
     End Sub
 
-    'UPGRADE_WARNING: Gestionnaire d'événements Event CmbLabo.DropDown peut se déclencher lors de l'initialisation du formulaire. Cliquez pour en savoir plus : 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="88B12AE1-6DE0-48A0-86F1-60C0686C026A"'
     Private Sub CmbLabo_DropDown(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmbLabo.DropDown
     End Sub
 
 
-    'UPGRADE_WARNING: Gestionnaire d'événements Event CmbLabo.Leave peut se déclencher lors de l'initialisation du formulaire. Cliquez pour en savoir plus : 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="88B12AE1-6DE0-48A0-86F1-60C0686C026A"'
     Private Sub CmbLabo_Leave(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmbLabo.Leave
 
     End Sub
-    'UPGRADE_WARNING: Gestionnaire d'événements Event CmbLibelEx.SelectedIndexChanged peut se déclencher lors de l'initialisation du formulaire. Cliquez pour en savoir plus : 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="88B12AE1-6DE0-48A0-86F1-60C0686C026A"'
     Private Sub CmbLibelEx_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmbLibelEx.SelectedIndexChanged
         Dim AncienIdExam As Integer
         Dim i As Short
@@ -253,7 +246,6 @@ Partial Friend Class Bio_Form
 
     End Sub
 
-    'UPGRADE_WARNING: Gestionnaire d'événements Event CmbOldLabo.SelectedIndexChanged peut se déclencher lors de l'initialisation du formulaire. Cliquez pour en savoir plus : 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="88B12AE1-6DE0-48A0-86F1-60C0686C026A"'
     Private Sub CmbOldLabo_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmbOldLabo.SelectedIndexChanged
         ' Any labo change marks the old prescription as modified. FormClosing then asks whether to
         ' save it.
@@ -263,7 +255,6 @@ Partial Friend Class Bio_Form
         ModeRec()
 
     End Sub
-    'UPGRADE_WARNING: Gestionnaire d'événements Event CmbOldLabo.DropDown peut se déclencher lors de l'initialisation du formulaire. Cliquez pour en savoir plus : 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="88B12AE1-6DE0-48A0-86F1-60C0686C026A"'
     Private Sub CmbOldLabo_DropDown(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmbOldLabo.DropDown
 
     End Sub
@@ -281,12 +272,10 @@ Partial Friend Class Bio_Form
 
         RendreBo()
     End Sub
-    'UPGRADE_WARNING: Gestionnaire d'événements Event CmdAllCancel.Click peut se déclencher lors de l'initialisation du formulaire. Cliquez pour en savoir plus : 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="88B12AE1-6DE0-48A0-86F1-60C0686C026A"'
     Private Sub CmdAllCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdAllCancel.Click
         FisiPresc.Items.Clear()
         RendreBo()
     End Sub
-    'UPGRADE_WARNING: Gestionnaire d'événements Event cmdCancel.Click peut se déclencher lors de l'initialisation du formulaire. Cliquez pour en savoir plus : 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="88B12AE1-6DE0-48A0-86F1-60C0686C026A"'
     Public Sub cmdCancel_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles CmdCancel.Click
         If FisiPresc.Items.Count = 0 Then Exit Sub
         Dim ItemSelect As Integer
@@ -345,7 +334,6 @@ Partial Friend Class Bio_Form
         ' Selecting by button reuses the double-click logic, so both paths stay identical.
         FisiPresent_DoubleClick(FisiPresent, New System.EventArgs())
     End Sub
-    'UPGRADE_WARNING: Gestionnaire d'événements Event DTPResult.TextChanged peut se déclencher lors de l'initialisation du formulaire. Cliquez pour en savoir plus : 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="88B12AE1-6DE0-48A0-86F1-60C0686C026A"'
     Private Sub DTPResult_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles DTPResult.TextChanged
 
         ' A change to the result date has the same effect as a labo change: it marks the old
@@ -355,7 +343,6 @@ Partial Friend Class Bio_Form
         SSCmdanul.Enabled = True
         ModeRec()
     End Sub
-    'UPGRADE_WARNING: Gestionnaire d'événements Event Form.Activate peut se déclencher lors de l'initialisation du formulaire. Cliquez pour en savoir plus : 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="88B12AE1-6DE0-48A0-86F1-60C0686C026A"'
     Private Sub Bio_Form_Activated(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.Activated
         varformulaire = Me.Name
         ' While enresize is True the form is being hidden from FormClosing, and none of the reload
@@ -388,11 +375,9 @@ Partial Friend Class Bio_Form
         initbtsave()
         initmenuobjet()
     End Sub
-    'UPGRADE_WARNING: Gestionnaire d'événements Event Form.GotFocus peut se déclencher lors de l'initialisation du formulaire. Cliquez pour en savoir plus : 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="88B12AE1-6DE0-48A0-86F1-60C0686C026A"'
     Private Sub Bio_Form_GotFocus(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles Me.GotFocus
         varformulaire = Me.Name
     End Sub
-    'UPGRADE_WARNING: Gestionnaire d'événements Event Form.Load peut se déclencher lors de l'initialisation du formulaire. Cliquez pour en savoir plus : 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="88B12AE1-6DE0-48A0-86F1-60C0686C026A"'
     Private Sub Bio_Form_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
         sub_DoubleBuffered()
 
@@ -595,7 +580,6 @@ Partial Friend Class Bio_Form
 
     End Sub
 
-    'UPGRADE_WARNING: Gestionnaire d'événements Event Form.Closing peut se déclencher lors de l'initialisation du formulaire. Cliquez pour en savoir plus : 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="88B12AE1-6DE0-48A0-86F1-60C0686C026A"'
     Private Sub Bio_Form_FormClosing(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Dim UnloadMode As System.Windows.Forms.CloseReason = eventArgs.CloseReason
 
@@ -703,7 +687,6 @@ Partial Friend Class Bio_Form
         End If
 
     End Sub
-    'UPGRADE_WARNING: Gestionnaire d'événements Event Form.Closed peut se déclencher lors de l'initialisation du formulaire. Cliquez pour en savoir plus : 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="88B12AE1-6DE0-48A0-86F1-60C0686C026A"'
     Private Sub Bio_Form_FormClosed(ByVal eventSender As System.Object, ByVal eventArgs As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
 
         ' FormClosed_function also runs on the hide path in FormClosing. Here it runs only when

@@ -12,13 +12,11 @@ Partial Friend Class Form4ord
 		
 		On Error GoTo traiterror
 		
-		'UPGRADE_WARNING: Couldn't resolve default property of object GetPrivateProfileInt(). Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 		If GetPrivateProfileInt("BCBsession", "Lien", 0, Filenameini) = 1 Then AvecBCB = True
 		
 		' enresize stays True until the end of loading, so Choix_raw_TLP0 does not hide and show
 		' TLP0 while layout is suspended.
 		enresize = True
-		'UPGRADE_WARNING: Couldn't resolve default property of object MDIForm1.BackColor. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 		Me.BackColor = MDIForm1.BackColor
 		
 		varformulaire = "Form4ord"
@@ -39,9 +37,7 @@ Partial Friend Class Form4ord
 		Dim i As Integer
 		Dim appname As String
 		Dim chppath As String
-		'UPGRADE_WARNING: Dim his acceder was upgraded to acceder_vb6. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="A9E4979A-37FA-4718-9994-97DD76ED70A7"'
 		Dim acceder_vb6 As Object = -1
-		'UPGRADE_WARNING: Couldn't resolve default property of object MDIForm1.Tag. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 		MDIForm1.Tag = CDbl(MDIForm1.Tag) + 1
 		Me.Tag = 0
 		vform4ord = 0
@@ -49,13 +45,9 @@ Partial Friend Class Form4ord
 		varcomboordoprecedente = 0
 		' initialisation de la taille de l'écran
 		If WindowState <> System.Windows.Forms.FormWindowState.Maximized And g_form_max = False Then
-			'UPGRADE_WARNING: Couldn't resolve default property of object GetPrivateProfileInt(). Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 			Me.Width = CInt(GetPrivateProfileInt("ordonnance", "width", 9870, Filenameini) / 15)
-			'UPGRADE_WARNING: Couldn't resolve default property of object GetPrivateProfileInt(). Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 			Me.Height = CInt(GetPrivateProfileInt("ordonnance", "height", 6285, Filenameini) / 15)
-			'UPGRADE_WARNING: Couldn't resolve default property of object GetPrivateProfileInt(). Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 			Me.Top = CInt(GetPrivateProfileInt("ordonnance", "top", 60, Filenameini) / 15)
-			'UPGRADE_WARNING: Couldn't resolve default property of object GetPrivateProfileInt(). Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 			Me.Left = CInt(GetPrivateProfileInt("ordonnance", "left", 90, Filenameini) / 15)
 		End If
 		' initilisationde la couleur de l'écran
@@ -65,7 +57,6 @@ Partial Friend Class Form4ord
 		' and Val reads the "&H" hex form as an OLE colour.
 		i = GetPrivateProfileString("ordonnance", "color", "&H80C0FF", l_couleur, 12, Filenameini)
 		l_couleur = Strings.Left(l_couleur, i)
-		'UPGRADE_WARNING: Couldn't resolve default property of object Val(l_couleur). Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 		Me.BackColor = System.Drawing.ColorTranslator.FromOle(Val(l_couleur))
 		
 		'*****************************************
@@ -184,7 +175,6 @@ Partial Friend Class Form4ord
 				chppath = Trim(chppath)
 				chppath = Strings.Left(chppath, Len(chppath) - 1)
 				If chppath <> "" Then
-					'UPGRADE_WARNING: Couldn't resolve default property of object chppath. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 					SSPanel4.BackColor = System.Drawing.ColorTranslator.FromOle(CInt(chppath))
 					Line1.BackColor = SSPanel4.BackColor
 				End If
@@ -202,7 +192,6 @@ Partial Friend Class Form4ord
 		If g_form_max = True Then
 			WindowState = System.Windows.Forms.FormWindowState.Maximized
 		End If
-		'UPGRADE_WARNING: Lower bound of array formatTab was changed from 1 to 0. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="0F1C9BE1-AC11-4CDC-9527-08FB72005BE6"'
 		ReDim Preserve formatTab(2)
 		For i = 0 To 2
 			chppath = Space(1000)
@@ -211,21 +200,15 @@ Partial Friend Class Form4ord
 			index = GetPrivateProfileString("ordonnance", "formatTEXTRTF" & Trim(CStr(i)), " ", chppath, 1000, Filenameini)
 			chppath = Trim(chppath)
 			chppath = Strings.Left(chppath, Len(chppath) - 1)
-			'UPGRADE_WARNING: Couldn't resolve default property of object formatTab(). Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 			formatTab(i).rtftext = chppath
 			
 			chppath = Space(255)
 			index = GetPrivateProfileString("ordonnance", "formatFont" & Trim(CStr(i)), "MS sans Serif", chppath, 255, Filenameini)
 			chppath = Trim(chppath)
 			chppath = Strings.Left(chppath, Len(chppath) - 1)
-			'UPGRADE_WARNING: Couldn't resolve default property of object i. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 			formatTab(i).FontName = chppath
-			'UPGRADE_WARNING: Couldn't resolve default property of object GetPrivateProfileInt(). Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 			formatTab(i).FontSize = GetPrivateProfileInt("ordonnance", "formatSize" & Trim(CStr(i)), 8, Filenameini)
-			'UPGRADE_WARNING: Couldn't resolve default property of object GetPrivateProfileInt(). Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 			index = GetPrivateProfileInt("ordonnance", "formatRTF" & Trim(CStr(i)), 0, Filenameini)
-			'UPGRADE_WARNING: Couldn't resolve default property of object index. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
-			'UPGRADE_WARNING: Couldn't resolve default property of object formatTab(). Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 			If index = "1" Then
 				formatTab(i).enabled = True
 			Else
@@ -240,9 +223,7 @@ Partial Friend Class Form4ord
 		' 20/12/2002 mettreAGE & POIDS dans ordonance
 		System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
 		If Form2.dnaiss.Text <> "" Then
-			'UPGRADE_WARNING: Couldn't resolve default property of object GetPrivateProfileInt(). Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 			index = GetPrivateProfileInt("ordonnance", "agemax", CInt("15"), Filenameini)
-			'UPGRADE_WARNING: Couldn't resolve default property of object index. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 			If ecartannee(Form2.dnaiss.Text) < index And vordopoid = True Then
 				l_saut = Chr(10)
 				l_poids = FlashScreen.ChargerRessource(172) & Form2._textinf1_0.Text & FlashScreen.ChargerRessource(173)
@@ -293,7 +274,6 @@ Partial Friend Class Form4ord
 		''nombre d'order afficher
 		
 		System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
-		'UPGRADE_WARNING: Couldn't resolve default property of object GetPrivateProfileInt(). Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 		i = GetPrivateProfileInt("ordonnance", "panel_nbrO", 1, Filenameini)
 		' The label is only ever shown here, never hidden.
 		If i = 1 Then SSLabel_nbrO.Visible = True
@@ -386,9 +366,7 @@ Partial Friend Class Form4ord
 		appnameini = "ordonnance"
 		chppath = Space(255)
 		i = GetPrivateProfileString(appnameini, "%Z1", "50", chppath, 250, Filenameini)
-		'UPGRADE_WARNING: Couldn't resolve default property of object IsNumeric(). Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="2EED02CB-5C0E-4DC1-AE94-4FAA3A30F51A"'
 		If IsNumeric(Val(Strings.Left(chppath, Len(chppath) - 1))) Then
-			'UPGRADE_WARNING: Couldn't resolve default property of object Val(). Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 			varbz = CInt(Val(Strings.Left(chppath, Len(chppath) - 1)))
 		Else
 			varbz = 50
@@ -409,14 +387,12 @@ Partial Friend Class Form4ord
 		If Form2.CheckALD.Checked = True Then
 			' Tag holds "en cours" only while Checked is set here and is cleared right after.
 			SSRibbonALD.Tag = "en cours"
-			'UPGRADE_WARNING: Couldn't resolve default property of object SSRibbonALD.Checked. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 			SSRibbonALD.Checked = True
 			SSRibbonALD.Tag = ""
 		End If
 		If chppath = "yes" Then
 			Checkbz.Visible = True
 			SSRibbonALD.Visible = True
-			'UPGRADE_WARNING: Couldn't resolve default property of object SSRibbonALD.Checked. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 			chppath = Space(255)
 			i = GetPrivateProfileString(appnameini, "BZ", "no", chppath, 255, Filenameini)
 			Dim l_bz As String
@@ -560,12 +536,10 @@ L1:
 		If enresize = False Then TLP0.Visible = True
 	End Sub
 	
-	'UPGRADE_WARNING: Event Form4ord.Load may fire when form is initialized. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="88B12AE1-A7BF-4446-9C63-50A76D563A91"'
 	Private Sub Form4ord_Load(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles MyBase.Load
 		AddClickHandlers(Me)
 		sub_DoubleBuffered()
 		Me.SuspendLayout()
-		'UPGRADE_WARNING: Couldn't resolve default property of object TLP0.Visible. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 		TLP0.Visible = False
 		load_function_form()
 		' Patient data is loaded here only when the window is not opened maximized; chargee is set
@@ -595,19 +569,14 @@ L1:
 		
 		''chargement  table motif
 		If l_ttes = True Then
-			'UPGRADE_WARNING: Couldn't resolve default property of object ListTab.Items. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 			ListTab.Items.Add(FlashScreen.ChargerRessource(191))
 			Label1.Text = FlashScreen.ChargerRessource(191)
 		Else
-			'UPGRADE_WARNING: Couldn't resolve default property of object ListTab.Items. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 			ListTab.Items.Add(FlashScreen.ChargerRessource(190))
 			Label1.Text = FlashScreen.ChargerRessource(190)
 		End If
-		'UPGRADE_WARNING: Couldn't resolve default property of object ListTab.Items. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 		ListTab.Items.Add(FlashScreen.ChargerRessource(365))
-		'UPGRADE_WARNING: Couldn't resolve default property of object ListTab.Items. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 		ListTab.Items.Add(FlashScreen.ChargerRessource(364))
-		'UPGRADE_WARNING: Couldn't resolve default property of object ListTab.Items. Click for more: 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
 		ListTab.Items.Add(FlashScreen.ChargerRessource(376))
 		ListTab.SelectedIndex = 0
 	End Sub

@@ -171,7 +171,6 @@ Partial Friend Class Form4ord
                                 ' slot past the previous last one. ReDim Preserve may only grow
                                 ' the second dimension, which is why codes run along it.
                                 vidxinter = vidxinter + 1
-                                'UPGRADE_WARNING: Limite inférieure du tableau est modifiée de 1 à 0. Cliquez ici pour plus d'informations : 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="0F1C9BE2-3001-475A-9421-6ADA8B5B453D"'
                                 ReDim Preserve myarrayinter(1, vidxinter)
                                 myarrayinter(0, vidxinter) = ch
                                 myarrayinter(1, vidxinter) = ""
@@ -247,14 +246,11 @@ Partial Friend Class Form4ord
             If ordonnance.SelectedText <> "" Or ordo2.SelectedText <> "" Then
 
                 If ColorTranslator.ToOle(ordonnance.BackColor) = 14745599 Then
-                    'UPGRADE_WARNING: Couldn't resolve default property of object Form1(0).CMDialog1Open.Filter. Cliquez ici pour plus d'informations : 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
                     MDIForm1.CMDialog1Open.Filter = Trim(ordonnance.SelectedText)
                 Else
-                    'UPGRADE_WARNING: Couldn't resolve default property of object Form1(0).CMDialog1Open.Filter. Cliquez ici pour plus d'informations : 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
                     MDIForm1.CMDialog1Open.Filter = Trim(ordo2.SelectedText)
                 End If
             Else
-                'UPGRADE_WARNING: Couldn't resolve default property of object Form1(0).CMDialog1Open.Filter. Cliquez ici pour plus d'informations : 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
                 MDIForm1.CMDialog1Open.Filter = ""
             End If
             MDIForm1.CMDialog1Open.ShowHelp = True
@@ -279,11 +275,9 @@ Partial Friend Class Form4ord
         Dim idord As Integer
         ' With no selection, the first saved prescription is edited.
         If Combodateordo.SelectedIndex = -1 Then
-            'UPGRADE_WARNING: Couldn't resolve default property of object arrayidentordo(). Cliquez ici pour plus d'informations : 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
             Formcorrection.panelformat.Tag = arrayidentordo(0)
             idord = 0
         Else
-            'UPGRADE_WARNING: Couldn't resolve default property of object arrayidentordo(Combodateordo.ListIndex). Cliquez ici pour plus d'informations : 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
             Formcorrection.panelformat.Tag = arrayidentordo(Combodateordo.SelectedIndex)
             idord = Combodateordo.SelectedIndex
         End If
@@ -396,7 +390,6 @@ Partial Friend Class Form4ord
             ' position, so it assumes the reload keeps the same order.
             Call comboordoprecedente()
 
-            'UPGRADE_WARNING: Couldn't resolve default property of object idord. Cliquez ici pour plus d'informations : 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6A50421D-15FE-4896-8A1B-2EC21E9037B2"'
             Combodateordo.SelectedIndex = idord
 
         End If

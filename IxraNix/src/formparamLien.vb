@@ -567,7 +567,6 @@ loadinildgs_Err:
 		' btOK.Tag becomes True only after a user change, so an unchanged form closes without any
 		' prompt.
 		If (btOK.Tag) Then
-			'UPGRADE_WARNING: Text a une nouvelle définition dans Visual Basic .NET. Cliquez pour plus d'informations.
 			If Text30.Text <> "" And Text30.Text <> "\\_\_" And Not System.IO.Directory.Exists(Text30.Text) Then
                 ' This is shown for a path, other than empty or the placeholder, that does not exist. Yes saves, keeps
                 ' the form open and returns to the first tab. No continues to the save prompt.
@@ -588,7 +587,6 @@ loadinildgs_Err:
 		' Yes saves before the form closes, and No closes without saving.
 		If (btOK.Tag) Then
 			g_MSG_titre = My.Forms.FlashScreen.ChargerRessource(273)
-            'UPGRADE_NOTE: Annuler est mis à niveau vers Cancel. Cliquez pour en savoir plus.
             g_MSG1 = My.Forms.FlashScreen.ChargerRessource(263)
             DgDef = vbYesNo + vbExclamation
             Response = MsgBox(g_MSG1, DgDef, g_MSG_titre)
@@ -601,7 +599,6 @@ loadinildgs_Err:
             End Select
         End If
         eventArgs.Cancel = Cancel
-        'UPGRADE_NOTE: Object UnloadMode ne peut pas être résolu. Cliquez pour plus d'informations.
 
     End Sub
     ''' <summary>

@@ -263,9 +263,6 @@ Partial Friend Class frmBCB
 
     End Sub
 
-    'UPGRADE_WARNING: Variable BCB_Params.HTMLTMP_monographie peut être utilisé avant que sa valeur soit assignée. Cliquez pour plus d'informations.
-    'UPGRADE_WARNING: Variable BCB_Params.CSS_monographie peut être utilisé avant que sa valeur soit assignée. Cliquez pour plus d'informations.
-    'UPGRADE_WARNING: Variable BCB_Params.HTML_vide peut être utilisé avant que sa valeur soit assignée. Cliquez pour plus d'informations.
     Private Sub G_AfficherMonographie(ByRef cip As String, Optional ByRef NePasChangerOnglet As Boolean = False)
         Dim retour As Integer
 
@@ -289,9 +286,6 @@ Partial Friend Class frmBCB
 
     End Sub
 
-    'UPGRADE_WARNING: Variable BCB_Params.HTMLTMP_monographie peut être utilisé avant que sa valeur soit assignée. Cliquez pour plus d'informations.
-    'UPGRADE_WARNING: Variable BCB_Params.CSS_monographie peut être utilisé avant que sa valeur soit assignée. Cliquez pour plus d'informations.
-    'UPGRADE_WARNING: Variable BCB_Params.HTML_vide peut être utilisé avant que sa valeur soit assignée. Cliquez pour plus d'informations.
     Private Sub G_AfficherSMR(ByVal cip As String, ByVal NePasChangerOnglet As Boolean)
         Dim retour As Integer
 
@@ -312,9 +306,6 @@ Partial Friend Class frmBCB
 
     End Sub
 
-    'UPGRADE_WARNING: Variable BCB_Params.HTMLTMP_ipc_produit peut être utilisé avant que sa valeur soit assignée. Cliquez pour plus d'informations.
-    'UPGRADE_WARNING: Variable BCB_Params.CSS_monographie peut être utilisé avant que sa valeur soit assignée. Cliquez pour plus d'informations.
-    'UPGRADE_WARNING: Variable BCB_Params.HTML_vide peut être utilisé avant que sa valeur soit assignée. Cliquez pour plus d'informations.
     Private Sub G_AfficherIPC(ByRef cip As String, Optional ByVal NePasChangerOnglet As Boolean = False)
         Dim IdSpecialite As String = ""
         Dim retour As Integer

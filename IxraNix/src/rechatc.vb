@@ -19,7 +19,6 @@ Friend Class rechatc
 		'=          exemple: le kay du sous menu fichiers devra etre
 		'=          "0100" alorqu'il peut etre simplement 100
 		'=================================================================
-		'UPGRADE_WARNING: Le défaut de l'objet tv peut nécessiter la propriété Nodes. REMARQUE : exécutez "REMARQUE : exécutez l'Assistant Migration pour ajouter la propriété Nodes à l'objet tv."" Une fois terminé, supprimez cette déclaration Upgrade Warning.
 		'UPGRADE_ISUPPORT: L'instruction On Error Resume Next n'est pas prise en charge. Plus d'informations : 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="A9E4979A-37FA-4718-9994-97DD76ED70A7"'
 		On Error Resume Next
 		Dim nod As Object
@@ -210,8 +209,6 @@ Friend Class rechatc
 			Dim treenoeud() As System.Windows.Forms.TreeNode = Rarbo.Nodes.Find(noeud.FirstNode.Name, True)
 			If UBound(treenoeud) = -1 Then
 			Else
-				'UPGRADE_WARNING: L'objet noeud.getsubitems.remove(noeud.firstnode.name) ont peut avoir un nouveau comportement. Cliquez ici pour plus d'informations : 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="6BA9B8D2-2A32-4B6E-8D36-44949974A5B4"'
-				'UPGRADE_ISSUE: Methode noeud.getsubitems non prise en charge. Cliquez ici pour plus d'informations : 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="ECE71C4B-F2A3-42F5-9841-3489ECF265CA"'
 				Rarbo.Nodes.Remove(treenoeud(0))
 			End If
 			System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.WaitCursor
