@@ -19,7 +19,6 @@ Friend Class rechatc
 		'=          exemple: le kay du sous menu fichiers devra etre
 		'=          "0100" alorqu'il peut etre simplement 100
 		'=================================================================
-		'UPGRADE_ISUPPORT: L'instruction On Error Resume Next n'est pas prise en charge. Plus d'informations : 'ms-help://MS.VSCC.v90/dv_commoner/local/redirect.htm?keyword="A9E4979A-37FA-4718-9994-97DD76ED70A7"'
 		On Error Resume Next
 		Dim nod As Object
 		
