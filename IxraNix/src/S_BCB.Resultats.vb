@@ -15,6 +15,16 @@ Partial Module S_BCB
         Return resultat
     End Function
 
+    ''' <summary>The lines of the last result, with tp sized to one element a line. An empty result has no
+    ''' lines: tp then holds one empty element and Nothing is returned.</summary>
+    Private Function S_BCB_LireLignes(Of T)(ByRef tp() As T) As String()
+        Dim resultat As String = S_BCB_LireResultat()
+        If resultat = "" Then ReDim tp(0) : Return Nothing
+        Dim lignes() As String = Split(resultat, vbCrLf)
+        ReDim tp(UBound(lignes))
+        Return lignes
+    End Function
+
     ''' <summary>Field i of ltp, or an empty text when the line is shorter.</summary>
     Private Function S_BCB_Champ(ByVal ltp() As String, ByVal i As Integer) As String
         If ltp Is Nothing OrElse i > UBound(ltp) Then Return ""
@@ -35,16 +45,10 @@ Partial Module S_BCB
     End Function
 
     Public Function S_BCB_resultatAccessoireProduit(ByRef tp() As bcb.Type_AccessoireProduit) As Integer
-        Dim lignes() As String
-        Dim ltp() As String
-        Dim Indice As Integer
-        Dim resultat As String = S_BCB_LireResultat()
-
-        If resultat = "" Then ReDim tp(0) : Return 0
-        lignes = Split(resultat, vbCrLf)
-        ReDim tp(UBound(lignes))
-        For Indice = 0 To UBound(lignes)
-            ltp = Split(lignes(Indice), "@")
+        Dim lignes() As String = S_BCB_LireLignes(tp)
+        If lignes Is Nothing Then Return 0
+        For Indice As Integer = 0 To UBound(lignes)
+            Dim ltp() As String = Split(lignes(Indice), "@")
             tp(Indice).CodeCIP = CInt(Val(S_BCB_Champ(ltp, 0)))
             tp(Indice).LibelleProduit = S_BCB_Champ(ltp, 1)
             tp(Indice).Codelabo = CInt(Val(S_BCB_Champ(ltp, 2)))
@@ -54,16 +58,10 @@ Partial Module S_BCB
     End Function
 
     Public Function S_BCB_resultattotableautypeCIProfil2(ByRef tp() As bcb.Type_CIProfil2) As Integer
-        Dim lignes() As String
-        Dim ltp() As String
-        Dim Indice As Integer
-        Dim resultat As String = S_BCB_LireResultat()
-
-        If resultat = "" Then ReDim tp(0) : Return 0
-        lignes = Split(resultat, vbCrLf)
-        ReDim tp(UBound(lignes))
-        For Indice = 0 To UBound(lignes)
-            ltp = Split(lignes(Indice), "@")
+        Dim lignes() As String = S_BCB_LireLignes(tp)
+        If lignes Is Nothing Then Return 0
+        For Indice As Integer = 0 To UBound(lignes)
+            Dim ltp() As String = Split(lignes(Indice), "@")
             tp(Indice).Niveau = CInt(Val(S_BCB_Champ(ltp, 0)))
             tp(Indice).Origine = CInt(Val(S_BCB_Champ(ltp, 1)))
             tp(Indice).cip = S_BCB_Champ(ltp, 2)
@@ -76,16 +74,10 @@ Partial Module S_BCB
     End Function
 
     Public Function S_BCB_resultattotableautypeCodeLibelle(ByRef tp() As bcb.Type_CodeLibelle) As Integer
-        Dim lignes() As String
-        Dim ltp() As String
-        Dim Indice As Integer
-        Dim resultat As String = S_BCB_LireResultat()
-
-        If resultat = "" Then ReDim tp(0) : Return 0
-        lignes = Split(resultat, vbCrLf)
-        ReDim tp(UBound(lignes))
-        For Indice = 0 To UBound(lignes)
-            ltp = Split(lignes(Indice), "@")
+        Dim lignes() As String = S_BCB_LireLignes(tp)
+        If lignes Is Nothing Then Return 0
+        For Indice As Integer = 0 To UBound(lignes)
+            Dim ltp() As String = Split(lignes(Indice), "@")
             tp(Indice).Code = S_BCB_Champ(ltp, 0)
             tp(Indice).Libelle = S_BCB_Champ(ltp, 1)
         Next
@@ -93,16 +85,10 @@ Partial Module S_BCB
     End Function
 
     Public Function S_BCB_resultattotableautypeDicoPatho(ByRef tp() As bcb.Type_DicoPatho) As Integer
-        Dim lignes() As String
-        Dim ltp() As String
-        Dim Indice As Integer
-        Dim resultat As String = S_BCB_LireResultat()
-
-        If resultat = "" Then ReDim tp(0) : Return 0
-        lignes = Split(resultat, vbCrLf)
-        ReDim tp(UBound(lignes))
-        For Indice = 0 To UBound(lignes)
-            ltp = Split(lignes(Indice), "@")
+        Dim lignes() As String = S_BCB_LireLignes(tp)
+        If lignes Is Nothing Then Return 0
+        For Indice As Integer = 0 To UBound(lignes)
+            Dim ltp() As String = Split(lignes(Indice), "@")
             tp(Indice).Origine = CInt(Val(S_BCB_Champ(ltp, 0)))
             tp(Indice).Code = S_BCB_Champ(ltp, 1)
             tp(Indice).Libelle = S_BCB_Champ(ltp, 2)
@@ -111,16 +97,10 @@ Partial Module S_BCB
     End Function
 
     Public Function S_BCB_resultattotableautypeMot(ByRef tp() As bcb.Type_Mot) As Integer
-        Dim lignes() As String
-        Dim ltp() As String
-        Dim Indice As Integer
-        Dim resultat As String = S_BCB_LireResultat()
-
-        If resultat = "" Then ReDim tp(0) : Return 0
-        lignes = Split(resultat, vbCrLf)
-        ReDim tp(UBound(lignes))
-        For Indice = 0 To UBound(lignes)
-            ltp = Split(lignes(Indice), "@")
+        Dim lignes() As String = S_BCB_LireLignes(tp)
+        If lignes Is Nothing Then Return 0
+        For Indice As Integer = 0 To UBound(lignes)
+            Dim ltp() As String = Split(lignes(Indice), "@")
             tp(Indice).Utilise = CInt(Val(S_BCB_Champ(ltp, 0)))
             tp(Indice).Code_Mot = S_BCB_Champ(ltp, 1)
             tp(Indice).Libelle_Mot = S_BCB_Champ(ltp, 2)
@@ -129,16 +109,10 @@ Partial Module S_BCB
     End Function
 
     Public Function S_BCB_resultattotableautypeclasse(ByRef tp() As bcb.Type_Classe) As Integer
-        Dim lignes() As String
-        Dim ltp() As String
-        Dim Indice As Integer
-        Dim resultat As String = S_BCB_LireResultat()
-
-        If resultat = "" Then ReDim tp(0) : Return 0
-        lignes = Split(resultat, vbCrLf)
-        ReDim tp(UBound(lignes))
-        For Indice = 0 To UBound(lignes)
-            ltp = Split(lignes(Indice), "@")
+        Dim lignes() As String = S_BCB_LireLignes(tp)
+        If lignes Is Nothing Then Return 0
+        For Indice As Integer = 0 To UBound(lignes)
+            Dim ltp() As String = Split(lignes(Indice), "@")
             tp(Indice).Classe = S_BCB_Champ(ltp, 0)
             tp(Indice).cip = S_BCB_Champ(ltp, 1)
             tp(Indice).Libelle = S_BCB_Champ(ltp, 2)
@@ -147,16 +121,10 @@ Partial Module S_BCB
     End Function
 
     Public Function S_BCB_resultattotableautypecontroleallergie(ByRef tp() As bcb.Type_ControleAllergie) As Integer
-        Dim lignes() As String
-        Dim ltp() As String
-        Dim Indice As Integer
-        Dim resultat As String = S_BCB_LireResultat()
-
-        If resultat = "" Then ReDim tp(0) : Return 0
-        lignes = Split(resultat, vbCrLf)
-        ReDim tp(UBound(lignes))
-        For Indice = 0 To UBound(lignes)
-            ltp = Split(lignes(Indice), "@")
+        Dim lignes() As String = S_BCB_LireLignes(tp)
+        If lignes Is Nothing Then Return 0
+        For Indice As Integer = 0 To UBound(lignes)
+            Dim ltp() As String = Split(lignes(Indice), "@")
             tp(Indice).Flag = CInt(Val(S_BCB_Champ(ltp, 0)))
             tp(Indice).cip = S_BCB_Champ(ltp, 1)
             tp(Indice).Libelle = S_BCB_Champ(ltp, 2)
@@ -167,16 +135,10 @@ Partial Module S_BCB
     End Function
 
     Public Function S_BCB_resultattotableautypefamille(ByRef tp() As bcb.Type_Famille) As Integer
-        Dim lignes() As String
-        Dim ltp() As String
-        Dim Indice As Integer
-        Dim resultat As String = S_BCB_LireResultat()
-
-        If resultat = "" Then ReDim tp(0) : Return 0
-        lignes = Split(resultat, vbCrLf)
-        ReDim tp(UBound(lignes))
-        For Indice = 0 To UBound(lignes)
-            ltp = Split(lignes(Indice), "@")
+        Dim lignes() As String = S_BCB_LireLignes(tp)
+        If lignes Is Nothing Then Return 0
+        For Indice As Integer = 0 To UBound(lignes)
+            Dim ltp() As String = Split(lignes(Indice), "@")
             tp(Indice).Famille = S_BCB_Champ(ltp, 0)
             tp(Indice).cip = S_BCB_Champ(ltp, 1)
             tp(Indice).Libelle = S_BCB_Champ(ltp, 2)
@@ -185,16 +147,10 @@ Partial Module S_BCB
     End Function
 
     Public Function S_BCB_resultattotableautypeforme(ByRef tp() As bcb.Type_Forme) As Integer
-        Dim lignes() As String
-        Dim ltp() As String
-        Dim Indice As Integer
-        Dim resultat As String = S_BCB_LireResultat()
-
-        If resultat = "" Then ReDim tp(0) : Return 0
-        lignes = Split(resultat, vbCrLf)
-        ReDim tp(UBound(lignes))
-        For Indice = 0 To UBound(lignes)
-            ltp = Split(lignes(Indice), "@")
+        Dim lignes() As String = S_BCB_LireLignes(tp)
+        If lignes Is Nothing Then Return 0
+        For Indice As Integer = 0 To UBound(lignes)
+            Dim ltp() As String = Split(lignes(Indice), "@")
             tp(Indice).forme = S_BCB_Champ(ltp, 0)
             tp(Indice).cip = S_BCB_Champ(ltp, 1)
             tp(Indice).Libelle = S_BCB_Champ(ltp, 2)
@@ -203,16 +159,10 @@ Partial Module S_BCB
     End Function
 
     Public Function S_BCB_resultattotableautypelien(ByRef tp() As bcb.Type_Lien) As Integer
-        Dim lignes() As String
-        Dim ltp() As String
-        Dim Indice As Integer
-        Dim resultat As String = S_BCB_LireResultat()
-
-        If resultat = "" Then ReDim tp(0) : Return 0
-        lignes = Split(resultat, vbCrLf)
-        ReDim tp(UBound(lignes))
-        For Indice = 0 To UBound(lignes)
-            ltp = Split(lignes(Indice), "@")
+        Dim lignes() As String = S_BCB_LireLignes(tp)
+        If lignes Is Nothing Then Return 0
+        For Indice As Integer = 0 To UBound(lignes)
+            Dim ltp() As String = Split(lignes(Indice), "@")
             tp(Indice).CodeLien = S_BCB_Champ(ltp, 0)
             tp(Indice).Source = S_BCB_Champ(ltp, 1)
             tp(Indice).Date_Renamed = S_BCB_Champ(ltp, 2)
@@ -230,16 +180,10 @@ Partial Module S_BCB
     End Function
 
     Public Function S_BCB_resultattotableautypetableau(ByRef tp() As bcb.Type_Tableau) As Integer
-        Dim lignes() As String
-        Dim ltp() As String
-        Dim Indice As Integer
-        Dim resultat As String = S_BCB_LireResultat()
-
-        If resultat = "" Then ReDim tp(0) : Return 0
-        lignes = Split(resultat, vbCrLf)
-        ReDim tp(UBound(lignes))
-        For Indice = 0 To UBound(lignes)
-            ltp = Split(lignes(Indice), "@")
+        Dim lignes() As String = S_BCB_LireLignes(tp)
+        If lignes Is Nothing Then Return 0
+        For Indice As Integer = 0 To UBound(lignes)
+            Dim ltp() As String = Split(lignes(Indice), "@")
             tp(Indice).Code = CInt(Val(S_BCB_Champ(ltp, 0)))
             tp(Indice).Libelle = S_BCB_Champ(ltp, 1)
         Next
@@ -247,16 +191,10 @@ Partial Module S_BCB
     End Function
 
     Public Function S_BCB_resultattotableautypelibelleuniteprise(ByRef tp() As type_typelibelleuniteprise) As Integer
-        Dim lignes() As String
-        Dim ltp() As String
-        Dim Indice As Integer
-        Dim resultat As String = S_BCB_LireResultat()
-
-        If resultat = "" Then ReDim tp(0) : Return 0
-        lignes = Split(resultat, vbCrLf)
-        ReDim tp(UBound(lignes))
-        For Indice = 0 To UBound(lignes)
-            ltp = Split(lignes(Indice), "@")
+        Dim lignes() As String = S_BCB_LireLignes(tp)
+        If lignes Is Nothing Then Return 0
+        For Indice As Integer = 0 To UBound(lignes)
+            Dim ltp() As String = Split(lignes(Indice), "@")
             tp(Indice).Code = CInt(Val(S_BCB_Champ(ltp, 0)))
             tp(Indice).libelle = S_BCB_Champ(ltp, 1)
         Next
