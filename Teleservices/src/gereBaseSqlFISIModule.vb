@@ -22,8 +22,19 @@ Public Module gereBaseSqlFISIModule
     End Function
 
 
-    Private saUser As String = "sa"
-    Private saPwd As String = "<sa-password>"
+    ' The SQL Server accounts are read from the user ini's [path] section, beside UseSQL and connectmdb.
+    Private Function lireCompteSQL(cle As String, defaut As String) As String
+        Dim valeur As String = Space(255)
+        Dim nbCar As Integer = GetPrivateProfileString("path", cle, defaut, valeur, 255, Filenameini)
+        Return Left(valeur, nbCar)
+    End Function
+
+    Private Function saUser() As String
+        Return lireCompteSQL("sqlSaUser", "sa")
+    End Function
+    Private Function saPwd() As String
+        Return lireCompteSQL("sqlSaPwd", "")
+    End Function
 
     Public sqlServerInstanceName As String = "SQLEXPRESSFisi"
 
