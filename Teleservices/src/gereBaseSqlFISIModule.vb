@@ -46,8 +46,8 @@ Public Module gereBaseSqlFISIModule
     Public cheminsBases As New Dictionary(Of String, String)
 
     Public Function getUserConnectionString() As String
-        Dim user = "dbuser"
-        Dim pwd = "<password>"
+        Dim user = lireCompteSQL("sqlUser", "dbuser")
+        Dim pwd = lireCompteSQL("sqlPwd", "")
         Return $"UID={user};PWD={pwd}"
     End Function
 

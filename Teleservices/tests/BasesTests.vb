@@ -90,4 +90,17 @@ Public Class BasesTests
         db.Close()
     End Sub
 
+    <Fact>
+    Public Sub CompteSQL_LuDansIniUtilisateur()
+        Dim ancienIni As String = structures_publiques_generales.Filenameini
+        Dim ini As String = Path.ChangeExtension(chemin, ".ini")
+        Try
+            File.WriteAllText(ini, "[path]" & vbCrLf & "sqlUser=cabinet" & vbCrLf & "sqlPwd=motdepasse" & vbCrLf)
+            structures_publiques_generales.Filenameini = ini
+            Assert.Equal("UID=cabinet;PWD=motdepasse", gereBaseSqlFISIModule.getUserConnectionString())
+        Finally
+            structures_publiques_generales.Filenameini = ancienIni
+            File.Delete(ini)
+        End Try
+    End Sub
 End Class
