@@ -156,7 +156,7 @@ Partial Module Function_Renamed
                     If tb.Fields(c).DataUpdatable Then
                         If tb.Fields(c).Type = 2 Or tb.Fields(c).Type = 9 Then
                             If videsinull(tb2.Fields(c)) <> "" Then
-                                tb2.Fields(c).Value = champs(c).Value
+                                tb.Fields(c).Value = tb2.Fields(c).Value
                             End If
                         Else
                             ' For other updatable fields the master value wins. The slave value

@@ -441,4 +441,20 @@ Public Class DossierPatientTests
         End Using
     End Sub
 
+    ' Two records merged where a byte field of the patient table is set in the copy only: the kept record takes its value.
+    <Fact>
+    Public Sub Dossiers_fusionnes_avec_un_champ_octet()
+        Using r As New Repondeur
+            session()
+            mydb.Execute("alter table patient add column rangfratrie byte")
+            nouveauDossier("PIC", "Jean", "03/03/1950")
+            nouveauDossier("PICS", "Jean", "03/03/1950")
+            Dim maitre As Integer = CInt(lire("select identifiant from patient where nom = 'PIC'", "identifiant"))
+            Dim copie As Integer = CInt(lire("select identifiant from patient where nom = 'PICS'", "identifiant"))
+            mydb.Execute("update patient set rangfratrie = 2 where identifiant = " & copie)
+            Assert.Equal(-1, CInt(fusiondossier(CStr(maitre), CStr(copie))))
+            Assert.Equal(2, CInt(lire("select rangfratrie from patient where identifiant = " & maitre, "rangfratrie")))
+        End Using
+    End Sub
+
 End Class
