@@ -189,10 +189,10 @@ Error_Handler:
             If rc <= 31 Then
             Try
 
-                ' Setting 32 first means a Shell call that throws, including an overflow of the
-                ' process id into a Short, still counts as success below.
+                ' 32 is set only once Shell has started the file, so a Shell call that throws
+                ' keeps the ShellExecute error code, which is reported below.
+                VB.Shell(myFunction.URL, 1)
                 rc = 32
-                rc = VB.Shell(myFunction.URL, 1)
             Catch ex As Exception
             End Try
             End If

@@ -448,4 +448,17 @@ Public Class ConsultationCourrierTests
         End Using
     End Sub
 
+    ' A link of a text to a file that is not there, clicked: the program says that the file was not found.
+    <Fact>
+    Public Sub Lien_vers_un_fichier_absent_signale()
+        Using r As New Repondeur
+            Using rtb As New RichTextBox With {.Text = "Voir <lien:/tmp/ixranix-absent/bilan.exe> ici"}
+                rtb.CreateControl()
+                Dim p As Drawing.Point = rtb.GetPositionFromCharIndex(12)
+                loadRTFLink(p.X, p.Y, rtb)
+            End Using
+            Assert.Contains(r.textes, Function(m) m.Contains("Fichier exécutable non trouvé"))
+        End Using
+    End Sub
+
 End Class
