@@ -306,6 +306,9 @@ Partial Friend Class Bio_Form
             UnitéSuivanteToolStripMenuItem.Enabled = False
             DefinirCommeUnitePrefereeToolStripMenuItem.Enabled = False
         Else
+            PP1_Ajouter.Enabled = True
+            PP1_Supprimer.Enabled = True
+            PP1_Historique.Enabled = True
             Dim ident As Integer = Bio_Comment.getFocusedBioIdent(FisiOldPresc.FocusedItem.Index)
 
 

@@ -639,4 +639,25 @@ Public Class ComptaBioTests
         End Try
     End Sub
 
+    ' The lines' menu opened on the empty list of a new patient, then again once an exam has lines: Ajouter, Supprimer
+    ' and Historique are offered again.
+    <Fact>
+    Public Sub Menu_des_lignes_rendu_apres_une_liste_vide()
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
+        ouvrirSession()
+        Dim t As Repondeur = repondeur()
+        Try
+            Dim b As Bio_Form = biologie("ROUX", "Paul")
+            appeler(b.ContextMenuStrip1, "OnOpening", New ComponentModel.CancelEventArgs())
+            Assert.False(b.PP1_Ajouter.Enabled)
+            enregistrer(b, "Bilan glycémique", New String() {"Glycémie", "1,05", "g/l", "0,70", "1,10"})
+            b.FisiOldPresc.FocusedItem = b.FisiOldPresc.Items(0)
+            appeler(b.ContextMenuStrip1, "OnOpening", New ComponentModel.CancelEventArgs())
+            Assert.Equal({True, True, True}, {b.PP1_Ajouter.Enabled, b.PP1_Supprimer.Enabled, b.PP1_Historique.Enabled})
+        Finally
+            t.Dispose()
+            fermerTout(True)
+        End Try
+    End Sub
+
 End Class
