@@ -174,7 +174,7 @@ SUITE:
 	End Function
 
 	'===========================================================================================================================================
-	Function NulleDonneVide(ByRef v As String) As String
+	Function NulleDonneVide(ByRef v As Object) As String
 		
 		If IsDBNull(v) Then
 			NulleDonneVide = ""

@@ -660,4 +660,11 @@ Public Class ComptaBioTests
         End Try
     End Sub
 
+    ' A null field of the base, as the laboratory and exam settings pass their fields, gives an empty text.
+    <Fact>
+    Public Sub Champ_nul_donne_un_texte_vide()
+        Dim champ As Object = DBNull.Value
+        Assert.Equal("", Bio_module.NulleDonneVide(champ))
+    End Sub
+
 End Class
