@@ -119,11 +119,11 @@ SortieGEstionCodeC:
     End Function
     ''' <summary>
     ''' A string starting with "&amp;H8" is treated as a system colour, and its last seven
-    ''' characters go to GetSysColor. Any other string is parsed by Val.
+    ''' characters, read as hexadecimal, go to GetSysColor. Any other string is parsed by Val.
     ''' </summary>
     Public Function check_GetSysColor(lcolor As String) As Integer
         If vb.Left(lcolor, 3) = "&H8" Then
-            check_GetSysColor = GetSysColor(Val(vb.Right(lcolor, 7)))
+            check_GetSysColor = GetSysColor(Val("&H" & vb.Right(lcolor, 7)))
 
 
         Else

@@ -459,4 +459,10 @@ Public Class ParametresTests
         End Try
     End Sub
 
+    ' A system colour written as VB writes it (&H8000000F, the button face) is that system colour.
+    <Fact>
+    Public Sub Couleur_systeme_lue_en_hexadecimal()
+        Assert.Equal(GetSysColor(15), check_GetSysColor("&H8000000F"))
+    End Sub
+
 End Class
