@@ -481,7 +481,7 @@ MsgErr:
             If l_pointeur = 0 Then Exit For
             ' If the last character is reached without a ">", the end of the text is taken as the
             ' end of the link.
-            If l_pointeur = Len(RtfBox.Text) Then
+            If l_pointeur = Len(RtfBox.Text) And Mid(RtfBox.Text, l_pointeur, 1) <> ">" Then
                 l_endlink = l_pointeur + 1
                 Exit For
             End If

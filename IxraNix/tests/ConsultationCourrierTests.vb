@@ -461,4 +461,14 @@ Public Class ConsultationCourrierTests
         End Using
     End Sub
 
+    ' A link that ends the text names its file without the closing bracket.
+    <Fact>
+    Public Sub Lien_en_fin_de_texte_lu_sans_son_crochet()
+        Using rtb As New RichTextBox With {.Text = "Voir <lien:/tmp/bilan.pdf>"}
+            rtb.CreateControl()
+            Dim p As Drawing.Point = rtb.GetPositionFromCharIndex(12)
+            Assert.Equal("/tmp/bilan.pdf", IsLink(p.X, p.Y, rtb).URL)
+        End Using
+    End Sub
+
 End Class
