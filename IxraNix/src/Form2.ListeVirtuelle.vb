@@ -138,6 +138,9 @@ Partial Friend Class Form2
         ' cannot be opened. Any other error gets the generic message.
         On Error GoTo gesterr
         Windows.Forms.Cursor.Current = Cursors.WaitCursor
+        ' mydynalist still holds the list load's recordset, closed when the load ended. Emptied
+        ' here, it tells the handler that this export has opened none yet.
+        mydynalist = Nothing
 
         ' The old file is deleted first, so opening in Append mode starts a new file rather than
         ' adding to the previous export.
@@ -227,7 +230,7 @@ gesterr:
             Case Else
                 MsgBox("Contacter votre revendeur", MsgBoxStyle.OkOnly, "Attention erreur : " & Err.Number)
         End Select
-        mydynalist.Close()
+        If Not mydynalist Is Nothing Then mydynalist.Close()
         FileClose(1)
         Cursor.Current = Cursors.Default
     End Sub

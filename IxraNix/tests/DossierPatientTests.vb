@@ -457,4 +457,21 @@ Public Class DossierPatientTests
         End Using
     End Sub
 
+    ' The list exported into a file when the export's query fails (here a table the base lacks): the export's error
+    ' message is shown, and no error escapes the export.
+    <Fact>
+    Public Sub Export_de_la_liste_dont_la_requete_echoue()
+        Using r As New Repondeur
+            session()
+            Dim fichier As String = IO.Path.Combine(IO.Path.GetTempPath(), "ixranix-export-echec.txt")
+            F2.Bt_exporterliste.Tag = "select * from tableabsente"
+            Try
+                F2.export_tb_patient(fichier)
+                Assert.Contains("Attention erreur : ", String.Join("|", r.titres))
+            Finally
+                IO.File.Delete(fichier)
+            End Try
+        End Using
+    End Sub
+
 End Class
