@@ -47,11 +47,12 @@ Partial Friend Class Formparamprop
     Private Sub Check_centredesante_Click(sender As Object, e As EventArgs) Handles Check_centredesante.Click
         btOK.Tag = True
         If sender.checked Then
+            ' Tag keeps the number the box held before the tick, and unticking writes Tag back
+            ' into the box.
+            Text_AM.Tag = Text_AM.Text
             ' Fields 8 and 9 of the current card entry are joined to form the number. Setting Text
             ' also raises Text_AM_TextChanged.
             Text_AM.Text = situcps(situec).Fields(8) + situcps(situec).Fields(9)
-            ' Tag keeps the number set at tick time, and unticking writes Tag back into the box.
-            Text_AM.Tag = Text_AM.Text
         Else
             Text_AM.Text = Text_AM.Tag
         End If
