@@ -51,7 +51,7 @@ Partial Friend Class Form4ord
         Dim i As Integer
         Dim vline As String = ""
         Dim vcodecr As Boolean
-        Dim vidcip As Integer
+        Dim vidcip As String = ""
         Dim vantecbd As String = ""
 
         '+++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++++
@@ -66,6 +66,7 @@ Partial Friend Class Form4ord
         If GetPrivateProfileInt("vidal", "antecid", 1, structures_publiques_generales.Filenameini) = 1 Then vantecbd = nv_load_string_antecedent()
         For idxcip = 1 To vidxinter
             vligne = idxcip
+            vidcip = myarrayinter(0, idxcip - 1)
             If IsNumeric(vidcip) Then
                 Dim packs As newvidalModule1_declaration.Pack = newvidalModule1_declaration.PackService_searchByCip(newvidalModule1_declaration.VIDALAPI, CStr(vidcip))
                 If packs.internal Then
