@@ -50,9 +50,9 @@ Partial Friend Class Formparamprop
             ' Tag keeps the number the box held before the tick, and unticking writes Tag back
             ' into the box.
             Text_AM.Tag = Text_AM.Text
-            ' Fields 8 and 9 of the current card entry are joined to form the number. Setting Text
-            ' also raises Text_AM_TextChanged.
-            Text_AM.Text = situcps(situec).Fields(8) + situcps(situec).Fields(9)
+            ' Fields 8 and 9 of the current card entry are joined to form the number; with no card
+            ' read there is none, and the number stays. Setting Text also raises Text_AM_TextChanged.
+            If situcps IsNot Nothing Then Text_AM.Text = situcps(situec).Fields(8) + situcps(situec).Fields(9)
         Else
             Text_AM.Text = Text_AM.Tag
         End If

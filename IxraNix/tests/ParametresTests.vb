@@ -488,4 +488,23 @@ Public Class ParametresTests
         End Try
     End Sub
 
+    ' With no CPS card read (no situation), ticking the health-centre box leaves the AM number as it is.
+    <Fact>
+    Public Sub Centre_de_sante_coche_sans_carte_garde_le_numero_AM()
+        ouvrirSession()
+        Dim situations() As Teleservices.structures_publiques_cartevitale.SSVBloc = Declaration.situcps
+        Try
+            Declaration.situcps = Nothing
+            Using New Repondeur(DialogResult.No)
+                Fm.Formparamprop.Show()
+            End Using
+            Fm.Formparamprop.Text_AM.Text = "101234567"
+            appeler(Fm.Formparamprop.Check_centredesante, "OnClick")
+            Assert.Equal("101234567", Fm.Formparamprop.Text_AM.Text)
+        Finally
+            Declaration.situcps = situations
+            fermerTout()
+        End Try
+    End Sub
+
 End Class
