@@ -74,6 +74,7 @@ Partial Friend Class OrdoStruct
                 .Supprime = False
                 .SupprimePar = ""
                 .DateSuppression = Date.FromOADate(0)
+                .Information_Renamed = ""
 
                 For j = 1 To UBound(OrdoStruct_Renamed.Lignes(i).Pathologies)
                     OrdoStruct_Renamed.Lignes(i).Pathologies(j).Ajoute = True

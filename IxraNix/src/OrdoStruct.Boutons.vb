@@ -46,6 +46,7 @@ Partial Friend Class OrdoStruct
 
                 TexteMotif = InputBox("Si vous le souhaitez, vous pouvez corriger le motif de l'interruption")
                 If TexteMotif <> "" Then 'nouveau motif $$2023
+                    S_General.OrdoStruct_Renamed.Lignes(LigneEC).Information_Renamed = TexteMotif
                     AfficherLignes()
                     OrdonnanceEstModifiee()
                 End If
@@ -56,10 +57,11 @@ Partial Friend Class OrdoStruct
 
                     TexteMotif = InputBox("Si vous le souhaitez, vous pouvez indiquer le motif de l'interruption")
 
-                    ' The line is kept and stamped with who stopped it and when.
+                    ' The line is kept and stamped with who stopped it, when and why.
                     S_General.OrdoStruct_Renamed.Lignes(LigneEC).Supprime = True
                     S_General.OrdoStruct_Renamed.Lignes(LigneEC).SupprimePar = consultant
                     S_General.OrdoStruct_Renamed.Lignes(LigneEC).DateSuppression = Now
+                    S_General.OrdoStruct_Renamed.Lignes(LigneEC).Information_Renamed = TexteMotif
                     AfficherLignes()
                     OrdonnanceEstModifiee()
 

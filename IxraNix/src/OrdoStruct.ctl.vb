@@ -192,6 +192,7 @@ Partial Friend Class OrdoStruct
                     .Supprime = rt("Supprime").Value
                     .SupprimePar = fonctionsCommunes.videsinull(rt("SupprimePar"))
                     .DateSuppression = fonctionsCommunes.videsinulldate(rt("DateSuppression"))
+                    .Information_Renamed = fonctionsCommunes.videsinull(rt("Information"))
                 End If
                 .idLigneOrdo = rt("Id").Value
                 .IdOrdo = rt("IdOrdo").Value

@@ -174,6 +174,7 @@ Partial Friend Class OrdoStruct
                 rs.Fields("supprime").Value = .Supprime
                 rs.Fields("supprimepar").Value = .SupprimePar
                 rs.Fields("datesuppression").Value = .DateSuppression
+                rs.Fields("Information").Value = .Information_Renamed
                 rs.Fields("NbRenouv").Value = .NbRenouv
                 rs.Fields("MotifNonSubstitution").Value = .MotifNonSubstitution
                 rs.Fields("PosoManu").Value = .PosoManu

@@ -437,4 +437,45 @@ Public Class OrdonnanceTests
         Assert.Equal("mg", unite)
     End Sub
 
+    ' A treatment of a saved structured prescription interrupted with Supprimer, its reason typed:
+    ' the reason kept on the line, saved with it and read back with the prescription.
+    <Fact>
+    Public Sub Motif_d_interruption_d_une_ligne_structuree_enregistre()
+        Dim ici As String = Environment.CurrentDirectory
+        Using r As New Repondeur(DialogResult.Yes)
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
+            ouvrirSession()
+            IxraNix.My.MyProject.Forms.MDIForm1.Timer2.Enabled = False
+            Dim id As Integer = patientCourant()
+            WritePrivateProfileString("ordo_struct", "ordo_struct", "1", Filenameini)
+            mydb.Execute("INSERT INTO ordonnance (identifiant, date, Texte) VALUES (" & id & ", #12/01/2026#, 'KARDEGIC 75 mg')")
+            Dim idSimple As Integer = CInt(lire("select max(identordonnance) as id from ordonnance", "id"))
+            mydb.Execute("INSERT INTO S_Ordo (idpatient, idordosimple, dateordo, typeordo, supprime, Urgence, EstEnRapportAccident, EstEnRapportPrev, Consentement) VALUES (" & id & ", " & idSimple & ", #12/01/2026#, '', 0, 0, 0, 0, 0)")
+            Dim idOrdo As Integer = CInt(lire("select max(id) as id from S_Ordo", "id"))
+            mydb.Execute("INSERT INTO S_LigneOrdo (IdPatient, IdOrdo, Numero, Libelle, Posologie, DateDebut, Duree, Duree_En, NbRenouv, TLC, ALD, Prix, Renouvelle, Supprime) VALUES (" & id & ", " & idOrdo & ", 1, 'KARDEGIC 75 mg', '1 sachet par jour', #12/01/2026#, '30', 'J', '0', False, False, 0, False, False)")
+            Dim f As Form4ord = IxraNix.My.MyProject.Forms.Form4ord
+            Try
+                f.Show()
+                Application.DoEvents()
+                f.Os.IdOrdoStruct = idOrdo
+                f.Os.ChargerOrdonnance()
+                f.Os.Afficher()
+                appeler(f.Os.g, "OnCellClick", New DataGridViewCellEventArgs(1, S_General.OrdoStruct_Renamed.Lignes(1).LigneDebut))
+                Using s As New RepondeurSaisie("Allergie")
+                    cliquer(f.Os.btnSupprimer)
+                End Using
+                Assert.True(S_General.OrdoStruct_Renamed.Lignes(1).Supprime)
+                Assert.Equal("Allergie", S_General.OrdoStruct_Renamed.Lignes(1).Information_Renamed)
+                f.Os.EnregistrerOrdonnance()
+                Assert.Equal("Allergie", CStr(lire("select * from S_LigneOrdo where IdOrdo = " & idOrdo, "Information")))
+                f.Os.ChargerOrdonnance()
+                Assert.Equal("Allergie", S_General.OrdoStruct_Renamed.Lignes(1).Information_Renamed)
+            Finally
+                f.Dispose()
+                fermerTout(True)
+                Environment.CurrentDirectory = ici
+            End Try
+        End Using
+    End Sub
+
 End Class
