@@ -356,7 +356,9 @@ Partial Class frmBCB
                 End If
 
                 ReDim R_Tab_Pdt(0)
-                If L_retour > 0 Then
+                If L_retour >= 0 Then
+                    ' The transfer returns the upper bound of the lines, 0 for a single product;
+                    ' with nothing found, the one slot copied is blank and the list stays empty.
                     ' ReDim takes the upper bound, so the array gets L_retour + 1 slots, indices 0
                     ' to L_retour, matching the loop. For example, 3 gives slots 0 to 3.
                     ReDim R_Tab_Pdt(L_retour)
