@@ -465,32 +465,10 @@ Public Class ParametresTests
         Assert.Equal(GetSysColor(15), check_GetSysColor("&H8000000F"))
     End Sub
 
-    ' The health-centre box ticked puts the card's centre number in the AM box; unticked, it gives
-    ' back the number the box held before.
+    ' The health-centre box ticked puts the card's centre number in the AM box, and unticked gives back the number the
+    ' box held before; with no CPS card read (no situation), ticking it leaves the AM number as it is.
     <Fact>
-    Public Sub Centre_de_sante_decoche_rend_le_numero_AM()
-        ouvrirSession()
-        Dim situations() As Teleservices.structures_publiques_cartevitale.SSVBloc = Declaration.situcps
-        Try
-            ReDim Declaration.situcps(situec)
-            Declaration.situcps(situec).Fields = {"", "", "", "", "", "", "", "", "99123456", "7"}
-            Using New Repondeur(DialogResult.No)
-                Fm.Formparamprop.Show()
-            End Using
-            Fm.Formparamprop.Text_AM.Text = "101234567"
-            appeler(Fm.Formparamprop.Check_centredesante, "OnClick")
-            Assert.Equal("991234567", Fm.Formparamprop.Text_AM.Text)
-            appeler(Fm.Formparamprop.Check_centredesante, "OnClick")
-            Assert.Equal("101234567", Fm.Formparamprop.Text_AM.Text)
-        Finally
-            Declaration.situcps = situations
-            fermerTout()
-        End Try
-    End Sub
-
-    ' With no CPS card read (no situation), ticking the health-centre box leaves the AM number as it is.
-    <Fact>
-    Public Sub Centre_de_sante_coche_sans_carte_garde_le_numero_AM()
+    Public Sub Centre_de_sante_coche_puis_decoche_rend_le_numero_AM()
         ouvrirSession()
         Dim situations() As Teleservices.structures_publiques_cartevitale.SSVBloc = Declaration.situcps
         Try
@@ -499,6 +477,13 @@ Public Class ParametresTests
                 Fm.Formparamprop.Show()
             End Using
             Fm.Formparamprop.Text_AM.Text = "101234567"
+            appeler(Fm.Formparamprop.Check_centredesante, "OnClick")
+            Assert.Equal("101234567", Fm.Formparamprop.Text_AM.Text)
+            appeler(Fm.Formparamprop.Check_centredesante, "OnClick")
+            ReDim Declaration.situcps(situec)
+            Declaration.situcps(situec).Fields = {"", "", "", "", "", "", "", "", "99123456", "7"}
+            appeler(Fm.Formparamprop.Check_centredesante, "OnClick")
+            Assert.Equal("991234567", Fm.Formparamprop.Text_AM.Text)
             appeler(Fm.Formparamprop.Check_centredesante, "OnClick")
             Assert.Equal("101234567", Fm.Formparamprop.Text_AM.Text)
         Finally
