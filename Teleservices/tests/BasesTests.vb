@@ -103,4 +103,5 @@ Public Class BasesTests
             File.Delete(ini)
         End Try
     End Sub
+
 End Class
