@@ -51,9 +51,9 @@ Partial Class formparamDossier
             Dialog.FileName = ""
             Dialog.InitialDirectory = ""
         End If
-        Dialog.ShowDialog()
-        ' The dialog result is not checked. Cancelling leaves FileName as it was preset, so the
-        ' text box ends up unchanged.
+        ' Cancelling leaves FileName as it was preset (the bare file name), so the text box is left
+        ' unchanged here.
+        If Dialog.ShowDialog() <> DialogResult.OK Then Exit Sub
         If Len(Dialog.FileName) = 0 Then Exit Sub
         text_export.Text = Dialog.FileName
         Dialog = Nothing

@@ -492,4 +492,28 @@ Public Class ParametresTests
         End Try
     End Sub
 
+    ' The export file's Parcourir cancelled: the box keeps the whole path it held (written as the ini holds paths).
+    <Fact>
+    Public Sub Fichier_d_export_garde_a_l_annulation()
+        Dim run As String = ouvrirSession()
+        Try
+            Dim fichier As String = run & "\export.txt"
+            File.WriteAllText(fichier, "")
+            Fm.formparamDossier.Show()
+            Fm.formparamDossier.text_export.Text = fichier
+            Using t As New Timer With {.Interval = 200}
+                AddHandler t.Tick, Sub()
+                                       For Each f As Form In Application.OpenForms.Cast(Of Form)().Where(Function(x) x.Visible AndAlso x.GetType().Name = "DialogForm").ToList()
+                                           f.DialogResult = DialogResult.Cancel
+                                       Next
+                                   End Sub
+                t.Start()
+                cliquer(Fm.formparamDossier.Bt_FileExport)
+            End Using
+            Assert.Equal(fichier, Fm.formparamDossier.text_export.Text)
+        Finally
+            fermerTout()
+        End Try
+    End Sub
+
 End Class
