@@ -234,7 +234,7 @@ Partial Module SaveDel
         'fin 10.12.2011
         ' on a que le double enregistement d'objet
 
-        If Form3.consultation.Rtf = "" And nombre = newobjetconsult - 1 And Form3.motif.Text = "" Then
+        If Form3.consultation.TextLength = 0 And nombre = varnewobjetconsult And Form3.motif.Text = "" Then
             MsgBox("Consultation vierge, enregistrement consultation impossible !", MsgBoxStyle.Critical, "Attention")
             Form3.BTenregistrer.Enabled = False
             Form3.Btannuler.Enabled = False
