@@ -253,6 +253,19 @@ WITH MOVE '{texteSql(dbName)}' TO '{texteSql(dataFile)}',
         Using conn As New SqlConnection(connStr)
             conn.Open()
 
+            ' Chemins physiques actuels des deux fichiers ; les nouveaux restent dans le même dossier, avec la même extension
+            Dim cheminActuel = Function(nomFichier As String) As String
+                                   Using cmd As New SqlCommand("SELECT physical_name FROM sys.master_files WHERE database_id = DB_ID(@base) AND name = @nom;", conn)
+                                       cmd.Parameters.AddWithValue("@base", oldName)
+                                       cmd.Parameters.AddWithValue("@nom", nomFichier)
+                                       Return CStr(cmd.ExecuteScalar())
+                                   End Using
+                               End Function
+            Dim ancienData As String = cheminActuel(oldName)
+            Dim ancienLog As String = cheminActuel(oldName & "_log")
+            Dim nouveauData As String = Path.Combine(Path.GetDirectoryName(ancienData), newName & Path.GetExtension(ancienData))
+            Dim nouveauLog As String = Path.Combine(Path.GetDirectoryName(ancienLog), newName & "_log" & Path.GetExtension(ancienLog))
+
             ' Mettre la base hors ligne pour pouvoir modifier les fichiers
             Using cmd As New SqlCommand($"ALTER DATABASE {nomSql(oldName)} SET OFFLINE;", conn)
                 cmd.ExecuteNonQuery()
@@ -260,11 +273,15 @@ WITH MOVE '{texteSql(dbName)}' TO '{texteSql(dataFile)}',
 
             ' Modifier le chemin physique des deux fichiers (données + log)
             Dim fileSql = $"
-ALTER DATABASE {nomSql(oldName)} MODIFY FILE (NAME = {nomSql(oldName)}, FILENAME = '{texteSql(newName)}');
-ALTER DATABASE {nomSql(oldName)} MODIFY FILE (NAME = {nomSql(oldName & "_log")}, FILENAME = '{texteSql(newName)}_log');"
+ALTER DATABASE {nomSql(oldName)} MODIFY FILE (NAME = {nomSql(oldName)}, FILENAME = '{texteSql(nouveauData)}');
+ALTER DATABASE {nomSql(oldName)} MODIFY FILE (NAME = {nomSql(oldName & "_log")}, FILENAME = '{texteSql(nouveauLog)}');"
             Using cmd As New SqlCommand(fileSql, conn)
                 cmd.ExecuteNonQuery()
             End Using
+
+            ' Déplacer les fichiers pendant que la base est hors ligne
+            File.Move(ancienData, nouveauData)
+            File.Move(ancienLog, nouveauLog)
 
             ' Remettre en ligne
             Using cmd As New SqlCommand($"ALTER DATABASE {nomSql(oldName)} SET ONLINE;", conn)
