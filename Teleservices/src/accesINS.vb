@@ -20,8 +20,8 @@ Imports Teleservices.ServiceICIR
 Public Module accesINS
 
     ''' <summary>
-    ''' Prepares and launches an INS lookup. Every exception is swallowed without logging, so a
-    ''' failure leaves no trace here.
+    ''' Prepares and launches an INS lookup. An exception of the preparation, such as a NIR too
+    ''' short for its key, goes on to the caller.
     ''' </summary>
     Public Sub appelINS_preparation(
             numPatientBase As String,
@@ -115,6 +115,7 @@ Public Module accesINS
             INSservice.interrogerINS(callback_Succes_INS, frmSync, callback_validation, Nothing)
 
         Catch ex As Exception
+            Throw
         End Try
     End Sub
 

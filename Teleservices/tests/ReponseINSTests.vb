@@ -121,4 +121,13 @@ Public Class ReponseINSTests
         Assert.Equal("MARIE ANNE", INSservice.ins_assure.prenoms)
     End Sub
 
+    <Fact>
+    Public Sub RechercheINS_NirDeQuatorzeChiffres_ErreurRemonteeAAppelant()
+        ' The record's number typed with one digit of its key: the key can't be cut from it.
+        ServiceCommon.NIR_Assure = "18507123456786"
+        ServiceCommon.Cle_NIR_Assure = ""
+        structures_publiques_generales.nomApplication = "IXRANIX"
+        Assert.Throws(Of ArgumentOutOfRangeException)(Sub() accesINS.appelINS_preparation("1", "MARTIN", "MARIE", "12/03/1985", "F"))
+    End Sub
+
 End Class
