@@ -211,7 +211,8 @@ Public Class frmLectQrCode
     End Sub
     ''' <summary>
     ''' Builds a VITALE record with one beneficiary at index 1 and an INDIVIDU_INS from ID-card
-    ''' data. On any error the catch leaves both partly filled.
+    ''' data. An error, such as data without a birth date, goes on to the caller, with both
+    ''' partly filled.
     ''' </summary>
     Sub creerStructureVitaleDeIdentite(ByRef infosIdentite As LectQrCode.InfosCarteIdentiteClass)
         Try
@@ -303,7 +304,7 @@ Public Class frmLectQrCode
             VITALE.benef(1).Fields(VITALE_QUALITE) = "0"
             structures_publiques_cartevitale.indbvit = 2
         Catch ex As Exception
-
+            Throw
         End Try
 
     End Sub

@@ -128,4 +128,13 @@ Public Class ReponsesTeleservicesTests
         Assert.Equal("000104<#F>DUPONT<#F><#F>JEAN<#F>", Vitale_function.SSVBloc2Buffer(bloc))
     End Sub
 
+    <Fact>
+    Public Sub CarteIdentiteSansDateDeNaissance_ErreurRemonteeAuLieuDeBlocsIncomplets()
+        TLSi_AssertionLibrary2.LectQrCode.lectQrCode_Instance = New TLSi_AssertionLibrary2.LectQrCode
+        Dim infos As New TLSi_AssertionLibrary2.LectQrCode.InfosCarteIdentiteClass With {.ins = "285037511512379", .genre = "F", .nomFamille = "MARTIN", .prenom = "MARIE"}
+        Using frm As New frmLectQrCode
+            Assert.Throws(Of InvalidOperationException)(Sub() frm.creerStructureVitaleDeIdentite(infos))
+        End Using
+    End Sub
+
 End Class
