@@ -290,9 +290,11 @@ Partial Public Class RechercheDocumentsDMP
         If RechercheDocumentsDMP.listeDocs Is Nothing = False Then
             For i As Integer = 0 To RechercheDocumentsDMP.listeDocs.Count - 1
                 Dim docTmp As XDSDocumentBaseService.tDocumentInfos = RechercheDocumentsDMP.listeDocs(i)
-                Dim charge As Boolean = True
-                ' With no dejaCharge delegate, every document counts as already loaded.
+                Dim charge As Boolean = False
+                ' With no dejaCharge delegate, no document counts as already loaded. A document
+                ' already loaded is not listed: afficheDocumentsLoc counts it as integrated.
                 If RechercheDocumentsDMP.dejaCharge Is Nothing = False Then charge = RechercheDocumentsDMP.dejaCharge(docTmp.nomDocument, docTmp.codeTypeDeDocument, docTmp.dateCreation)
+                If charge Then Continue For
 
                 ' When any visibility box is checked, only documents whose visibilite matches one
                 ' of the checked entries are shown. Checking more boxes widens that set, but

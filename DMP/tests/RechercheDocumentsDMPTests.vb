@@ -77,4 +77,21 @@ Public Class RechercheDocumentsDMPTests
             Assert.Equal({"recent", "moyen", "ancien"}, lv.Items.Cast(Of ListViewItem).Select(Function(it) it.SubItems(2).Text).ToArray())
         End Using
     End Sub
+
+    <Fact>
+    Public Sub AfficheDocuments_DocumentDejaIntegreNonListe()
+        Dim lv As New ListView
+        RechercheDocumentsDMP.dejaCharge = Function(titre, codeType, dateFic) titre = "B"
+        Try
+            RechercheDocumentsDMP.listeDocs = New List(Of XDSDocumentBaseService.tDocumentInfos) From {
+                doc("A", New Date(2024, 1, 1), ""),
+                doc("B", New Date(2024, 1, 2), ""),
+                doc("C", New Date(2024, 1, 3), "")}
+            RechercheDocumentsDMP.afficheDocuments(lv, New List(Of String))
+        Finally
+            RechercheDocumentsDMP.dejaCharge = Nothing
+        End Try
+        ' B is already in the record: the rows are A and C, documents 0 and 2.
+        Assert.Equal(New List(Of Integer) From {0, 2}, RechercheDocumentsDMP.listeIndex)
+    End Sub
 End Class
