@@ -134,7 +134,7 @@ Partial Friend Class Form2
         notesitu.Text = ""
     End Sub
     ''' <summary>
-    ''' This choice shows the note field and clears and hides the date.
+    ''' This choice clears and hides the note and the date: only the fifth one (other case) has a note.
     ''' </summary>
     Private Sub _Option3_3_CheckedChanged(sender As Object, e As EventArgs) Handles _Option3_3.CheckedChanged
         change()
@@ -146,7 +146,7 @@ Partial Friend Class Form2
         Label_autre_cas.Visible = False
         datesitu.Visible = False
         Ldatesitu.Visible = False
-        notesitu.Visible = True
+        notesitu.Visible = False
         datesitu.Text = ""
     End Sub
     Private Sub _Option3_4_CheckedChanged(sender As Object, e As EventArgs) Handles _Option3_4.CheckedChanged

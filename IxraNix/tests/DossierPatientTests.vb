@@ -474,4 +474,23 @@ Public Class DossierPatientTests
         End Using
     End Sub
 
+    ' The insured's situation "Pensionné(e)" shows no note field: only "Autre cas" has one, saved and shown again.
+    <Fact>
+    Public Sub Situation_pensionne_sans_champ_de_note()
+        Using r As New Repondeur
+            session()
+            nouveauDossier("PENSION", "Paul", "04/04/1944")
+            choisir("PENSION")
+            F2.SSTab1.SelectedIndex = 1
+            Try
+                F2._Option3_4.Checked = True
+                Assert.True(F2.notesitu.Visible)
+                F2._Option3_3.Checked = True
+                Assert.False(F2.notesitu.Visible)
+            Finally
+                F2.SSTab1.SelectedIndex = 0
+            End Try
+        End Using
+    End Sub
+
 End Class
