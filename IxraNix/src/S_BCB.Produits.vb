@@ -44,7 +44,8 @@ Partial Module S_BCB
         ReDim BCB_Patient.Pathologies(0)
         ReDim BCB_Patient.allergies(0)
 
-        If IsDBNull(datedonnees) Then
+        ' The zero date asks for the current data, any other date for the data as they stood then.
+        If datedonnees <> Date.FromOADate(0) Then
             sSql = "SELECT * FROM S_DonneePatient LEFT JOIN S_Dictionnaire ON S_DonneePatient.iddictionnaire = S_Dictionnaire.id WHERE S_DonneePatient.dateajout<#" & CDate(datedonnees).ToString("MM/dd/yyyy HH:mm:ss") & "# AND (S_DonneePatient.datesuppression Is Null Or S_DonneePatient.datesuppression>#" & CDate(datedonnees).ToString("MM/dd/yyyy HH:mm:ss") & "#) AND S_DonneePatient.idpatient=" & nopatient
         Else
             sSql = "SELECT * FROM S_DonneePatient LEFT JOIN S_Dictionnaire ON S_DonneePatient.iddictionnaire = S_Dictionnaire.id WHERE S_DonneePatient.idpatient= " & nopatient & " AND S_DonneePatient.supprime=False"

@@ -478,4 +478,28 @@ Public Class OrdonnanceTests
         End Using
     End Sub
 
+    ' A stored structured prescription reopened: the patient's data handed to the drug bank are those
+    ' of its date, so a pathology removed since then is still among them.
+    <Fact>
+    Public Sub Donnees_du_patient_a_la_date_d_une_ordonnance_structuree()
+        Dim ici As String = Environment.CurrentDirectory
+        Using r As New Repondeur(DialogResult.OK)
+            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
+            ouvrirSession()
+            Dim id As Integer = patientCourant()
+            mydb.Execute("INSERT INTO S_Dictionnaire (BdM, classification, code, libelle, type) VALUES ('BCB', 'CIM10', 'I10', 'HYPERTENSION', 'PATHOLOGIE')")
+            Dim idDico As Integer = CInt(lire("select max(id) as id from S_Dictionnaire", "id"))
+            mydb.Execute("INSERT INTO S_DonneePatient (IdPatient, iddictionnaire, dateajout, datesuppression, Supprime) VALUES (" & id & ", " & idDico & ", #01/10/2026#, #03/01/2026#, True)")
+            mydb.Execute("INSERT INTO S_Ordo (idpatient, dateordo, typeordo, supprime, Urgence, EstEnRapportAccident, EstEnRapportPrev, Consentement) VALUES (" & id & ", #02/01/2026#, '', 0, 0, 0, 0, 0)")
+            Dim idOrdo As Integer = CInt(lire("select max(id) as id from S_Ordo", "id"))
+            Try
+                Assert.True(S_BCB.S_BCB_ChargerPatient(mydb, id, idOrdo))
+                Assert.Equal("I10", S_BCB.BCB_Patient.Pathologies(0).Code)
+            Finally
+                fermerTout(True)
+                Environment.CurrentDirectory = ici
+            End Try
+        End Using
+    End Sub
+
 End Class
