@@ -191,9 +191,9 @@ Partial Friend Class TVS_Form4
         End If
         retour = fnszChaineOVP(sousClasse)
         If retour = "Pas de réponse" Then Exit Sub
-        ' The reply is split on Chr(10); each line reads "id TAB type TAB label", so
-        ' "A1<tab>1<tab>Foo" gives idclass "A1", type_comp "1" and label "Foo". Text after the
-        ' last Chr(10) is never processed.
+        ' The reply is split on Chr(10); each line reads "label TAB type TAB class id", as ajouter_node
+        ' reads it, so "Foo<tab>1<tab>A000001" gives idclass "Foo" (the node's text), type_comp "1"
+        ' and the key's last part "A000001". Text after the last Chr(10) is never processed.
         For i = 1 To Len(Trim(retour))
             If Mid(retour, i, 1) <> Chr(10) Then
                 ligne = ligne & Mid(retour, i, 1)
@@ -223,7 +223,7 @@ Partial Friend Class TVS_Form4
                     dummysort = 2
                 End If
 
-                nodex.Name = desc_classe
+                nodex = TreeView2.Nodes.Find(l_idclass, True)(0).Nodes.Add(desc_classe, idclass, dummysort, dummysort)
 
 
                 ' Rows of type "1" are searched again one level down, unless the row was the
