@@ -297,7 +297,7 @@ Partial Module S_BCB
                 If (rs.Fields("typecode").Value = "CIP" Or rs.Fields("typecode").Value = "DCI") And rs.Fields("code").Value <> "" Then
 
                     ' Lines for which S_LigneDejaRenouvellee returns True are not added.
-                    If Not S_LigneDejaRenouvellee(rs.Fields("S_LigneOrdo.id").Value - 1) Then
+                    If Not S_LigneDejaRenouvellee(rs.Fields("S_LigneOrdo.id").Value) Then
                         ReDim Preserve BCB_Patient.TraitementsEC(UBound(BCB_Patient.TraitementsEC) + 1)
                         BCB_Patient.TraitementsEC(UBound(BCB_Patient.TraitementsEC)).cip = rs.Fields("code").Value
 
