@@ -78,9 +78,9 @@ Public Class ConsultationCourrierTests
         End Using
     End Sub
 
-    ' A consultation whose text was typed and erased, with a motif, is saved (its RTF holds no text, on which
-    ' Mono's box fails where Windows shows nothing) and shown again when the screen, closed by Fermer, is
-    ' reopened; reopened for another patient, it shows his.
+    ' A consultation whose text was typed and erased is refused as blank while it has no motif; with a motif it is
+    ' saved (its RTF holds no text, on which Mono's box fails where Windows shows nothing) and shown again when the
+    ' screen, closed by Fermer, is reopened; reopened for another patient, it shows his.
     <Fact>
     Public Sub Consultation_vierge_enregistree_et_rouverte()
         Using r As New Repondeur(DialogResult.Yes)
@@ -91,6 +91,9 @@ Public Class ConsultationCourrierTests
                 f.consultation.SelectedText = "a"
                 f.consultation.SelectAll()
                 f.consultation.SelectedText = ""
+                f.BTenregistrer.PerformClick()
+                Assert.Contains("Consultation vierge, enregistrement consultation impossible !", r.textes)
+                Assert.Null(lire("select * from consultation where identifiant = " & id, "Rtf"))
                 f.motif.Text = "Toux"
                 f.BTenregistrer.PerformClick()
                 Assert.NotNull(lire("select * from consultation where identifiant = " & id, "Rtf"))
@@ -469,26 +472,6 @@ Public Class ConsultationCourrierTests
             rtb.CreateControl()
             Dim p As Drawing.Point = rtb.GetPositionFromCharIndex(12)
             Assert.Equal("/tmp/bilan.pdf", IsLink(p.X, p.Y, rtb).URL)
-        End Using
-    End Sub
-
-    ' A consultation typed and erased, with no motif and no object, is refused as blank: nothing is stored.
-    <Fact>
-    Public Sub Consultation_vierge_refusee()
-        Using r As New Repondeur(DialogResult.Yes)
-            Try
-                Dim id As Integer = session()
-                gereform1("Form3", 2)
-                Dim f As Form3 = Fm.Form3
-                f.consultation.SelectedText = "a"
-                f.consultation.SelectAll()
-                f.consultation.SelectedText = ""
-                f.BTenregistrer.PerformClick()
-                Assert.Contains("Consultation vierge, enregistrement consultation impossible !", r.textes)
-                Assert.Null(lire("select * from consultation where identifiant = " & id, "Rtf"))
-            Finally
-                fermerTout(True)
-            End Try
         End Using
     End Sub
 

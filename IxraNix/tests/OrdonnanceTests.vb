@@ -478,10 +478,11 @@ Public Class OrdonnanceTests
         End Using
     End Sub
 
-    ' A stored structured prescription reopened: the patient's data handed to the drug bank are those
-    ' of its date, so a pathology removed since then is still among them.
+    ' The patient's data handed to the drug bank: for a stored structured prescription reopened, those of its
+    ' date, so a pathology removed since then is still among them; for a renewal, the current treatments
+    ' without the line it renews.
     <Fact>
-    Public Sub Donnees_du_patient_a_la_date_d_une_ordonnance_structuree()
+    Public Sub Donnees_du_patient_pour_la_banque_de_medicaments()
         Dim ici As String = Environment.CurrentDirectory
         Using r As New Repondeur(DialogResult.OK)
             Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
@@ -492,30 +493,11 @@ Public Class OrdonnanceTests
             mydb.Execute("INSERT INTO S_DonneePatient (IdPatient, iddictionnaire, dateajout, datesuppression, Supprime) VALUES (" & id & ", " & idDico & ", #01/10/2026#, #03/01/2026#, True)")
             mydb.Execute("INSERT INTO S_Ordo (idpatient, dateordo, typeordo, supprime, Urgence, EstEnRapportAccident, EstEnRapportPrev, Consentement) VALUES (" & id & ", #02/01/2026#, '', 0, 0, 0, 0, 0)")
             Dim idOrdo As Integer = CInt(lire("select max(id) as id from S_Ordo", "id"))
+            mydb.Execute("INSERT INTO S_LigneOrdo (IdPatient, IdOrdo, Numero, Libelle, TypeCode, Code, DateDebut, TLC, Supprime) VALUES (" & id & ", " & idOrdo & ", 1, 'KARDEGIC 75 mg', 'CIP', '3400935', #02/01/2026#, False, False)")
+            S_General.LignesOrdoRenouv = {0, CInt(lire("select max(id) as id from S_LigneOrdo", "id"))}
             Try
                 Assert.True(S_BCB.S_BCB_ChargerPatient(mydb, id, idOrdo))
                 Assert.Equal("I10", S_BCB.BCB_Patient.Pathologies(0).Code)
-            Finally
-                fermerTout(True)
-                Environment.CurrentDirectory = ici
-            End Try
-        End Using
-    End Sub
-
-    ' A structured prescription renewed: the line it renews is no longer among the patient's current
-    ' treatments that the drug bank checks the new prescription against.
-    <Fact>
-    Public Sub Ligne_renouvelee_hors_des_traitements_en_cours()
-        Dim ici As String = Environment.CurrentDirectory
-        Using r As New Repondeur(DialogResult.OK)
-            Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("fr-FR")
-            ouvrirSession()
-            Dim id As Integer = patientCourant()
-            mydb.Execute("INSERT INTO S_Ordo (idpatient, dateordo, typeordo, supprime, Urgence, EstEnRapportAccident, EstEnRapportPrev, Consentement) VALUES (" & id & ", #12/01/2026#, '', 0, 0, 0, 0, 0)")
-            Dim idOrdo As Integer = CInt(lire("select max(id) as id from S_Ordo", "id"))
-            mydb.Execute("INSERT INTO S_LigneOrdo (IdPatient, IdOrdo, Numero, Libelle, TypeCode, Code, DateDebut, TLC, Supprime) VALUES (" & id & ", " & idOrdo & ", 1, 'KARDEGIC 75 mg', 'CIP', '3400935', #12/01/2026#, False, False)")
-            S_General.LignesOrdoRenouv = {0, CInt(lire("select max(id) as id from S_LigneOrdo", "id"))}
-            Try
                 S_BCB.S_BCB_ChargerTraitementsEnCoursPatient(mydb, id, 0)
                 Assert.Equal(0, UBound(S_BCB.BCB_Patient.TraitementsEC))
             Finally
