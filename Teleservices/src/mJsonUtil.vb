@@ -9,15 +9,13 @@ Public Module mJsonUtil
     Public Function decodeJSONListe(ByVal jsonString As String) As List(Of Dictionary(Of String, String))
         Dim listeJSON As New List(Of Dictionary(Of String, String))
 
-        jsonString = jsonString.Replace("[", "")
-        jsonString = jsonString.Replace("]", "")
-        jsonString = jsonString.Replace("{", "")
+        jsonString = remplacerHorsChaines(jsonString, "[]{", "")
 
 
-        Dim listeElementsSimples() As String = jsonString.Split("}"c)
+        Dim listeElementsSimples() As String = remplacerHorsChaines(jsonString, "}", vbNullChar).Split(CChar(vbNullChar))
         For i As Integer = 0 To listeElementsSimples.Length - 1
             If listeElementsSimples(i).Length > 0 Then
-                Dim dic As Dictionary(Of String, String) = decodeJSON(listeElementsSimples(i).Substring(1))
+                Dim dic As Dictionary(Of String, String) = decodeJSON(listeElementsSimples(i).TrimStart(","c))
 
                 listeJSON.Add(dic)
             End If
@@ -29,8 +27,7 @@ Public Module mJsonUtil
     Public Function decodeJSON(ByVal jsonString As String) As Dictionary(Of String, String)
         Dim monDictionary As New Dictionary(Of String, String)
 
-        jsonString = jsonString.Replace("{", "")
-        jsonString = jsonString.Replace("}", "")
+        jsonString = remplacerHorsChaines(jsonString, "{}", "")
 
         Dim listeElements() As String = jsonString.Split(","c)
         Dim cle As String = ""
@@ -105,6 +102,27 @@ Public Module mJsonUtil
         Next
         LstJson &= " }"
         Return LstJson
+    End Function
+
+    'Remplace les caracteres donnes par remplacement, hors des valeurs texte (entre guillemets) qui les gardent
+    Private Function remplacerHorsChaines(ByVal jsonString As String, ByVal caracteres As String, ByVal remplacement As String) As String
+        Dim resultat As New System.Text.StringBuilder
+        Dim dansChaine As Boolean = False
+        Dim echappe As Boolean = False
+        For Each c As Char In jsonString
+            If echappe Then
+                echappe = False
+            ElseIf dansChaine AndAlso c = "\"c Then
+                echappe = True
+            ElseIf c = """"c Then
+                dansChaine = Not dansChaine
+            ElseIf Not dansChaine AndAlso caracteres.IndexOf(c) >= 0 Then
+                resultat.Append(remplacement)
+                Continue For
+            End If
+            resultat.Append(c)
+        Next
+        Return resultat.ToString()
     End Function
 
 End Module

@@ -27,6 +27,15 @@ Public Class JsonTests
         Assert.Equal("B", l(1)("nom"))
     End Sub
 
+    ' Square brackets and curly braces inside a text value are kept in it, and the record is not cut there.
+    <Fact>
+    Public Sub ListeJson_CrochetsEtAccoladesDansUneValeur_Gardes()
+        Dim l = mJsonUtil.decodeJSONListe("[{""id"":""te1"",""title"":""[URGENT] Lésion {bras droit}""},{""id"":""te2"",""title"":""Suivi""}]")
+        Assert.Equal(2, l.Count)
+        Assert.Equal("[URGENT] Lésion {bras droit}", l(0)("title"))
+        Assert.Equal("te2", l(1)("id"))
+    End Sub
+
     ' An answer written with spaces after the colons and commas (as a web service's pretty output is) is read
     ' with its plain keys and values; a text value with a comma keeps it.
     <Fact>
