@@ -14,7 +14,7 @@ Public Module mJsonUtil
 
         Dim listeElementsSimples() As String = remplacerHorsChaines(jsonString, "}", vbNullChar).Split(CChar(vbNullChar))
         For i As Integer = 0 To listeElementsSimples.Length - 1
-            If listeElementsSimples(i).Length > 0 Then
+            If listeElementsSimples(i).Trim().Length > 0 Then
                 Dim dic As Dictionary(Of String, String) = decodeJSON(listeElementsSimples(i).TrimStart(","c))
 
                 listeJSON.Add(dic)

@@ -36,6 +36,15 @@ Public Class JsonTests
         Assert.Equal("te2", l(1)("id"))
     End Sub
 
+    ' A list written on several lines (a web service's pretty output) gives one dictionary per object and no
+    ' empty one for the line break before its closing bracket.
+    <Fact>
+    Public Sub ListeJson_SurPlusieursLignes_UnDictionnaireParObjet()
+        Dim l = mJsonUtil.decodeJSONListe("[" & vbLf & "  {" & vbLf & "    ""id"": ""1""" & vbLf & "  }," & vbLf & "  {" & vbLf & "    ""id"": ""2""" & vbLf & "  }" & vbLf & "]")
+        Assert.Equal(2, l.Count)
+        Assert.Equal("2", l(1)("id"))
+    End Sub
+
     ' An answer written with spaces after the colons and commas (as a web service's pretty output is) is read
     ' with its plain keys and values; a text value with a comma keeps it.
     <Fact>
