@@ -44,7 +44,6 @@ Partial Friend Class formparamordo
             Combo_duree.SelectedIndex = 5
         End If
         Label_duree.Enabled = False
-        text_duree.Text = ""
         text_duree.Enabled = False
         Combo_duree.Enabled = False
 

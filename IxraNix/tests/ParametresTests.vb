@@ -516,4 +516,21 @@ Public Class ParametresTests
         End Try
     End Sub
 
+    ' The structured prescription's default duration stored in the ini: the screen shows it, and a save made
+    ' for another option keeps it.
+    <Fact>
+    Public Sub Duree_par_defaut_relue_et_gardee()
+        ouvrirSession()
+        Try
+            WritePrivateProfileString("ordo_struct", "Duree", "7", Filenameini)
+            Fm.formparamordo.Show()
+            Assert.Equal("7", Fm.formparamordo.text_duree.Text.Trim())
+            Fm.formparamordo.Check12.Checked = Not Fm.formparamordo.Check12.Checked
+            fermerEnEnregistrant(Fm.formparamordo)
+            Assert.Equal("7", lireIni("ordo_struct", "Duree"))
+        Finally
+            fermerTout()
+        End Try
+    End Sub
+
 End Class
