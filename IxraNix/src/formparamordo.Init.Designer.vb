@@ -747,6 +747,7 @@ Partial Class formparamordo
         '
         'Combo_duree
         '
+        Me.Combo_duree.Items.AddRange(New Object() {"Min.", "Heure(s)", "Jour(s)", "Sem.", "Mois(s)", "Année(s)"})
         Me.Combo_duree.Location = New System.Drawing.Point(280, 304)
         Me.Combo_duree.Name = "Combo_duree"
         Me.Combo_duree.Size = New System.Drawing.Size(120, 21)

@@ -516,18 +516,20 @@ Public Class ParametresTests
         End Try
     End Sub
 
-    ' The structured prescription's default duration stored in the ini: the screen shows it, and a save made
-    ' for another option keeps it.
+    ' The structured prescription's default duration and its unit stored in the ini: the screen shows them, and a
+    ' save made for another option keeps them.
     <Fact>
     Public Sub Duree_par_defaut_relue_et_gardee()
         ouvrirSession()
         Try
             WritePrivateProfileString("ordo_struct", "Duree", "7", Filenameini)
+            WritePrivateProfileString("ordo_struct", "DureeEn", "2", Filenameini)
             Fm.formparamordo.Show()
             Assert.Equal("7", Fm.formparamordo.text_duree.Text.Trim())
             Fm.formparamordo.Check12.Checked = Not Fm.formparamordo.Check12.Checked
             fermerEnEnregistrant(Fm.formparamordo)
             Assert.Equal("7", lireIni("ordo_struct", "Duree"))
+            Assert.Equal("2", lireIni("ordo_struct", "DureeEn"))
         Finally
             fermerTout()
         End Try
