@@ -7,7 +7,7 @@ Partial Friend Class Form3
     Private mycomboconsultation As DAO.Recordset
     Private numarray As Short
     Private vardel As String
-    Dim arrayidentconsult() As String
+    Friend arrayidentconsult() As String
     Dim formatTab() As tabformat
 	
 	Private Sub comboprecedente()

@@ -130,12 +130,17 @@ Partial Module SaveDel
         If Response = MsgBoxResult.Cancel Then Exit Sub
 
         varidel = ixranix.Form3.Combodate.SelectedIndex
+        If varidel < 0 Then Exit Sub
         Msg = "select * from consultation where consultation.identifiant = " & CLng(Val(identgene)) & " order by consultation.date "
         Dim RS As Object = mydb.OpenRecordset(Msg, DAO.RecordsetTypeEnum.dbOpenDynaset, dbOptions)
         Dim search_criteria As String
-        search_criteria = "date = " & CStr(varidel)
+        search_criteria = "identconsultation = " & CLng(Val(ixranix.Form3.arrayidentconsult(varidel)))
         With RS
             .FindFirst(search_criteria)
+            If .NoMatch Then
+                .Close()
+                Exit Sub
+            End If
         End With
         DAODBEngine_definst.BeginTrans()
         RS.Delete()

@@ -78,6 +78,31 @@ Public Class ConsultationCourrierTests
         End Using
     End Sub
 
+    ' The consultation chosen by date deleted by the program's Supprimer: that one leaves the record, the other
+    ' stays, also when Supprimer is asked again on the one the list still shows.
+    <Fact>
+    Public Sub Consultation_choisie_par_date_supprimee_par_le_menu()
+        Using r As New Repondeur(DialogResult.OK)
+            Try
+                Dim id As Integer = session()
+                ajouterConsultation(id, Today.AddYears(-2), "Angine")
+                ajouterConsultation(id, Today.AddDays(-3), "Otite")
+                gereform1("Form3", 2)
+                Dim f As Form3 = Fm.Form3
+                Assert.Same(f, Fm.MDIForm1.ActiveMdiChild)
+                f.Combodate.SelectedIndex = 0
+                Assert.Contains("Otite", f.Text3.Text)
+                SaveDel.supprimer()
+                Assert.Null(lire("select * from consultation where identifiant = " & id & " and Texte = 'Otite'", "Texte"))
+                Assert.NotNull(lire("select * from consultation where identifiant = " & id & " and Texte = 'Angine'", "Texte"))
+                SaveDel.supprimer()
+                Assert.NotNull(lire("select * from consultation where identifiant = " & id & " and Texte = 'Angine'", "Texte"))
+            Finally
+                fermerTout(True)
+            End Try
+        End Using
+    End Sub
+
     ' A consultation whose text was typed and erased is refused as blank while it has no motif; with a motif it is
     ' saved (its RTF holds no text, on which Mono's box fails where Windows shows nothing) and shown again when the
     ' screen, closed by Fermer, is reopened; reopened for another patient, it shows his.
