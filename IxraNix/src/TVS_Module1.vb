@@ -331,55 +331,57 @@ Partial Module TVS_Module1
         Dim l_item As Object
 
         If filtre2_OK() Then
-            l_item = TVS_Form2.ListView1.Items.Add("")
+            ' The item is made with the twelve cells that the lines below fill, each of its own colour;
+            ' a cell has no icon of its own in a .NET list, so the icon's number is kept in its Tag.
+            l_item = TVS_Form2.ListView1.Items.Add(New ListViewItem(New String(12) {}) With {.UseItemStyleForSubItems = False})
             ' Icons and numeric text are set only for codes 1 to 8; code 3 shows 9.
             If Val(fiche_cip.code_produit) <> 0 And Val(fiche_cip.code_produit) <= 8 Then
                 l_item.ImageIndex = 6
                 l_item.Text = Val(fiche_cip.code_produit) + 6
             End If
-            l_item.SubItems(1) = fiche_cip.Code_CIP
-            l_item.SubItems(2) = fiche_cip.description
-            l_item.ListSubItems.Item(2).ForeColor = &H80000007
-            l_item.ListSubItems.Item(2).ReportIcon = ico_produit(CInt(Val(fiche_cip.code_produit)))
+            l_item.SubItems(1).Text = fiche_cip.Code_CIP
+            l_item.SubItems(2).Text = fiche_cip.description
+            l_item.SubItems(2).ForeColor = System.Drawing.ColorTranslator.FromOle(&H80000007)
+            l_item.SubItems(2).Tag = ico_produit(CInt(Val(fiche_cip.code_produit)))
             If fiche_cip.code_hospitalier = "HOP" Then
-                l_item.SubItems(3) = ""
-                l_item.ListSubItems.Item(3).ReportIcon = 35
+                l_item.SubItems(3).Text = ""
+                l_item.SubItems(3).Tag = 35
             End If
             ' Checked after HOP and writes the same column with a different icon.
             If fiche_cip.code_hospitalier = "IHA" Or fiche_cip.code_hospitalier = "IH" Then
-                l_item.SubItems(3) = ""
-                l_item.ListSubItems.Item(3).ReportIcon = 37
+                l_item.SubItems(3).Text = ""
+                l_item.SubItems(3).Tag = 37
             End If
 
             ' The column is cleared first so it holds a value whether or not the status matches.
-            l_item.SubItems(4) = ""
+            l_item.SubItems(4).Text = ""
             Select Case fiche_cip.code_marche
                 Case 1, 2, 4, "5"
-                    l_item.SubItems(4) = ""
-                    l_item.ListSubItems.Item(4).ReportIcon = 36
-                    l_item.ListSubItems.Item(2).ForeColor = 192
+                    l_item.SubItems(4).Text = ""
+                    l_item.SubItems(4).Tag = 36
+                    l_item.SubItems(2).ForeColor = System.Drawing.ColorTranslator.FromOle(192)
             End Select
 
             If fiche_cip.code_generique = "OUI" Then
-                l_item.SubItems(5) = "Générique"
-                l_item.ListSubItems.Item(5).ReportIcon = 33
+                l_item.SubItems(5).Text = "Générique"
+                l_item.SubItems(5).Tag = 33
             Else
                 If fiche_cip.code_generique = "REF" Then
-                    l_item.SubItems(5) = "Référent"
-                    l_item.ListSubItems.Item(5).ReportIcon = 34
+                    l_item.SubItems(5).Text = "Référent"
+                    l_item.SubItems(5).Tag = 34
 
                 Else
-                    l_item.SubItems(5) = ""
+                    l_item.SubItems(5).Text = ""
                 End If
             End If
 
-            l_item.SubItems(6) = fiche_cip.prix
-            l_item.SubItems(7) = fiche_cip.cout_unite
-            l_item.SubItems(8) = fiche_cip.taux
-            l_item.SubItems(9) = fiche_cip.code_RMO
-            l_item.SubItems(10) = fiche_cip.code_IAM
-            l_item.SubItems(11) = fiche_cip.nom_lab
-            l_item.SubItems(12) = fiche_cip.code_produit
+            l_item.SubItems(6).Text = fiche_cip.prix
+            l_item.SubItems(7).Text = fiche_cip.cout_unite
+            l_item.SubItems(8).Text = fiche_cip.taux
+            l_item.SubItems(9).Text = fiche_cip.code_RMO
+            l_item.SubItems(10).Text = fiche_cip.code_IAM
+            l_item.SubItems(11).Text = fiche_cip.nom_lab
+            l_item.SubItems(12).Text = fiche_cip.code_produit
         End If
     End Sub
 

@@ -507,4 +507,25 @@ Public Class OrdonnanceTests
         End Using
     End Sub
 
+    ' A drug of the Vidal bank listed in the search screen's list (add_liste, from the drug's sheet
+    ' fiche_cip): each of its columns filled, the name in red for a drug off the market.
+    <Fact>
+    Public Sub Specialite_de_la_banque_listee_avec_ses_colonnes()
+        Dim f As TVS_Form2 = IxraNix.My.MyProject.Forms.TVS_Form2
+        Try
+            TVS_Module1.fiche_cip = New TVS_Module1.fiches_CIP With {.Code_CIP = "3400935", .description = "KARDEGIC 75 mg", .code_marche = "1", .code_generique = "OUI", .prix = "2,50", .nom_lab = "SANOFI", .code_produit = "1"}
+            TVS_Module1.add_liste()
+            Dim it As ListViewItem = f.ListView1.Items(0)
+            Assert.Equal("3400935", it.SubItems(1).Text)
+            Assert.Equal("KARDEGIC 75 mg", it.SubItems(2).Text)
+            Assert.Equal(Color.FromArgb(192, 0, 0).ToArgb(), it.SubItems(2).ForeColor.ToArgb())
+            Assert.Equal("Générique", it.SubItems(5).Text)
+            Assert.Equal("2,50", it.SubItems(6).Text)
+            Assert.Equal("SANOFI", it.SubItems(11).Text)
+            Assert.Equal("1", it.SubItems(12).Text)
+        Finally
+            f.Dispose()
+        End Try
+    End Sub
+
 End Class
