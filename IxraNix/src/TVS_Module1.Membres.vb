@@ -34,7 +34,7 @@ Partial Module TVS_Module1
     ''' </summary>
     Public Sub load_structure_cip(ByVal enregistrement As String)
         Dim champs() As String = Split(Replace(enregistrement, vbNullChar, ""), vbTab)
-        Dim f As Object = New fiches_CIP()
+        Dim f As ValueType = New fiches_CIP()
         Dim membres = GetType(fiches_CIP).GetFields()
         For i As Integer = 0 To Math.Min(UBound(champs), membres.Length - 1)
             membres(i).SetValue(f, Trim(champs(i)))
@@ -100,7 +100,7 @@ Partial Module TVS_Module1
     ''' </summary>
     Public Sub load_structure_DCI(ByVal enregistrement As String, ByVal nbChamps As Integer)
         Dim champs() As String = Split(Replace(enregistrement, vbNullChar, ""), vbTab)
-        Dim f As Object = New fiches_DCI()
+        Dim f As ValueType = New fiches_DCI()
         Dim membres = GetType(fiches_DCI).GetFields()
         For i As Integer = 0 To Math.Min(Math.Min(UBound(champs), membres.Length - 1), nbChamps - 1)
             Dim v As String = Trim(champs(i))

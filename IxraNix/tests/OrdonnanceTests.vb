@@ -507,13 +507,17 @@ Public Class OrdonnanceTests
         End Using
     End Sub
 
-    ' A drug of the Vidal bank listed in the search screen's list (add_liste, from the drug's sheet
-    ' fiche_cip): each of its columns filled, the name in red for a drug off the market.
+    ' A drug of the Vidal bank read from its record (load_structure_cip) and listed in the search screen's list
+    ' (add_liste, from the drug's sheet fiche_cip): each of its columns filled, the name in red for a drug off the market.
     <Fact>
     Public Sub Specialite_de_la_banque_listee_avec_ses_colonnes()
         Dim f As TVS_Form2 = IxraNix.My.MyProject.Forms.TVS_Form2
         Try
-            TVS_Module1.fiche_cip = New TVS_Module1.fiches_CIP With {.Code_CIP = "3400935", .description = "KARDEGIC 75 mg", .code_marche = "1", .code_generique = "OUI", .prix = "2,50", .nom_lab = "SANOFI", .code_produit = "1"}
+            ' The record's fields, tab-separated, in the order of fiches_CIP.
+            Dim champs(36) As String
+            champs(0) = "3400935" : champs(1) = "KARDEGIC 75 mg" : champs(3) = "1" : champs(13) = "OUI"
+            champs(18) = "2,50" : champs(32) = "SANOFI" : champs(35) = "1"
+            TVS_Module1.load_structure_cip(Join(champs, vbTab))
             TVS_Module1.add_liste()
             Dim it As ListViewItem = f.ListView1.Items(0)
             Assert.Equal("3400935", it.SubItems(1).Text)
