@@ -280,9 +280,10 @@ Partial Friend Class FormParamUsers
 		Teleservices.UpgradeSupport.DAODBEngine_definst.CommitTrans()
 		System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 		Exit Sub
-' This handler is reached on any runtime error after On Error. It restores the cursor, then shows
-' message 148 with the error number and text in the title.
+' This handler is reached on any runtime error after On Error. It cancels the transaction begun
+' above, restores the cursor, then shows message 148 with the error number and text in the title.
 gestion_erreur: 
+		Teleservices.UpgradeSupport.DAODBEngine_definst.Rollback()
 		System.Windows.Forms.Cursor.Current = System.Windows.Forms.Cursors.Default
 		g_MSG_titre = FlashScreen.ChargerRessource(127, Str(Err.Number) & " - " & Err.Description, "", "", "", "")
 		g_MSG_titre = FlashScreen.ChargerRessource(127, Str(Err.Number) & " - " & Err.Description, "", "", "", "")

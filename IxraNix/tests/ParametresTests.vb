@@ -180,6 +180,34 @@ Public Class ParametresTests
         End Try
     End Sub
 
+    ' An AM number one character too long is refused with the error message; the number corrected and saved
+    ' again is in the base's file (read apart from the program's open base).
+    <Fact>
+    Public Sub Utilisateur_corrige_apres_une_erreur_enregistre_dans_la_base()
+        Dim run As String = ouvrirSession()
+        Try
+            Dim u As FormParamUsers = Fm.FormParamUsers
+            u.Show()
+            For Each am As String In {"1234567890", "123456789"}
+                u._SSCommand1_4.PerformClick()
+                u.Text_AM.Text = am
+                Using r As New Repondeur(DialogResult.OK)
+                    u._SSCommand1_1.PerformClick()
+                    Assert.Equal(am.Length > 9, r.titres.Count = 1)
+                End Using
+            Next
+            Using cn As New Mono.Data.Sqlite.SqliteConnection("Data Source=" & Path.Combine(run, "ixranix.mdb"))
+                cn.Open()
+                Using cmd = cn.CreateCommand()
+                    cmd.CommandText = "select am from utilisateurs where nomuti = 'medecin'"
+                    Assert.Equal("123456789", Convert.ToString(cmd.ExecuteScalar()))
+                End Using
+            End Using
+        Finally
+            fermerTout()
+        End Try
+    End Sub
+
     <Fact>
     Public Sub Consultation_option_enregistree_et_relue()
         ouvrirSession()
